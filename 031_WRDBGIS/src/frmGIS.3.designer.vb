@@ -1,0 +1,56 @@
+Partial Class frmGIS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbAnimEnd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimPlay As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimPause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimPrev As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimBeg As System.Windows.Forms.ToolStripButton
+    Friend WithEvents trkAnim As System.Windows.Forms.TrackBar
+    Friend WithEvents mnuData As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataStatistic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataVariable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataAggregation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAggregateNone As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAggregateAnnual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAggregateGrowing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataDateTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAggregatePOR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAggregateMonth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnimTimer As System.Windows.Forms.Timer
+    Friend WithEvents mnuViewSepAnimate As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewAnimate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewAnimateSpeed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateSlowest As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateSlow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateMedium As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateFast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateFastest As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents mnuViewAttributes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewData As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents btnWhatsThis As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpContents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpWhatsThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Sep9 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHelpWeb As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHelpEMail As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHelpSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tblMain As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents mnuViewLegend As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataSepOptions As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDataOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileMovie As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileRecent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewLabels As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuToolbar As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuCustomize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbSaveAs As System.Windows.Forms.ToolStripButton
+End Class

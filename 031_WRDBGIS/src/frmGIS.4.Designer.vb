@@ -1,0 +1,49 @@
+Partial Class frmGIS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbSaveMovie As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbLabels As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAttrTable As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbDataTable As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbLegend As ToolStripButton
+    Friend WithEvents mnuViewSelect As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents mnuSelect2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents txtInfo As TextBox
+    Friend WithEvents picLegend As Panel
+    Friend WithEvents mnuToolsProjectionAssign As ToolStripMenuItem
+    Friend WithEvents mnuToolsMeasure As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As ToolStripSeparator
+    Friend WithEvents mnuToolsProjectionReproject As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator20 As ToolStripSeparator
+    Friend WithEvents mnuLayerShowAll As ToolStripMenuItem
+    Friend WithEvents mnuLayerHideAll As ToolStripMenuItem
+    Friend WithEvents mnuLayerShowAll2 As ToolStripMenuItem
+    Friend WithEvents mnuLayerHideAll2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As ToolStripSeparator
+    Friend WithEvents mnuFileAddGroup As ToolStripMenuItem
+    Friend WithEvents mnuFilePrint As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator22 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator24 As ToolStripSeparator
+    Friend WithEvents mnuLayerExpandAll As ToolStripMenuItem
+    Friend WithEvents mnuLayerCollapseAll As ToolStripMenuItem
+    Friend WithEvents mnuToolsProjectionUTM As ToolStripMenuItem
+    Friend WithEvents mnuToolsProjectionOther As ToolStripMenuItem
+    Friend WithEvents StatusCoords As ToolStripStatusLabel
+    Friend WithEvents StatusProjection As ToolStripStatusLabel
+    Friend WithEvents mnuToolsProjectionWGS As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As ToolStripSeparator
+    Friend WithEvents mnuLayerDownload As ToolStripMenuItem
+    Friend WithEvents GISAppManager As DotSpatial.Controls.AppManager
+    Friend WithEvents mnuToolsWCS As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator25 As ToolStripSeparator
+    Friend WithEvents mnuLayerProperties As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As ToolStripSeparator
+    Public WithEvents GISLegend As DotSpatial.Controls.Legend
+    Public WithEvents GISMap As DotSpatial.Controls.Map
+    Public WithEvents mnuLayerBasemap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLayerBasemapOpacity As ToolStripMenuItem
+End Class

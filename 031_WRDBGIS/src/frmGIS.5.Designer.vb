@@ -1,0 +1,54 @@
+Partial Class frmGIS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuLayerBasemapSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbRemoveAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbGraphTS As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuDataOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataOpenTable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataConfig As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDataSepOpen As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbDataOptions As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ContextMenuLegend As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuLegendOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphDepth As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TurboToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnimateTurbo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Turbox2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsBMDUtil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tblData As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tblAnim As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblLayer As System.Windows.Forms.Label
+    Friend WithEvents cboLayer As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAggregation As System.Windows.Forms.Label
+    Friend WithEvents cboAggregation As System.Windows.Forms.ComboBox
+    Friend WithEvents lblStatistic As System.Windows.Forms.Label
+    Friend WithEvents cboStatistic As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVariable As System.Windows.Forms.Label
+    Friend WithEvents cboVariable As System.Windows.Forms.ComboBox
+    Friend WithEvents mnuDataLayer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboStationType As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents mnuAggregateDay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectObjects As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectByAttribute As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectByXSect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectByLayer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectByFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectByPolyline As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraph As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphTS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphSepTS As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuGraphLong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphDepth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphWidth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphSepProfile As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuGraphScatter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphFreq As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphProb As System.Windows.Forms.ToolStripMenuItem
+End Class

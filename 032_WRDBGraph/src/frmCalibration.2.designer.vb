@@ -1,0 +1,59 @@
+Imports System.Windows.Forms
+Partial Class frmCalibration
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lstStationsAgg As System.Windows.Forms.ListBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cboTableMeas As System.Windows.Forms.ComboBox
+    Friend WithEvents cboTableSim As System.Windows.Forms.ComboBox
+    Friend WithEvents lstParmsAgg As System.Windows.Forms.ListBox
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents chkStationsMeas As System.Windows.Forms.CheckedListBox
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LabelLength As System.Windows.Forms.Label
+    Friend WithEvents txtLength As System.Windows.Forms.TextBox
+    Friend WithEvents chkParmsMeas As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkStationsSim As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkParmsSim As System.Windows.Forms.CheckedListBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lblStaMeas As System.Windows.Forms.Label
+    Friend WithEvents lblStaSim As System.Windows.Forms.Label
+    Friend WithEvents lblParmMeas As System.Windows.Forms.Label
+    Friend WithEvents lblParmSim As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnDeleteBranch As System.Windows.Forms.Button
+    Friend WithEvents btnNewBranch As System.Windows.Forms.Button
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cboBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tblMeas As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lnkBuildMeas As System.Windows.Forms.LinkLabel
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents tblSim As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents mnuChkList As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuCheckAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCheckNone As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabSim As Dotnetrix.Controls.TabControl
+    Friend WithEvents tblSimGeneral As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tpEFDC As System.Windows.Forms.TabPage
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents chkEFDCDepth As System.Windows.Forms.CheckedListBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkEFDCParms As System.Windows.Forms.CheckedListBox
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cboEFDCMinI As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEFDCMinJ As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEFDCMaxJ As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEFDCMaxI As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cboEFDCWeightingParm As System.Windows.Forms.ComboBox
+    Friend WithEvents mnuStaList As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuNewSta As System.Windows.Forms.ToolStripMenuItem
+End Class

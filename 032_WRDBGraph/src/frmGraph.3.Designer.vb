@@ -1,0 +1,51 @@
+Partial Class frmGraph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuTabGraphMoveEnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabGraphDuplicate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewTabs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTabGraphApplyAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabAdd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabRemove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabRemoveAllButThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTabRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabMove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabMoveBeg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabMoveLeft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabMoveRight As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabMoveEnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTabApplyAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDraw As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawArrow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawBox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawEllipse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawTextbox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDrawDeleteAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawHideAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDrawShowAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolbars As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuTbMain As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTbText As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTbStatus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTbAnim As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbDraw As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbDrawArrow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawBox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawEllipse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawTextbox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawDeleteAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawHideAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbDrawShowAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbAnimClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuFileSaveGroupAs As System.Windows.Forms.ToolStripMenuItem
+End Class

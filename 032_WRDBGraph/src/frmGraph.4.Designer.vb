@@ -1,0 +1,59 @@
+Imports WRDB.Controls
+Partial Class frmGraph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbZoomLimits As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuViewZoomLimits As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileArchive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewZoomMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuZoomH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuZoomV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuZoomB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuZoomA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabRemoveAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTabGraphRemoveAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewGridlines As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphWidth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphScatter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphHistogram As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphProbability As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphWidth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphScatter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphHistogram As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphProbability As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDrawColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbStats As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuGraphFlowDuration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbGraphFlowDuration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents splitMain As WRDB.Controls.CollapsibleSplitter
+    Friend WithEvents splitProperties As System.Windows.Forms.SplitContainer
+    Friend WithEvents lstSeries As System.Windows.Forms.CheckedListBox
+    Friend WithEvents tabProperties As Dotnetrix.Controls.TabControl
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents pgSeries As System.Windows.Forms.PropertyGrid
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents pgGraphOptions As System.Windows.Forms.PropertyGrid
+    Friend WithEvents mnuFileMovie As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsBuild As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsBuildMultiSP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsBuildMultiP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsBuildSingle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sep11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbNewGroup As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbAnimAvi As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuGraphIntervals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbIntervals As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuViewProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Axes As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cboAxis As System.Windows.Forms.ComboBox
+    Friend WithEvents cboAxisIndex As System.Windows.Forms.ComboBox
+    Friend WithEvents pgAxes As System.Windows.Forms.PropertyGrid
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
+    Friend WithEvents btnManage As System.Windows.Forms.Button
+End Class

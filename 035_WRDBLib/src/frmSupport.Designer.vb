@@ -1,0 +1,55 @@
+Partial Class frmSupport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnFilter As System.Windows.Forms.Button
+    Friend WithEvents btnFind As System.Windows.Forms.Button
+    Friend WithEvents btnBuild As System.Windows.Forms.Button
+    Friend WithEvents btnApply As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents btnSync As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents btnGIS As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents dgPCodeGrp As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboConvGrp As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboPCodeGrp As System.Windows.Forms.ComboBox
+    Friend WithEvents cboStationGrp As System.Windows.Forms.ComboBox
+    Friend WithEvents dgConvGrp As System.Windows.Forms.DataGridView
+    Friend WithEvents btnCheck As System.Windows.Forms.Button
+    Friend WithEvents TabPage9 As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents cboValidate As System.Windows.Forms.ComboBox
+    Friend WithEvents dgValidate As System.Windows.Forms.DataGridView
+    Friend WithEvents chkStationDropdown As System.Windows.Forms.CheckBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents chkPCodeDropDown As System.Windows.Forms.CheckBox
+    Friend WithEvents btnImport As System.Windows.Forms.Button
+    Friend WithEvents btnGroups As System.Windows.Forms.Button
+    Friend WithEvents lblNumRecSta As System.Windows.Forms.Label
+    Friend WithEvents lblNumRecPCode As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblNumRecBranch As System.Windows.Forms.Label
+    Friend WithEvents lblNumRecGroup As System.Windows.Forms.Label
+    Friend WithEvents lblNumRecValid As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblNumRecTracking As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents dgCriteria As System.Windows.Forms.DataGridView
+    Friend WithEvents lblNumRecCriteria As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents chkCriteriaDropDown As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboRegGroup As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboTableName As System.Windows.Forms.ComboBox
+    Friend WithEvents dgJournal As System.Windows.Forms.DataGridView
+    Friend WithEvents lblNumRecJournal As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+End Class

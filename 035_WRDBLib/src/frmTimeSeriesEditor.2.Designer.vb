@@ -1,0 +1,51 @@
+Partial Class frmTimeSeriesEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Zed As ZedGraph.ZedGraphControl
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblStationID As System.Windows.Forms.Label
+    Friend WithEvents lblFld As System.Windows.Forms.Label
+    Friend WithEvents cboMonStationID As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMonPCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboFldPCode As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAction As System.Windows.Forms.Label
+    Friend WithEvents cboAction As System.Windows.Forms.ComboBox
+    Friend WithEvents btnApply As System.Windows.Forms.Button
+    Friend WithEvents chkPermanentlyDeleteAdjust As System.Windows.Forms.CheckBox
+    Friend WithEvents lblQCode As System.Windows.Forms.Label
+    Friend WithEvents cboQCode As System.Windows.Forms.ComboBox
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents CollapsibleSplitter1 As WRDB.Controls.CollapsibleSplitter
+    Friend WithEvents lblNumSelected As System.Windows.Forms.Label
+    Friend WithEvents ToolStripEx1 As WRDB.Controls.ToolStripEx
+    Friend WithEvents tbZoomPrev As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbZoomAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblOutlierMin As System.Windows.Forms.Label
+    Friend WithEvents txtOutlierMin As System.Windows.Forms.TextBox
+    Friend WithEvents txtOutlierMax As System.Windows.Forms.TextBox
+    Friend WithEvents cboFldTable As System.Windows.Forms.ComboBox
+    Friend WithEvents btnUpdate As System.Windows.Forms.Button
+    Friend WithEvents btnReset As System.Windows.Forms.Button
+    Friend WithEvents tbSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbSelectAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbSelectNone As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkHideQCode As System.Windows.Forms.CheckBox
+    Friend WithEvents cboFldCCode As System.Windows.Forms.ComboBox
+    Friend WithEvents lnkHelp As System.Windows.Forms.LinkLabel
+    Friend WithEvents tbZoomWin As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cboFldStationID As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents cboMonLCode As System.Windows.Forms.ComboBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblRefreshing As System.Windows.Forms.Label
+    Friend WithEvents cboMonCCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboFldLCode As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbLayers As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tbLyrMon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbLyrFld As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbLyrAdj As System.Windows.Forms.ToolStripMenuItem
+End Class
