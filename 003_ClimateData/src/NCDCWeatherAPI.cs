@@ -13,7 +13,10 @@ namespace ClimateData
     public class NCDCWeather
     {
         private const string _urlRequestToken = "http://www7.ncdc.noaa.gov/wsregistration/ws_home.html";
-        private const string baseUrl = "http://www7.ncdc.noaa.gov/rest/services/";
+        /// <summary>
+        /// The service address: the NCDCBaseUrl application setting, else the NCDC address.
+        /// </summary>
+        public static string baseUrl = System.Configuration.ConfigurationManager.AppSettings["NCDCBaseUrl"] ?? "http://www7.ncdc.noaa.gov/rest/services/";
         private string _token = "";
         private string _output = "";
         /// <summary>
@@ -157,6 +160,9 @@ namespace ClimateData
                 case DatasetTypes.ISH:
                     type = "ish";
                     break;
+                case DatasetTypes.COOP:
+                    type = "coop";
+                    break;
             }
             return type;
         }
@@ -174,6 +180,6 @@ namespace ClimateData
     }
 
     public enum OutputTypes { XML, CSV, WATERML };
-    public enum DatasetTypes { DAILY, ISD, ISH };
+    public enum DatasetTypes { DAILY, ISD, ISH, COOP };
 
 }

@@ -160,7 +160,7 @@ namespace WaterShedModel
             ReadLasFile();
         }
         /// <summary>
-        /// Copies every point of the chosen LAS file to a fixed output path, using the input header
+        /// Copies every point of the chosen LAS file to sample_out.las beside it, using the input header
         /// so the output keeps the same header.
         /// </summary>
         private void ReadLasFile()
@@ -178,7 +178,7 @@ namespace WaterShedModel
             LibLAS.LASHeader header = LasReader.GetHeader();
 
             // Create a LASWriter
-            LibLAS.LASWriter LasWriter = new LibLAS.LASWriter(@"E:\\Sample User Documents\\WaterShedModel\\SampleData\\sample_out.las",
+            LibLAS.LASWriter LasWriter = new LibLAS.LASWriter(Path.Combine(Path.GetDirectoryName(OpenLas.FileName), "sample_out.las"),
                                                       header,
                                                       LibLAS.LASReadWriteMode.modeWrite);
 

@@ -22,7 +22,8 @@ Partial Public MustInherit Class clsDB
     ''' <summary>
     ''' Expected location of the .dll files for each supported database provider.
     ''' </summary>
-    ''' <value>Location of DBProvider dlls (if not custom set by application developer, support provided with WRDB)</value>
+    ''' <value>Location of DBProvider dlls (if not custom set by application developer, support provided with WRDB);
+    ''' by default the folder holding this library.</value>
     ''' <returns></returns>
     ''' <remarks>
     ''' DEVELOPMENT NOTE: This property is set by developer when testing under Visual Studio and
@@ -40,7 +41,7 @@ Partial Public MustInherit Class clsDB
                     'THIS IS A STUDIO DEVELOPMENT-ONLY USE LINE
                     _DLLPath = String.Format("D:\Projects\WRDB {0}\bin", My.Application.Info.Version.ToString(2))
                 Else
-                    _DLLPath = GetSetting("WRDB", "Defaults", String.Format("DLL Path {0}", My.Application.Info.Version.ToString(2)), My.Application.Info.DirectoryPath)
+                    _DLLPath = GetSetting("WRDB", "Defaults", String.Format("DLL Path {0}", My.Application.Info.Version.ToString(2)), IO.Path.GetDirectoryName(GetType(clsDB).Assembly.Location))
                 End If
 
                 If My.Computer.FileSystem.DirectoryExists(_DLLPath) = False Then Throw New System.IO.DirectoryNotFoundException("The directory containing the WRDB program was not found; please make sure that WRDB is installed and run it at least one time to initialize the system so that it may be found by other applications.")
@@ -785,7 +786,7 @@ Partial Public MustInherit Class clsDB
                         Select Case dbType
                             Case enumDBType.Oracle
                                 tmpString &= "DATE"
-                            Case enumDBType.Firebird, enumDBType.Firebird_Embedded
+                            Case enumDBType.Firebird, enumDBType.Firebird_Embedded, enumDBType.PostgreSQL
                                 tmpString &= "TIMESTAMP"
                             Case Else
                                 tmpString &= "DATETIME"

@@ -645,8 +645,8 @@ Partial Public MustInherit Class clsDB
         dt = dbConnection.GetSchema("ReservedWords")
         For Each row As DataRow In dt.Rows
           Dim sColName As String = "ReservedWord"
-          ' The MySQL provider's column name contains a space.
-          If dbType = enumDBType.MySQL Then sColName = "Reserved Word"
+          ' Older MySQL providers name the column with a space.
+          If dbType = enumDBType.MySQL AndAlso dt.Columns.Contains("Reserved Word") Then sColName = "Reserved Word"
           aList.Add(row(sColName))
         Next
       Catch ex As Exception

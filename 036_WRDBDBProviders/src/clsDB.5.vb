@@ -12,16 +12,6 @@ Partial Public MustInherit Class clsDB
 #End Region
 
 
-    ''' <summary>
-    ''' Create a parameter
-    ''' </summary>
-    ''' <param name="Command">A reference to the Command object to which the parameter should be added.</param>
-    ''' <param name="ParameterName">The name of the parameter</param>
-    ''' <param name="DataType">The data type of the parameter</param>
-    ''' <param name="Size">The size or length of the parameter</param>
-    ''' <returns></returns>
-    ''' <remarks></remarks>
-    Public MustOverride Function Parameter(ByRef Command As DbCommand, ByVal ParameterName As String, ByVal DataType As Type, Optional ByVal Size As Integer = 0) As DbParameter
 
 
 #Region "Import Data From Text File"
@@ -658,7 +648,7 @@ Partial Public MustInherit Class clsDB
 
 #Region "Raise Progress"
 
-    Public Sub RaiseProgress(Value As Long, MaxValue As Long, ProgressText As String, CanCancel As Boolean)
+    Public Sub RaiseProgress(Value As Long, MaxValue As Long, ProgressText As String, Optional CanCancel As Boolean = False)
         RaiseEvent Progress(Me, Value, MaxValue, ProgressText, CanCancel)
     End Sub
 

@@ -51,6 +51,15 @@ Partial Public MustInherit Class clsDB
 
     Public MustOverride Function DataAdapter(ByVal SqlString As String) As DbDataAdapter
 
+    ''' <summary>
+    ''' Create a parameter
+    ''' </summary>
+    ''' <param name="Command">A reference to the Command object to which the parameter should be added.</param>
+    ''' <param name="ParameterName">The name of the parameter</param>
+    ''' <param name="DataType">The data type of the parameter</param>
+    ''' <param name="Size">The size or length of the parameter</param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
     Public MustOverride Function Parameter(ByRef Command As DbCommand, ByVal ParameterName As String, ByVal DataType As Type, Optional ByVal Size As Integer = 0) As DbParameter
 
     ''' <summary>

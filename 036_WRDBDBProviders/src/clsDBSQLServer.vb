@@ -564,7 +564,7 @@ Public Class clsDBSQLServer
             ' Load header from first row of file
             sr = New StreamReader(ImportFileName, System.Text.Encoding.UTF8)
 
-            importParser = New CsvReader(sr, True, vbTab, Chr(34), Chr(34), "#", ValueTrimmingOptions.All)
+            importParser = New CsvReader(sr, True, ControlChars.Tab, Chr(34), Chr(34), "#"c, ValueTrimmingOptions.All)
             importParser.MissingFieldAction = MissingFieldAction.ReplaceByNull
             importParser.DefaultParseErrorAction = ParseErrorAction.ThrowException
 
@@ -673,7 +673,7 @@ Public Class clsDBSQLServer
 
             For Each Item As String In GetColumnList(TableName)
                 ' Same name-based mapping as in ImportTableCSVHuge.
-                bulkCopy.AddColumnMapping(dtTable.Columns.IndexOf(RemoveBrackets(Item)), GetColumnList(TableName).IndexOf(Item))
+                bulkCopy.ColumnMappings.Add(dtTable.Columns.IndexOf(RemoveBrackets(Item)), GetColumnList(TableName).IndexOf(Item))
             Next
 
             bulkCopy.WriteToServer(dtTable)
@@ -788,7 +788,7 @@ Public Class clsDBSQLServer
 
             sr = New StreamReader(ImportFileName, System.Text.Encoding.UTF8)
 
-            importParser = New CsvReader(sr, True, vbTab, Chr(34), Chr(34), "#", ValueTrimmingOptions.All)
+            importParser = New CsvReader(sr, True, ControlChars.Tab, Chr(34), Chr(34), "#"c, ValueTrimmingOptions.All)
 
             importParser.MissingFieldAction = MissingFieldAction.ReplaceByNull
             importParser.DefaultParseErrorAction = ParseErrorAction.ThrowException
@@ -852,7 +852,7 @@ Public Class clsDBSQLServer
                 ' Each destination column, in the order returned by GetColumnList, is mapped
                 ' from the source column with the same name once brackets are removed. The
                 ' destination is addressed by its position in that list.
-                bulkCopy.AddColumnMapping(dtTable.Columns.IndexOf(RemoveBrackets(Item)), GetColumnList(TableName).IndexOf(Item))
+                bulkCopy.ColumnMappings.Add(dtTable.Columns.IndexOf(RemoveBrackets(Item)), GetColumnList(TableName).IndexOf(Item))
             Next
 
             Dim count As Integer = 0

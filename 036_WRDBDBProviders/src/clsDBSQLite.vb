@@ -21,13 +21,13 @@ Public Class clsDBSQLite
     End Function
 
     Public Sub New()
-        Dim libPath As String = DLLPath & "\x86\"
+        Dim libPath As String = IO.Path.Combine(DLLPath, "x86")
         ' The assembly's bitness must match the running process, so the x64 copy is loaded only in
-        ' a 64-bit process and the x86 copy otherwise.
+        ' a 64-bit process and the x86 copy otherwise. The native library is looked for beside it.
         If Is64BitProcess() Then
-            libPath = DLLPath & "\x64\"
+            libPath = IO.Path.Combine(DLLPath, "x64")
         End If
-        Dim libFile As String = libPath & "System.Data.SQLite.dll"
+        Dim libFile As String = IO.Path.Combine(libPath, "System.Data.SQLite.dll")
         If Not My.Computer.FileSystem.FileExists(libFile) Then
             Throw New DbSqlException(String.Format("The library for SQLite could not be found ({0}); please place the required library in the path.", libFile.Replace("\", "\\")))
         Else

@@ -2,13 +2,13 @@ Imports System.Data.Common
 Imports System.Data
 Imports MySql.Data.MySqlClient
 
-Public Class clsDB
-    Inherits DBBase.clsDB
+Public Class clsDBMySQL
+    Inherits clsDB
 
-    Public Overrides Function Clone() As DBBase.clsDB
+    Public Overrides Function Clone() As clsDB
         ' The copy is built as this MySQL class, so its overrides still apply once the base state
         ' is copied into it.
-        Dim db As DBBase.clsDB = New clsDB
+        Dim db As clsDB = New clsDBMySQL
         MyBase.CloneSelf(db)
         Return db
     End Function
@@ -22,7 +22,7 @@ Public Class clsDB
         Return New MySqlDataAdapter(SqlString, Connection)
     End Function
 
-    Public Overrides Function Parameter(ByRef Command As DbCommand, ByVal ParameterName As String, ByVal DataType As System.Type, Optional ByVal Size As Short = 0) As System.Data.Common.DbParameter
+    Public Overrides Function Parameter(ByRef Command As DbCommand, ByVal ParameterName As String, ByVal DataType As System.Type, Optional ByVal Size As Integer = 0) As System.Data.Common.DbParameter
         ' Without a connection no parameter is built, even though a command was passed in.
         If Connection Is Nothing Then Return Nothing
         Dim mDBT As MySqlDbType
@@ -47,7 +47,7 @@ Public Class clsDB
             .ParameterName = ParameterName
             .MySqlDbType = mDBT
             ' A Size of zero or less keeps the provider default.
-            If Size > 0 Then .Size = CInt(Size)
+            If Size > 0 Then .Size = Size
             .Value = ""
         End With
         Return p
@@ -206,7 +206,7 @@ Public Class clsDB
         Return GetTable_ViewList(False)
     End Function
 
-    Public Overrides Function GetRecordCount(ByVal TableName As String, Optional ByVal CommandTimeout As Integer = 10) As Integer
+    Public Overrides Function GetRecordCount(ByVal TableName As String, ByVal CommandTimeout As Integer) As Integer
         Return CType(ExecuteScalar("SELECT COUNT(*) FROM {0}", TableName), Integer)
     End Function
 

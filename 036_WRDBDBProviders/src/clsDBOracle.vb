@@ -4,13 +4,13 @@ Imports Oracle.DataAccess.Client
 ''' Oracle version of the base database class. Every dictionary query here is limited to objects
 ''' owned by the WRDB schema.
 ''' </summary>
-Public Class clsDB
-   Inherits DBBase.clsDB
+Public Class clsDBOracle
+   Inherits clsDB
 
-   Public Overrides Function Clone() As DBBase.clsDB
-      ' A new clsDB is created so the copy stays an Oracle instance. The base class then fills it
+   Public Overrides Function Clone() As clsDB
+      ' A new clsDBOracle is created so the copy stays an Oracle instance. The base class then fills it
       ' through CloneSelf.
-      Dim db As DBBase.clsDB = New clsDB
+      Dim db As clsDB = New clsDBOracle
       MyBase.CloneSelf(db)
       Return db
    End Function
@@ -47,7 +47,7 @@ Public Class clsDB
    Public Overrides Function Parameter(ByRef Command As System.Data.Common.DbCommand, _
          ByVal ParameterName As String, _
          ByVal DataType As System.Type, _
-         Optional ByVal Size As Short = 0 _
+         Optional ByVal Size As Integer = 0 _
          ) As System.Data.Common.DbParameter
 
       Dim Param As Oracle.DataAccess.Client.OracleParameter

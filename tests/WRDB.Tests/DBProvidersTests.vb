@@ -1,0 +1,84 @@
+Imports System.Data.Common
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports WRDB.DBProviders
+Imports Xunit
+
+Public Class DBProvidersTests
+
+    ''' <summary>
+    ''' PostgreSQL is the server .ci/postgres starts on this machine; SQLite is a file, where its
+    ''' native library loads (x64).
+    ''' </summary>
+    Private Shared Function Connect(DBType As clsDB.enumDBType) As clsDB
+        If DBType = clsDB.enumDBType.PostgreSQL Then
+            Return clsDB.GetDataProvider(DBType, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "postgres", "postgres", "postgres")
+        End If
+        Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".db")
+        Dim db As clsDB = clsDB.GetDataProvider(DBType, fn)
+        db.CreateDatabase(fn)
+        Return db
+    End Function
+
+    Private Shared Function Template() As DataTable
+        Dim dt As New DataTable
+        dt.Columns.Add("Station_ID", GetType(String)).MaxLength = 10
+        dt.Columns.Add("Date_Time", GetType(Date))
+        dt.Columns.Add("Result", GetType(Double))
+        dt.Columns.Add("Validated", GetType(Boolean))
+        dt.PrimaryKey = {dt.Columns(0), dt.Columns(1)}
+        Return dt
+    End Function
+
+    Private Shared Sub Insert(db As clsDB, Table As String, Station As String, DateTime As Date, Result As Object, Validated As Boolean, Optional Trans As DbTransaction = Nothing)
+        db.ExecuteNonQuery(Trans, "INSERT INTO {0} (Station_ID, Date_Time, Result, Validated) VALUES ({1}, {2}, {3}, {4})", db.FullTableName(Table),
+                           db.SQLTextString(Station, 10), db.SQLDateTime(DateTime), db.SQLNumeric(Result), db.SQLLogical(Validated))
+    End Sub
+
+    <Theory>
+    <InlineData(clsDB.enumDBType.PostgreSQL)>
+    <InlineData(clsDB.enumDBType.SQLite)>
+    Public Sub StoresQueriesExportsAndImports(DBType As clsDB.enumDBType)
+        If DBType = clsDB.enumDBType.SQLite AndAlso RuntimeInformation.ProcessArchitecture <> Architecture.X64 Then Return
+        Using db As clsDB = Connect(DBType)
+            Dim tn As String = "Test036_Data", tnCopy As String = "Test036_Copy"
+            db.DropTable(tn) : db.DropTable(tnCopy)
+            Assert.True(db.CreateTable(tn, Template))
+            Assert.True(db.TableExists(tn))
+            Assert.Contains("Test036_Data", db.GetTableList)
+            Assert.Equal({"STATION_ID", "DATE_TIME", "RESULT", "VALIDATED"}, db.GetColumnList(tn))
+
+            ' Values go through the SQL value helpers: quotes dropped, text cut to the field length.
+            Insert(db, tn, "ST'1", #1/2/2020 3:04:00 PM#, 1.5, True)
+            Insert(db, tn, "STATION_TWO_LONG", #1/3/2020#, Nothing, False)
+            Dim rows As New List(Of String)
+            Using rd As DbDataReader = db.ExecuteReader("SELECT Station_ID, Date_Time, Result, Validated FROM {0} ORDER BY Date_Time", db.FullTableName(tn))
+                While rd.Read
+                    rows.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0}|{1:yyyy-MM-dd HH:mm}|{2}|{3}", rd(0), rd(1), rd(2), CBool(rd(3))))
+                End While
+            End Using
+            db.CloseConnection()
+            Assert.Equal({"ST1|2020-01-02 15:04|1.5|True", "STATION_TW|2020-01-03 00:00||False"}, rows)
+
+            ' A transaction rolled back leaves nothing behind.
+            Dim tr As DbTransaction = db.BeginTransaction
+            Insert(db, tn, "ST3", #1/4/2020#, 3, True, tr)
+            Assert.Equal(3L, CLng(db.ExecuteScalar(tr, "SELECT COUNT(*) FROM " & db.FullTableName(tn))))
+            db.EndTransaction(tr, clsDB.enumEndTransaction.Rollback)
+            Assert.Null(tr)
+            Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
+
+            ' Tab-delimited round trip into a new table.
+            Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".txt")
+            Assert.True(db.ExportTable(tn, fn))
+            Assert.True(db.ImportTable(tnCopy, fn, Template))
+            Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tnCopy))))
+            Assert.Equal(1.5, CDbl(db.ExecuteScalar("SELECT Result FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("ST1"))))
+
+            Assert.Throws(Of DbSqlException)(Sub() db.ExecuteNonQuery("INSERT INTO {0} VALUES (1)", "Test036_Missing"))
+            db.DropTable(tn) : db.DropTable(tnCopy)
+            Assert.False(db.TableExists(tn))
+        End Using
+    End Sub
+
+End Class
