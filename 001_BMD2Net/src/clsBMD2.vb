@@ -501,9 +501,11 @@ Public Class clsBMD2
     ''' Adds the x64 or x86 folder beside the application, chosen by process bitness, to the Windows
     ''' DLL search path so bmd2.dll is found when the first native call binds. Shared members call
     ''' this too, because they can run before any instance exists. Throws if the folder or the DLL
-    ''' is missing, or if SetDllDirectory fails.
+    ''' is missing, or if SetDllDirectory fails. Off Windows there is no kernel32, and Mono finds the
+    ''' engine for bmd2.dll as libbmd2.so beside this assembly, so nothing is set.
     ''' </summary>
     Private Shared Sub SetDLLPath()
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return
         Dim SearchPath As String = My.Application.Info.DirectoryPath & IIf(Environment.Is64BitProcess, "\x64", "\x86")
         Dim TestPath As String = Path.Combine(SearchPath, "bmd2.dll")
 

@@ -23,6 +23,13 @@ Public MustInherit Class clsData
 		CuashiSta
 		YSI
         SQLite
+        ' names other parts use for the same kinds of file
+        Mdb = OleDB
+        xls = OleDB
+        xlsx = OleDB
+        csv = Text
+        tsv = Text
+        txt = Text
 	End Enum
 
 	Public Enum enumLinkageType
@@ -31,6 +38,7 @@ Public MustInherit Class clsData
 		ParseIJK
 		IJtoIJ
         Metadata
+        IJKtoIJK = IJtoIJ ' the name another part uses
 	End Enum
 
 	Public Enum enumAggregateFunction
@@ -46,6 +54,11 @@ Public MustInherit Class clsData
 		Pct75
 		Pct90
 		Pct95
+		Sum
+        ' names other parts use for the same functions
+        Average = Mean
+        Minimum = Min
+        Maximum = Max
 	End Enum
 
 	Protected Enum enumDataTableColumns
@@ -470,6 +483,8 @@ Public MustInherit Class clsData
                         dbFunc = "Max"
                     Case enumAggregateFunction.Mean
                         dbFunc = "Avg"
+                    Case enumAggregateFunction.Sum
+                        dbFunc = "Sum"
                     Case Else
                         'handle more complicated aggregate functions
                         'do filter query
@@ -655,6 +670,7 @@ Public MustInherit Class clsData
 
                                                 Select Case AggregateFunction
                                                     Case enumAggregateFunction.Num : FinalResult = iCount
+                                                    Case enumAggregateFunction.Sum : FinalResult = rSum
                                                     Case enumAggregateFunction.Min : FinalResult = rMin : Direction = MatchDirection
                                                     Case enumAggregateFunction.Max : FinalResult = rMax : Direction = MatchDirection
                                                     ' Mean magnitude is the average of the per-row

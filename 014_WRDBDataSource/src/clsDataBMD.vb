@@ -118,7 +118,7 @@ Public Class clsDataBMD
                 mItems.Add(.SegmentNames(_SegmentNum))
                 mItems.Add(.Time(_TimeNum).ToString(MyDateTimeFormat))
 
-                nxtValues = .Values(_SegmentNum, _TimeNum)
+                nxtValues = .Conc(_SegmentNum, _TimeNum)
                 'add associated values
                 For i As Integer = 0 To .NumVars - 1
                     mItems.Add(nxtValues(i))
@@ -166,8 +166,8 @@ Public Class clsDataBMD
                     nxtRow(1) = .Time(t).ToString(MyDateTimeFormat)
                     For v As Integer = 0 To .NumVars - 1
                         ' Columns 0 and 1 hold station and date, so variable v goes in column
-                        ' v + 2. Values here takes (variable, segment, time).
-                        nxtRow(v + 2) = .Values(v, s, t)
+                        ' v + 2. Conc here takes (variable, segment, time).
+                        nxtRow(v + 2) = .Conc(v, s, t)
                     Next
                     dt.Rows.Add(nxtRow)
                 Next
@@ -197,8 +197,8 @@ Public Class clsDataBMD
 
         With _BMD
             For t As Integer = 0 To .NumTimes - 1
-                ' Values takes (variable, segment, time) in this order.
-                Dim tVal As Single = .Values(ColIndex, s, t)
+                ' Conc takes (variable, segment, time) in this order.
+                Dim tVal As Single = .Conc(ColIndex, s, t)
                 dt.Rows.Add(.Time(t), tVal)
                 RaiseProgress(t, _BMD.NumTimes - 1, "Loading data...")
             Next
@@ -233,7 +233,7 @@ Public Class clsDataBMD
             For t As Integer = 0 To .NumTimes - 1
                 ' One time slice is read for all segments and indexed (segment, variable).
                 ' Rows come out time by time, one per requested station.
-                Dim vals(,) As Single = .Values(t, False)
+                Dim vals(,) As Single = .Conc(t, False)
                 Dim d As DateTime = .Time(t)
                 For s = 0 To SegNums.Length - 1
                     Dim tVal As Single = vals(SegNums(s), ColIndex)
@@ -340,7 +340,7 @@ Public Class clsDataBMD
                 Else
                     Dim Vals2d As New Dictionary(Of String, List(Of Double))
                     For t As Integer = Tmin To Tmax
-                        Dim vTime(,) As Single = .Values(t, t = Tmin)
+                        Dim vTime(,) As Single = .Conc(t, t = Tmin)
                         For Each s As String In StationIDList
                             If t = Tmin Then
                                 Vals2d.Add(s, New List(Of Double))
@@ -370,7 +370,7 @@ Public Class clsDataBMD
                             ReturnValues(s) = -1
                         ElseIf LinkageType = enumLinkageType.ParseIJK AndAlso Not dictIJK_StationID.ContainsKey(s) Then
                             ReturnValues(s) = -1
-                        ElseIf LinkageType = enumLinkageType.StationName AndAlso .SegmentIndex(s) = -1 Then
+                        ElseIf LinkageType = enumLinkageType.StationID AndAlso .SegmentIndex(s) = -1 Then
                             ReturnValues(s) = -1
                         Else
                             Dim rVal As Double = -1
@@ -515,7 +515,7 @@ Public Class clsDataBMD
                     Next
                 Else
                     For t = Tmin To Tmax
-                        Dim vTime(,) As Single = .Values(t, t = Tmin)
+                        Dim vTime(,) As Single = .Conc(t, t = Tmin)
                         For Each s As String In StationIDList
                             If t = Tmin Then
                                 ' Num was handled above, so only Min, Max and Mean seed an

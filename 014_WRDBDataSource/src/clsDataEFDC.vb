@@ -8,6 +8,7 @@ Imports System.IO
 Public Class clsDataEFDC : Inherits WRDB.DataSource.clsDataText
 
     Public Overrides Sub Initialize(ByVal _Filename As String)
+        MyBase.Initialize(_Filename)
         mDataType = clsData.enumDataType.EFDC
         Open(_Filename)
     End Sub

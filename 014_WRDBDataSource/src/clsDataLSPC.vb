@@ -16,7 +16,7 @@ Public Class clsDataLSPC
 		MyBase.Initialize(_FileName)
 
 		'initialize data variables
-		mDataType = clsData.enumDataType.LSPC
+		mDataType = clsData.enumDataType.LspcOut
 
 		Open(_FileName)
 
@@ -206,7 +206,7 @@ Public Class clsDataLSPC
 	Public Overrides ReadOnly Property MinDate() As Date
 		Get
 			Rewind()
-			If Read() Then Return CDate(Item(1))
+			If Read() Then Return CDate(Items(1))
 			Return MyBase.MinDate
 		End Get
 	End Property

@@ -238,7 +238,7 @@ Public Class clsDataLspcOut
         While Read()
             Dim lDataRow As DataRow = lDataTable.NewRow
             For iCol As Integer = 0 To NumItems - 1
-                lDataRow.Item(iCol) = Me.Item(iCol)
+                lDataRow.Item(iCol) = Me.Items(iCol)
             Next
             lDataTable.Rows.Add(lDataRow)
         End While
@@ -287,7 +287,7 @@ Public Class clsDataLspcOut
         While Read()
             Dim lDataRow As DataRow = lDataTable.NewRow
             For iCol As Integer = 0 To NumItems - 1
-                lDataRow.Item(iCol) = Me.Item(iCol)
+                lDataRow.Item(iCol) = Me.Items(iCol)
             Next
             lDataTable.Rows.Add(lDataRow)
         End While
@@ -300,7 +300,7 @@ Public Class clsDataLspcOut
             Rewind()
             If Read() Then
                 ' Item(1) is the date string formatted by Read.
-                Return CDate(Item(1))
+                Return CDate(Items(1))
             Else
                 Return MyBase.MinDate
             End If

@@ -45,7 +45,7 @@ Public Class clsDataSDB
         Dim basedir As String = My.Application.Info.DirectoryPath
         ' The loaded library must match the bitness of the running process.
         Dim sixfour As String = basedir & "\x86\"
-        If MainModule.Is64BitProcess Then
+        If Environment.Is64BitProcess Then
             sixfour = basedir & "\x64\"
         End If
         Dim SQLiteFullName As String = sixfour & SQLiteName & ".dll"

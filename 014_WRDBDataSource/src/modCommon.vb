@@ -744,4 +744,13 @@ Module modCommon
     Next
     Return sQuotedText
   End Function
+
+  ''' <summary>The items joined with commas (no spaces), e.g. for an ORDER BY list.</summary>
+  Public Function ArrayToCSV(lst As IEnumerable(Of String)) As String
+    Return String.Join(",", lst)
+  End Function
+
+  Public Function RemoveBrackets(s As String) As String
+    Return s.Replace("[", "").Replace("]", "")
+  End Function
 End Module

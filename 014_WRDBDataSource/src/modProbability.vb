@@ -175,7 +175,7 @@ Module modProbability
                         ' exponential fits log only Y. The first bad point ends the fit with
                         ' False.
                         If XVal <= 0 Or YVal <= 0 Then
-                            ErrorMsg("Cannot fit logarithmic data to non-positive data", Nothing)
+                            ErrorMsg("Cannot fit logarithmic data to non-positive data", CType(Nothing, Exception))
                             Return False
                         Else
                             XVal = Math.Log(XVal)
@@ -183,7 +183,7 @@ Module modProbability
                         End If
                     Case enumCurveFit.Exponential
                         If YVal <= 0 Then
-                            ErrorMsg("Cannot fit logarithmic data to non-positive data", Nothing)
+                            ErrorMsg("Cannot fit logarithmic data to non-positive data", CType(Nothing, Exception))
                             Return False
                         Else
                             YVal = Math.Log(YVal)
