@@ -98,13 +98,13 @@ Public Class clsConnections
             If My.Computer.FileSystem.FileExists(objIni.FileName) Then
 
                 'app settings
-                clsApplicationSettings.SetKey(enumKey.ShowStartup, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowStartup, True))
-                clsApplicationSettings.SetKey(enumKey.ShowNewProject, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowNewProject, True))
-                clsApplicationSettings.SetKey(enumKey.ShowGettingStarted, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowGettingStarted, True))
-                clsApplicationSettings.SetKey(enumKey.CheckUpdates, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppCheckUpdates, True))
+                clsApplicationSettings.SetKey(enumKey.ShowStartup, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowStartup, CStr(True)))
+                clsApplicationSettings.SetKey(enumKey.ShowNewProject, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowNewProject, CStr(True)))
+                clsApplicationSettings.SetKey(enumKey.ShowGettingStarted, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppShowGettingStarted, CStr(True)))
+                clsApplicationSettings.SetKey(enumKey.CheckUpdates, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppCheckUpdates, CStr(True)))
                 clsApplicationSettings.SetKey(enumKey.UpdateLocation, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppUpdateLocation, ""))
-                clsApplicationSettings.SetKey(enumKey.ExpertMode, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppExpertMode, False))
-                clsApplicationSettings.SetKey(enumKey.PromptJournal, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppPromptJournal, True))
+                clsApplicationSettings.SetKey(enumKey.ExpertMode, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppExpertMode, CStr(False)))
+                clsApplicationSettings.SetKey(enumKey.PromptJournal, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppPromptJournal, CStr(True)))
                 clsApplicationSettings.SetKey(enumKey.UserName, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppUserName, ""))
                 clsApplicationSettings.SetKey(enumKey.PrintMarginsLeft, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppPrintMarginsLeft, "1"))
                 clsApplicationSettings.SetKey(enumKey.PrintMarginsRight, objIni.GetKey(clsWRDB5IniFile.enumSection.Application, clsWRDB5IniFile.enumKey.AppPrintMarginsRight, "1"))
@@ -177,16 +177,16 @@ Public Class clsConnections
                             proj.SupportDir = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.Path_Support)
                             proj.SupportDirProject = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.Path_SupportProj)
                             proj.MasterTableName = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.MasterTable)
-                            proj.QueryOption = CInt(objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.QueryOption, clsProject.enumQueryOption.Form))
+                            proj.QueryOption = CInt(objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.QueryOption, CStr(clsProject.enumQueryOption.Form)))
                             ' The View query option is kept only when the project has table
                             ' permissions. Otherwise it falls back to Table.
                             If Not proj.HasTablePermissions And proj.QueryOption = clsProject.enumQueryOption.View Then proj.QueryOption = clsProject.enumQueryOption.Table
-                            proj.WQXVisible = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.WQXVisible, False)
+                            proj.WQXVisible = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.WQXVisible, CStr(False))
                             proj.SQLDir = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.Path_SQL)
                             proj.RptDir = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.Path_Rpt)
                             proj.SelectAvailable = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.Select_Available)
-                            proj.GisQuickList = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisQuickList, False)
-                            proj.GisQuickTable = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisQuickTable, False)
+                            proj.GisQuickList = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisQuickList, CStr(False))
+                            proj.GisQuickTable = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisQuickTable, CStr(False))
                             proj.GisDirectory = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisDirectory)
                             proj.GisBasemapStations = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisBasemapStations)
                             proj.GisBasemapOutput = objIni.GetKey(clsWRDB5IniFile.enumSection.Project, clsWRDB5IniFile.enumKey.GisBasemapOutput)

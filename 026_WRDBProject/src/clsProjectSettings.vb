@@ -238,9 +238,9 @@ Public Class clsProjectSettings
             [Enum].TryParse(GetKey(enumKey.UserRoleDefault, clsProject.enumRoles.ReadOnly.ToString()), .UserRoleDefault)
 
 
-            .DisplayRecordCount = GetKey(enumKey.DisplayRecordCount, 1)
-            .QueryOption = GetKey(enumKey.QueryOption, 1)
-            .DataCheckOption = GetKey(enumKey.DataCheckOption, 1)
+            .DisplayRecordCount = GetKey(enumKey.DisplayRecordCount, "1")
+            .QueryOption = GetKey(enumKey.QueryOption, "1")
+            .DataCheckOption = GetKey(enumKey.DataCheckOption, "1")
 
             .ExtendedFieldSize = GetKey(enumKey.ExtendedFieldSize, "False")
             ' Always False on load, whatever value was stored, even though SetProjectInfo still

@@ -630,7 +630,7 @@ Public Class clsWRDB5IniFile
         GetConnectionNames = alKeyNames
     End Function
 
-    Default Public Property ConnectionInfo(ByVal ConnectionName As String) As clsConnection
+    Default Public Property ConnectionInfo(ByVal ConnectionName As String) As clsExternalConnection
         Get
             If _IniFile Is Nothing Then
                 _IniFile = New clsIniFile(_IniFileName, False)
@@ -640,9 +640,9 @@ Public Class clsWRDB5IniFile
 
             ' The stored value is tab-separated and positional: database type, server,
             ' database name, user name, encrypted password. Missing trailing fields leave the
-            ' clsConnection defaults and extra fields are ignored.
+            ' clsExternalConnection defaults and extra fields are ignored.
             Dim strvals As String() = connstring.Split(vbTab(0))
-            Dim newcon As New clsConnection(ConnectionName)
+            Dim newcon As New clsExternalConnection(ConnectionName)
             With newcon
                 For i As Integer = 0 To strvals.Length - 1
                     Select Case i
@@ -665,12 +665,12 @@ Public Class clsWRDB5IniFile
             End With
             Return newcon
         End Get
-        Set(ByVal value As clsConnection)
+        Set(ByVal value As clsExternalConnection)
             If _IniFile Is Nothing Then
                 _IniFile = New clsIniFile(_IniFileName, False)
             End If
 
-            Dim con As clsConnection = value
+            Dim con As clsExternalConnection = value
             ' The field order must match the positions read back in Get; the password is
             ' passed through EncryptText and only that encrypted text is written.
             Dim constring As String = String.Format("{0}" & vbTab & "{1}" & vbTab & "{2}" & vbTab & "{3}" & vbTab & "{4}", con.DatabaseType.ToString, con.ServerAddress, con.DatabaseName, con.UserName, EncryptText(con.Password))

@@ -17,6 +17,10 @@ Public Class clsWRDBIniFile
         Application
         Project
         ExternalConnection
+        GIS
+        Settings
+        gis_Animation
+        gis_Mapping
     End Enum
 
     Public Enum enumKey
@@ -130,6 +134,107 @@ Public Class clsWRDBIniFile
         GISPointSize
         GISPointAngle
         GISPointType
+
+        ' GIS map settings files: each key below is stored under its own name
+        Aggregate
+        AnimateColor1
+        AnimateColor2
+        AnimateColor3
+        AnimateColor4
+        AnimateDataField
+        AnimateDataLayer
+        AnimateInvert
+        AnimateSpeed
+        AnimateThreshColor
+        AnimateThresholdType
+        AnimateThresholdValue
+        DisplayType
+        ExtentsXMax
+        ExtentsXMin
+        ExtentsYMax
+        ExtentsYMin
+        GraphLayerName
+        GraphLayerVisible
+        GraphLineColor
+        GraphLineSize
+        GraphLineStipple
+        GraphPointColor
+        GraphPointSize
+        GraphPointType
+        GraphPolygonFillColor
+        GraphPolygonFillStipple
+        GraphPolygonFilled
+        GraphPolygonTransparent
+        GraphShapeFilePath
+        GraphShapeFileRelativePath
+        JAggregate
+        JColor1
+        JColor2
+        JColor3
+        JColor4
+        JColor5
+        JDSField
+        JDSLayer
+        JDataFile
+        JDataRelative
+        JDate
+        JDisplay
+        JInvertColor
+        JMaxX
+        JMaxY
+        JMinX
+        JMinY
+        JNumLayers
+        JPcode
+        JSpeed
+        JThresholdType
+        JThresholdValue
+        Layer_FileName
+        Layer_FilePath
+        Layer_LineColor
+        Layer_LinePattern
+        Layer_LineSize
+        Layer_Name
+        Layer_OBFillColor
+        Layer_OBFillFlag
+        Layer_OBFillOpacity
+        Layer_Point_FillColor
+        Layer_Point_PointAngle
+        Layer_Point_PointOutline
+        Layer_Point_PointShape
+        Layer_Point_PointSize
+        Layer_Visible
+        Layers
+        PCode
+        StormData
+        StormRelPath
+        ThisDate
+        gis_Animation_HighestColor
+        gis_Animation_InvertColor
+        gis_Animation_LowestColor
+        gis_Animation_MidColor
+        gis_Animation_NoDataColor
+        gis_Animation_OverageColor
+        gis_Animation_Speed
+        gis_Animation_ThisDate
+        gis_Animation_ThresholdType
+        gis_Animation_ThresholdValue
+        gis_Extent_XMAX
+        gis_Extent_XMIN
+        gis_Extent_YMAX
+        gis_Extent_YMIN
+        gis_Layer_AttachedTable
+        gis_Layer_JoinKey
+        gis_Layer_Name
+        gis_Layer_Path
+        gis_Layer_PointColor
+        gis_Layer_PointType
+        gis_NumberLayers
+        gis_Output_Aggregate
+        gis_Output_DisplayType
+        gis_Output_PCode
+        gis_Table_Path
+        gis_Table_Shape
     End Enum
 
     ''' <summary>
@@ -141,6 +246,7 @@ Public Class clsWRDBIniFile
             Case enumSection.Application : Return "Settings"
             Case enumSection.Project : Return _ProjectName
             Case enumSection.ExternalConnection : Return "ExternalConnections"
+            Case enumSection.GIS, enumSection.Settings, enumSection.gis_Animation, enumSection.gis_Mapping : Return SectionType.ToString
             Case Else
                 Debug.Assert(False, "Invalid section passed to SectionName")
                 Return "Unknown"
@@ -265,6 +371,7 @@ Public Class clsWRDBIniFile
             Case enumKey.GisDirectory : Return "GisDirectory"
             Case enumKey.GisBasemapStations : Return "GisBasemapStations"
             Case enumKey.GisBasemapOutput : Return "GisBasemapOutput"
+            Case Is >= enumKey.Aggregate : Return KeyType.ToString
             Case Else
                 Debug.Assert(False, "Invalid key passed to SetKey")
                 Return "Unknown"
@@ -392,14 +499,14 @@ Public Class clsWRDBIniFile
     ''' <summary>
     ''' Stored value is tab-separated: DatabaseType enum name, server, database, user and the
     ''' password passed through EncryptText. Parts absent from the stored text leave the
-    ''' clsConnection defaults unchanged.
+    ''' clsExternalConnection defaults unchanged.
     ''' </summary>
-    Default Public Property ConnectionInfo(ByVal ConnectionName As String) As clsConnection
+    Default Public Property ConnectionInfo(ByVal ConnectionName As String) As clsExternalConnection
         Get
             If _IniFile Is Nothing Then _IniFile = New clsIniFile(_IniFileName, False)
             Dim str As String = _IniFile.GetKeyText(SectionName(enumSection.ExternalConnection), ConnectionName)
             Dim cons() As String = str.Split(vbTab)
-            Dim con As New clsConnection(ConnectionName)
+            Dim con As New clsExternalConnection(ConnectionName)
             With con
                 For i As Integer = 0 To cons.Length - 1
                     Select Case i
@@ -420,7 +527,7 @@ Public Class clsWRDBIniFile
             End With
             Return con
         End Get
-        Set(ByVal value As clsConnection)
+        Set(ByVal value As clsExternalConnection)
             If _IniFile Is Nothing Then _IniFile = New clsIniFile(_IniFileName, False)
             With value
                 ' VB string literals have no escapes, so "\t" is turned into a real tab after

@@ -8,7 +8,7 @@ Imports WRDB.DataSource
 ''' Maps setting categories to their section names in the settings file, and lists every key a
 ''' setting may use.
 ''' </summary>
-Module modSettings
+Public Module modSettings
 
     ''' <summary>
     ''' Each member needs a matching Case in SectionName, or its settings get the "Unknown" section.
@@ -174,6 +174,34 @@ Module modSettings
         SQL_Reports
         SQL_NumReports
         SQL_Report_
+
+        'keys read and written by the main program's forms
+        ActiveDB
+        ActiveProject
+        ActiveQueryCount
+        ActiveQueryDate
+        ActiveQuerySelect
+        ActiveSelectOption
+        ActiveTableModifiedDate
+        AdvancedMenusVisible
+        Browser
+        LastProject
+        PageMargin1
+        PageMargin2
+        PageMargin3
+        PageMargin4
+        PyBinaryDir
+        PyCharmDir
+        RBinaryDir
+        RStudioDir
+        RegGroupStats
+        RegSoftware
+        RegulatoryGroup_ParameterExcursionsReport
+        RunWithIDE
+        ScriptDir
+        SelAddition
+        SelectSQL
+        UnselectedView
 
     End Enum    'enumKey
 
