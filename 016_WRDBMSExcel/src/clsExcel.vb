@@ -11,6 +11,11 @@ Public Class clsExcel
     ''' Window caption that EnsureProcessKilled can search for when it is given no window handle.
     ''' </summary>
     Const TempCaption As String = "WRDB EXCEL"
+    ''' <summary>
+    ''' ZedGraph 5.2.1 has no probability axis type. A value outside its AxisType enumeration stands
+    ''' in, so the probability branches of ExportZedChart match no axis of that version.
+    ''' </summary>
+    Const ProbabilityAxis As ZedGraph.AxisType = CType(-1, ZedGraph.AxisType)
     ' different API calls needed to turn off instance of EXCEL if closing form does not
     ' close instance of EXCEL.
 
@@ -333,11 +338,11 @@ Public Class clsExcel
                             Sheet.Cells(1, J + 1).Value = .Label.Text & " X"
                             ' " (SND)" marks y values plotted against standard normal deviates on
                             ' a probability x axis.
-                            Sheet.Cells(1, J + 2).Value = .Label.Text & " Y" & IIf(Zed.GraphPane.XAxis.Type = ZedGraph.AxisType.Probability, " (SND)", "")
+                            Sheet.Cells(1, J + 2).Value = .Label.Text & " Y" & IIf(Zed.GraphPane.XAxis.Type = ProbabilityAxis, " (SND)", "")
                             For I As Integer = 0 To .Points.Count - 1
                                 Dim xvalue, yvalue As Object
                                 With .Points(I)
-                                    If Zed.GraphPane.XAxis.Type = ZedGraph.AxisType.Probability Then
+                                    If Zed.GraphPane.XAxis.Type = ProbabilityAxis Then
                                         xvalue = NormalInv(.X)
                                     ElseIf Zed.GraphPane.XAxis.Type = ZedGraph.AxisType.Date Then
                                         ' Date axes store OLE Automation dates as doubles.
@@ -454,7 +459,7 @@ Public Class clsExcel
                                     SerType.MarkerSize = CInt(.Symbol.Size)
                                     If .Symbol.Fill.Type <> ZedGraph.FillType.None Then
                                         SerType.MarkerColor = .Symbol.Fill.Color
-                                        SerType.Fill.Style = OfficeOpenXml.Drawing.eFillStyle.SolidFill
+                                        SerType.Fill.Style = Global.eFillStyle.SolidFill
                                         SerType.Fill.Color = .Symbol.Fill.Color
                                         SetMarkerStyle(ser, I, .Symbol.Border.Color, .Symbol.Fill.Color)
                                     End If
@@ -516,7 +521,7 @@ Public Class clsExcel
                             If XY = 1 Then
                                 ZedAxis = CType(Choose(PriSec, .XAxis, .X2Axis), ZedGraph.Axis)
                                 Axis.Title.Text = ZedAxis.Title.Text &
-                                                  IIf(Zed.GraphPane.XAxis.Type = ZedGraph.AxisType.Probability, " (SND)", "")
+                                                  IIf(Zed.GraphPane.XAxis.Type = ProbabilityAxis, " (SND)", "")
                                 If ZedAxis.Type = ZedGraph.AxisType.Date Then
                                     Axis.Format = MyDateFormat.ToLower
                                 End If
@@ -569,7 +574,7 @@ Public Class clsExcel
                                         Axis.LogBase = 10
                                     End If
                                 End If
-                                If .Scale.Type = ZedGraph.AxisType.Probability Then
+                                If .Scale.Type = ProbabilityAxis Then
                                     ' This matches the NormalInv deviates written to the data
                                     ' sheet, roughly 0.13% to 99.87% probability.
                                     Axis.MinValue = -3
@@ -679,6 +684,17 @@ Public Class clsExcel
         Return True
 
     End Function
+
+    ''' <summary>
+    ''' Gives the markers of a curve's series the ZedGraph symbol's border and fill colours. Each
+    ''' curve has a chart type of its own, so its series is the last one added there.
+    ''' </summary>
+    Private Sub SetMarkerStyle(ser As OfficeOpenXml.Drawing.Chart.ExcelScatterChart, CurveIndex As Integer, BorderColor As Color, FillColor As Color)
+        With CType(ser.Series(ser.Series.Count - 1), OfficeOpenXml.Drawing.Chart.ExcelScatterChartSerie)
+            .MarkerLineColor = BorderColor
+            .MarkerColor = FillColor
+        End With
+    End Sub
 
     ''' <summary>
     ''' Builds an A1-style reference for columns 1 to 702 (A to ZZ). Column 28 gives "A" and "B", so

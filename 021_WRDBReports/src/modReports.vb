@@ -47,7 +47,8 @@ Module modReports
             Project = New clsProject(strProjectName, False)
             clsProject.TempData = clsProject.TempPrefix & "WRDBData"
 
-            Dim frmReports As New frmReporting("", "", "", "", ReportDir, 30, strCurrReport, Project, False, True)
+            ' The report is saved by its name in the list; the report window takes its file name.
+            Dim frmReports As New frmReporting("", "", "", "", ReportDir, 30, strCurrReport & ".rdl", Project, IsStandAlone:=True)
             frmReports.ShowDialog()
 
             ' A form closed from ShowDialog is hidden, not disposed, so its combo box can still be

@@ -546,9 +546,9 @@ Public Class DGVEditor
                     If iRow > .RowCount - 1 Then Exit Sub
                 Loop
 
-                ' Setting CurrentCell raises SelectionChanged again. The re-entry stops
-                ' because the new cell fails the loop condition.
-                .CurrentCell = .Item(iCol, iRow)
+                ' Setting CurrentCell raises SelectionChanged again (Mono raises it even for
+                ' the same cell), so only a move to another cell sets it.
+                If .CurrentCell IsNot .Item(iCol, iRow) Then .CurrentCell = .Item(iCol, iRow)
             End If
         End With
     End Sub
@@ -737,8 +737,8 @@ Public Class DGVEditor
                         Exit Sub
                     End Try
 
-                    '--Replace CRLF line endings with CR so that final line doesn't get split
-                    st = st.Replace(vbCrLf, vbCr)
+                    '--Replace CRLF (and the LF of Mono and Linux) line endings with CR so that final line doesn't get split
+                    st = st.Replace(vbCrLf, vbCr).Replace(vbLf, vbCr)
 
                     '--Break text into rows based on CR characters
                     Dim Rows() As String = st.Split(New Char() {CChar(vbCr)}, StringSplitOptions.RemoveEmptyEntries)
@@ -1924,6 +1924,9 @@ Public Class DGVEditor
                 Case enumColumnTypes.DateTime
                     colNew = New DataGridViewTextBoxColumn
                     colNew.DefaultCellStyle.Format = MyDateTimeFormat()
+                Case enumColumnTypes.SingleFloat
+                    colNew = New DataGridViewTextBoxColumn
+                    colNew.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             End Select
 
             '--Assign the base class properties
@@ -1965,10 +1968,20 @@ Public Class DGVEditor
             '--We need to do this due to a quirk in the DataGridView
             dgv.Columns(col).ValueType = CType(Choose(ColumnType + 1, GetType(String), GetType(String),
                                                GetType(String), GetType(Boolean), GetType(Date),
-                                               GetType(String), GetType(String), GetType(String)), Type)
+                                               GetType(String), GetType(String), GetType(String), Nothing, GetType(Single)), Type)
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Gives every column that has no value type of its own yet the given format, for example the
+    ''' number columns of a grid whose first column was already made a date column.
+    ''' </summary>
+    Public Sub SetColumnFormat(ByVal ColumnType As enumColumnTypes)
+        For col As Integer = 0 To dgv.ColumnCount - 1
+            If dgv.Columns(col).ValueType Is Nothing Then SetColumnFormat(ColumnType, col, False)
+        Next
     End Sub
 
     Public Sub SetColumnFormat(ByVal ColumnType As enumColumnTypes, ByVal col As Integer, ByVal ComboItems As List(Of String))
@@ -2400,6 +2413,8 @@ Public Class DGVEditor
         Button = 6
         ColorPicker = 7
         DateTime = 8
+        SingleFloat = 9
+        cltListColor = ColorPicker ' the name the GIS colour scheme form uses
     End Enum
 
     Public Enum enumReportScaling

@@ -163,7 +163,7 @@ Public Class DataGridViewMaskedTextboxCell
 	 System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellValidated
 		Try
 			If TypeOf dgv.CurrentCell Is DataGridViewMaskedTextboxCell Then
-				CType(dgv.CurrentCell, DataGridViewComboBoxCell).Value = NewCellValue
+				CType(dgv.CurrentCell, DataGridViewMaskedTextboxCell).Value = NewCellValue
 			End If
 		Catch ex As Exception
 			ErrorMsg("", ex)

@@ -9,6 +9,7 @@ Public Module ExtensionMethods
 	''' DoubleBuffered is protected on the grid, so it is set through reflection. Any failure is
 	''' reported and the setting is left unchanged.
 	''' </summary>
+	<Extension()>
 	Public Sub DoubleBuffered(dgv As DataGridView, setting As Boolean)
 		Try
 			Dim dgvType As Type = dgv.[GetType]()

@@ -4,6 +4,7 @@ Public Enum VisualStyles
     Win9x
     DoubleDots
     Lines
+    TSE
 End Enum
 ''' <summary>
 ''' Expanding and Collapsing lie between the two resting states.

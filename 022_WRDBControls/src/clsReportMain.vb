@@ -153,7 +153,7 @@ Partial Public Class clsReport
             ' has been finished.
             Do While MorePages
                 pdfPage = pdf.AddPage
-                pdfPage.Orientation = IIf(printDoc.PrinterSettings.DefaultPageSettings.Landscape, PdfSharp.PageOrientation.Landscape, PdfSharp.PageOrientation.Portrait)
+                pdfPage.Orientation = IIf(printDoc.PrinterSettings.IsValid AndAlso printDoc.PrinterSettings.DefaultPageSettings.Landscape, PdfSharp.PageOrientation.Landscape, PdfSharp.PageOrientation.Portrait)
                 ' SetupPDF must run before XGraphics.FromPdfPage and PrintPage, because it sets
                 ' the page size and the pageWidth, pageHeight and printWidth that the layout
                 ' reads.
@@ -192,6 +192,9 @@ Partial Public Class clsReport
     ''' section and the page and section counters.
     ''' </summary>
     Private Sub SetupPrint()
+        ' Page geometry and range come from the printer; with none installed (a PDF needs none),
+        ' they stay as SetupPDF set them.
+        If printDoc.PrinterSettings.IsValid Then
         If m_ForceLandscape Then
             printDoc.DefaultPageSettings.Landscape = True
         End If
@@ -216,6 +219,7 @@ Partial Public Class clsReport
             fromPage = printDoc.PrinterSettings.FromPage : toPage = printDoc.PrinterSettings.ToPage
         Else
             fromPage = 0 : toPage = Integer.MaxValue
+        End If
         End If
 
         For Each s In sectionList
@@ -263,7 +267,7 @@ Partial Public Class clsReport
             fmt.Trimming = StringTrimming.Word
         End If
         fmt.Alignment = alignment
-        If wordwrap = False Then
+        If wordwrap = False AndAlso Not sendToPDF Then
             fmt.formatflags = StringFormatFlags.NoWrap
         End If
         Return fmt
@@ -307,7 +311,7 @@ Partial Public Class clsReport
         ElseIf alignment.ToString().Contains("Left") Then
             fmt.Alignment = StringAlignment.Near
         End If
-        If wordwrap = False Then
+        If wordwrap = False AndAlso Not sendToPDF Then
             fmt.FormatFlags = StringFormatFlags.NoWrap
         End If
         Return fmt
@@ -472,6 +476,7 @@ Partial Public Class clsReport
     ''' </summary>
     Private Function GetFont(ByVal Font As Font) As Object
         If sendToPDF Then
+            PdfFontResolver.Install()
             Dim style As New PdfSharp.Drawing.XFont(Font.Name, Font.Size, Font.Style)
             Return style
         Else

@@ -271,7 +271,7 @@ Partial Public Class clsReport
                 Dim rect2 As New RectangleF(x, pos, colWidths(cnt), colheaderheight)
                 Dim format2 As Object = rpt.ManageStringFormat(col.HeaderCell.InheritedStyle.Alignment, False)
                 For Each s In col.HeaderText.Replace(vbCrLf, vbCr).Split(ControlChars.Cr)
-                    g.DrawString(s, rpt.GetFont(fontCol), brushFore, rect2, format2)
+                    DrawString(g, s, rpt.GetFont(fontCol), brushFore, rect2, format2)
                     ' Each header line is drawn below the previous one, moved down by its measured
                     ' height.
                     rect2.Offset(0, rpt.MeasureString(g, s, fontCol, format2).Height)
@@ -306,8 +306,8 @@ Partial Public Class clsReport
             Dim rect As New RectangleF(x, pos, coltotalwidth, rowHeights(LastRowPrinted))
             Dim brushFore, brushBack As Object
             If rpt.sendToPDF Then
-                brushFore = New PdfSharp.Drawing.XSolidBrush(cFore)
-                brushBack = New PdfSharp.Drawing.XSolidBrush(cBack)
+                brushFore = New PdfSharp.Drawing.XSolidBrush(PdfSharp.Drawing.XColor.FromArgb(cFore.ToArgb))
+                brushBack = New PdfSharp.Drawing.XSolidBrush(PdfSharp.Drawing.XColor.FromArgb(cBack.ToArgb))
             Else
                 brushFore = New SolidBrush(cFore)
                 brushBack = New SolidBrush(cBack)
@@ -328,7 +328,7 @@ Partial Public Class clsReport
                 Dim fmt As Object = rpt.ManageStringFormat(dgv.RowHeadersDefaultCellStyle.Alignment, False)
                 Dim rect2 As New RectangleF(x, pos, RowHeaderWidth, rowHeights(LastRowPrinted))
                 Dim fontRow As Object = rpt.GetFont(row.HeaderCell.InheritedStyle.Font)
-                g.DrawString(row.HeaderCell.EditedFormattedValue.ToString(), fontRow, brushFore, rect2, fmt)
+                DrawString(g, row.HeaderCell.EditedFormattedValue.ToString(), fontRow, brushFore, rect2, fmt)
                 If dgv.RowHeadersBorderStyle <> DataGridViewHeaderBorderStyle.None Then
                     If rpt.sendToPDF Then
                         DirectCast(g, PdfSharp.Drawing.XGraphics).DrawRectangle(gridPen, x, pos, RowHeaderWidth, rowHeights(LastRowPrinted))
@@ -388,7 +388,7 @@ Partial Public Class clsReport
                     ' Multi-line values are drawn one line at a time, each moved down by the
                     ' measured height of the line before it.
                     For Each s In CellValue.Replace(vbCrLf, vbCr).Split(ControlChars.Cr)
-                        g.DrawString(s, rpt.GetFont(fontBody), brushFore, rect2, fmt)
+                        DrawString(g, s, rpt.GetFont(fontBody), brushFore, rect2, fmt)
                         rect2.Offset(0, rpt.MeasureString(g, s, fontBody, fmt).Height)
                     Next
                 End If

@@ -443,7 +443,7 @@ Public Class frmReporting
 
     End Sub
 
-    Private Sub ReportViewer1_ReportError(sender As Object, e As ReportErrorEventArgs)
+    Private Sub ReportViewer1_ReportError(sender As Object, e As ReportErrorEventArgs) Handles ReportViewer1.ReportError
 
         ' Marks the error as dealt with so the viewer does not report it further.
         e.Handled = True
