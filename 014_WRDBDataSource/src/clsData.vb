@@ -23,6 +23,9 @@ Public MustInherit Class clsData
 		CuashiSta
 		YSI
         SQLite
+        ' file types that 030 names and no reader of this version makes
+        Dat_Winter_2015
+        ContUtahDaily
         ' names other parts use for the same kinds of file
         Mdb = OleDB
         xls = OleDB

@@ -212,7 +212,16 @@ Public Class clsDataText
         Return MyBase.PCodes()
     End Function
 
+    ''' <summary>Once a station is chosen (ActiveStationID), rows of other stations are skipped, as the other readers do.</summary>
     Public Overrides Function Read() As Boolean
+        Dim StationFld As Integer = If(mActiveStationIDSet, FieldIndex("STATION_ID"), -1)
+        Do
+            If Not ReadRow() Then Return False
+        Loop While StationFld <> -1 AndAlso mItems(StationFld) <> mActiveStationID
+        Return True
+    End Function
+
+    Private Function ReadRow() As Boolean
         Try
             If mIsCSV Then
                 If Not MyBase.Read() Then Return False

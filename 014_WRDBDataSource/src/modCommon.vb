@@ -750,6 +750,38 @@ Module modCommon
     Return String.Join(",", lst)
   End Function
 
+  ''' <summary>A new file name in the temporary folder, e.g. CreateTempFile("tmp", "bmd").</summary>
+  Public Function CreateTempFile(Prefix As String, Extension As String) As String
+    Return IO.Path.Combine(IO.Path.GetTempPath, Prefix & IO.Path.GetFileNameWithoutExtension(IO.Path.GetRandomFileName) & "." & Extension.TrimStart("."c))
+  End Function
+
+  ''' <summary>Clears the status text and hides the progress bar of the form's status strip.</summary>
+  Public Sub WriteProgress(Frm As Form)
+    WriteProgress(Frm, -1, 0, "")
+  End Sub
+
+  ''' <summary>Shows a status text in the form's status strip.</summary>
+  Public Sub WriteProgress(Frm As Form, FormatString As String, ParamArray Args() As Object)
+    WriteProgress(Frm, -1, 0, FormatString, Args)
+  End Sub
+
+  ''' <summary>Shows a status text, and Value of MaxValue in the progress bar (hidden when Value is negative), in the first
+  ''' label and progress bar of the form's status strip.</summary>
+  Public Sub WriteProgress(Frm As Form, Value As Long, MaxValue As Long, FormatString As String, ParamArray Args() As Object)
+    If Frm Is Nothing Then Exit Sub
+    Dim ss As StatusStrip = Frm.Controls.OfType(Of StatusStrip).FirstOrDefault
+    If ss Is Nothing Then Exit Sub
+    Dim lbl As ToolStripStatusLabel = ss.Items.OfType(Of ToolStripStatusLabel).FirstOrDefault
+    Dim pb As ToolStripProgressBar = ss.Items.OfType(Of ToolStripProgressBar).FirstOrDefault
+    If lbl IsNot Nothing Then lbl.Text = If(Args.Length = 0, FormatString, String.Format(FormatString, Args))
+    If pb IsNot Nothing Then
+      pb.Visible = Value >= 0
+      If Value >= 0 Then pb.Maximum = CInt(Math.Max(Value, MaxValue)) : pb.Value = CInt(Value)
+    End If
+    Frm.Cursor = If(FormatString = "", Cursors.Default, Cursors.WaitCursor)
+    ss.Refresh()
+  End Sub
+
   Public Function RemoveBrackets(s As String) As String
     Return s.Replace("[", "").Replace("]", "")
   End Function

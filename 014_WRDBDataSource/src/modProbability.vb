@@ -59,6 +59,16 @@ Module modProbability
         End Try
     End Sub
 
+    ''' <summary>
+    ''' As above, leaving out NaN values; ContainsNAN tells whether there were any.
+    ''' </summary>
+    Friend Sub CalcStats(ByVal Values() As Double, ByRef Sum As Double, ByRef Mean As Double, ByRef StdDev As Double, _
+                         ByRef Count As Integer, ByRef MinValue As Double, ByRef MaxValue As Double, ByRef ContainsNAN As Boolean)
+        Dim Valid() As Double = Values.Where(Function(v) Not Double.IsNaN(v)).ToArray
+        ContainsNAN = Valid.Length < Values.Length
+        CalcStats(Valid, Sum, Mean, StdDev, Count, MinValue, MaxValue)
+    End Sub
+
     Friend Sub CalcStats(ByVal Values() As Double, ByRef Mean As Double, ByRef StdDev As Double, _
                          ByRef LowerFence As Double, ByRef UpperFence As Double)
 

@@ -36,7 +36,7 @@ Public Class clsWord
                 Try
                     App = CType(CreateObject("Word.Application"), Word.Application)
                 Catch ex2 As Exception
-                    ErrorMsg("Unable to connect to Microsoft Word application. Please check to make sure it is installed on your computer.", Nothing)
+                    ErrorMsg("Unable to connect to Microsoft Word application. Please check to make sure it is installed on your computer.", CType(Nothing, Exception))
                 End Try
             End Try
             App.Visible = True
@@ -48,6 +48,30 @@ Public Class clsWord
     End Sub
     Public Sub New(ByVal FileName As String)
         Me.New()
+        OpenDocument(FileName)
+    End Sub
+    ''' <summary>
+    ''' Asks for the Word document that receives the images, an existing one or a new one (FileName,
+    ''' where given, is taken without asking), and opens it. False if the choice is cancelled or the
+    ''' document can't be opened.
+    ''' </summary>
+    Public Function SelectDocument(Optional ByVal FileName As String = "") As Boolean
+        If FileName = "" Then
+            Using sg As New System.Windows.Forms.SaveFileDialog
+                sg.Title = "Select Word Document"
+                sg.DefaultExt = "docx"
+                sg.Filter = "Word File (*.doc*)|*.doc*"
+                sg.AddExtension = True
+                sg.CheckFileExists = False
+                sg.OverwritePrompt = False
+                If sg.ShowDialog <> System.Windows.Forms.DialogResult.OK Then Return False
+                FileName = sg.FileName
+            End Using
+        End If
+        OpenDocument(FileName)
+        Return Doc IsNot Nothing
+    End Function
+    Private Sub OpenDocument(ByVal FileName As String)
         Try
             mFileName = FileName
             ' A missing file is created and saved at once, so the name exists on disk and later

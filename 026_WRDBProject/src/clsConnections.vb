@@ -56,9 +56,9 @@ Public Class clsConnections
                                                           & " contact the WRDB Project Supervisor.", sIniFilePath))
         End Try
 
-        ' The version 6 file is WRDB6.INI. It lives in the same folder as the version 5 WRDB.ini
+        ' The version 6 file is WRDB6.ini. It lives in the same folder as the version 5 WRDB.ini
         ' that IsUpgradeNeeded looks for.
-        Return Path.Combine(sIniFilePath, "WRDB6.INI")
+        Return Path.Combine(sIniFilePath, "WRDB6.ini")
 
     End Function
 

@@ -16,6 +16,9 @@ Public Class clsDataTable
     ''' <summary>The data fields, in the order of clsDataRecord.Values.</summary>
     Private Shared ReadOnly Fields As String() = {"Station_ID", "Date_Time", "PCode", "Result", "CCode", "RCode", "LEW_Pct", "Depth_M",
         "Agency", "Validated", "Track_ID", "LCode", "SCode", "QCode", "Create_Update", "Owner"}
+    ''' <summary>The types of the fields (as in WRDBTables.txt).</summary>
+    Private Shared ReadOnly FieldTypes As Type() = {GetType(String), GetType(Date), GetType(String), GetType(Double), GetType(String), GetType(String), GetType(Double), GetType(Double),
+        GetType(String), GetType(Boolean), GetType(String), GetType(String), GetType(String), GetType(String), GetType(Date), GetType(String)}
 
     Private Project As clsProject
     Private Trans As DbTransaction = Nothing
@@ -56,7 +59,11 @@ Public Class clsDataTable
                         String.Join(",", FieldList), String.Join(",", cmdInsert.Parameters.Cast(Of DbParameter).Select(Function(p) p.ParameterName)))
                 End If
             End With
-            Dim Values As New List(Of Object)(Record.Values())
+            ' Text (as read from a data file) is given in the field's type, which PostgreSQL requires; empty text is NULL.
+            Dim Values As New List(Of Object)(Record.Values().Select(Function(v, i) If(TypeOf v Is String AndAlso FieldTypes(i) IsNot GetType(String),
+                If(CStr(v) = "", Nothing, CTypeDynamic(v, FieldTypes(i))), v)))
+            ' A record without an owner is the current user's.
+            If Values(15) Is Nothing Then Values(15) = clsApplicationSettings.UserName
             If NextRecID >= 0 Then Values.Insert(0, NextRecID) : NextRecID += 1
             For i As Integer = 0 To Values.Count - 1
                 cmdInsert.Parameters(i).Value = If(Values(i), DBNull.Value)

@@ -99,6 +99,8 @@ Public Class clsProject
     ''' <summary>The table that holds query results (the Temporary table type); a program may rename it.</summary>
     Public Shared TempData As String = TempPrefix & "DATA"
     Public Shared TempTable As String = TempPrefix & "TABLE"
+    ''' <summary>The working table, shared by all users, that receives external data opened for a look (see DeleteOwnerRecords).</summary>
+    Public Shared ExtData As String = DataPrefix & "EXTERNAL"
 
     ''' <summary>The folder for temporary files of this session; created when first asked for.</summary>
     Public Shared ReadOnly Property TempPath As String
@@ -407,9 +409,39 @@ Public Class clsProject
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Deletes the current user's records (Owner) from a working table that several users share,
+    ''' creating the table first where it does not exist yet.
+    ''' </summary>
+    Public Sub DeleteOwnerRecords(ByVal TblName As String)
+        If Not TableExists(enumTableTypes.Working, TblName) Then
+            CreateTable(TblName)
+        Else
+            ExecuteSQL("DELETE FROM {0} WHERE Owner={1}", FullTableName(TblName), clsApplicationSettings.UserName)
+        End If
+    End Sub
+
     ''' <summary>Imports a tab-separated file into a table, using the template of the table's type.</summary>
     Public Function ImportTable(ByVal TblName As String, ByVal ImportFileName As String, Optional ByVal Append As Boolean = False, Optional ByVal AppendOnly As Boolean = False) As Boolean
         Return DB.ImportTable(TblName, ImportFileName, GetTableTemplate(TblName), Append, AppendOnly)
+    End Function
+
+    ''' <summary>
+    ''' Imports the rows of a data table, whose columns are named after the table's fields (as
+    ''' clsWRDBImport.DataTable), through a tab-separated file written in the invariant culture.
+    ''' </summary>
+    Public Function ImportTable(ByVal TblName As String, ByVal Table As DataTable, Optional ByVal Append As Boolean = False, Optional ByVal AppendOnly As Boolean = False) As Boolean
+        Dim FileName As String = Path.Combine(TempPath, "ImportTable.txt")
+        Dim Cols As List(Of DataColumn) = Table.Columns.Cast(Of DataColumn).Where(Function(c) Not c.ColumnName.Equals("RecID", StringComparison.OrdinalIgnoreCase)).ToList
+        Dim Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+        Using sw As New StreamWriter(FileName, False, Text.Encoding.UTF8)
+            sw.WriteLine(String.Join(vbTab, Cols.Select(Function(c) c.ColumnName)))
+            For Each Row As DataRow In Table.Rows
+                sw.WriteLine(String.Join(vbTab, Cols.Select(Function(c) If(TypeOf Row(c) Is Date, CDate(Row(c)).ToString("yyyy-MM-dd HH:mm:ss", Inv),
+                    Convert.ToString(Row(c), Inv).Replace(vbTab, " ").Replace(vbCr, " ").Replace(vbLf, " ")))))
+            Next
+        End Using
+        Return ImportTable(TblName, FileName, Append, AppendOnly)
     End Function
 
     ''' <summary>Exports a table, or the result of SQLString, to a tab-separated file.</summary>

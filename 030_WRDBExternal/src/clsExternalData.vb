@@ -130,7 +130,7 @@ Public Class clsExternalData
                     'Create temporary project holding external data
                     Dim DBType As DBProviders.clsDB.enumDBType = clsConnections.ConnectionInfo(ConnectionName).DatabaseType
                     Select Case DBType
-                        Case clsDB.enumDBType.MSSQLServer, clsDB.enumDBType.MSAccess
+                        Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.Access
                             If ActiveProject.DB.DatabaseType = DBType AndAlso ActiveProject.HasTablePermissions Then
                                 Return enumSQLType.ViewMapped
                             Else
@@ -148,7 +148,7 @@ Public Class clsExternalData
             If ActiveProject IsNot Nothing Then
                 Dim DBType As DBProviders.clsDB.enumDBType = clsConnections.ConnectionInfo(ConnectionName).DatabaseType
                 Select Case DBType
-                    Case clsDB.enumDBType.MSSQLServer
+                    Case clsDB.enumDBType.SQL_Server
                         If ActiveProject.DB.DatabaseType = DBType Then
                             Return enumSQLType.ViewBypass 'Mapping bypassed
                         Else
@@ -192,16 +192,16 @@ Public Class clsExternalData
             ' unmapped.
             If (i <= TableMapping.alFieldNames.Count - 1) AndAlso TableMapping.alFieldNames(i) <> "(None)" Then
 
-                Dim ct As clsDB.enumCastType = clsDB.enumCastType.String
+                Dim ct As clsDB.enumCastType = clsDB.enumCastType.String_
                 Select Case FieldTypes(i)
                     Case "Date_Time", "Create_Update"
                         ct = clsDB.enumCastType.DateTime
                     Case "Result", "LEW_Pct", "Depth_M"
-                        ct = clsDB.enumCastType.Variant
+                        ct = clsDB.enumCastType.Number
                     Case "Validated"
-                        ct = clsDB.enumCastType.Boolean
+                        ct = clsDB.enumCastType.Boolean_
                     Case "Track_ID"
-                        ct = clsDB.enumCastType.Integer
+                        ct = clsDB.enumCastType.Integer_
                     Case "Date"
                         FieldDate = TableMapping.alFieldNames(i)
                         Continue For
@@ -491,6 +491,9 @@ Public Class clsExternalData
                             End If
                             For Each tbl As String In SelTables
                                 Dim DataType As clsData.enumDataType = ActiveDataSource.DataType
+                                ' 014 reads .csv and .txt files with one reader, whose type csv, tsv and txt
+                                ' all name (enumDataType.Text): the extension tells a txt file apart.
+                                Dim IsTxtFile As Boolean = DataType = clsData.enumDataType.txt AndAlso Path.GetExtension(ActiveDataSource.FileName).Equals(".txt", StringComparison.OrdinalIgnoreCase)
                                 ' Files of these types hold several tables, so the active table
                                 ' must be switched before reading.
                                 If DataType = clsData.enumDataType.ContUtahDaily OrElse DataType = clsData.enumDataType.xls OrElse DataType = clsData.enumDataType.xlsx Then
@@ -508,13 +511,14 @@ Public Class clsExternalData
                                     ActiveDataSource.ActiveStationID = Station
                                     Do While ActiveDataSource.Read()
                                         Try
-                                            Select Case ActiveDataSource.DataType
+                                            Select Case True
                                                 ' Wide layout. Every column in PCodes is a
                                                 ' parameter, apart from WRDB fields and
                                                 ' "Distance..." columns.
-                                                Case clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.Mdb, clsData.enumDataType.csv, clsData.enumDataType.tsv
-                                                    Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
+                                                Case Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.Mdb, clsData.enumDataType.csv, clsData.enumDataType.tsv)
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
+                                                        ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
+                                                        Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
                                                         If Not (ActiveDataSource.IsWRDBField(wqPCode) Or wqPCode.StartsWith("Distance", StringComparison.OrdinalIgnoreCase)) Then
                                                             ' Station membership is tested before the csv
                                                             ' station is trimmed, so the selected list must hold
@@ -548,9 +552,10 @@ Public Class clsExternalData
                                                             'This is a WRDB field or is distance from source when using Winter 2015 data
                                                         End If
                                                     Next
-                                                Case clsData.enumDataType.txt
-                                                    Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
+                                                Case IsTxtFile
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
+                                                        ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
+                                                        Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
                                                         If Not (ActiveDataSource.IsWRDBField(wqPCode) Or wqPCode.StartsWith("Distance", StringComparison.OrdinalIgnoreCase)) Then
                                                             If TableMapping.alSelectedStations.Contains(wqStation) AndAlso TableMapping.alSelectedParameters.Contains(wqPCode) Then
                                                                 If ActiveDataSource.DataType = clsData.enumDataType.csv Then
@@ -574,7 +579,7 @@ Public Class clsExternalData
                                                             'This is a WRDB field or is distance from source when using Winter 2015 data
                                                         End If
                                                     Next
-                                                Case clsData.enumDataType.ContUtahDaily
+                                                Case DataType = clsData.enumDataType.ContUtahDaily
                                                     ' Station and parameter come from parts 2 and 3 of
                                                     ' the "/"-separated table name: "x/y/STA1/TEMP"
                                                     ' gives STA1 and TEMP. A name with fewer parts

@@ -57,7 +57,7 @@ Public Class frmConfigWRDB
             FD.SelectedPath = txtWRDBDir.Text
             If FD.ShowDialog(Me) = DialogResult.OK Then
                 ' The name clsConnections gives the file (its case matters off Windows).
-                If My.Computer.FileSystem.FileExists(FD.SelectedPath & "\WRDB6.INI") Then
+                If My.Computer.FileSystem.FileExists(FD.SelectedPath & "\WRDB6.ini") Then
                     ResetWRDBDir(FD.SelectedPath)
                     Exit While
                 Else
@@ -137,7 +137,7 @@ Public Class frmConfigWRDB
     End Sub
 
     Private Sub txtWRDBDir_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtWRDBDir.Validating
-        If My.Computer.FileSystem.DirectoryExists(txtWRDBDir.Text) AndAlso My.Computer.FileSystem.FileExists(txtWRDBDir.Text & "\WRDB6.INI") Then
+        If My.Computer.FileSystem.DirectoryExists(txtWRDBDir.Text) AndAlso My.Computer.FileSystem.FileExists(txtWRDBDir.Text & "\WRDB6.ini") Then
             ' The project list is reloaded only when the currently chosen project connects.
             If Accept() Then ResetWRDBDir(txtWRDBDir.Text)
         Else
