@@ -92,7 +92,7 @@ Friend Class frmDataEntry
                 HeaderFile = .ImportFilename & ".hdr"
             Else
                 ExtPos = InStrRev(.ImportFilename, ".")
-                HeaderFile = Left(.ImportFilename, ExtPos) & "hdr"
+                HeaderFile = Strings.Left(.ImportFilename, ExtPos) & "hdr"
             End If
 
             Dim OpenDialog As New OpenFileDialog
@@ -157,7 +157,7 @@ Friend Class frmDataEntry
                     HeaderFile = .ImportFilename & ".hdr"
                 Else
                     ExtPos = InStrRev(.ImportFilename, ".")
-                    HeaderFile = Left(.ImportFilename, ExtPos) & "hdr"
+                    HeaderFile = Strings.Left(.ImportFilename, ExtPos) & "hdr"
                 End If
             End If
 
@@ -781,6 +781,49 @@ Friend Class frmDataEntry
                 If ItemIn(.Columns(C).HeaderText.ToUpper, "STATION_ID", "PCODE", "CCODE", "SCODE", "LCODE", "QCODE", "AGENCY") Then
                     .Item(C, e.RowIndex).Value = .Item(C, e.RowIndex).FormattedValue.ToString.ToUpper
                 End If
+            Next
+        End With
+    End Sub
+    ''' <summary>
+    ''' Reads HeaderFile into the import's header, or, with no header file, takes the columns of the
+    ''' import file. False if the header could not be read; ShowErrors also reports why.
+    ''' </summary>
+    Private Function ReadHeader(ByVal ShowErrors As Boolean) As Boolean
+        Try
+            Return WRDBImport.ReadHeader(If(HeaderFile <> "" AndAlso My.Computer.FileSystem.FileExists(HeaderFile), HeaderFile, ""))
+        Catch ex As Exception
+            If ShowErrors Then ErrorMsg("", ex)
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Copies the defaults, the column headings and the template rows (rows with a value under a
+    ''' PCODE column) from the form into the import's header.
+    ''' </summary>
+    Private Sub GetHeaderFromForm()
+        dgvData.EndEdit()
+        With WRDBImport
+            .DST = chkDST.Checked
+            .Description = txtDescription.Text
+            ' "(Create New)" is the command that adds an entry, not a value.
+            Dim Keys As String() = (From cbo In {cboStationID, cboPCode, cboCCode, cboQCode, cboAgency} Select If(cbo.Text = "(Create New)", "", WRDBProject.GetPickList(cbo.Text))).ToArray
+            .StationID = Keys(0)
+            .PCode = Keys(1)
+            .CCode = Keys(2)
+            .QCode = Keys(3)
+            .DataAgency = Keys(4)
+            .DataDateTime = txtDateTime.Text
+            .LEW_Pct = txtLEW.Text
+            .Depth_M = txtDepth.Text
+            .NumCols = dgvData.ColumnCount
+            For I As Integer = 0 To dgvData.ColumnCount - 1
+                .HeaderField(I) = dgvData.Columns(I).HeaderText
+            Next
+            .TemplateContents.Clear()
+            For I As Integer = 0 To dgvData.RowCount - 1
+                Dim Row As Integer = I
+                If Not dgvData.Columns.Cast(Of DataGridViewColumn).Any(Function(c) c.HeaderText.ToUpper = "PCODE" AndAlso TestNull(dgvData.Item(c.Index, Row).Value, "") <> "") Then Continue For
+                .TemplateContents.Add(String.Join("~", dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) TestNull(dgvData.Item(c.Index, Row).Value, "").ToString)))
             Next
         End With
     End Sub

@@ -39,7 +39,7 @@ Friend Class frmOptions
             End With
         End With
     End Sub
-    Private Sub btnInfo_Click(ByVal Sender As Object, ByVal eventArgs As EventArgs) Handles btnBypass.Click, btnRCodes.Click, btnValidate.Click, btnCulture.Click, btnSkipConv.Click
+    Private Sub btnInfo_Click(ByVal Sender As Object, ByVal eventArgs As EventArgs) Handles btnBypass.Click, btnRCodes.Click, btnValidate.Click, btnCulture.Click, btnSkipConv.Click, btnSheet.Click, btnTable.Click
         Dim infoText As String = ""
         If Sender Is btnValidate Then
             infoText = "This will compare imported values for Station ID, PCode, CCode, and RCode with values found in the appropriate Support tables. If not found, a warning will be issued and a new Support table entry will be made and you'll have to complete all other fields for the newly added records." _

@@ -79,7 +79,7 @@ Friend Class frmProgress
         Gauge.Value = CShort(Progress)
 
         Dim dProgress As Double
-        dProgress = Progress / (Timer - StartTime)
+        dProgress = Progress / (DateAndTime.Timer - StartTime)
 
         ' Zero progress gives a zero rate, and leaving here avoids dividing by it below.
         If dProgress = 0 Then Exit Sub
@@ -92,7 +92,7 @@ Friend Class frmProgress
         nTimeRemaining = nTimeRemaining - (nMinutesRemaining * 60)
         Frame1.Text = String.Format("Percent Complete (Time Remaining: {0}:{1:00})", nMinutesRemaining, nTimeRemaining)
 
-        LastTime = Timer
+        LastTime = DateAndTime.Timer
         LastProgress = Progress
         ' Lets a Cancel click be handled while the import runs.
         Application.DoEvents()
@@ -118,13 +118,13 @@ Friend Class frmProgress
         btnCopy.Enabled = True
 
         If chkAutoContinue.Checked Then
-            s = Timer
+            s = DateAndTime.Timer
             ' Stops early if the box is unchecked, a button sets DialogResult, or Cancel is
             ' confirmed.
-            Do While (Timer - s < WRDBImport.AutoContinueDelay) And chkAutoContinue.Checked And (DialogResult = System.Windows.Forms.DialogResult.None)
+            Do While (DateAndTime.Timer - s < WRDBImport.AutoContinueDelay) And chkAutoContinue.Checked And (DialogResult = System.Windows.Forms.DialogResult.None)
                 System.Threading.Thread.Sleep(100)
                 Application.DoEvents()
-                Me.Frame1.Text = String.Format("Time Until Auto-Continue: {0:0} sec.", WRDBImport.AutoContinueDelay - (Timer - s))
+                Me.Frame1.Text = String.Format("Time Until Auto-Continue: {0:0} sec.", WRDBImport.AutoContinueDelay - (DateAndTime.Timer - s))
                 If ImportCancelled Then
                     Exit Do
                 End If

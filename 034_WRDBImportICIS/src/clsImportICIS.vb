@@ -108,7 +108,7 @@ Public Class clsImportICIS
         SR = New StreamReader(CsvFileName)
         ' Positional arguments: header row present, comma delimiter, double-quote quoting, "|" as
         ' escape, NUL as the comment character, trimmed values, and a 50,000-character buffer.
-        Return New CsvReader(SR, True, ",", """", "|", vbNullChar, True, 50000)
+        Return New CsvReader(SR, True, ","c, """"c, "|"c, ControlChars.NullChar, True, 50000)
     End Function
 
     Private Function ImportStations() As Boolean
@@ -708,7 +708,7 @@ Public Class clsImportICIS
             ' SQLite's STRFTIME returns text, so the year is compared as a quoted string there.
             ' The other dialects compare numbers.
             Select Case _Project.DB.DatabaseType
-                Case clsDB.enumDBType.Access, clsDB.enumDBType.Foxpro, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9, _
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9, _
                             clsDB.enumDBType.OLEDB_Access, clsDB.enumDBType.OLEDB_SQL_Server, clsDB.enumDBType.OLEDB_Oracle
                     StrYear = String.Format("YEAR(Date_Time)={0}", Year)
                 Case clsDB.enumDBType.SQLite
@@ -725,12 +725,12 @@ Public Class clsImportICIS
             _Project.DB.DropTable(WorkTable)
             Dim strSql As String = ""
             Select Case _Project.DB.DatabaseType
-                Case clsDB.enumDBType.Access, clsDB.enumDBType.Foxpro, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9
                     strSql = SqlWork.Replace("*", "* INTO " & WorkTable)
                 Case clsDB.enumDBType.SQLite, clsDB.enumDBType.MySQL
                     strSql = String.Format("CREATE TABLE {0} AS {1}", WorkTable, SqlWork)
                 Case Else
-                    _Project.CreateTable(clsProject.enumTableTypes.Temp, clsProject.TempData)
+                    _Project.CreateTable(clsProject.enumTableTypes.Temporary, WorkTable)
                     strSql = String.Format("INSERT INTO {0} {1}", WorkTable, SqlWork)
             End Select
             _Project.DB.ExecuteNonQuery(strSql)
@@ -749,6 +749,11 @@ Public Class clsImportICIS
             RS.Close()
             Dim ICISTable As New clsDataTable(_Project, WorkTable)
             Dim DataRecords As List(Of clsDataRecord) = ICISTable.SelectRecords("", "")
+            ' clsDataTable gives Nothing for an empty field; below, Single.MinValue means "no value".
+            For Each Rec As clsDataRecord In DataRecords
+                If Rec.Result Is Nothing Then Rec.Result = Single.MinValue
+                If Rec.LEWPct Is Nothing Then Rec.LEWPct = Single.MinValue
+            Next
 
             For Each CurRow As DataRow In Rpt.Rows
                 Dim Total As Double = 0

@@ -133,8 +133,12 @@ Namespace LumenWorks.Framework.IO.Csv
             Else
                 mRecord = NextRecord()
             End If
+            If mRecord IsNot Nothing Then _CurrentRecordIndex += 1
             Return mRecord IsNot Nothing
         End Function
+
+        ''' <summary>The 0-based index of the current record (-1 before the first).</summary>
+        Public ReadOnly Property CurrentRecordIndex As Long = -1
 
         Default Public ReadOnly Property Item(field As Integer) As String
             Get
