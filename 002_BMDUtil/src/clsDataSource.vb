@@ -232,7 +232,7 @@ Public Class clsDataSource
                 ' Lists the class-level Property entries first, then this file's MetaData.
                 ' NumDescriptions counts only MetaData, so it can be smaller than this array's
                 ' length.
-                For Each kvp As KeyValuePair(Of [String], [String]) In BMD2Net.clsBMD2.Property
+                For Each kvp As KeyValuePair(Of [String], [String]) In BMD2Net.clsBMD2.GetProperty
                     lkvpTemp.Add([String].Format("Property {0} : {1}", kvp.Key, kvp.Value))
                 Next
                 For Each kvp As KeyValuePair(Of [String], [String]) In BMD2.MetaData

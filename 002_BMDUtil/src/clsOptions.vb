@@ -12,8 +12,8 @@ Public Class clsOptions
       Me.BMD_Optimization = False
       Me.BMD2_LogLevel = clsBMD2.enumLogLevelThreshold.None
       Me.BMD2_Optimization = clsBMD2.enumOptimization.OnClose
-      Me.BMD2_OnCloseAlgorithm = clsBMD2.enumOnCloseAlgorithm.Quick
-      Me.BMD2_FileAccessMethod = clsBMD2.enumFileAccessMethod.MemoryMapped
+      Me.BMD2_OnCloseAlgorithm = clsBMD2.enumOnCloseAlgorithm.ByVariable
+      Me.BMD2_FileAccessMethod = clsBMD2.enumFileAccessMethod.Mapped
       Me.BMD2_MaxViewBufferSize = 256
       Me.BMD2_MinTVSViewFrames = 1
       Me.BMD2_MaxTVSViewFrames = 500

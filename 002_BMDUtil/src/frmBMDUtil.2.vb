@@ -58,7 +58,7 @@ Partial Public Class frmBMDUtil
                     Next
                 Else
                     For j As Integer = 0 To lstSegments.SelectedIndices.Count - 1
-                        Seg.Add(lstSegments.SelectedIndices.Item(j))
+                        Seg.Add(lstDta(0).SegmentIndex(lstSegments.SelectedItems(j)))
                     Next
                 End If
                 Dim Var As New List(Of Integer)
@@ -68,7 +68,7 @@ Partial Public Class frmBMDUtil
                     Next
                 Else
                     For j As Integer = 0 To lstVariables.SelectedIndices.Count - 1
-                        Var.Add(lstVariables.SelectedIndices.Item(j))
+                        Var.Add(lstDta(0).VarIndex(lstVariables.SelectedItems(j)))
                     Next
                 End If
 
@@ -173,7 +173,7 @@ Partial Public Class frmBMDUtil
                         Next
                     Else
                         For j As Integer = 0 To lstSegments.SelectedIndices.Count - 1
-                            Seg.Add(lstSegments.SelectedIndices.Item(j))
+                            Seg.Add(lstDta(0).SegmentIndex(lstSegments.SelectedItems(j)))
                         Next
                     End If
                     Dim Var As New List(Of Integer)
@@ -183,14 +183,14 @@ Partial Public Class frmBMDUtil
                         Next
                     Else
                         For j As Integer = 0 To lstVariables.SelectedIndices.Count - 1
-                            Dim s As String = lstVariables.SelectedIndices.Item(j)
+                            Dim s As String = lstVariables.SelectedItems(j)
                             If s.ToUpper <> "BRANCH_NUM" And s.ToUpper <> "RIVER MILE" Then
-                                Var.Add(CInt(s))
+                                Var.Add(lstDta(0).VarIndex(s))
                             End If
                         Next
                     End If
 
-                    For i As Long = 0 To lngNumSegments - 1
+                    For i As Integer = 0 To lngNumSegments - 1
                         .SegmentName(i) = lstDta(0).SegmentName(Seg(i))
                         ' Branch number and river mile are written per segment as metadata, taken
                         ' from the first step.

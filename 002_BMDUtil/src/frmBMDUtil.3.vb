@@ -11,11 +11,9 @@ Partial Public Class frmBMDUtil
     Private IsClosed As Boolean
     Private IsLoading As Boolean
 
-    Private Property dta As clsDataSource
-
 #Region " File Events "
 
-    Private Sub frmBMDUtil_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmBMDUtil_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
 
         ' Every dropped file is passed on, not only the ones whose extension DragOver accepted.
         Dim Filenames() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
@@ -23,7 +21,7 @@ Partial Public Class frmBMDUtil
 
     End Sub
 
-    Private Sub frmBMDUtil_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmBMDUtil_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragOver
 
         ' The drop is accepted if at least one file is .BMD, .BMD2 or .HYD, in any case.
         e.Effect = DragDropEffects.None
@@ -40,7 +38,7 @@ Partial Public Class frmBMDUtil
 
     End Sub
 
-    Private Sub frmBMDUtil_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmBMDUtil_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' Runs after FormClosing, which has already cancelled any running loop.
         mnuFileCloseAll.PerformClick()
@@ -49,7 +47,7 @@ Partial Public Class frmBMDUtil
 
     End Sub
 
-    Private Sub frmBMDUtil_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmBMDUtil_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Any extraction loop still running inside DoEvents sees these flags and stops at its next
         ' step.
@@ -111,7 +109,7 @@ Partial Public Class frmBMDUtil
                         Next
                     Else
                         For SegmentIdx = 0 To lstSegments.SelectedIndices.Count - 1
-                            Segments.Add(lstSegments.SelectedIndices(SegmentIdx))
+                            Segments.Add(dta.SegmentIndex(lstSegments.SelectedItems(SegmentIdx)))
                         Next
                     End If
                     Vars = New List(Of Integer)
@@ -121,7 +119,7 @@ Partial Public Class frmBMDUtil
                         Next
                     Else
                         For VariableIdx = 0 To lstVariables.SelectedIndices.Count - 1
-                            Vars.Add(lstVariables.SelectedIndices(VariableIdx))
+                            Vars.Add(dta.VarIndex(lstVariables.SelectedItems(VariableIdx)))
                         Next
                     End If
 
@@ -214,7 +212,7 @@ Partial Public Class frmBMDUtil
                             Next
                         Else
                             For SegmentIdx = 0 To lstSegments.SelectedIndices.Count - 1
-                                Segments.Add(lstSegments.SelectedIndices(SegmentIdx))
+                                Segments.Add(dta.SegmentIndex(lstSegments.SelectedItems(SegmentIdx)))
                             Next
                         End If
                         Vars = New List(Of Integer)
@@ -224,8 +222,8 @@ Partial Public Class frmBMDUtil
                             Next
                         Else
                             For VariableIdx = 0 To lstVariables.SelectedIndices.Count - 1
-                                Dim varName As String = lstVariables.SelectedIndices(VariableIdx)
-                                If varName.ToUpper <> "BRANCH_NUM" And varName.ToUpper <> "RIVER MILE" Then Vars.Add(CInt(varName))
+                                Dim varName As String = lstVariables.SelectedItems(VariableIdx)
+                                If varName.ToUpper <> "BRANCH_NUM" And varName.ToUpper <> "RIVER MILE" Then Vars.Add(dta.VarIndex(varName))
                             Next
                         End If
                         For SegmentIdx = 0 To NumSelectedSegments - 1
@@ -385,7 +383,7 @@ Partial Public Class frmBMDUtil
 
 #Region " UI "
 
-    Private Sub frmBMDUtil_Load(sender As Object, e As EventArgs)
+    Private Sub frmBMDUtil_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         ' Restore the form dimensions from the last time
         GetWindowPos("BMDUtil", Me)
@@ -396,7 +394,7 @@ Partial Public Class frmBMDUtil
 
     End Sub
 
-    Private Sub frmBMDUtil_Shown(sender As Object, e As EventArgs)
+    Private Sub frmBMDUtil_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         Dim sHelp As String = "If you want to run BMDUtil from the command line to automate data processing, you must include " & _
             "only the path to a single input file having the extension .BMDUTIL. If the path contains spaces, it must be enclosed in quotes.\n\n" & _
@@ -429,9 +427,6 @@ Partial Public Class frmBMDUtil
         End Select
 
     End Sub
-
-    Private Property SelectedVar As String
-    Private Property SelectedSeg As String
 
     Friend Sub GetNumSelected(ByRef numSegments As Long, ByRef numVariables As Long, Optional ByRef numTimes As Long = 0, Optional ByRef numValues As Long = 0, Optional ByRef maxValues As Long = 0)
         With lstSegments

@@ -9,8 +9,6 @@ Imports BMDUtil.modCommon
 Partial Public Class frmBMDUtil
     Inherits System.Windows.Forms.Form
 
-    Private Property dta As clsDataSource
-
 #Region "MenuItems"
 #Region "Extract Menu"
     Private Sub mnuExtractDifferences_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuExtractDifferences.Click
@@ -124,8 +122,8 @@ Partial Public Class frmBMDUtil
                     ' There is one grid row per open file, in sorted order. Row K belongs to
                     ' lstDta(lstFileIndexes(K)), not to lstDta(K).
                     .SetHeadings("FileName~Starting Date~Ending Date", False, lstDta.Count, False)
-                    .SetColumnFormat(DGVEditor.enumColumnTypes.Time, 1, False)
-                    .SetColumnFormat(DGVEditor.enumColumnTypes.Time, 2, False)
+                    .SetColumnFormat(DGVEditor.enumColumnTypes.DateTime, 1, False)
+                    .SetColumnFormat(DGVEditor.enumColumnTypes.DateTime, 2, False)
                     .DataGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     .DataGridView.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                     ' The sample text sets the width of both date columns so that a full date and
@@ -199,7 +197,7 @@ Partial Public Class frmBMDUtil
                                     Next
                                 Else
                                     For A As Integer = 0 To lstSegments.SelectedIndices.Count - 1
-                                        iSeg.Add(lstSegments.SelectedIndices.Item(A))
+                                        iSeg.Add(dta.SegmentIndex(lstSegments.SelectedItems(A)))
                                     Next
                                 End If
                                 If NumVar = dta.NumVars Then
@@ -208,7 +206,7 @@ Partial Public Class frmBMDUtil
                                     Next
                                 Else
                                     For A As Integer = 0 To lstVariables.SelectedIndices.Count - 1
-                                        iVar.Add(lstVariables.SelectedIndices.Item(A))
+                                        iVar.Add(dta.VarIndex(lstVariables.SelectedItems(A)))
                                     Next
                                 End If
                                 For A As Long = 0 To NumSeg - 1
@@ -413,11 +411,11 @@ Partial Public Class frmBMDUtil
                 Dim cOperation As String = ""
                 Dim Setting As String = ""
 
-                ' Result0 and Result1 follow the order of the option strings.
+                ' Button1 and Button2 follow the order of the option strings.
                 Select Case frmSelectOption.SelectOption(Me, "Save for Batch", StringFormat("A total of {0} segments and {1} variables have been selected. What type of operation do you want to save for later batch processing?", lstSegments.SelectedIndices.Count, lstVariables.SelectedIndices.Count), "", New String() {"Extract data to new data file", "Aggregate data and save in new data file"})
-                    Case frmSelectOption.enumResult.Result0
+                    Case frmSelectOption.enumResult.Button1
                         cOperation = "EXTRACT"
-                    Case frmSelectOption.enumResult.Result1
+                    Case frmSelectOption.enumResult.Button2
                         cOperation = "AGGREGATE"
                         ' Aggregation settings are the section names of bmdutil.ini in the user's
                         ' application data folder. The chosen section name is what gets stored.

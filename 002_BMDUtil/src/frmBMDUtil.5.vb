@@ -29,8 +29,6 @@ Partial Public Class frmBMDUtil
    End Sub
 
 
-   Private Property dta As clsDataSource
-
    Private Sub btnSegments_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSegments.Click
 
       'Filter the segment list

@@ -32,7 +32,6 @@ Partial Public Class frmBMDUtil
     Dim IsCalculated As Boolean
     Dim IsCancelled As Boolean
     Dim lstDta As List(Of clsDataSource)
-    Private Property dta As clsDataSource
     Private Property SelectedSeg As String
     Private Property SelectedVar As String
 

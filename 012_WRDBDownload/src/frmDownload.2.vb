@@ -25,8 +25,6 @@ Partial Public Class frmDownload
 
 #Region "--- Variables ---"
 
-    Private Property ProgressTimer As New System.Windows.Forms.Timer
-
     Private _JournalDescription As String = ""
 
     'For the map

@@ -39,6 +39,8 @@ Partial Public Class frmDownload
                 .Add("USGS NWIS Real-time Instantaneous")
                 .Add("NOAA NCDC Meteorologic Data")
                 .Add("Water Quality Portal")
+                'the HIS Central catalog, whose networks and series the form's HISCENTRAL branches show
+                .Add("CUAHSI HIS Central")
             End With
             ' Setting the index raises SelectedIndexChanged, so the first provider is created and
             ' its tabs are arranged while the form loads. The order of the items above must match

@@ -485,8 +485,8 @@ Partial Public Class frmDownload
             j = 0 '# of records retrieved so far
             mess = "" 'progress message
             Dim StaName As String = txtFilterStaName.Text.ToUpper
-            Dim t As New Thread(AddressOf Provider.GetStations)
-            t.Start(StaName)
+            Dim t As New Thread(Sub() Provider.GetStations(StaName))
+            t.Start()
             While t.IsAlive
                 Thread.Sleep(200)
                 If Provider.GetProgress(j, mess) Then ShowProgress(j, 100, mess)

@@ -39,8 +39,9 @@ Partial Public Class frmDownload
                 Dim strStatus As String = ""
                 ' The service call runs on a worker thread. The UI thread polls every 200 ms for
                 ' progress and cancellation, and DoEvents keeps the form responsive meanwhile.
-                Dim t As New Threading.Thread(AddressOf .GetParameters)
-                t.Start(txtFilterParmName.Text.ToUpper)
+                Dim Filter As String = txtFilterParmName.Text.ToUpper
+                Dim t As New Threading.Thread(Sub() WebProvider.GetParameters(Filter))
+                t.Start()
                 Do While t.IsAlive
                     Threading.Thread.Sleep(200)
                     If .GetProgress(lngProgress, strStatus) Then ShowProgress(lngProgress, 100, strStatus)
@@ -132,7 +133,7 @@ Partial Public Class frmDownload
 #End Region
 
 #Region " Download Data "
-    Private Sub UpdateResultCount(QuickCount As Boolean)
+    Private Sub UpdateResultCount(Optional QuickCount As Boolean = True)
         Try
             Application.DoEvents()
             _StationCount = lvStations.CheckedItems.Count
@@ -165,7 +166,7 @@ Partial Public Class frmDownload
                 Dim lngProgress As Integer = 0
                 Dim strStatus As String = ""
                 Dim t As New Threading.Thread(AddressOf .GetResults)
-                t.Start(txtFilterStaName.Text.ToUpper)
+                t.Start()
                 Do While t.IsAlive
                     Threading.Thread.Sleep(200)
                     If .GetProgress(lngProgress, strStatus) Then ShowProgress(lngProgress, 100, strStatus)

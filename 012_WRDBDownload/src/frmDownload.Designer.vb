@@ -20,7 +20,7 @@ Partial Class frmDownload
     Friend WithEvents lblInfo As System.Windows.Forms.Label
     Friend WithEvents chkTooltips As System.Windows.Forms.CheckBox
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents tabSelect As Dotnetrix.Controls.TabControl
+    Friend WithEvents tabSelect As WRDB.Controls.TabControl
     Friend WithEvents TabPageSetup As System.Windows.Forms.TabPage
     Friend WithEvents TabPageNetworks As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel

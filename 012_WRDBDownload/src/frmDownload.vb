@@ -107,7 +107,7 @@ Partial Public Class frmDownload
     ''' A Windows Forms timer raises Tick on the UI thread, so its handler can update progress
     ''' controls directly without Invoke. WithEvents lets a Handles clause attach to it.
     ''' </summary>
-    Private WithEvents ProgressTimer As System.Windows.Forms.Timer
+    Private WithEvents ProgressTimer As New System.Windows.Forms.Timer
     Private Cancelled As Boolean
 
 #End Region

@@ -67,6 +67,9 @@ Public Class frmMapping
                 End With
 
                 With dgv
+                    ' Mono binds a grid again when its window is made, putting the Convert To column that DGVEditor
+                    ' replaces below first; the window is made before the grid is bound so the columns keep their order.
+                    Dim hWnd As IntPtr = .Handle
                     .DataSource = dt
                     .AllowUserToAddRows = False
                     .AllowUserToDeleteRows = False
@@ -158,7 +161,7 @@ Public Class frmMapping
                         Exit For
                     End If
                     'save this combination to the project data settings; after adding parameters
-                    Dim strSection = "DownloadMapping\" & Choose(i, "Stations\", "Parameters\") & dr(1)
+                    Dim strSection As String = "DownloadMapping\" & Choose(i, "Stations\", "Parameters\") & dr(1)
                     Settings.SetKey(strSection & "\Checked", dr(0))
                     Settings.SetKey(strSection & "\Convert", _Project.GetPickList(dr(4)))
                     If i = 2 Then Settings.SetKey(strSection & "\Mult", dr(5))
@@ -293,7 +296,7 @@ Public Class frmMapping
                                 End If
                                 ' The new code must be in the combobox list before the cell can be
                                 ' set to it.
-                                dgve.SetColumnFormat(, e.ColumnIndex, lst)
+                                dgve.SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, e.ColumnIndex, lst)
                                 .Item(e.ColumnIndex, e.RowIndex).Value = strNew
                             End If
                         End If

@@ -6,6 +6,7 @@ Public Class clsNwisDv
     Inherits clsWebProvider
 
     Private WithEvents NwisDVRes As New NwisDv.GetWSService
+    Protected BaseURL As String = My.Settings.WRDBDataWeb_gov_usgs_waterservices
 
     ''' <summary>
     ''' Text shown to the user; the link matches URL.
@@ -36,7 +37,7 @@ Public Class clsNwisDv
         ' order is min X, max Y, max X, min Y. For example Left -85, Right -84, Top 33, Bottom 34
         ' gives "-85,34,-84,33".
         Dim sURL As String = _
-            String.Format("http://waterservices.usgs.gov/nwis/site?" _
+            String.Format(BaseURL & "/nwis/site?" _
                             & "bbox={0},{1},{2},{3}" _
                             & "&SiteType=sw,gw,sp,at,ot" _
                             & "&SiteCode={4}" _
@@ -112,7 +113,7 @@ Public Class clsNwisDv
 
             Dim bounds As RectangleF = AreaOfInterest
             Dim sURL As String = _
-                String.Format("http://waterservices.usgs.gov/nwis/site?" _
+                String.Format(BaseURL & "/nwis/site?" _
                                 & "bbox={0},{1},{2},{3}" _
                                 & "&outputDataTypeCd={4}" _
                                 & "&hasDataTypeCd={4}" _
@@ -184,7 +185,7 @@ Public Class clsNwisDv
             ' so a new filter takes effect without downloading again.
             Static sAllParms As String = ""
             If String.IsNullOrEmpty(sAllParms) Then
-                If Not DownloadNwisData("http://nwis.waterdata.usgs.gov/nwis/pmcodes/pmcodes?radio_pm_search=param_group&pm_group=Physical&format=rdb&show=parameter_nm&show=parameter_units", sAllParms) Then
+                If Not DownloadNwisData(My.Settings.WRDBDataWeb_gov_usgs_waterdata_nwis & "/nwis/pmcodes/pmcodes?radio_pm_search=param_group&pm_group=Physical&format=rdb&show=parameter_nm&show=parameter_units", sAllParms) Then
                     Return False
                 End If
             End If
@@ -218,7 +219,7 @@ Public Class clsNwisDv
 
             Dim bounds As RectangleF = AreaOfInterest
             Dim sURL As String = _
-                String.Format("http://waterservices.usgs.gov/nwis/site?" _
+                String.Format(BaseURL & "/nwis/site?" _
                                 & "bbox={0},{1},{2},{3}" _
                                 & "&outputDataTypeCd={4}" _
                                 & "&hasDataTypeCd={4}" _
@@ -292,7 +293,7 @@ Public Class clsNwisDv
             ' A False from SetProgress ends the run with False.
             If Not SetProgress(done, total, "Getting results...") Then Return False
             Dim sURL As String = _
-                String.Format("http://waterservices.usgs.gov/nwis/dv?" _
+                String.Format(BaseURL & "/nwis/dv?" _
                             & "format=waterml,1.1" _
                             & "&sites={0}" _
                             & "&StartDT={1}&endDT={2}&" _
@@ -483,7 +484,7 @@ Public Class clsNwisIV
                     If Not SetProgress(done, total, String.Format("Getting results for {0} ({1}){2}...", sStationID, sDescription, sNumResults)) Then Return False
 
                     Dim sURL As String = _
-                        String.Format("http://waterservices.usgs.gov/nwis/iv?" _
+                        String.Format(BaseURL & "/nwis/iv?" _
                                         & "sites={0}" _
                                         & "&startDT={1}&endDT={2}" _
                                         & "{3}", sStationID.Replace("NWIS:", ""), StartDate.ToString("yyyy-MM-dd"), EndDate.ToString("yyyy-MM-dd"), IIf(sParm = "", "", "&parameterCd=" & sParm.Replace("NWIS:", "")))

@@ -99,7 +99,7 @@ Public Class clsIcis
             dictParameters.Clear()
 
             Dim Locations = ""
-            For Each Loc In SelectedStations
+            For Each Loc As String In SelectedStations
                 ' Codes are quoted and any single quote doubled, so stations A and O'B give
                 ' 'A','O''B'.
                 Locations &= IIf(Locations = "", "", ",") & "'" & Loc.Replace("'", "''") & "'"
@@ -143,11 +143,11 @@ Public Class clsIcis
             lstData.Clear()
 
             Dim Locations = ""
-            For Each Loc In SelectedStations
+            For Each Loc As String In SelectedStations
                 Locations &= IIf(Locations = "", "", ",") & "'" & Loc.Replace("'", "''") & "'"
             Next
             Dim Pcodes = ""
-            For Each Loc In SelectedParameters
+            For Each Loc As String In SelectedParameters
                 Pcodes &= IIf(Pcodes = "", "", ",") & "'" & Loc.Replace("'", "''") & "'"
             Next
             If Locations <> "" AndAlso Pcodes <> "" Then

@@ -4,7 +4,7 @@ Imports WRDB.Project
 Public Class clsNcdc : Inherits WRDB.DataWeb.clsWebProvider
 
     Private Token As String = "YOUR_NCDC_TOKEN"
-    Private BaseURL As String = "http://www7.ncdc.noaa.gov/rest"
+    Private BaseURL As String = My.Settings.WRDBDataWeb_gov_noaa_ncdc_rest
 
     ''' <summary>
     ''' Maps NCDCDataType to the dataset segment used in every service path below.

@@ -17,7 +17,7 @@ Public Class clsNwisQw
 
     Private WithEvents NwisQWRes As New NwisQwResult.QWResultService
     Private WithEvents NwisQWSta As New NwisQwStation.QWStationService
-    Dim BaseURL As String = "http://qwwebservices.usgs.gov"
+    Dim BaseURL As String = My.Settings.WRDBDataWeb_gov_usgs_qwwebservices
 
 #End Region
 
@@ -115,7 +115,7 @@ Public Class clsNwisQw
         Dim NWISData As DataSet = Nothing
         Dim CharsData As DataSet = Nothing
 
-        Dim charsURL = "http://qwwebservices.usgs.gov/Codes/CharacteristicType"
+        Dim charsURL = BaseURL & "/Codes/CharacteristicType"
 
 
         ' The dictionaries are cleared only after the type list downloads, so a failure here
@@ -248,7 +248,7 @@ Public Class clsNwisQw
 
             Dim NWISData As DataSet = Nothing
 
-            Dim charsURL = "http://qwwebservices.usgs.gov/Codes/CharacteristicType"
+            Dim charsURL = BaseURL & "/Codes/CharacteristicType"
 
             ' read characteristics codes
             If Not DownloadNwisData(charsURL, NWISData) OrElse NWISData Is Nothing Then Return False
@@ -361,10 +361,10 @@ Public Class clsNwisQw
                                         ' for example "Phosphorus;Dissolved;mg/l".
                                         paramCode = paramName.Trim & ";" & resSampleFraction.Trim & ";" & units.Trim
                                         ' A result with neither a value nor a qualifier is
-                                        ' dropped.
+                                        ' dropped; one with a qualifier alone has a null result.
                                         If value <> "" Or qualCode <> "" Then
                                             lstData.Add(New clsDataRecord(strStation, sampleDate, _
-                                                        paramCode, value, Nothing, qualCode, Nothing, Nothing, Nothing, _
+                                                        paramCode, IIf(value = "", DBNull.Value, value), Nothing, qualCode, Nothing, Nothing, Nothing, _
                                                         Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
                                             DataCount += 1
                                         End If

@@ -14,6 +14,8 @@ Imports WRDB.DataWeb.clsWebProvider
 Public Class clsWQP
     Inherits clsWebProvider
 
+    Private BaseURL As String = My.Settings.WRDBDataWeb_us_waterqualitydata
+
     Public Overrides ReadOnly Property Description As String
         Get
             Return "The Water Quality Portal (WQP) is a cooperative service sponsored by the United States Geological Survey (USGS), the Environmental Protection Agency (EPA), and the National Water Quality Monitoring Council (NWQMC). For more information, see the WQP home page at https://www.waterqualitydata.us."
@@ -50,7 +52,7 @@ Public Class clsWQP
             ' The provider list is downloaded only while this instance's cached set is still
             ' Nothing; later changes of area reuse it.
             If dsProviders Is Nothing Then
-                Dim ProviderURL As String = "https://www.waterqualitydata.us/Codes/providers?mimeType=xml"
+                Dim ProviderURL As String = BaseURL & "/Codes/providers?mimeType=xml"
 
                 If Not Me.DownloadNwisData(ProviderURL, dsProviders) Then Return
                 If dsProviders Is Nothing OrElse dsProviders.Tables.Count = 0 Then Return
@@ -92,7 +94,7 @@ Public Class clsWQP
         Dim AreaOfInterest As RectangleF = Me.AreaOfInterest
         ' Min and Max put the box in west,south,east,north order whichever way the rectangle was
         ' built, e.g. "bBox=-93.03,45,-92.75,45.51".
-        Dim URL As String = String.Format("https://www.waterqualitydata.us/Station/search?{0}&bBox={1},{2},{3},{4}&mimeType=xml&sorted=no", Networks, Math.Min(AreaOfInterest.Left, AreaOfInterest.Right), Math.Min(AreaOfInterest.Bottom, AreaOfInterest.Top), Math.Max(AreaOfInterest.Left, AreaOfInterest.Right), Math.Max(AreaOfInterest.Bottom, AreaOfInterest.Top))
+        Dim URL As String = String.Format(BaseURL & "/Station/search?{0}&bBox={1},{2},{3},{4}&mimeType=xml&sorted=no", Networks, Math.Min(AreaOfInterest.Left, AreaOfInterest.Right), Math.Min(AreaOfInterest.Bottom, AreaOfInterest.Top), Math.Max(AreaOfInterest.Left, AreaOfInterest.Right), Math.Max(AreaOfInterest.Bottom, AreaOfInterest.Top))
         'https://www.waterqualitydata.us/Station/search?providers=STORET&bBox=-93.03,45,-92.75,45.51&mimeType=xml&sorted=no
         If Not Me.DownloadNwisData(URL, xFrom) OrElse xFrom Is Nothing OrElse xFrom.Tables.Count = 0 Then Return False
 
@@ -171,7 +173,7 @@ Public Class clsWQP
             ' Characteristic names are cached in this instance after the first download;
             ' NameFilter is applied to the cached list on every call.
             Static dsParameters As DataSet = Nothing
-            Dim URL As String = "https://www.waterqualitydata.us/Codes/Characteristicname?mimeType=xml"
+            Dim URL As String = BaseURL & "/Codes/Characteristicname?mimeType=xml"
             If dsParameters Is Nothing Then
                 If Not Me.DownloadNwisData(URL, dsParameters) OrElse dsParameters Is Nothing OrElse dsParameters.Tables.Count = 0 Then Return False
             End If
@@ -208,7 +210,7 @@ Public Class clsWQP
             Me.Cancelled = False
 
             Static dsParameters As DataSet = Nothing
-            Dim URL As String = "https://www.waterqualitydata.us/Codes/Characteristictype?mimeType=xml"
+            Dim URL As String = BaseURL & "/Codes/Characteristictype?mimeType=xml"
             If dsParameters Is Nothing Then
                 If Not Me.DownloadNwisData(URL, dsParameters) OrElse dsParameters Is Nothing OrElse dsParameters.Tables.Count = 0 Then Return False
             End If
@@ -280,7 +282,7 @@ Public Class clsWQP
 
             If Not Me.SetProgress(n, d, "Getting results...") Then Return False 'tell user what is happening and cancel if user requests
             ' The portal expects start dates as MM-dd-yyyy.
-            Dim URL As String = String.Format("https://www.waterqualitydata.us/Result/search?siteid={0}&startDateLo={1}&startDateHi={2}{3}&mimeType=xml&sorted=no", StationList, Me.StartDate.ToString("MM-dd-yyyy"), Me.EndDate.ToString("MM-dd-yyyy"), ParameterList)
+            Dim URL As String = String.Format(BaseURL & "/Result/search?siteid={0}&startDateLo={1}&startDateHi={2}{3}&mimeType=xml&sorted=no", StationList, Me.StartDate.ToString("MM-dd-yyyy"), Me.EndDate.ToString("MM-dd-yyyy"), ParameterList)
             'https://www.waterqualitydata.us/Result/search?siteid=ANV_USGSDC_DC-01_06902800&startDateLo=09-01-2016&startDateHi=09-01-2016&mimeType=xml&sorted=no
             If Not Me.DownloadNwisData(URL, xFrom) Then Return False
             If xFrom Is Nothing OrElse xFrom.Tables.Count = 0 Then Return False

@@ -38,6 +38,19 @@ Public MustInherit Class clsWebProvider
         Cancelled = False
         AreaOfInterest = AOI
     End Sub
+    ''' <summary>
+    ''' Sets the area of interest, which loads the networks (dictNetworks or lstProviders) of the providers that have them.
+    ''' Runs on a worker thread, so an error is kept in LastException.
+    ''' </summary>
+    Public Function GetNetworks(ByVal AOI As RectangleF) As Boolean
+        Try
+            SetAreaOfInterest(AOI)
+            Return True
+        Catch ex As Exception
+            LastException = ex
+            Return False
+        End Try
+    End Function
     Public Sub Initialize(ByVal _StartDate As DateTime, _
                           ByVal _EndDate As DateTime, _
                           ByVal _NCDCDataType As enumNCDCDataType, _
@@ -259,7 +272,7 @@ Public MustInherit Class clsWebProvider
     End Function
     Protected Function DownloadWebPage(ByVal URL As String, ByVal FileName As String) As Boolean
         'check to be sure that protocol at beginning
-        If Not UCase(URL) Like "HTTP?://*" Then URL = "http://" & URL
+        If Not UCase(URL) Like "HTTP*://*" Then URL = "http://" & URL
 
         'downloads the web page at the specified URL to the specified local file
         'returns True if successful
@@ -367,6 +380,14 @@ Public MustInherit Class clsWebProvider
         WQP
         Cuahsi
         GaIcis
+        'the names the download form uses for these providers
+        HISCENTRAL = Cuahsi
+        HISCentralWSDL = Cuahsi
+        wqp1 = Cuahsi
+        USGSREAL = WQP
+        ParameterGroupsWSDL = WQP
+        wofpy2 = WQP
+        WQX = Storet
     End Enum
     Public Enum enumNCDCDataType
         Daily

@@ -168,9 +168,9 @@ Partial Public Class frmGIS
 
                     ' With no stations selected, the graph opens without preset series.
                     If WRDBStationsLayer.Selection Is Nothing OrElse WRDBStationsLayer.Selection.Count = 0 Then
-                        Graph.ShowGraph(Me, WRDBProject.Name, clsProject.TempData, GraphType, False, "")
+                        Graph.ShowGraph(Me, WRDBProject.Name, WRDB.Project.clsProject.TempData, GraphType, False, "")
                     Else
-                        Graph.ShowGraph(Me, WRDBProject.Name, clsProject.TempData, GraphType, True, "")
+                        Graph.ShowGraph(Me, WRDBProject.Name, WRDB.Project.clsProject.TempData, GraphType, True, "")
 
                         For Each intKey As Integer In WRDBStationsLayer.Selection
                             ' Each selection key is used as a row index into the stations
@@ -181,7 +181,7 @@ Partial Public Class frmGIS
                     End If
 
                 Else
-                    Graph.ShowGraph(Me, WRDBProject.Name, clsProject.TempData, GraphType, False, "")
+                    Graph.ShowGraph(Me, WRDBProject.Name, WRDB.Project.clsProject.TempData, GraphType, False, "")
                 End If
 
 

@@ -325,10 +325,11 @@ Partial Public Class frmGIS
     ''' Returns a new list, so callers can close forms without changing the collection they are
     ''' iterating.
     ''' </summary>
-    Private Function GraphForms() As List(Of frmGraph)
-        Dim NewList As New List(Of frmGraph)
+    Private Function GraphForms() As List(Of Form)
+        Dim NewList As New List(Of Form)
         For Each frm As Form In Application.OpenForms
-            If TypeOf frm Is frmGraph Then NewList.Add(frm)
+            ' The graph library is loaded by reflection (see OutputGraph), so its form is known by name.
+            If frm.GetType.FullName = "WRDB.Graph.frmGraph" Then NewList.Add(frm)
         Next frm
         Return NewList
     End Function
@@ -342,7 +343,7 @@ Partial Public Class frmGIS
 
                 For i = 0 To GraphForms.Count - 1
                     'Position graphs down the right half of the screen
-                    Dim GraphForm = GraphForms(i)
+                    Dim GraphForm As Object = GraphForms(i)
                     ' The minimum size is cleared first so a small share of the screen height is
                     ' not enlarged back to the form's minimum.
                     GraphForm.MinimumSize = New Size(0, 0)

@@ -23,7 +23,7 @@ Partial Public Class frmGIS
     Private Aggregate As enumAggregate = enumAggregate.POR
     Private GISFileName As String = ""
     Private IsModified As Boolean = False   'Indicates GIS session has been modified
-    Private lstCoords As New List(Of Point)
+    Private lstCoords As New List(Of System.Drawing.Point)
     Private lstStations As New List(Of String)
     Private AOIDrawingHandle As Integer = -1
     Public LoadLast As Boolean = False
@@ -270,7 +270,7 @@ Partial Public Class frmGIS
             .AllowDrop = True
         End With
 
-        GetToolbarSettings(tbMain)
+        frmToolbar.GetToolbarSettings(tbMain)
 
     End Sub
 

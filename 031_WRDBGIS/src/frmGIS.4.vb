@@ -195,7 +195,7 @@ Partial Public Class frmGIS
                     If Mode = enumMode.OutputData Then
                         Dim cmd As String = ""
                         If WRDBProject.GisQuickList Then
-                            cmd = String.Format("SELECT PCode FROM {0} PCodes ORDER BY PCode", WRDBProject.FullTableName(clsProject.enumTableTypes.PCodesTable))
+                            cmd = String.Format("SELECT PCode FROM {0} PCodes ORDER BY PCode", WRDBProject.FullTableName(clsProject.enumTableTypes.PCodes))
                         Else
                             ' Stations without coordinates, or sitting at 0,0, are left out
                             ' because they cannot be placed on the map. Quotes in the user name
@@ -211,8 +211,8 @@ Partial Public Class frmGIS
                                                 "    AND Longitude <> 0.0 " & vbCrLf &
                                                 "    AND Selected_By='{3}' " & vbCrLf &
                                                 "ORDER BY Dta.PCode",
-                                                TempData, WRDBProject.FullTableName(clsProject.enumTableTypes.StationTable),
-                                                WRDBProject.FullTableName(clsProject.enumTableTypes.PCodesTable), clsApplicationSettings.UserName.Replace("'", "''"))
+                                                TempData, WRDBProject.FullTableName(clsProject.enumTableTypes.Stations),
+                                                WRDBProject.FullTableName(clsProject.enumTableTypes.PCodes), clsApplicationSettings.UserName.Replace("'", "''"))
                         End If
                         Dim dr As Common.DbDataReader = WRDBProject.DB.ExecuteReader(cmd, CommandBehavior.Default)
                         cboVariable.SuspendLayout()
@@ -269,7 +269,7 @@ Partial Public Class frmGIS
                     For Each aItem In WRDBProject.DB.GetRecordList("Stations", "Station_Type", "")
                         cboStationType.Items.Add(aItem)
                     Next
-                    If CInt(WRDBProject.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} Stations WHERE Station_Type IS NULL", WRDBProject.FullTableName(clsProject.enumTableTypes.StationTable)))) > 0 Then cboStationType.Items.Add("<Null>")
+                    If CInt(WRDBProject.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} Stations WHERE Station_Type IS NULL", WRDBProject.FullTableName(clsProject.enumTableTypes.Stations)))) > 0 Then cboStationType.Items.Add("<Null>")
                     cboStationType.SelectedIndex = 0
 
                 Case enumMode.SelectStations, enumMode.StationsList  'Stations by type (Processes only data in Dta table)
@@ -291,9 +291,9 @@ Partial Public Class frmGIS
                         End If
                         Dim strSql As String
                         If WRDBProject.GisQuickList Then
-                            strSql = String.Format("SELECT DISTINCT Station_Type FROM {0} STATIONS", WRDBProject.FullTableName(clsProject.enumTableTypes.StationTable))
+                            strSql = String.Format("SELECT DISTINCT Station_Type FROM {0} STATIONS", WRDBProject.FullTableName(clsProject.enumTableTypes.Stations))
                         Else
-                            strSql = String.Format("SELECT DISTINCT Station_Type FROM {0} STATIONS, {1} Dta WHERE STATIONS.STATION_ID=Dta.STATION_ID", WRDBProject.FullTableName(clsProject.enumTableTypes.StationTable), WRDBProject.FullTableName(ActiveTableName))
+                            strSql = String.Format("SELECT DISTINCT Station_Type FROM {0} STATIONS, {1} Dta WHERE STATIONS.STATION_ID=Dta.STATION_ID", WRDBProject.FullTableName(clsProject.enumTableTypes.Stations), WRDBProject.FullTableName(ActiveTableName))
                         End If
                         Dim dr As Common.DbDataReader = WRDBProject.DB.ExecuteReader(strSql, CommandBehavior.Default)
                         While dr IsNot Nothing AndAlso dr.Read
@@ -314,7 +314,7 @@ FixCboStationsWidth:
                     End If
                     ' "<Null>" is appended after caching, so it is never stored in
                     ' WRDBStationTypes and is checked again on every opening.
-                    If CInt(WRDBProject.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} Stations WHERE Station_Type IS NULL", WRDBProject.FullTableName(clsProject.enumTableTypes.StationTable)))) > 0 Then cboStationType.Items.Add("<Null>")
+                    If CInt(WRDBProject.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} Stations WHERE Station_Type IS NULL", WRDBProject.FullTableName(clsProject.enumTableTypes.Stations)))) > 0 Then cboStationType.Items.Add("<Null>")
                     cboStationType.SelectedIndex = 0
 
                 Case enumMode.AreaOfInterest
@@ -455,11 +455,11 @@ FixCboStationsWidth:
         ' When the form sits at the top left at full working-area height, fixed-border graph forms
         ' are moved to its right and sized to fill the rest of the width. For example, a working
         ' width of 1920 and a form width of 800 give x = 800 and width 1120.
-        If WindowState = FormWindowState.Normal AndAlso Me.Location = New Point(0, 0) Then
+        If WindowState = FormWindowState.Normal AndAlso Me.Location = New System.Drawing.Point(0, 0) Then
             If Me.Height = My.Computer.Screen.WorkingArea.Height Then
                 For Each frm In GraphForms()
                     If frm.FormBorderStyle <> FormBorderStyle.Sizable Then
-                        frm.Location = New Point(Me.Size.Width, frm.Location.Y)
+                        frm.Location = New System.Drawing.Point(Me.Size.Width, frm.Location.Y)
                         frm.Width = My.Computer.Screen.WorkingArea.Width - Me.Width
                     End If
                 Next

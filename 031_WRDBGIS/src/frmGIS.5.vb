@@ -34,7 +34,7 @@ Partial Public Class frmGIS
                         Else
                             ' A placeholder keeps each list index equal to its feature and table
                             ' row index, which is what gets returned.
-                            lstCoords.Add(New Point(0, 0))
+                            lstCoords.Add(New System.Drawing.Point(0, 0))
                         End If
                         ' Lets pending input run so a cancel request can set IsCancelled; it fires
                         ' on feature 0 and every 1000th after.
@@ -43,7 +43,7 @@ Partial Public Class frmGIS
                 End If
                 'Looking for any data point overlapped by the cursor
                 For i = 0 To Math.Min(lstCoords.Count, .DataSet.Features.Count) - 1
-                    Dim Coords As Point = lstCoords(i)
+                    Dim Coords As System.Drawing.Point = lstCoords(i)
                     Dim blnSelect As Boolean = True
                     If ModeSettings.DisplayCoordsByType Then
                         ' Column 3 is compared with the station type box; a null value counts as

@@ -48,7 +48,7 @@ Partial Public Class frmGIS
         End If
 
         'Go through all available graphs
-        For Each frmEach As Graph.frmGraph In GraphForms
+        For Each frmEach As Object In GraphForms
             ' Each open graph is moved to the same position as the map.
             frmEach.SetAnimationTrackbar(trkAnim.Value)
         Next

@@ -188,7 +188,7 @@ Partial Public Class frmGIS
                                     ' The combo's SelectedIndex is passed as the aggregate
                                     ' function, so the item order of cboStatistic must match the
                                     ' values of clsData.enumAggregateFunction.
-                                    SumValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, StartDate, EndDate, cboStatistic.SelectedIndex)
+                                    SumValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, StartDate, EndDate, CType(cboStatistic.SelectedIndex, clsData.enumAggregateFunction))
                                     For Each StationID As String In .StationList
                                         If SumValues(StationID) <> 0.0F And SumValues(StationID) <> -1 Then
                                             MinValue = Math.Min(MinValue, CDbl(SumValues(StationID)))

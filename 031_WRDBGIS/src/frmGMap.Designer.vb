@@ -69,7 +69,7 @@ Partial Class frmGMap
         Me.gMap.MarkersEnabled = True
         Me.gMap.MaxZoom = 17
         Me.gMap.MinZoom = 2
-        Me.gMap.MouseWheelZoomType = GMap.NET.MouseWheelZoomType.MousePositionAndCenter
+        Me.gMap.MouseWheelZoomType = Global.GMap.NET.MouseWheelZoomType.MousePositionAndCenter
         Me.gMap.Name = "gMap"
         Me.gMap.NegativeMode = False
         Me.gMap.PolygonsEnabled = True

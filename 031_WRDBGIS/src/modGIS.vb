@@ -123,6 +123,11 @@ Module modGIS
         TiledImage
         Label
         Group
+        ' the names other files of the form use
+        PointLayer = Point
+        BitmapRaster = Image
+        SingleGridRaster = Raster
+        LegacyGridRaster = Raster
     End Enum
 
     Friend Declare Function BitBlt Lib "gdi32.dll" _

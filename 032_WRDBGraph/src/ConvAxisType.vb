@@ -12,7 +12,7 @@ Friend Class ConvAxisType
 	Public Overloads Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As StandardValuesCollection
 		Dim values As New List(Of clsAxis.enumScaleType)
 
-		If clsGraphTab.CurrentAxisType = clsAxis.enumAxis.X Then
+		If clsGraphTab.CurrentAxisType = enumAxisType.XAxis Then
 			Select Case _GraphType
 				Case enumGraphType.TimeSeries
 					values.Add(clsAxis.enumScaleType.Date)

@@ -20,7 +20,7 @@ Public Class clsGraph
    End Sub
 
 
-   Public Overloads Sub ShowGraph(Optional ByVal OwnerForm As System.Windows.Forms.Form = Nothing, Optional ByVal GraphFile As String = "", Optional ByVal LoadLast As Boolean = False, Optional ByVal FormCaption As String = "WRDB Graph")
+   Public Overloads Sub ShowGraph(Optional ByVal OwnerForm As System.Windows.Forms.Form = Nothing, Optional ByVal GraphFile As String = "", Optional ByVal LoadLast As Boolean = False, Optional ByVal FormCaption As String = "WRDB Graph") Implements Interfaces.clsGraph.ShowGraph
       ' Updates is replaced on every call to ShowGraph.
       Updates = New clsUpdates("WRDB", "www.graph-updates.example")
       Dim oForm As New frmGraph
@@ -45,7 +45,7 @@ Public Class clsGraph
    End Sub
 
 
-   Public Overloads Sub ShowGraph(ByVal OwnerForm As System.Windows.Forms.Form, ByVal ProjectName As String, ByVal TableName As String, ByVal GraphType As Interfaces.clsGraph.enumGraphType, ByVal BypassManageSeries As Boolean, ByVal SqlString As String)
+   Public Overloads Sub ShowGraph(ByVal OwnerForm As System.Windows.Forms.Form, ByVal ProjectName As String, ByVal TableName As String, ByVal GraphType As Interfaces.clsGraph.enumGraphType, ByVal BypassManageSeries As Boolean, ByVal SqlString As String) Implements Interfaces.clsGraph.ShowGraph
       Try
          Updates = New clsUpdates("WRDB", "www.graph-updates.example")
 
@@ -84,7 +84,7 @@ Public Class clsGraph
    End Sub
 
 
-   Public Overloads Sub ShowGraph(ByVal OwnerForm As System.Windows.Forms.Form, ByVal BMDFile As String, ByVal GraphType As Interfaces.clsGraph.enumGraphType, ByVal BypassManageSeries As Boolean, Optional ByVal FormCaption As String = "WRDB Graph")
+   Public Overloads Sub ShowGraph(ByVal OwnerForm As System.Windows.Forms.Form, ByVal BMDFile As String, ByVal GraphType As Interfaces.clsGraph.enumGraphType, ByVal BypassManageSeries As Boolean, Optional ByVal FormCaption As String = "WRDB Graph") Implements Interfaces.clsGraph.ShowGraph
       Updates = New clsUpdates("WRDB", "www.graph-updates.example")
 
       GraphForm = Nothing
@@ -168,7 +168,7 @@ Public Class clsGraph
       End Try
    End Sub
 
-   Public Sub AddSeries(ByVal StationID As String, ByVal PCode As String, Optional ByVal DepthPCode As String = "Depth")
+   Public Sub AddSeries(ByVal StationID As String, ByVal PCode As String, Optional ByVal DepthPCode As String = "Depth") Implements Interfaces.clsGraph.AddSeries
       With ActiveGraphTab(0)
          .AnimationInfo.DepthVariable = DepthPCode
 
@@ -178,7 +178,7 @@ Public Class clsGraph
          Dim StationText As String = ""
          Dim PCodeText As String = ""
          Select Case .GraphType
-            Case enumGraphType.VerticalProfile, enumGraphType.LongitudinalProfile, enumGraphType.Animation, enumGraphType.Width, enumGraphType.Depth
+            Case enumGraphType.Profile, enumGraphType.Width, enumGraphType.Depth
                With OpenTables(0)
                   ' Profile and animation graphs get the table's date list as their RCode text.
                   RcodeText = ListToString(.GetDateList(StationID, PCode))
@@ -209,7 +209,7 @@ Public Class clsGraph
       End With
    End Sub
 
-   Public Sub AddSeries(ByVal BranchID As String, ByVal dictProfile As Dictionary(Of Double, String), ByVal PCode As String, ByVal DateTime As Date)
+   Public Sub AddSeries(ByVal BranchID As String, ByVal dictProfile As Dictionary(Of Double, String), ByVal PCode As String, ByVal DateTime As Date) Implements Interfaces.clsGraph.AddSeries
       Dim RcodeText As String = ""
       Dim TimeWindow As enumTimeWindow = enumTimeWindow._1_Hour
       With ActiveGraphTab(0)
@@ -292,7 +292,7 @@ Public Class clsGraph
    ''' <summary>
    ''' Interface callers always get the default caption.
    ''' </summary>
-   Public Sub iShowGraph(Optional ByVal OwnerForm As System.Windows.Forms.Form = Nothing, Optional ByVal GraphFile As String = "", Optional ByVal LoadLast As Boolean = False) Implements Interfaces.clsGraph.ShowGraph
+   Public Sub iShowGraph(Optional ByVal OwnerForm As System.Windows.Forms.Form = Nothing, Optional ByVal GraphFile As String = "", Optional ByVal LoadLast As Boolean = False)
       ShowGraph(OwnerForm, GraphFile, LoadLast, "WRDB Graph")
    End Sub
 End Class

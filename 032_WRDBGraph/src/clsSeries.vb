@@ -481,8 +481,7 @@ Friend MustInherit Class clsSeries
 
         ' Only these graph types pick a single date from DateList; for the rest it is cleared.
         Select Case _SeriesType
-            Case modGraph.enumGraphType.Contour, modGraph.enumGraphType.ColorflowBMD, modGraph.enumGraphType.ColorflowBMD2, _
-                 modGraph.enumGraphType.BarbMap
+            Case modGraph.enumGraphType.Profile, modGraph.enumGraphType.Depth, modGraph.enumGraphType.Width
                 DateList = GetDateList(StationID, PCode)
             Case Else
                 DateList = ""
@@ -925,7 +924,7 @@ Friend MustInherit Class clsSeries
             _SymbolType = value
             Dim BW As Boolean = IsBoxWhisker
             Select Case modGraph.ActiveGraphTab.GraphType
-                Case enumGraphType.Hydrograph, enumGraphType.ProfileLattice, enumGraphType.TimeSeries, enumGraphType.Scatter
+                Case enumGraphType.TimeSeries, enumGraphType.Scatter
                     'Reset to disable box & whisker
                 Case Else
                     ' Box-and-whisker is only supported on the graph types listed above; elsewhere

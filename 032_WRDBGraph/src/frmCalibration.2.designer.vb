@@ -36,7 +36,7 @@ Partial Class frmCalibration
     Friend WithEvents mnuChkList As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents mnuCheckAll As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuCheckNone As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tabSim As Dotnetrix.Controls.TabControl
+    Friend WithEvents tabSim As WRDB.Controls.TabControl
     Friend WithEvents tblSimGeneral As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents tpEFDC As System.Windows.Forms.TabPage
     Friend WithEvents Label3 As System.Windows.Forms.Label

@@ -71,7 +71,7 @@ Partial Class frmCalibration
         Me.chkStationsSim = New System.Windows.Forms.CheckedListBox()
         Me.lblParmSim = New System.Windows.Forms.Label()
         Me.cboTableSim = New System.Windows.Forms.ComboBox()
-        Me.tabSim = New Dotnetrix.Controls.TabControl()
+        Me.tabSim = New WRDB.Controls.TabControl()
         Me.tpEFDC = New System.Windows.Forms.TabPage()
         Me.tblSimEFDC = New System.Windows.Forms.TableLayoutPanel()
         Me.chkEFDCParms = New System.Windows.Forms.CheckedListBox()
@@ -1381,7 +1381,7 @@ Partial Class frmCalibration
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.EditTableHS, My.Resources.Resources.CalculatorHS, My.Resources.Resources.ViewThumbnailsHS, My.Resources.Resources.RulerHS, My.Resources.Resources.Color_linecolor, My.Resources.Resources.OrgChartHS})
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "EditTableHS.png")
         Me.ImageList1.Images.SetKeyName(1, "CalculatorHS.png")

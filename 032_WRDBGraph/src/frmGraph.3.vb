@@ -536,7 +536,7 @@ Partial Public Class frmGraph
             GraphTab.Zed.GraphPane.CurveList.Clear()
 
             GraphTab.GraphType = GraphType
-            LoadSettings(Nothing)
+            LoadSettings(CType(Nothing, WRDB.IniFile.clsIniFile))
             GraphTab.ResetYAxes()
             GraphTab.Zed.AxisChange()
             GraphTab.Zed.Refresh()
@@ -546,10 +546,9 @@ Partial Public Class frmGraph
 
             'Update animation settings
             GraphTab.AnimationInfo.ToolbarVisible = False
-            ' The animation toolbar is shown only for profile, longitudinal profile and plan view
-            ' graphs.
+            ' The animation toolbar is shown only for profile graphs.
             Select Case GraphTab.GraphType
-                Case enumGraphType.Profile, enumGraphType.LongitudinalProfile, enumGraphType.PlanView
+                Case enumGraphType.Profile
                     GraphTab.AnimationInfo.ToolbarVisible = True
             End Select
 

@@ -30,7 +30,7 @@ Partial Class frmGraph
     Friend WithEvents splitMain As WRDB.Controls.CollapsibleSplitter
     Friend WithEvents splitProperties As System.Windows.Forms.SplitContainer
     Friend WithEvents lstSeries As System.Windows.Forms.CheckedListBox
-    Friend WithEvents tabProperties As Dotnetrix.Controls.TabControl
+    Friend WithEvents tabProperties As WRDB.Controls.TabControl
     Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents pgSeries As System.Windows.Forms.PropertyGrid
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage

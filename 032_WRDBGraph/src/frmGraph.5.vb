@@ -121,15 +121,15 @@ Partial Public Class frmGraph
                         .NoteText = ini.GetKeyText(Sect, "Notes", "")
                         .NoteVisible = CBool(ini.GetKeyText(Sect, "NoteVisible", CStr(True)))
                         .NotePosition = CType(CInt(ini.GetKeyText(Sect, "NotePosition", CStr(enumNotePosition.BottomRight))), enumNotePosition)
-                        .NoteAlignment = CType(CInt(ini.GetKeyText(Sect, "NoteAlignment", CStr(enumNoteAlignment.Centered))), enumNoteAlignment)
+                        .NoteAlignment = CType(CInt(ini.GetKeyText(Sect, "NoteAlignment", CStr(enumNoteAlignment.Center))), enumNoteAlignment)
                         .NoteBorder = CBool(ini.GetKeyText(Sect, "NoteBorder", CStr(True)))
                         LoadFont(.NoteFont, ini, Sect, "Note", False)
                         .FillColor = Color.FromName(ini.GetKeyText(Sect, "BackgroundColor", SystemColors.Info.Name))
-                        .ZoomOption = CType(CInt(ini.GetKeyText(Sect, "ZoomOption", CStr(enumZoomOptions.BothAxes))), enumZoomOptions)
+                        .ZoomOption = CType(CInt(ini.GetKeyText(Sect, "ZoomOption", CStr(enumZoomOptions.Both))), enumZoomOptions)
                         .ScrollBars = CBool(ini.GetKeyText(Sect, "ScrollBars", CStr(False)))
 
                         .ShowPoints = CBool(ini.GetKeyText(Sect, "ShowPoints", CStr(True)))
-                        .LineType = CType(CInt(ini.GetKeyText(Sect, "LineType", CStr(clsGraphOptions.enumLineType.Automatic))), clsGraphOptions.enumLineType)
+                        .LineType = CType(CInt(ini.GetKeyText(Sect, "LineType", CStr(clsGraphOptions.enumLineType.Auto))), clsGraphOptions.enumLineType)
                         .LineWidth = CSng(ini.GetKeyText(Sect, "LineWidth", CStr(1)))
                         .SymbolSize = CSng(ini.GetKeyText(Sect, "SymbolSize", CStr(4)))
                         .SymbolFill = CBool(ini.GetKeyText(Sect, "SymbolFill", CStr(True)))
@@ -337,7 +337,7 @@ Partial Public Class frmGraph
                             ' user.
                             .SetHeadings("Table Type~Rel Path~DataSource~Table Name~Table File~Proj Name~Directory or Database Name~Table Name~Found~Browse...", False, 0, False) 'First 6 cols are hidden
                             .SetColumnFormat(DGVEditor.enumColumnTypes.CheckBox, 8, False)      'Make the found a checkbox
-                            .SetColumnFormat(DGVEditor.enumColumnTypes.BrowseCell, 9, False)    'Make the browse column
+                            .SetColumnFormat(DGVEditor.enumColumnTypes.Button, 9, False)    'Make the browse column
                             For i As Integer = 0 To 5
                                 fTables.dgTables.Columns(i).Visible = False
                             Next
@@ -620,11 +620,11 @@ Partial Public Class frmGraph
                         .NoteText = ini.GetKeyText(Sect, "Notes", "")
                         .NoteVisible = CBool(ini.GetKeyText(Sect, "NoteVisible", CStr(True)))
                         .NotePosition = CType(CInt(ini.GetKeyText(Sect, "NotePosition", CStr(enumNotePosition.BottomRight))), enumNotePosition)
-                        .NoteAlignment = CType(CInt(ini.GetKeyText(Sect, "NoteAlignment", CStr(enumNoteAlignment.Centered))), enumNoteAlignment)
+                        .NoteAlignment = CType(CInt(ini.GetKeyText(Sect, "NoteAlignment", CStr(enumNoteAlignment.Center))), enumNoteAlignment)
                         .NoteBorder = CBool(ini.GetKeyText(Sect, "NoteBorder", CStr(True)))
                         LoadFont(.NoteFont, ini, Sect, "Note", True)
                         .FillColor = Color.FromName(ini.GetKeyText(Sect, "BackgroundColor", SystemColors.Info.Name))
-                        .ZoomOption = CType(CInt(ini.GetKeyText(Sect, "ZoomOption", CStr(enumZoomOptions.BothAxes))), enumZoomOptions)
+                        .ZoomOption = CType(CInt(ini.GetKeyText(Sect, "ZoomOption", CStr(enumZoomOptions.Both))), enumZoomOptions)
                         .ScrollBars = CBool(ini.GetKeyText(Sect, "ScrollBars", CStr(False)))
                         .ShowPoints = CBool(ini.GetKeyText(Sect, "ShowPoints", CStr(True)))
                     End With
@@ -684,8 +684,8 @@ Partial Public Class frmGraph
                                     End If
                                 Next
                             End With
-                            Dim TimeWindow As enumTimeWindow = CType(CInt(ini.GetKeyText(Sect, "TimeWindow", CStr(enumTimeWindow.CurrentDay))), enumTimeWindow)
-                            Dim AggregationPeriod As enumAggregationPeriod = CType(CInt(ini.GetKeyText(Sect, "AggregationPeriod", CStr(enumAggregationPeriod.Total))), enumAggregationPeriod)
+                            Dim TimeWindow As enumTimeWindow = CType(CInt(ini.GetKeyText(Sect, "TimeWindow", CStr(enumTimeWindow._1_Day))), enumTimeWindow)
+                            Dim AggregationPeriod As enumAggregationPeriod = CType(CInt(ini.GetKeyText(Sect, "AggregationPeriod", CStr(enumAggregationPeriod.None))), enumAggregationPeriod)
                             Dim Units As String = ini.GetKeyText(Sect, "Units", "")
                             Dim StationList As String = ini.GetKeyText(Sect, "StationList", "")
                             Dim PCodeList As String = ini.GetKeyText(Sect, "PCodeList", "")
@@ -698,11 +698,11 @@ Partial Public Class frmGraph
                                 CalcPointsY = ini.GetKeyText(Sect, "CalcPointsY")
                             End If
                             Dim YAxis As clsSeries.enumYAxis = CType(CInt(ini.GetKeyText(Sect, "YAxis", CStr(clsSeries.enumYAxis.Left))), clsSeries.enumYAxis)
-                            Dim YAxisIndex As clsSeries.enumYAxisIndex = CType(CInt(ini.GetKeyText(Sect, "YAxisIndex", CStr(clsSeries.enumYAxisIndex.Main))), clsSeries.enumYAxisIndex)
+                            Dim YAxisIndex As clsSeries.enumYAxisIndex = CType(CInt(ini.GetKeyText(Sect, "YAxisIndex", CStr(clsSeries.enumYAxisIndex.Axis_1))), clsSeries.enumYAxisIndex)
 
                             Dim StatsText As String = ini.GetKeyText(Sect, "StatsText", "")
                             Dim StatsPosition As enumNotePosition = CType(CInt(ini.GetKeyText(Sect, "StatsPosition", CStr(enumNotePosition.BottomRight))), enumNotePosition)
-                            Dim StatsAlignment As enumNoteAlignment = CType(CInt(ini.GetKeyText(Sect, "StatsAlignment", CStr(enumNoteAlignment.Centered))), enumNoteAlignment)
+                            Dim StatsAlignment As enumNoteAlignment = CType(CInt(ini.GetKeyText(Sect, "StatsAlignment", CStr(enumNoteAlignment.Center))), enumNoteAlignment)
                             Dim StatsVisibile As Boolean = CBool(ini.GetKeyText(Sect, "StatsVisible", CStr(False)))
                             Dim StatsBorder As Boolean = CBool(ini.GetKeyText(Sect, "StatsBorder", CStr(True)))
                             Dim StatsFont As New Font("Tahoma", 8, FontStyle.Regular, GraphicsUnit.Point)
@@ -721,7 +721,7 @@ Partial Public Class frmGraph
                             ' These values are read for every series but applied only to the
                             ' matching graph types below.
                             Dim ProfXPlot As String = ini.GetKeyText(Sect, "ProfXPlot", CStr(clsGraphTab.enumProfileXPlot.WS_Elevation))
-                            Dim ProbOption As String = ini.GetKeyText(Sect, "ProbOption", CStr(enumProbOption.Min))
+                            Dim ProbOption As String = ini.GetKeyText(Sect, "ProbOption", CStr(enumProbOption.LessThan_Incr))
                             Dim StationIDX As String = ini.GetKeyText(Sect, "StationIDX", "")
                             Dim PCodeX As String = ini.GetKeyText(Sect, "PCodeX", "")
                             Dim PCodeListX As String = ini.GetKeyText(Sect, "PCodeListX", "")

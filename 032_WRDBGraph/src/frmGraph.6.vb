@@ -147,7 +147,7 @@ Partial Public Class frmGraph
                                 For c As Integer = 0 To Layout.NumCols - 1
                                     ' The file name uses the first non-empty cell, scanning each
                                     ' row left to right from the top row.
-                                    If Not String.IsNullOrEmpty(.Gauges(c, r)) And DeviceName = "" Then DeviceName = .Gauges(c, r)
+                                    If Not String.IsNullOrEmpty(.Item(c, r)) And DeviceName = "" Then DeviceName = .Item(c, r)
                                 Next
                             Next
                         End With
@@ -186,13 +186,13 @@ Partial Public Class frmGraph
                                 ' "None" cells stay blank. A calibration string becomes an HTML
                                 ' report. Any other text must match a tab's caption, and an
                                 ' unmatched name leaves the cell blank.
-                                If Layout.PageContents.Item(PageNum).Gauges(c, r) <> "None" Then
-                                    If clsCalibration.TryParseCalibrationString(Layout.PageContents.Item(PageNum).Gauges(c, r), Gauge, parameter, pressure, calibration) Then
+                                If Layout.PageContents.Item(PageNum).Item(c, r) <> "None" Then
+                                    If clsCalibration.TryParseCalibrationString(Layout.PageContents.Item(PageNum).Item(c, r), Gauge, parameter, pressure, calibration) Then
                                         Dim calContents As String = CalibrationTable(Gauge).Calibration.CreateReport(New List(Of String) From {pressure}, New List(Of String) From {calibration}, clsCalibration.enumReportStyle.Detailed, enumFontSize.Small)
                                         RenderGraphPane(calContents, BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, Graphics.FromImage(bmp))
                                     Else
                                         For tabNum As Integer = 0 To TabGraph.TabCount - 1
-                                            If TabGraph.TabPages.Item(tabNum).Text = Layout.PageContents(PageNum).Gauges(c, r) Then
+                                            If TabGraph.TabPages.Item(tabNum).Text = Layout.PageContents(PageNum).Item(c, r) Then
                                                 RenderGraphPane(ActiveGraphTab(tabNum), BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, Graphics.FromImage(bmp))
                                                 Exit For
                                             End If
@@ -303,7 +303,7 @@ Partial Public Class frmGraph
                             zed.Visible = False
                             fn = GetSetting(REGAPP, "SendToImage", "Directory", AppDataPath) & "\" & GraphForm.TabGraph.TabPages.Item(PageNum).Text & ".jpg"
                             If ExpertMode And PageNum <> startPage Then
-                                zed.SaveIn(fn)
+                                zed.GraphPane.GetImage().Save(fn, Imaging.ImageFormat.Jpeg)
                             Else
                                 fn = zed.SaveAs(fn)
                                 If fn <> "" Then SaveSetting(REGAPP, "SendToImage", "Directory", Path.GetDirectoryName(fn))
@@ -326,7 +326,7 @@ Partial Public Class frmGraph
                             End If
                             Dim desc As String = zed.GraphPane.Title.Text
                             fn = CreateTempFile(desc.Replace("\", "_").Replace("/", "_").Replace(":", "_").Replace("=", "_") & ".jpg")
-                            zed.SaveIn(fn)
+                            zed.GraphPane.GetImage().Save(fn, Imaging.ImageFormat.Jpeg)
                             doc.InsertImage(fn, desc)
                             My.Computer.FileSystem.DeleteFile(fn)
                     End Select

@@ -205,7 +205,7 @@ Partial Public Class frmGraph
                                         ' back as a semicolon-separated list and the first entry
                                         ' is parsed with CDate. An empty list leaves dateStart at
                                         ' the default Date value.
-                                        Case enumGraphType.Depth, enumGraphType.Dot, enumGraphType.HiLo, enumGraphType.Histogram
+                                        Case enumGraphType.Depth, enumGraphType.Histogram
                                             strStartDate = ListToString(T.GetDateList(strSta, strPCode1))
                                     End Select
                                     If strStartDate <> "" Then dateStart = CDate(strStartDate.Split(";")(0))
@@ -305,8 +305,8 @@ Partial Public Class frmGraph
                                     ' range regardless of the data extents.
                                     If T.TableType = clsTable.enumTableType.Calibration Then
                                         With New clsAxis(ActiveGraphTab.Zed, clsAxis.enumAxis.XAxis, 0, ActiveGraphTab.GraphOptions.FontScaleFactor)
-                                            .Min = T.Calibration.MinDate
-                                            .Max = T.Calibration.MaxDate
+                                            .Min = T.Calibration.MinDate.ToOADate
+                                            .Max = T.Calibration.MaxDate.ToOADate
                                         End With
                                         .Zed.AxisChange()
                                     End If

@@ -17,9 +17,9 @@ Partial Public Class frmGraph
     Public Property GISForm As Form = Nothing
 
     Private FormIsLoaded As Boolean = False
-    Private LoadLast As Boolean = False
-    Private LoadFile As String = ""
-    Private FormCaption As String = "WRDB Graph " & My.Application.Info.Version.ToString(2)
+    Friend LoadLast As Boolean = False
+    Friend LoadFile As String = ""
+    Friend FormCaption As String = "WRDB Graph " & My.Application.Info.Version.ToString(2)
 
     Private WithEvents AnimTimer As New Timer
 
@@ -81,7 +81,7 @@ Partial Public Class frmGraph
 
     Private _OpenTables As New List(Of clsTable)
 
-    Private _IsModified As Boolean = False
+    Friend _IsModified As Boolean = False
 
     Private _IsLoadCancelled As Boolean = False
     Private _IsBuildCancelled As Boolean = False
@@ -401,7 +401,9 @@ Partial Public Class frmGraph
     End Sub
 
     Private Sub ShowTabs(ByVal TC As TabControl, ByVal tf As Boolean)
-
+        ' Hidden tabs keep their pages; only the headers shrink away.
+        TC.SizeMode = IIf(tf, TabSizeMode.Normal, TabSizeMode.Fixed)
+        TC.ItemSize = New Size(0, IIf(tf, 18, 1))
     End Sub
 
     Private Sub frmGraph_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

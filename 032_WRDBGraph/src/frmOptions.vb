@@ -27,12 +27,12 @@ Friend Class frmOptions
       My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Default.graph"
 
     If UserDefaults Then
-      GraphForm.LoadSettings(Nothing)
+      GraphForm.LoadSettings(CType(Nothing, WRDB.IniFile.clsIniFile))
     Else
       ' Both branches reload the same way. A program reset differs only in deleting the saved
       ' user defaults first, so those defaults are lost for good.
       If My.Computer.FileSystem.FileExists(UserDefaultFile) Then My.Computer.FileSystem.DeleteFile(UserDefaultFile)
-      GraphForm.LoadSettings(Nothing)
+      GraphForm.LoadSettings(CType(Nothing, WRDB.IniFile.clsIniFile))
     End If
 
     pgAxes.Refresh()

@@ -68,28 +68,28 @@ Partial Public Class frmSeries
 
         ' Index 18 is the Series Label column, the last heading.
         .DataGridView.Columns(18).ValueType = GetType(String)
-        .DataGridView.Columns(enumCol.TName).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft  'This makes table names start at the left
-        .DataGridView.Columns(enumCol.BLabel).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft  'This makes series labels start at the left
+        .DataGridView.Columns(enumCol.TblNm).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft  'This makes table names start at the left
+        .DataGridView.Columns(enumCol.Label).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft  'This makes series labels start at the left
 
         'Set the column format for each of the columns
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.StaIX, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.PCdIX, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.StaID, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.PCode, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.Dates, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.TmWin, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.TmAgg, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.TName, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctBoolean, enumCol.Shown, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.StaIX, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.PCodX, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.StaID, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.PCode, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.Dates, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.TmWin, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.TmAgg, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.None, enumCol.TblNm, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.CheckBox, enumCol.Visbl, False)
 
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.XAxis, XAxisList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.YAxis, YAxisList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.Index, IndexList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctColor, enumCol.LColr, False)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.LStyl, StyleList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.LWidth, WidthList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.SType, SymbolList)
-        .SetColumnFormat(DGVEditor.enumColumnTypes.ctString, enumCol.SSize, SizeList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.XAxis, XAxisList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.YAxis, YAxisList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.YIndx, IndexList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ColorPicker, enumCol.LColr, False)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.LStyl, StyleList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.LWdth, WidthList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.SType, SymbolList)
+        .SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, enumCol.SSize, SizeList)
 
         'Set the column tooltips
         Dim ColHdrMsg() As String = {"Station identifier for the X axis of the scatter plot.", _
@@ -120,7 +120,7 @@ Partial Public Class frmSeries
           Next iCol
           ' The identifying columns stay visible while the style columns scroll.
           .Columns(enumCol.StaIX).Frozen = True
-          .Columns(enumCol.PCdIX).Frozen = True
+          .Columns(enumCol.PCodX).Frozen = True
           .Columns(enumCol.StaID).Frozen = True
           .Columns(enumCol.PCode).Frozen = True
           .Columns(enumCol.Dates).Frozen = True
@@ -212,14 +212,14 @@ Partial Public Class frmSeries
         ' All optional columns are hidden first, then only those used by this graph type are shown
         ' again.
         .Columns(enumCol.StaIX).Visible = False
-        .Columns(enumCol.PCdIX).Visible = False
+        .Columns(enumCol.PCodX).Visible = False
         .Columns(enumCol.Dates).Visible = False
         .Columns(enumCol.TmWin).Visible = False
         .Columns(enumCol.TmAgg).Visible = False
         Select Case GraphType
           Case enumGraphType.Scatter
             .Columns(enumCol.StaIX).Visible = True
-            .Columns(enumCol.PCdIX).Visible = True
+            .Columns(enumCol.PCodX).Visible = True
             .Columns(enumCol.TmWin).Visible = True
           Case enumGraphType.Profile, enumGraphType.Depth, enumGraphType.Width
             .Columns(enumCol.Dates).Visible = True

@@ -389,7 +389,7 @@ Partial Public Class frmSeries
 
             ElseIf sender Is mnuCalcProbLogPearson Then
 
-                ComputeProbFit(enumProbFit.LogPearsonIII, CType(SourceSeries, clsSeriesProbability).ProbOption, SourceSeries.ZedCurve, NewLine, CalcDetails)
+                ComputeProbFit(enumProbFit.LogPearson3, CType(SourceSeries, clsSeriesProbability).ProbOption, SourceSeries.ZedCurve, NewLine, CalcDetails)
                 NewLine.Label.Text &= " - Log-Pearson III Fit"
 
             End If
@@ -450,7 +450,7 @@ Partial Public Class frmSeries
                 _Files.Add(s)
             Next
             ' Column 7 offers the currently open files as its drop-down list.
-            dgvSeries.SetColumnFormat(DGVEditor.enumColumnTypes.DropDown_List, 7, _Files)
+            dgvSeries.SetColumnFormat(DGVEditor.enumColumnTypes.ComboBox, 7, _Files)
 
             ' Grid row i is assumed to show Series(i).
             For i As Integer = 0 To ActiveGraphTab.Series.Count - 1
@@ -478,9 +478,11 @@ Partial Public Class frmSeries
     Handles dgvSeries.AfterContextMenu
 
         Select Case e.ContextMenuType
-            Case ContextMenuEventArgs.ContextMenuTypeEnum.DateCell, _
-                ContextMenuEventArgs.ContextMenuTypeEnum.LinkCell, _
-                ContextMenuEventArgs.ContextMenuTypeEnum.TextCell
+            Case ContextMenuEventArgs.ContextMenuTypeEnum.Fill, ContextMenuEventArgs.ContextMenuTypeEnum.Cut, _
+                ContextMenuEventArgs.ContextMenuTypeEnum.Paste, ContextMenuEventArgs.ContextMenuTypeEnum.Delete, _
+                ContextMenuEventArgs.ContextMenuTypeEnum.Undo, ContextMenuEventArgs.ContextMenuTypeEnum.Replace, _
+                ContextMenuEventArgs.ContextMenuTypeEnum.Add, ContextMenuEventArgs.ContextMenuTypeEnum.Multiply, _
+                ContextMenuEventArgs.ContextMenuTypeEnum.Series
                 ' SaveGrid is called once per selected cell with that cell made current, so a
                 ' context menu action applied to several cells gets saved for each of them.
                 For Each c As DataGridViewCell In dgSeries.SelectedCells

@@ -237,7 +237,7 @@ Partial Public Class frmSeries
 					Activator.CreateInstanceFrom("WRDBGISLib.dll", "WRDB.GIS.clsGIS").Unwrap(), clsGIS)
 				Dim i As List(Of String) = Nothing
 
-				objGIS.ShowGIS(Me, clsGIS.enumMode.Graph, i, "")
+				objGIS.ShowGIS(Me, clsGIS.enumMode.SelectStations, i, "")
 			End If
 		Catch ex As Exception
 			ErrorMsg("", ex)

@@ -20,13 +20,13 @@ Partial Public Class frmCalibration
     End Sub
 
 
-    Private Sub txt_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSegments.Enter, txtVariables.Enter
         ' Deferred with BeginInvoke so the selection happens after the Enter event finishes; a
         ' mouse click that focused the box would otherwise place the caret and undo SelectAll.
         BeginInvoke(New Action(Sub() CType(sender, TextBox).SelectAll()))
     End Sub
 
-    Private Sub txtSegments_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtSegments_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtSegments.TextChanged
         With chkStationsSim
             ' Rebuilt on every keystroke, so any earlier check marks are lost.
             .Items.Clear()
@@ -48,7 +48,7 @@ Partial Public Class frmCalibration
         End With
     End Sub
 
-    Private Sub txtVariables_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtVariables_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtVariables.TextChanged
         With chkParmsSim
             .Items.Clear()
 
@@ -65,7 +65,7 @@ Partial Public Class frmCalibration
         End With
     End Sub
 
-    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ShowHelp(enumHelpManuals.Graph, enumHelpTopics.graph_calibration_mgr)
     End Sub
 

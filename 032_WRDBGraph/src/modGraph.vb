@@ -296,6 +296,12 @@ Public Module modGraph
         Histogram
         Probability
         FlowDuration
+        ' The names the main program's Graph menu uses for the same types.
+        LongSection = Profile
+        DepthProfile = Depth
+        WidthProfile = Width
+        ScatterPlot = Scatter
+        Frequency = Histogram
     End Enum
     Public Enum enumZoomOptions
         None
@@ -405,6 +411,13 @@ Public Class ClipboardMetafileHelper
 
     Public Shared Function CopyToClip(ZedGraphPane As ZedGraph.GraphPane) As Boolean
 
+        ' There is no user32/gdi32 enhanced-metafile clipboard off Windows; the pane goes on the
+        ' clipboard as a bitmap there.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            Clipboard.SetImage(ZedGraphPane.GetImage())
+            Return True
+        End If
+
         'always generate EMF from the screen device context 
         'in order to get maximum fidelity
 
@@ -430,6 +443,10 @@ Public Class ClipboardMetafileHelper
         Return ClipboardMetafileHelper.PutImageOnClipboard(GraphForm.Handle, mf)
     End Function
     Public Shared Function CopyToClip(ByVal PageImage As Bitmap) As Boolean
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            Clipboard.SetImage(PageImage)
+            Return True
+        End If
         'always generate EMF from the screen device context 
         'in order to get maximum fidelity
 

@@ -545,6 +545,8 @@ Partial Public MustInherit Class clsDB
     [FileSystem_dBase] = DBase
     [CSV_Text_Files] = CSV
     [Unidentified] = Unknown
+    [Generic_ODBC] = Unknown
+    [Generic_OLEDB] = Unknown
   End Enum
   '------------------------------------------------------------------------------------------------
   Public Enum enumColType As Integer
@@ -553,6 +555,8 @@ Partial Public MustInherit Class clsDB
     [Integer]
     [Boolean]
     [Date]
+    [Int] = [Integer]
+    [Real] = [Double]
   End Enum
 
   Public Enum enumEndTransaction As Integer

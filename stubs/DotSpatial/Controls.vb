@@ -192,9 +192,22 @@ Namespace DotSpatial.Controls
 
     ''' <summary>The frame of a map: its projection, and its layers as the legend shows them.</summary>
     Public Class MapFrame
-        Implements ILegendItem
+        Implements IMapGroup
         Private ReadOnly Map As Map
-        Public Property Projection As ProjectionInfo = KnownCoordinateSystems.Geographic.World.WGS1984
+        Public Property Projection As ProjectionInfo = KnownCoordinateSystems.Geographic.World.WGS1984 Implements IReproject.Projection
+        ' As a group the frame stands for the whole map: its layers' extent, always shown.
+        Public ReadOnly Property Extent As Extent Implements IRenderable.Extent
+            Get
+                Return Map.Extent
+            End Get
+        End Property
+        Public Property IsVisible As Boolean = True Implements IRenderable.IsVisible
+        Public Property SelectionEnabled As Boolean = True Implements ISelectable.SelectionEnabled
+        Public ReadOnly Property CanReproject As Boolean = False Implements IReproject.CanReproject
+        Public Sub Reproject(targetProjection As ProjectionInfo) Implements IReproject.Reproject
+            Projection = targetProjection
+        End Sub
+        Public ReadOnly Property DataSet As IDataSet = Nothing Implements ILayer.DataSet
         Public Property LegendText As String = "Map Layers" Implements ILegendItem.LegendText
         Public Property LegendItemVisible As Boolean = True Implements ILegendItem.LegendItemVisible
         Public Property IsExpanded As Boolean = True Implements ILegendItem.IsExpanded

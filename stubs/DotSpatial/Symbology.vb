@@ -238,7 +238,9 @@ Namespace DotSpatial.Symbology
         Public Sub New(fs As IFeatureSet)
             MyBase.New(fs)
             Symbolizer = New PolygonSymbolizer(Color.LightGray, Color.Black, 1)
+            ' Like the library, a new layer's scheme holds one category drawn with its symbolizer.
             Symbology = New PolygonScheme
+            Symbology.AddCategory(New PolygonCategory(Color.LightGray, Color.Black, 1))
         End Sub
         Public Shadows Property Symbology As PolygonScheme
             Get
@@ -398,7 +400,7 @@ Namespace DotSpatial.Symbology
         Implements ILegendItem
         Public Property Symbolizer As FeatureSymbolizer
         Public Property FilterExpression As String
-        Public Property LegendText As String Implements ILegendItem.LegendText
+        Public Property LegendText As String = "" Implements ILegendItem.LegendText
         Public Property LegendItemVisible As Boolean = True Implements ILegendItem.LegendItemVisible
         Public Property IsExpanded As Boolean Implements ILegendItem.IsExpanded
         Public ReadOnly Property LegendItems As IEnumerable(Of ILegendItem) = Nothing Implements ILegendItem.LegendItems
@@ -486,11 +488,64 @@ Namespace DotSpatial.Symbology
 
     Public Class PolygonScheme
         Inherits FeatureScheme
-        Public ReadOnly Property Categories As IList(Of IPolygonCategory)
+        Public ReadOnly Property Categories As PolygonCategoryCollection
             Get
-                Return Items.Cast(Of IPolygonCategory).ToList
+                Return New PolygonCategoryCollection(Items)
             End Get
         End Property
+    End Class
+
+    Public Class PointScheme
+        Inherits FeatureScheme
+    End Class
+
+    Public Class PointCategory
+        Inherits FeatureCategory
+        Public Sub New(color As Color, shape As PointShape, size As Double)
+            Symbolizer = New PointSymbolizer(color, shape, size)
+        End Sub
+        Public Shadows Property Symbolizer As PointSymbolizer
+            Get
+                Return MyBase.Symbolizer
+            End Get
+            Set(value As PointSymbolizer)
+                MyBase.Symbolizer = value
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>A polygon scheme's categories; changes go to the scheme itself.</summary>
+    Public Class PolygonCategoryCollection
+        Implements IEnumerable(Of IPolygonCategory)
+        Private ReadOnly Items As List(Of FeatureCategory)
+        Friend Sub New(items As List(Of FeatureCategory))
+            Me.Items = items
+        End Sub
+        Default Public ReadOnly Property Item(index As Integer) As IPolygonCategory
+            Get
+                Return CType(Items(index), IPolygonCategory)
+            End Get
+        End Property
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+        Public Sub Add(category As IPolygonCategory)
+            Items.Add(CType(category, FeatureCategory))
+        End Sub
+        Public Sub Clear()
+            Items.Clear()
+        End Sub
+        Public Sub RemoveRange(index As Integer, count As Integer)
+            Items.RemoveRange(index, count)
+        End Sub
+        Public Function GetEnumerator() As IEnumerator(Of IPolygonCategory) Implements IEnumerable(Of IPolygonCategory).GetEnumerator
+            Return Items.Cast(Of IPolygonCategory).GetEnumerator
+        End Function
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
     End Class
 
 

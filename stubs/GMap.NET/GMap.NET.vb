@@ -17,7 +17,22 @@ Namespace GMap.NET
     Public Structure RectLatLng
         Public Property HeightLat As Double
         Public Property WidthLng As Double
+        ''' <summary>The top-left corner.</summary>
+        Public Property Lat As Double
+        Public Property Lng As Double
+        Public Sub New(lat As Double, lng As Double, widthLng As Double, heightLat As Double)
+            Me.Lat = lat
+            Me.Lng = lng
+            Me.WidthLng = widthLng
+            Me.HeightLat = heightLat
+        End Sub
     End Structure
+
+    ''' <summary>The answer of a search by place name (0: nothing found, as here always).</summary>
+    Public Enum GeoCoderStatusCode
+        G_GEO_UNKNOWN_ADDRESS = 0
+        G_GEO_SUCCESS = 200
+    End Enum
 
     Public Enum MouseWheelZoomType
         MousePositionAndCenter
@@ -31,6 +46,8 @@ Namespace GMap.NET.MapProviders
         Public Sub New(name As String)
             Me.Name = name
         End Sub
+        ''' <summary>The proxy tile requests would go through.</summary>
+        Public Shared Property WebProxy As System.Net.IWebProxy
     End Class
 
     Public Class GMapProviders
@@ -44,6 +61,7 @@ End Namespace
 Namespace GMap.NET.WindowsForms
     Public Enum MarkerTooltipMode
         OnMouseOver
+        Never
     End Enum
 
     Public MustInherit Class GMapMarker
@@ -54,6 +72,8 @@ Namespace GMap.NET.WindowsForms
         Public Property ToolTipMode As MarkerTooltipMode
         ''' <summary>Pixel position on the control, set by the control before it draws the marker.</summary>
         Public Property LocalPosition As Point
+        ''' <summary>Whether the mouse is over the marker, set by the control as the mouse moves.</summary>
+        Public Property IsMouseOver As Boolean
         Public Sub New(pos As PointLatLng)
             Position = pos
         End Sub
@@ -63,8 +83,22 @@ Namespace GMap.NET.WindowsForms
 
     Public Class GMapOverlay
         Public ReadOnly Property Markers As New ObservableCollection(Of GMapMarker)
+        Public ReadOnly Property Polygons As New ObservableCollection(Of GMapPolygon)
         Public Sub New(control As GMapControl, id As String)
             AddHandler Markers.CollectionChanged, Sub() If control IsNot Nothing Then control.Invalidate()
+            AddHandler Polygons.CollectionChanged, Sub() If control IsNot Nothing Then control.Invalidate()
+        End Sub
+    End Class
+
+    ''' <summary>A closed outline of points, drawn with Stroke and filled with Fill.</summary>
+    Public Class GMapPolygon
+        Public ReadOnly Property Points As List(Of PointLatLng)
+        Public ReadOnly Property Name As String
+        Public Property Fill As Brush
+        Public Property Stroke As Pen = Pens.Black
+        Public Sub New(points As List(Of PointLatLng), name As String)
+            Me.Points = points
+            Me.Name = name
         End Sub
     End Class
 
@@ -131,6 +165,37 @@ Namespace GMap.NET.WindowsForms
             Return False
         End Function
 
+        Public Function SetZoomToFitRect(rect As RectLatLng) As Boolean
+            Position = New PointLatLng(rect.Lat - rect.HeightLat / 2, rect.Lng + rect.WidthLng / 2)
+            Dim z As Integer = MaxZoom
+            Do While z > MinZoom AndAlso (Math.Abs(rect.WidthLng) > Width * 360.0 / (256.0 * 2 ^ z) OrElse Math.Abs(rect.HeightLat) > Height * 360.0 / (256.0 * 2 ^ z) * Math.Cos(Position.Lat * Math.PI / 180))
+                z -= 1
+            Loop
+            Zoom = z
+            Return True
+        End Function
+
+        Public ReadOnly Property IsMouseOverMarker As Boolean
+            Get
+                Return Overlays.Any(Function(o) o.Markers.Any(Function(m) m.IsMouseOver))
+            End Get
+        End Property
+
+        ''' <summary>The latitude and longitude of a pixel of the control (the inverse of the drawing's projection).</summary>
+        Public Function FromLocalToLatLng(x As Integer, y As Integer) As PointLatLng
+            Dim degPerPixel = 360.0 / (256.0 * 2 ^ Zoom)
+            Return New PointLatLng(Position.Lat - (y - Height / 2) * degPerPixel * Math.Cos(Position.Lat * Math.PI / 180), Position.Lng + (x - Width / 2) * degPerPixel)
+        End Function
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            For Each o In Overlays
+                For Each m In o.Markers
+                    m.IsMouseOver = New Rectangle(m.LocalPosition, m.Size).Contains(e.Location)
+                Next
+            Next
+            MyBase.OnMouseMove(e)
+        End Sub
+
         Private Function ToPixel(p As PointLatLng) As Point
             Dim degPerPixel = 360.0 / (256.0 * 2 ^ Zoom)
             Return New Point(CInt(Width / 2 + (p.Lng - Position.Lng) / degPerPixel),
@@ -139,6 +204,16 @@ Namespace GMap.NET.WindowsForms
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            If PolygonsEnabled Then
+                For Each o In Overlays
+                    For Each pg In o.Polygons
+                        Dim pts = pg.Points.Select(Function(p) ToPixel(p)).ToArray
+                        If pts.Length < 2 Then Continue For
+                        If pg.Fill IsNot Nothing Then e.Graphics.FillPolygon(pg.Fill, pts)
+                        e.Graphics.DrawPolygon(pg.Stroke, pts)
+                    Next
+                Next
+            End If
             If Not MarkersEnabled Then Exit Sub
             For Each o In Overlays
                 For Each m In o.Markers

@@ -7,7 +7,7 @@ Module modWRDBGIS
         Application.EnableVisualStyles()
 
         Dim strarg As String
-        Dim frm As New WRDB.Graph.frmGIS(Nothing, "", "", WRDB.Graph.frmGIS.enumMode.ModeGIS, Nothing)
+        Dim frm As New WRDB.GIS.frmGIS()
 
         If My.Application.CommandLineArgs.Count = 0 Then
             frm.ShowDialog()

@@ -1,0 +1,50 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    '''<summary>
+    '''  A strongly-typed resource class, for looking up localized strings, etc.
+    '''</summary>
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(), _
+     Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("WRDB.DataWeb.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set(ByVal value As Global.System.Globalization.CultureInfo)
+                resourceCulture = value
+            End Set
+        End Property
+
+        '''<summary>Countries as "NAME;code" lines.</summary>
+        Friend ReadOnly Property CountryCodes() As String
+            Get
+                Return ResourceManager.GetString("CountryCodes", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>States as "Name;code" lines.</summary>
+        Friend ReadOnly Property StateCodes() As String
+            Get
+                Return ResourceManager.GetString("StateCodes", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace
