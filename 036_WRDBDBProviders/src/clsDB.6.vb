@@ -111,6 +111,7 @@ Partial Public MustInherit Class clsDB
     Public Function ExecuteNonQuery(ByRef Trans As DbTransaction, ByVal SqlString As String) As Integer
         If Not OpenConnection() Then Return -2
 
+        If dbType = enumDBType.PostgreSQL Then SqlString = SQLIfExistsBlock(SqlString)
         Dim cmd As DbCommand = dbConnection.CreateCommand()
         cmd.Transaction = Trans
         cmd.CommandText = SqlString
@@ -126,6 +127,38 @@ Partial Public MustInherit Class clsDB
             cmd.Dispose()
             If Trans Is Nothing Then CloseConnection()
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Turns a T-SQL "IF [NOT] EXISTS (query) statement [ELSE statement]" into the PostgreSQL block that
+    ''' does the same (DO $$BEGIN IF ... THEN ...; ELSE ...; END IF; END$$); other SQL is returned as is.
+    ''' </summary>
+    Private Shared Function SQLIfExistsBlock(ByVal SqlString As String) As String
+        Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(SqlString, "^\s*IF\s+(NOT\s+)?EXISTS\s*\(", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If Not m.Success Then Return SqlString
+        ' The query's closing parenthesis and a top-level ELSE, outside quoted text.
+        Dim Depth As Integer = 1, InQuote As Boolean = False, QueryEnd As Integer = -1, ElseAt As Integer = -1
+        For i As Integer = m.Length To SqlString.Length - 1
+            Dim c As Char = SqlString(i)
+            If c = "'"c Then
+                InQuote = Not InQuote
+            ElseIf InQuote Then
+            ElseIf QueryEnd = -1 Then
+                If c = "("c Then Depth += 1
+                If c = ")"c Then Depth -= 1
+                If Depth = 0 Then QueryEnd = i
+            ElseIf ElseAt = -1 AndAlso Text.RegularExpressions.Regex.IsMatch(SqlString.Substring(i), "^\sELSE\s", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                ElseAt = i
+            End If
+        Next
+        If QueryEnd = -1 Then Return SqlString
+        Dim Block As String = "DO $$BEGIN IF " & m.Groups(1).Value & "EXISTS (" & SqlString.Substring(m.Length, QueryEnd - m.Length) & ") THEN "
+        If ElseAt = -1 Then
+            Block &= SqlString.Substring(QueryEnd + 1).Trim & ";"
+        Else
+            Block &= SqlString.Substring(QueryEnd + 1, ElseAt - QueryEnd - 1).Trim & "; ELSE " & SqlString.Substring(ElseAt + 5).Trim & ";"
+        End If
+        Return Block & " END IF; END$$"
     End Function
 
     ''' <summary>
@@ -280,7 +313,7 @@ Partial Public MustInherit Class clsDB
     ''' <param name="Value">The number to be formatted (or nothing for "NULL" keyword).</param>
     ''' <returns>The number, without quotes.</returns>
     Public Function SQLNumeric(ByVal Value As Object) As String
-        If Value Is Nothing OrElse IsDBNull(Value) OrElse CSng(Value) <= Single.MinValue Then
+        If Value Is Nothing OrElse IsDBNull(Value) OrElse CSng(Value) <= Single.MinValue OrElse Single.IsNaN(CSng(Value)) Then
             Return "NULL"
         Else
             Return String.Format(CultureInfo.InvariantCulture, "{0}", Value)

@@ -2,6 +2,7 @@ Public Module ExtensionMethods
     ''' <summary>
     ''' A simple generic method to change a double buffered forms property.
     ''' </summary>
+    <System.Runtime.CompilerServices.Extension()>
     Public Sub DoubleBuffered(tbl As TableLayoutPanel, setting As Boolean)
         Try
             Dim dgvType = tbl.[GetType]()

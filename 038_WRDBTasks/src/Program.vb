@@ -116,8 +116,9 @@ Module modWRDBTasks
 
     ' tell Windows to display the shortcut menu that is 
     ' associated with the system tray icon when the user clicks it
-    GetType(NotifyIcon).GetMethod("ShowContextMenu",
-        BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Tray, Nothing)
+    ' (Mono's NotifyIcon has no such method: the menu is then shown at the cursor.)
+    Dim mi As MethodInfo = GetType(NotifyIcon).GetMethod("ShowContextMenu", BindingFlags.Instance Or BindingFlags.NonPublic)
+    If (mi Is Nothing) Then Tray.ContextMenuStrip.Show(Cursor.Position) Else mi.Invoke(Tray, Nothing)
 
   End Sub
 

@@ -991,13 +991,13 @@ Public Class clsImportAquarius
 
                     Dim Param As clsAquariusParameter = dictParameters(ParamName)
 
-                    Dim strInsertParam As String = $"IF EXISTS (SELECT * FROM {Project.FullTableName(clsProject.enumTableTypes.Parameters)} PCodes WHERE PCode={Project.DB.SQLTextString(PCode, 10)}) 
-                                                UPDATE {Project.FullTableName(clsProject.enumTableTypes.Parameters)} SET 
+                    Dim strInsertParam As String = $"IF EXISTS (SELECT * FROM {Project.FullTableName(clsProject.enumTableTypes.PCodes)} PCodes WHERE PCode={Project.DB.SQLTextString(PCode, 10)}) 
+                                                UPDATE {Project.FullTableName(clsProject.enumTableTypes.PCodes)} SET 
                                                     Anal_Name={Project.DB.SQLTextString(Param.Name, 60)},
                                                     Units={Project.DB.SQLTextString(Param.Units, 60)}
                                                     WHERE PCode={Project.DB.SQLTextString(PCode, 10)}
                                                 ELSE 
-                                                INSERT INTO {Project.FullTableName(clsProject.enumTableTypes.Parameters)} (PCode,Anal_Name,Units) 
+                                                INSERT INTO {Project.FullTableName(clsProject.enumTableTypes.PCodes)} (PCode,Anal_Name,Units) 
                                                 VALUES (
                                                     {Project.DB.SQLTextString(PCode, 10)},
                                                     {Project.DB.SQLTextString(Param.Name, 60)},

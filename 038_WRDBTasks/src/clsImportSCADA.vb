@@ -7,7 +7,7 @@ Public Class clsImportSCADA
     Inherits clsImport
 
 
-    Public Property DatabaseType As clsDB.enumDBType = clsDB.enumDBType.enumMSSQL
+    Public Property DatabaseType As clsDB.enumDBType = clsDB.enumDBType.SQL_Server
     Public Property ServerName As String = ""
     Public Property DatabaseName As String = ""
     Public Property UserName As String = ""
@@ -31,12 +31,12 @@ Public Class clsImportSCADA
 #Region "Load & Save"
     Public Overrides Sub Load(SectionName As String, Optional ByVal IniFile As clsIniFile = Nothing)
         MyBase.Load(SectionName, IniFile)
-        DatabaseType = GetKey(SectionName, enumTaskKey.DatabaseType, , IniFile)
-        ServerName = GetKey(SectionName, enumTaskKey.ServerName, , IniFile)
-        DatabaseName = GetKey(SectionName, enumTaskKey.DatabaseName, , IniFile)
-        UserName = GetKey(SectionName, enumTaskKey.UserName, , IniFile)
-        Password = GetKey(SectionName, enumTaskKey.Password, , IniFile)
-        SourceTable = GetKey(SectionName, enumTaskKey.SourceTable, , IniFile)
+        DatabaseType = GetKey(SectionName, enumTaskKey.DatabaseType, CInt(DatabaseType), IniFile)
+        ServerName = GetKey(SectionName, enumTaskKey.ServerName, "", IniFile)
+        DatabaseName = GetKey(SectionName, enumTaskKey.DatabaseName, "", IniFile)
+        UserName = GetKey(SectionName, enumTaskKey.UserName, "", IniFile)
+        Password = GetKey(SectionName, enumTaskKey.Password, "", IniFile)
+        SourceTable = GetKey(SectionName, enumTaskKey.SourceTable, "", IniFile)
         IgnoreZeros = GetKey(SectionName, enumTaskKey.IgnoreZeros, False, IniFile)
 
     End Sub
@@ -60,7 +60,7 @@ Public Class clsImportSCADA
     Private Function SCADADB() As clsDB
 
         Dim DBName As String = DatabaseName
-        If DatabaseType = clsDB.enumDBType.enumFirebird Then
+        If DatabaseType = clsDB.enumDBType.Firebird Then
             ' For Firebird, the database name is turned into a file name with an .fdb extension.
             DBName = $"\{DatabaseName}.fdb"
         End If
@@ -106,7 +106,7 @@ Public Class clsImportSCADA
 
         Dim SCADAColNames As List(Of String) = Nothing
 
-        If DatabaseType = clsDB.enumDBType.enumMSSQL Then
+        If DatabaseType = clsDB.enumDBType.SQL_Server Then
             SCADAColNames = New List(Of String)
             Dim rdr As Common.DbDataReader
             ' Single quotes in the table name are doubled so the name stays one SQL string
@@ -325,8 +325,8 @@ Public Class clsImportSCADA
                     Project.DB.ExecuteNonQuery(trans, sSQL)
 
                     ' Likewise, a parameter is added only when its PCode is not already present.
-                    sSQL = $"IF NOT EXISTS (SELECT * FROM {Project.FullTableName(clsProject.enumTableTypes.Analytes)} WHERE PCode={Project.DB.SQLTextString(WRDBPCode, 10)}) 
-                            INSERT INTO {Project.FullTableName(clsProject.enumTableTypes.Analytes)} (PCode, Anal_Name, Create_Update) 
+                    sSQL = $"IF NOT EXISTS (SELECT * FROM {Project.FullTableName(clsProject.enumTableTypes.PCodes)} WHERE PCode={Project.DB.SQLTextString(WRDBPCode, 10)}) 
+                            INSERT INTO {Project.FullTableName(clsProject.enumTableTypes.PCodes)} (PCode, Anal_Name, Create_Update) 
                             VALUES (
                                 {Project.DB.SQLTextString(WRDBPCode, 10)},
                                 {Project.DB.SQLTextString("New SCADA parameter")},

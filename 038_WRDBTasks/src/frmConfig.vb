@@ -41,7 +41,7 @@ Public Class frmConfig
             txtMailUsername.Text = .UserName
             txtMailPassword.Text = .Password
             txtRecipientList.Text = .ToList
-            chkAutoStart.Checked = GetKey(enumTaskKey.RunWRDBTasks, False, Nothing)
+            chkAutoStart.Checked = GetKey(enumTaskKey.RunWRDBTasks, CStr(False), Nothing)
         End With
     End Sub
 
@@ -62,14 +62,14 @@ Public Class frmConfig
             .Password = txtMailPassword.Text
             .ToList = txtRecipientList.Text
 
-            SetKey(enumTaskKey.EMailActivated, .EnableEMails, Nothing)
+            SetKey(enumTaskKey.EMailActivated, CStr(.EnableEMails), Nothing)
             SetKey(enumTaskKey.EMailUsername, .FromAddress, Nothing)
             SetKey(enumTaskKey.EMailUsername, .UserName, Nothing)
             SetKey(enumTaskKey.EMailPassword, .Password, Nothing)
             SetKey(enumTaskKey.EMailURL, .URL, Nothing)
-            SetKey(enumTaskKey.EMailPort, .Port, Nothing)
+            SetKey(enumTaskKey.EMailPort, CStr(.Port), Nothing)
             SetKey(enumTaskKey.EMailToList, .ToList, Nothing)
-            SetKey(enumTaskKey.RunWRDBTasks, chkAutoStart.Checked, Nothing)
+            SetKey(enumTaskKey.RunWRDBTasks, CStr(chkAutoStart.Checked), Nothing)
 
             ' PerformClick runs the menu's own handler, so it is only invoked when the menu state
             ' and the box differ.

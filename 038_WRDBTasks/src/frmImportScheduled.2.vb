@@ -17,11 +17,11 @@ Partial Public Class frmImportScheduled
 
             With cboDatabaseType
                 .Items.Clear()
-                ' Only Access, SQL Server, SQLite3 and MySQL are offered; underscores become
+                ' Only Access, SQL Server, SQLite and MySQL are offered; underscores become
                 ' spaces, so SQL_Server shows as "SQL Server".
                 For enumDB As WRDB.DBProviders.clsDB.enumDBType = 0 To 9
                     Select Case enumDB
-                        Case WRDB.DBProviders.clsDB.enumDBType.Access, WRDB.DBProviders.clsDB.enumDBType.SQL_Server, WRDB.DBProviders.clsDB.enumDBType.SQLite3, WRDB.DBProviders.clsDB.enumDBType.MySQL
+                        Case WRDB.DBProviders.clsDB.enumDBType.Access, WRDB.DBProviders.clsDB.enumDBType.SQL_Server, WRDB.DBProviders.clsDB.enumDBType.SQLite, WRDB.DBProviders.clsDB.enumDBType.MySQL
                             Dim s As String = enumDB.ToString().Replace("_", " ")
                             .Items.Add(s)
                     End Select
@@ -102,6 +102,14 @@ Partial Public Class frmImportScheduled
         If cboConnectionName.SelectedIndex = -1 And dictImports.Count > 0 Then cboConnectionName.SelectedIndex = 0
 
     End Sub
+
+    ''' <summary>
+    ''' Mono validates every child control when a form closes, also those on the hidden panels of the
+    ''' other connection types, whose handlers assume their own type: only the visible ones are validated.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateChildren(ValidationConstraints.Visible)
+    End Function
 
     'fill screen objects from the in memory dictionary of imports
     Private Sub cboConnectionName_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboConnectionName.SelectedIndexChanged

@@ -219,8 +219,8 @@ Partial Public Class frmImportScheduled
                         WarningMsg("Unable to connect to this WRDB project.")
                         Exit Sub
                     End If
-                    ' Only scalar and vector tables are offered as destinations.
-                    For Each strName As String In objProject.GetTableList(clsProject.enumTableTypes.ftScalar, clsProject.enumTableTypes.ftVector)
+                    ' Only the data tables (master and working) are offered as destinations.
+                    For Each strName As String In objProject.GetTableList(clsProject.enumTableTypes.Master, clsProject.enumTableTypes.Working)
                         cboTableDest.Items.Add(strName)
                     Next
                     ' This restores the table saved with the connection. If it is not in this

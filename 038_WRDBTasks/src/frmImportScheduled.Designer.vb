@@ -760,7 +760,7 @@ Partial Class frmImportScheduled
         '
         Me.chkIgnoreZeros.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.chkIgnoreZeros.AutoSize = True
-        Me.tblSCADA.SetColumnSpan(Me.chkIgnoreZeros, 5)
+        Me.tblSCADA.SetColumnSpan(Me.chkIgnoreZeros, 1)
         Me.HelpProvider1.SetHelpString(Me.chkIgnoreZeros, "If checked, records with a value of 0.0 will not be imported.")
         Me.chkIgnoreZeros.Location = New System.Drawing.Point(645, 217)
         Me.chkIgnoreZeros.Margin = New System.Windows.Forms.Padding(7, 5, 3, 5)
