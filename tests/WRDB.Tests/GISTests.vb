@@ -1,0 +1,266 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports DotSpatial.Controls
+Imports DotSpatial.Data
+Imports DotSpatial.Projections
+Imports DotSpatial.Symbology
+Imports WRDB.DBProviders
+Imports WRDB.GIS
+Imports WRDB.Project
+Imports Xunit
+
+''' <summary>
+''' The GIS window (031) over point shapefiles the tests write, and over a small PostgreSQL
+''' project (database wrdb031) with stations and results.
+''' </summary>
+<Collection("GIS")>
+Public Class GISTests
+
+    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "GISTests_" & Guid.NewGuid.ToString("N"))).FullName
+
+#Region "Helpers"
+
+    ''' <summary>A field, property or method (by name) of the form's own, non-public members.</summary>
+    Private Shared Function Get_(o As Object, Name As String) As Object
+        Dim t As Type = If(TypeOf o Is Type, CType(o, Type), o.GetType)
+        Dim f = t.GetField(Name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If f IsNot Nothing Then Return f.GetValue(If(TypeOf o Is Type, Nothing, o))
+        Return t.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
+    End Function
+
+    Private Shared Function Call_(o As Object, Name As String, ParamArray Args() As Object) As Object
+        Dim t As Type = If(TypeOf o Is Type, CType(o, Type), o.GetType)
+        Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).
+                  First(Function(x) x.Name = Name AndAlso x.GetParameters.Length = Args.Length)
+        Return m.Invoke(If(TypeOf o Is Type, Nothing, o), Args)
+    End Function
+
+    ''' <summary>Writes a WGS 1984 point shapefile with the fields Station_ID and Value.</summary>
+    Private Shared Function WritePoints(Name As String, ParamArray Points()() As Object) As String
+        Dim fs As New FeatureSet(DotSpatial.Topology.FeatureType.Point)
+        fs.DataTable.Columns.Add("Station_ID", GetType(String))
+        fs.DataTable.Columns.Add("Value", GetType(Double))
+        For Each p In Points
+            Dim f As IFeature = fs.AddFeature(New DotSpatial.Topology.Point(CDbl(p(1)), CDbl(p(2))))
+            f.DataRow("Station_ID") = p(0)
+            f.DataRow("Value") = p(3)
+        Next
+        fs.Projection = KnownCoordinateSystems.Geographic.World.WGS1984
+        Dim FileName As String = Path.Combine(Dir, Name & ".shp")
+        fs.SaveAs(FileName, True)
+        Return FileName
+    End Function
+
+    Private Shared Function Rectangle(Name As String, MinX As Double, MinY As Double, MaxX As Double, MaxY As Double) As String
+        Dim fs As New FeatureSet(DotSpatial.Topology.FeatureType.Polygon)
+        fs.AddFeature(New DotSpatial.Topology.Polygon({New DotSpatial.Topology.Coordinate(MinX, MinY), New DotSpatial.Topology.Coordinate(MinX, MaxY),
+                                                      New DotSpatial.Topology.Coordinate(MaxX, MaxY), New DotSpatial.Topology.Coordinate(MaxX, MinY), New DotSpatial.Topology.Coordinate(MinX, MinY)}))
+        fs.Projection = KnownCoordinateSystems.Geographic.World.WGS1984
+        Dim FileName As String = Path.Combine(Dir, Name & ".shp")
+        fs.SaveAs(FileName, True)
+        Return FileName
+    End Function
+
+    ''' <summary>
+    ''' Runs Body on an STA thread that is, for its run, the WinForms thread of the process, as the
+    ''' program's own UI thread is: Mono's WindowsFormsSynchronizationContext sends every callback
+    ''' (frmGIS.WriteProgress) to one control, made by the first thread that made any control, and
+    ''' that is another test's thread here.
+    ''' </summary>
+    Private Shared Sub OnUIThread(Body As Action)
+        Dim err As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim fld As FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.Static Or BindingFlags.NonPublic)
+                                Dim Old As Object = fld?.GetValue(Nothing)
+                                Try
+                                    If fld IsNot Nothing Then
+                                        Dim c As New Control
+                                        c.CreateControl()
+                                        fld.SetValue(Nothing, c)
+                                    End If
+                                    Body()
+                                Catch ex As Exception
+                                    err = ex
+                                Finally
+                                    fld?.SetValue(Nothing, Old)
+                                End Try
+                            End Sub) With {.IsBackground = True}
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(50000), "The GIS window hung.")
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ''' <summary>Shows the form and waits until its Shown handler has finished (it enables the form).</summary>
+    Private Shared Sub ShowAndWait(frm As frmGIS)
+        frm.Show()
+        Dim sw = Stopwatch.StartNew
+        Do
+            Application.DoEvents()
+        Loop Until frm.Enabled OrElse sw.Elapsed.TotalSeconds > 45
+        Assert.True(frm.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' The project: stations S1 (-84, 33) and S2 (-83, 34), and DO results over two years in the
+    ''' temporary data table, selected by this user.
+    ''' </summary>
+    Private Shared ReadOnly Project As New Lazy(Of clsProject)(
+        Function()
+            clsApplicationSettings.SetTempAppDataPath(Path.Combine(Dir, "AppData"))
+            Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "wrdb031", "postgres", "postgres")
+            Try : db.CreateDatabase("wrdb031") : Catch ex As ApplicationException : End Try
+            Dim p As New clsProject("Test031", True)
+            p.CreateTempProject(db)
+            For Each t In {clsProject.enumTableTypes.Temporary, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes}
+                If p.TableExists(t) Then p.DeleteTable(p.TableName(t))
+                Assert.True(p.CreateTable(t))
+            Next
+            ' The summary SQL is written with the date and rounding functions of Access and SQL
+            ' Server; these give PostgreSQL the same.
+            db.ExecuteNonQuery("CREATE OR REPLACE FUNCTION round(double precision, integer) RETURNS double precision AS 'SELECT round($1::numeric, $2)::double precision' LANGUAGE sql IMMUTABLE")
+            db.ExecuteNonQuery("CREATE OR REPLACE FUNCTION year(timestamp) RETURNS integer AS 'SELECT extract(year FROM $1)::integer' LANGUAGE sql IMMUTABLE")
+            db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Type, Latitude, Longitude) VALUES ('S1','Lake',33,-84), ('S2','River',34,-83)")
+            db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Anal_Name) VALUES ('DO','Dissolved oxygen')")
+            clsApplicationSettings.UserName = "GIS"
+            Dim n As Integer = 0
+            For Each r In {("S1", "2020-06-01", 4.0), ("S1", "2020-07-01", 8.0), ("S1", "2021-06-01", 10.0), ("S2", "2020-06-01", 2.0), ("S2", "2021-06-01", 6.0)}
+                n += 1
+                db.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) VALUES ({1},'{2}','{3}','DO',{4},'GIS')", clsProject.TempData, n, r.Item1, r.Item2, r.Item3))
+            Next
+            Return p
+        End Function)
+
+#End Region
+
+    <Fact>
+    Public Sub AddsShapefileLayerShowsItsAttributesAndRefusesOtherFiles()
+        Using frm As New frmGIS()
+            Dim Map As Map = Get_(frm, "GISMap")
+            Dim FileName As String = WritePoints("points", {"A", -84.0, 33.0, 1.5}, {"B", -83.0, 34.0, 2.5})
+            Assert.True(Call_(frm, "AddLayer", FileName, Nothing, True))
+            Dim lyr As FeatureLayer = Map.Layers(0)
+            Assert.Equal("points", lyr.LegendText)
+            Assert.Equal({"A", "B"}, lyr.DataSet.DataTable.Rows.Cast(Of DataRow).Select(Function(r) r("Station_ID")))
+            Using tbl As New frmTable(lyr.LegendText, lyr.DataSet.DataTable)
+                tbl.Show()
+                Assert.Equal(2.5, CDbl(CType(Get_(tbl, "dgTable"), DataGridView).Rows(1).Cells("Value").Value))
+            End Using
+
+            ' A file that is no shapefile is refused and leaves the map as it was.
+            Dim Bad As String = Path.Combine(Dir, "notes.shp")
+            File.WriteAllText(Bad, "not a shapefile")
+            Assert.False(Call_(frm, "AddLayer", Bad, Nothing, True))
+            Assert.Equal(1, Map.Layers.Count)
+
+            Call_(frm, "mnuLayerRemove_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, Map.Layers.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StationValuesFollowTheStatisticAndAggregation()
+        OnUIThread(AddressOf StationValues)
+    End Sub
+
+    Private Sub StationValues()
+        Using frm As New frmGIS(Project.Value, "", clsProject.TempData, frmGIS.enumMode.ViewData, New List(Of String), "", clsProject.enumGisOutputOption.None)
+            ShowAndWait(frm)
+            Dim Stations As MapPointLayer = Get_(frm, "WRDBStationsLayer")
+            Dim Value = Function(id As String, fld As String) Stations.DataSet.DataTable.Select(String.Format("Station_ID='{0}'", id))(0)(fld)
+
+            ' Period of record, mean of each station's results
+            Assert.Equal(22 / 3, CDbl(Value("S1", "AvgResult")), 6)
+            Assert.Equal(4.0, CDbl(Value("S2", "AvgResult")))
+            Dim cboStatistic As ComboBox = Get_(frm, "cboStatistic")
+            cboStatistic.SelectedIndex = 2 ' Maximum
+            Assert.Equal(10.0, CDbl(Value("S1", "MaxResult")))
+
+            ' The map colours the stations by the chosen statistic over the range of values.
+            Dim Scheme As PointScheme = Stations.Symbology
+            Assert.Contains(Scheme.GetCategories, Function(c) c.FilterExpression.StartsWith("[MaxResult] >= 2 "))
+
+            ' Annual aggregation: one step a year, each showing that year's values.
+            Dim cboAggregation As ComboBox = Get_(frm, "cboAggregation")
+            cboAggregation.SelectedIndex = 6
+            Dim trk As TrackBar = Get_(frm, "trkAnim")
+            Assert.Equal(1, trk.Maximum)
+            trk.Value = 0
+            Assert.Equal(8.0, CDbl(Value("S1", "MaxResult")))
+            trk.Value = 1
+            Assert.Equal(10.0, CDbl(Value("S1", "MaxResult")))
+            Assert.Equal(6.0, CDbl(Value("S2", "MaxResult")))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ColourSchemeSpansTheValuesAndGreysOutOfRange()
+        Dim Colors() As Color = {Color.LightGray, Color.Green, Color.Yellow, Color.Red, Color.White}
+        Dim Gradient = Function(v As Single, mn As Double, mx As Double) CType(Call_(GetType(frmGIS), "GradientColor", v, Colors, False, mn, mx), Color)
+        Assert.Equal(Color.Green.ToArgb, Gradient(0, 0, 1).ToArgb)
+        Assert.Equal(Color.White.ToArgb, Gradient(1, 0, 1).ToArgb)
+        Assert.Equal(Color.LightGray, Gradient(0.5, 0, 0.4))
+
+        Using frm As New frmGIS()
+            Dim fi As FieldInfo = GetType(frmGIS).GetField("AnimationInfo", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim Info As ValueType = CType(fi.GetValue(frm), ValueType)
+            For Each kv In {("Colors", CObj(Colors)), ("MinValue", 0.0), ("MaxValue", 10.0), ("NumCategories", 5)}
+                Info.GetType.GetField(kv.Item1).SetValue(Info, kv.Item2)
+            Next
+            fi.SetValue(frm, Info)
+            Dim Scheme As PointScheme = Call_(frm, "StationsScheme", "AvgResult")
+            Dim Cats = Scheme.GetCategories
+            Assert.Equal(6, Cats.Count)
+            Assert.Equal("0.00-2.00", Cats(0).LegendText)
+            Assert.Equal("8.00-10.00", Cats(4).LegendText)
+            Assert.Equal(Color.Green.ToArgb, CType(Cats(0).Symbolizer, PointSymbolizer).GetFillColor.ToArgb)
+            Assert.Equal("[AvgResult] IS NULL", Cats(5).FilterExpression)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GridCellsTakeTheNearestStationValuesAndClipKeepsCellsInside()
+        Using frm As New frmGIS()
+            Dim Map As Map = Get_(frm, "GISMap")
+            Dim Points As String = WritePoints("gridpts", {"A", 0.0, 0.0, 10.0}, {"B", 10.0, 0.0, 20.0}, {"C", 10.0, 10.0, 30.0}, {"D", 0.0, 10.0, 40.0})
+            Assert.True(Call_(frm, "AddLayer", Points, Nothing, True))
+            Dim Grid As New clsGrid(Map.Layers(0), "Value", Path.Combine(Dir, "grid.shp"), clsGrid.enumCellSizeOption.NumCells, 4, clsGrid.enumInterpMethod.IDW,
+                                    1, 0, 1, False, 0.001, 1000, 5, Nothing, False)
+            Dim lyrGrid As FeatureLayer = Grid.CreateGrid()
+            Grid.ComputeWeights(False)
+            Grid.UpdateGrid("Value")
+            Assert.Equal(25, lyrGrid.DataSet.Features.Count)
+            ' With one neighbour each cell takes the value of the station nearest its centre.
+            For Each f As IFeature In lyrGrid.DataSet.Features
+                Dim c = f.Centroid
+                Dim Expected As Double = If(c.X < 5, If(c.Y < 5, 10, 40), If(c.Y < 5, 20, 30))
+                Assert.Equal(Expected, CDbl(f.DataRow("Result")))
+            Next
+
+            ' Clipping by a polygon over the lower half keeps only the cells wholly inside it.
+            Assert.True(Call_(frm, "AddLayer", Rectangle("clip", -1, -1, 13, 5.5), Nothing, True))
+            Dim lyrClip As PolygonLayer = Map.Layers.Cast(Of ILayer).First(Function(l) l.LegendText = "clip")
+            Call_(GetType(clsGrid), "ClipWithPolygon", lyrGrid, lyrClip)
+            Assert.Equal(10, lyrGrid.DataSet.Features.Count)
+            Assert.All(lyrGrid.DataSet.Features, Sub(f) Assert.True(f.Envelope.MaxY <= 5.5))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UTMProjectionMovesTheLayersIntoTheZone()
+        Using frm As New frmGIS()
+            Dim Map As Map = Get_(frm, "GISMap")
+            Assert.True(Call_(frm, "AddLayer", WritePoints("utm", {"A", -84.0, 33.0, 1.0}), Nothing, True))
+            ' What Tools | Projection | UTM does once zone 17 is chosen
+            Map.MapFrame.Projection = KnownCoordinateSystems.Projected.UtmNad1983.GetProjection("NAD1983UTMZone17N")
+            Call_(frm, "SetExtentsAndReproject")
+            Dim c = CType(Map.Layers(0), FeatureLayer).DataSet.Features(0).Coordinates(0)
+            Assert.Equal(219700, c.X, 0)
+            Assert.Equal(3655286, c.Y, 0)
+        End Using
+    End Sub
+
+End Class
