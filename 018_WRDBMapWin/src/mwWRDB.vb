@@ -104,10 +104,10 @@ Public Class mwWRDB
                 System.Windows.Forms.Application.UseWaitCursor = False
 
             Else 'Activate
-                ' Reads the stored install folder from the per-user VB settings under REGAPP; the
-                ' default folder is used when none has been saved.
+                ' Reads the install folder that WRDB (clsWRDB.New) saves in the per-user VB settings
+                ' under its version; the default folder is used when none has been saved.
                 Dim wrdbDLLpath As String =
-                    GetSetting(REGAPP, "Defaults", "DLL Path", "C:\Program Files\Water Resources Database 5.0")
+                    GetSetting("WRDB6", "Defaults", "DLL Path " & My.Application.Info.Version.ToString(2), "C:\Program Files\Water Resources Database 5.0")
 #If DEBUG Then
                 My.User.InitializeWithWindowsUser()
                 If System.Diagnostics.Debugger.IsAttached And My.User.Name.Contains("DEVUSER") Then
@@ -135,7 +135,8 @@ Public Class mwWRDB
                     Exit Sub
                 End If
 
-                WRDB.MapWin = pMapWin
+                ' MapWin is a member of WRDBLib's clsWRDB, not of the interface, so it is set by name.
+                CallByName(WRDB, "MapWin", CallType.Set, pMapWin)
                 With WRDB
                     Dim mainForm As System.Windows.Forms.Form = .GetMainFormMW()
                     ' The form is hidden and pending messages processed before its controls are

@@ -20,6 +20,10 @@ Public Class clsDataRecord
     Public Property QCode As Object
     Public Property CreateUpdate As Object
     Public Property Owner As Object
+    ''' <summary>The record's number in its table, where it has one.</summary>
+    Public Property RecID As Object
+    ''' <summary>A mark the caller sets on the record (e.g. selected for an edit).</summary>
+    Public Property Tag As Object
 
     Public Sub New()
     End Sub

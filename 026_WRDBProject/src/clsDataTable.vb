@@ -97,12 +97,37 @@ Public Class clsDataTable
         Return Records
     End Function
 
+    ''' <summary>Distinct values of a field over the records meeting WhereClause (SQL, without WHERE), in order.</summary>
+    Public Function SelectDistinctRecords(ByVal FieldName As String, ByVal WhereClause As String) As List(Of String)
+        Dim Values As New List(Of String)
+        Dim dr As DbDataReader = Project.DB.ExecuteReader(Trans, String.Format("SELECT DISTINCT {0} FROM {1}{2} ORDER BY {0}", FieldName, Project.FullTableName(TableName),
+                                                                               If(WhereClause = "", "", " WHERE " & WhereClause)))
+        While dr IsNot Nothing AndAlso dr.Read()
+            If Not dr.IsDBNull(0) Then Values.Add(dr.GetValue(0).ToString)
+        End While
+        If dr IsNot Nothing Then dr.Close()
+        If Trans Is Nothing Then Project.DB.CloseConnection()
+        Return Values
+    End Function
+
+    ''' <summary>The number of records meeting WhereClause (SQL, without WHERE).</summary>
+    Public Function GetCount(ByVal WhereClause As String) As Integer
+        Return CInt(TestNull(Project.DB.ExecuteScalar(Trans, String.Format("SELECT COUNT(*) FROM {0}{1}", Project.FullTableName(TableName), If(WhereClause = "", "", " WHERE " & WhereClause))), 0))
+    End Function
+
+    ''' <summary>Deletes the records meeting WhereClause (SQL, without WHERE), within the transaction.</summary>
+    Public Function DeleteRecords(ByVal WhereClause As String) As Integer
+        BeginTransaction()
+        Return Project.DB.ExecuteNonQuery(Trans, String.Format("DELETE FROM {0}{1}", Project.FullTableName(TableName), If(WhereClause = "", "", " WHERE " & WhereClause)))
+    End Function
+
     ''' <summary>Ends the transaction (Abort rolls back one still open) and, if asked, closes the connection.</summary>
     Public Sub Close(ByVal EndTransaction As enumEndTransaction, Optional ByVal CloseConnection As Boolean = False)
         If cmdInsert IsNot Nothing Then cmdInsert.Dispose() : cmdInsert = Nothing
         NextRecID = -1
         If Trans IsNot Nothing Then
             Project.DB.EndTransaction(Trans, If(EndTransaction = enumEndTransaction.Commit, clsDB.enumEndTransaction.Commit, clsDB.enumEndTransaction.Rollback))
+            Trans = Nothing
         End If
         If CloseConnection Then Project.DB.CloseConnection()
     End Sub

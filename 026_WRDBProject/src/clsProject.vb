@@ -35,6 +35,10 @@ Public Class clsProject
         Tracking
         Journal
         Settings
+        ''' <summary>A browser whose table type is not known yet (it shows the query table).</summary>
+        Undefined = -1
+        ''' <summary>A table of a database outside the project.</summary>
+        External = -2
     End Enum
 
     ''' <summary>Roles of the project's users, lowest first (see IsMinUserRole).</summary>
@@ -50,6 +54,7 @@ Public Class clsProject
         Form
         Table
         View
+        GuaranteeUnique
     End Enum
 
     Public Enum enumDesktopGraphicOption
@@ -86,6 +91,23 @@ Public Class clsProject
 
     Public Enum enumUnitSource
         PCode
+    End Enum
+
+    Public Enum enumDataCheckOption
+        None
+        Integrity
+        Duplicates
+    End Enum
+
+    Public Enum enumDisplayRecordCount
+        Never
+        Always
+        Queries_Only
+    End Enum
+
+    Public Enum enumReportLanguage
+        English
+        Spanish
     End Enum
 
 #End Region
@@ -202,10 +224,16 @@ Public Class clsProject
     ''' <summary>The templates of every table type, in enumTableTypes order (see CreateTableTemplates).</summary>
     Public Property dsWRDB As DataSet
 
-    Public ReadOnly Property HasTablePermissions As Boolean
+    Private _HasTablePermissions As Boolean? = Nothing
+    ''' <summary>Asks the database unless set (the preferences form keeps the answer it got).</summary>
+    Public Property HasTablePermissions As Boolean
         Get
+            If _HasTablePermissions.HasValue Then Return _HasTablePermissions.Value
             Return DB IsNot Nothing AndAlso DB.HasTablePermissions()
         End Get
+        Set(value As Boolean)
+            _HasTablePermissions = value
+        End Set
     End Property
 
 #End Region
@@ -219,16 +247,21 @@ Public Class clsProject
     ''' <summary>
     ''' Opens the project listed under this name in the workspace file, reading its connection and
     ''' its settings. A temporary project is not looked up: CreateTempProject gives it its database.
+    ''' A name not listed yet is a new project, without a database until the caller gives it one
+    ''' (the main program's New Project sets it in the preferences form and saves it).
     ''' </summary>
-    ''' <exception cref="ArgumentException">The project is not listed in the workspace file.</exception>
     Public Sub New(ByVal ProjectName As String, Optional ByVal IsTempProject As Boolean = False)
         Name = ProjectName
         CreateTableTemplates()
         If IsTempProject Then Exit Sub
 
-        If Not clsConnections.ProjectExists(ProjectName) Then
-            Throw New ArgumentException(String.Format("The project '{0}' is not listed in the workspace file.", ProjectName))
-        End If
+        Dim Listed As Boolean = False
+        Try
+            Listed = clsConnections.ProjectExists(ProjectName)
+        Catch ex As FileNotFoundException
+            ' No workspace file yet: no project is listed.
+        End Try
+        If Not Listed Then Exit Sub
         clsConnections.GetProjectInfo(Me)
         If DB IsNot Nothing Then
             Dim Settings As New clsProjectSettings(Me)
@@ -363,6 +396,7 @@ Public Class clsProject
         End Using
         dsWRDB = New DataSet("WRDB")
         For Each t As enumTableTypes In [Enum].GetValues(GetType(enumTableTypes))
+            If t < 0 Then Continue For
             dsWRDB.Tables.Add(Templates(t.ToString))
         Next
     End Sub

@@ -202,6 +202,8 @@ Public Module modSettings
         SelAddition
         SelectSQL
         UnselectedView
+        IsFirstRun
+        DateSelectedRefreshed
 
     End Enum    'enumKey
 

@@ -307,6 +307,16 @@ Public Class clsWRDBImport
         End Get
     End Property
 
+    ''' <summary>
+    ''' The import's folder in the temporary path (ending in a separator), where a caller looks for support-table files
+    ''' named after their tables. This import adds missing codes to the support tables itself, so it leaves none there.
+    ''' </summary>
+    Public ReadOnly Property PrivateDir As String
+        Get
+            Return Path.Combine(clsProject.TempPath, "WRDBImport") & Path.DirectorySeparatorChar
+        End Get
+    End Property
+
     ''' <summary>Writes a line to the import log and to the progress window.</summary>
     Private Sub AddLog(ByVal TextFormat As String, ByVal ParamArray Args() As Object)
         Dim Text As String = String.Format(TextFormat, Args)

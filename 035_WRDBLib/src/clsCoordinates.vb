@@ -187,9 +187,12 @@ Public Class clsCoordinates
                 Lon = -Math.Abs(Lon)
             End If
             Dim Lam_0 As Double = Zone * 6 - 183
-            Dim t1 As Double = Math.Sinh(Atanh(Math.Sin(Lat) - 2 * Math.Sqrt(n) / (1 + n) * Atanh(2 * Math.Sqrt(n) / (1 + n) * Math.Sin(Lat))))
-            Dim xi_ As Double = Math.Atan(t1 / Math.Cos(Lon - Lam_0))
-            Dim eta_ As Double = Atanh(Math.Sin(Lon - Lam_0) / Math.Sqrt(1 + t1 ^ 2))
+            ' The series take radians; latitude and longitude are given in degrees.
+            Dim Phi As Double = Lat * Math.PI / 180
+            Dim Lam As Double = (Lon - Lam_0) * Math.PI / 180
+            Dim t1 As Double = Math.Sinh(Atanh(Math.Sin(Phi)) - 2 * Math.Sqrt(n) / (1 + n) * Atanh(2 * Math.Sqrt(n) / (1 + n) * Math.Sin(Phi)))
+            Dim xi_ As Double = Math.Atan(t1 / Math.Cos(Lam))
+            Dim eta_ As Double = Atanh(Math.Sin(Lam) / Math.Sqrt(1 + t1 ^ 2))
             Dim C_ As Double = 1
             Dim D_ As Double = 0
             For j = 1 To 3

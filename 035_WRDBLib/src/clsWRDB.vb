@@ -65,6 +65,11 @@ Public Class clsWRDB
 
     Public Property RunWithIDE As Boolean = False
 
+    ''' <summary>
+    ''' The MapWindow host (its IMapWin), set by the MapWindow plug-in before GetMainFormMW.
+    ''' </summary>
+    Public Property MapWin As Object
+
     Public Property EnableMessaging As Boolean = True
 
     'Show Splash - Main Form - Close Splash
@@ -103,10 +108,12 @@ Public Class clsWRDB
             PromptJournal = [Enum].Parse(GetType(enumJournalPrompt), clsApplicationSettings.GetKey(modSettings.enumKey.PromptJournal, enumJournalPrompt.Validate_Transfer.ToString))
             ' Margins are in hundredths of an inch, so the default "100" gives one inch on
             ' each side.
-            PrintDoc.DefaultPageSettings.Margins.Left = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin1, "100")
-            PrintDoc.DefaultPageSettings.Margins.Right = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin2, "100")
-            PrintDoc.DefaultPageSettings.Margins.Top = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin3, "100")
-            PrintDoc.DefaultPageSettings.Margins.Bottom = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin4, "100")
+            If PrintDoc.PrinterSettings.IsValid Then ' without a printer (Mono) the page settings can't be read
+                PrintDoc.DefaultPageSettings.Margins.Left = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin1, "100")
+                PrintDoc.DefaultPageSettings.Margins.Right = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin2, "100")
+                PrintDoc.DefaultPageSettings.Margins.Top = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin3, "100")
+                PrintDoc.DefaultPageSettings.Margins.Bottom = clsApplicationSettings.GetKey(modSettings.enumKey.PageMargin4, "100")
+            End If
             ' Val reads the text without regard to culture, so "8.25" becomes 8.25. Empty or
             ' non-numeric text gives 0, which the Font constructor rejects.
             GridFont = New Font(clsApplicationSettings.GetKey(modSettings.enumKey.GridFontName, "Tahoma"), CSng(Val(clsApplicationSettings.GetKey(modSettings.enumKey.GridFontSize, "8.25"))))
@@ -139,10 +146,10 @@ Public Class clsWRDB
             ErrorMsg(, excep)
         End Try
     End Sub
-    Public Function GetMainFormMW() As Form
+    Public Function GetMainFormMW() As Form Implements Interfaces.clsWRDB.GetMainFormMW
         IsMWForm = True
 
-        MainFormMW = Nothing
+        MainFormMW = New frmMain
 
         MainFormMW.Visible = False
 
@@ -218,10 +225,10 @@ Public Class clsWRDB
         MainForm.ShowDialog()
     End Sub
 
-    Public Sub ShowMainFormMW()
+    Public Sub ShowMainFormMW() Implements Interfaces.clsWRDB.ShowMainFormMW
         'To show the main form for use in a parent window.
     End Sub
-    Public Sub CloseMainFormMW()
+    Public Sub CloseMainFormMW() Implements Interfaces.clsWRDB.CloseMainFormMW
         If MainForm IsNot Nothing Then MainForm.Close()
         MainFormMW = Nothing
         MainForm = Nothing
@@ -257,7 +264,7 @@ Public Class clsWRDB
         Try
             ' A database error here is reported only as a warning, but it skips every settings
             ' save that follows.
-            If Project IsNot Nothing Then Project.SaveUserInfo(clsUserInfo.enumStatus.LoggedOff)
+            If Project IsNot Nothing Then Project.SaveUserInfo(clsUserInfo.enumStatus.Closed)
 
             clsApplicationSettings.SetKey(modSettings.enumKey.ShowStartup, ShowStartup.ToString)
             clsApplicationSettings.SetKey(modSettings.enumKey.ShowNewProject, ShowNewProject.ToString)
@@ -269,10 +276,12 @@ Public Class clsWRDB
 
             clsApplicationSettings.SetKey(modSettings.enumKey.PromptJournal, PromptJournal.ToString)
             clsApplicationSettings.SetKey(modSettings.enumKey.UserName, clsApplicationSettings.UserName)
-            clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin1, PrintDoc.DefaultPageSettings.Margins.Left.ToString)
-            clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin2, PrintDoc.DefaultPageSettings.Margins.Right.ToString)
-            clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin3, PrintDoc.DefaultPageSettings.Margins.Top.ToString)
-            clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin4, PrintDoc.DefaultPageSettings.Margins.Bottom.ToString)
+            If PrintDoc.PrinterSettings.IsValid Then
+                clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin1, PrintDoc.DefaultPageSettings.Margins.Left.ToString)
+                clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin2, PrintDoc.DefaultPageSettings.Margins.Right.ToString)
+                clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin3, PrintDoc.DefaultPageSettings.Margins.Top.ToString)
+                clsApplicationSettings.SetKey(modSettings.enumKey.PageMargin4, PrintDoc.DefaultPageSettings.Margins.Bottom.ToString)
+            End If
 
             ' _GridFont is Nothing if the constructor failed before creating the font. In that
             ' case the previously saved font name and size are left unchanged.

@@ -77,7 +77,7 @@ Public Class frmArchive
         End If
 
         ' Validated records are only offered from a Working table.
-        If modWRDB.ActiveTableType <> enumTableTypes.WorkingTable Then
+        If modWRDB.ActiveTableType <> enumTableTypes.Working Then
             lnkValidated.Enabled = False
         End If
 

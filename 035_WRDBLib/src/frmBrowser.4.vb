@@ -158,7 +158,7 @@ Partial Public Class frmBrowser
 #Region " Methods "
     Private Sub SetupForm()
         Try
-            If (MyTableType = clsProject.enumTableTypes.Query) Then
+            If (MyTableType = clsProject.enumTableTypes.Temporary) Then
                 'deal with select query form
                 Me.Text = "Opening selected data table..."
 
@@ -167,7 +167,7 @@ Partial Public Class frmBrowser
                 txtSQLString.Visible = True
                 dgBrowser.Height = (txtSQLString.Top - dgBrowser.Top * 2)
 
-                Dim strSQL As String = FormatSQL(clsApplicationSettings.GetKey(enumKey.SQLString, "No Prior SQL String!"), True)
+                Dim strSQL As String = FormatSQL(clsApplicationSettings.GetKey(enumKey.LastQuerySQL, "No Prior SQL String!"), True)
                 ' The check is case-sensitive. A saved SQL string with no WHERE means nothing was
                 ' filtered.
                 If (strSQL.IndexOf("WHERE") = -1) Then
@@ -254,13 +254,13 @@ Partial Public Class frmBrowser
     Public Function GetRecordCount() As Integer
         ' An empty owner argument counts all owners. Query tables are also limited to rows
         ' selected by the current user.
-        Return MyProject.GetRecordCount(MyTableName, IIf(ShowAllOwnerRecords, "", clsApplicationSettings.UserName), IIf(MyTableType = clsProject.enumTableTypes.Query, clsApplicationSettings.UserName, ""))
+        Return MyProject.GetRecordCount(MyTableName, IIf(ShowAllOwnerRecords, "", clsApplicationSettings.UserName), IIf(MyTableType = clsProject.enumTableTypes.Temporary, clsApplicationSettings.UserName, ""))
     End Function
 
     Public Function GetEditableRecordCount() As Integer
         ' All owners' records count as editable only when all are shown and the user is at least a
         ' ProjectManager.
-        Return MyProject.GetRecordCount(MyTableName, IIf(ShowAllOwnerRecords And MyProject.IsMinUserRole(clsProject.enumRoles.ProjectManager), "", clsApplicationSettings.UserName), IIf(MyTableType = clsProject.enumTableTypes.Query, clsApplicationSettings.UserName, ""))
+        Return MyProject.GetRecordCount(MyTableName, IIf(ShowAllOwnerRecords And MyProject.IsMinUserRole(clsProject.enumRoles.ProjectManager), "", clsApplicationSettings.UserName), IIf(MyTableType = clsProject.enumTableTypes.Temporary, clsApplicationSettings.UserName, ""))
     End Function
 
     Public Function GetSelectedRecordCount() As Integer
@@ -310,12 +310,12 @@ Partial Public Class frmBrowser
                 ' user's own or unowned rows are loaded. Query tables are always limited to rows
                 ' the current user selected.
                 If ShowAllOwnerRecords And (Not AllowEditing OrElse Not (.IsLoggedIn OrElse .IsMinUserRole(clsProject.enumRoles.ProjectManager))) Then
-                    If MyTableType = clsProject.enumTableTypes.Query Then
+                    If MyTableType = clsProject.enumTableTypes.Temporary Then
                         strWhere = String.Format("WHERE Selected_By = '{0}'", strUser)
                     End If
                 Else
                     strWhere = String.Format("WHERE (Owner = '{0}' OR Owner IS NULL)", strUser)
-                    If MyTableType = clsProject.enumTableTypes.Query Then
+                    If MyTableType = clsProject.enumTableTypes.Temporary Then
                         strWhere &= String.Format(" AND Selected_By = '{0}'", strUser)
                     End If
                 End If
@@ -385,7 +385,7 @@ Partial Public Class frmBrowser
                 Try
                     ' Headings are set only for real tables, not queries. A failure here is only a
                     ' warning, so the data still shows.
-                    If MyTableType <> clsProject.enumTableTypes.Query Then .SetTableHeadings(dtBrowser)
+                    If MyTableType <> clsProject.enumTableTypes.Temporary Then .SetTableHeadings(dtBrowser)
                 Catch ex As Exception
                     WarningMsg(ex.Message, "", Nothing, False, "WRDB Warning")
                 End Try
@@ -416,10 +416,10 @@ Partial Public Class frmBrowser
                 End If
                 Me.Text = String.Format("{0} [Master Table{1}{2}]", MyTableName, strProject, strIsDefault)
                 If MainForm.AllowEditMaster Then Me.Text &= " (Editing Allowed)"
-            Case clsProject.enumTableTypes.Query
+            Case clsProject.enumTableTypes.Temporary
                 ' QueryOption 0, 1 and 2 map to View, Table and Subquery; the +1 is needed because
                 ' Choose is 1-based. A missing last-used date shows as 1/1/1900.
-                Me.Text = String.Format("Selected from {0} at {1} ({2})", clsApplicationSettings.GetKey(enumKey.SQLLastTable, ""), MyCDate(clsApplicationSettings.GetKey(enumKey.SQLDateLastUsed, "1/1/1900")).ToString(MyDateTimeFormat), Choose(MyProject.QueryOption + 1, "View", "Table", "Subquery"))
+                Me.Text = String.Format("Selected from {0} at {1} ({2})", clsApplicationSettings.GetKey(enumKey.LastQueryTable, ""), MyCDate(clsApplicationSettings.GetKey(enumKey.LastQueryTime, "1/1/1900")).ToString(MyDateTimeFormat), Choose(MyProject.QueryOption + 1, "View", "Table", "Subquery"))
             Case clsProject.enumTableTypes.External
                 ' Temporary tables keep their existing caption. Otherwise the caption given
                 ' through SetCaption(String) is used, or the table name if none was given.

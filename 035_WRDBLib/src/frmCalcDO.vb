@@ -9,7 +9,7 @@ Imports WRDB.Project.clsDataRecord
 Imports WRDB.Lib.modWRDB
 Imports WRDB.Lib.modCommon
 Imports WRDB.Lib.frmJournal
-Imports WRDB.Lib.frmCalc
+Imports WRDB.Lib.frmCalcTimeSeries
 Imports WRDB.Lib.modHelp
 
 Public Class frmCalcDO
@@ -63,7 +63,7 @@ Public Class frmCalcDO
 
                 Dim DataTable As New clsDataTable(Project, TableName)
                 ' The transaction starts before the confirmation prompt. The outer Finally closes
-                ' the table with DoNothing whether the user confirms or cancels.
+                ' the table with Abort whether the user confirms or cancels.
                 DataTable.BeginTransaction()
                 Try
                     With Project.DataSet.Tables("CrossTab")
@@ -122,7 +122,7 @@ Public Class frmCalcDO
                                             If Not DataTable.InsertRecord(DataRecord) Then
                                                 WarningMsg("Unable to update table.")
                                                 ' Leaving here skips the commit, and both Finally
-                                                ' blocks then close the table with DoNothing.
+                                                ' blocks then close the table with Abort.
                                                 Exit Sub
                                             End If
                                         End If
@@ -131,12 +131,12 @@ Public Class frmCalcDO
                                 Next
                                 ' Commit only after every row has been inserted.
                                 DataTable.Close(clsDataTable.enumEndTransaction.Commit)
-                                ResetEditTime()
+                                clsApplicationSettings.ResetEditTime()
 
                             Catch ex As Exception
                                 DataTable.Close(clsDataTable.enumEndTransaction.Rollback)
                             Finally
-                                DataTable.Close(clsDataTable.enumEndTransaction.DoNothing)
+                                DataTable.Close(clsDataTable.enumEndTransaction.Abort)
                             End Try
 
                             'Update the tracking records
@@ -164,7 +164,7 @@ Public Class frmCalcDO
                 Catch ex As Exception
                     Throw
                 Finally
-                    DataTable.Close(clsDataTable.enumEndTransaction.DoNothing)
+                    DataTable.Close(clsDataTable.enumEndTransaction.Abort)
                 End Try
 
             Else

@@ -218,7 +218,7 @@ Public Class frmCalcTimeSeries
             If MessageBox.Show(StringFormat("{0:N0} records will be added to your currently selected Working table.", NumAdded), "Calculate Synthetic Time Series", _
                 MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.OK Then
 
-                oDB.Close(clsDataTable.enumEndTransaction.CommitWhenComplete, True)
+                oDB.Close(clsDataTable.enumEndTransaction.Commit, True)
                 ' The edit time is reset only when the target table is the one currently active.
                 If oDB.TableName = ActiveTableName() Then
                     clsApplicationSettings.ResetEditTime()
@@ -270,7 +270,7 @@ Public Class frmCalcTimeSeries
                 If sTableName = "" Then
                     .SelectedIndex = 0
                 Else
-                    frmCalc.RefreshTableList(cbo)
+                    frmCalcTimeSeries.RefreshTableList(cbo)
                     .Text = sTableName
                 End If
             End If

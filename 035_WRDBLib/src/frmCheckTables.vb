@@ -62,7 +62,7 @@ Public Class frmCheckTables
                         For Each wrdbForm As Form In WRDBForms
                             If TypeOf wrdbForm Is frmBrowser Then
                                 Dim frm As frmBrowser = wrdbForm
-                                If frm.TableType = WRDB.Project.clsProject.enumTableTypes.WorkingSeries Or frm.TableType = WRDB.Project.clsProject.enumTableTypes.MasterSeries Then
+                                If frm.TableType = WRDB.Project.clsProject.enumTableTypes.Working Or frm.TableType = WRDB.Project.clsProject.enumTableTypes.Master Then
                                     tables.Add(frm.TableName)
                                 End If
                                 frm = Nothing
@@ -80,7 +80,7 @@ Public Class frmCheckTables
                     Dim tableType As WRDB.Project.clsProject.enumTableTypes = .GetTableType(tableName)
                     ' GetTableList can return other table types; only working and master series
                     ' tables are checked, though skipped tables still advance the progress count.
-                    If tableType = WRDB.Project.clsProject.enumTableTypes.WorkingSeries Or tableType = WRDB.Project.clsProject.enumTableTypes.MasterSeries Then
+                    If tableType = WRDB.Project.clsProject.enumTableTypes.Working Or tableType = WRDB.Project.clsProject.enumTableTypes.Master Then
                         MainForm.WriteProgressOverall(ctr, tables.Count - 1, "Searching table " & tableName)
                         ' CheckRecords returns False on a failed structure check, a cancelled
                         ' progress bar or an error, and any of these stops the whole run.

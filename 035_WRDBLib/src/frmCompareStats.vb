@@ -20,7 +20,7 @@ Public Class frmCompareStats
             Dim cboTableName As ComboBox = Choose(i, cboTableName1, cboTableName2)
             cboTableName.Sorted = True
             cboTableName.Items.Clear()
-            For Each tblName As String In Project.GetTableList(clsProject.enumTableTypes.Datasets, clsProject.enumTableTypes.Spreadsheets)
+            For Each tblName As String In Project.GetTableList(clsProject.enumTableTypes.Master, clsProject.enumTableTypes.Working)
                 cboTableName.Items.Add(tblName)
             Next
             ' Selecting the active table fires SelectedIndexChanged, which fills that dataset's

@@ -172,7 +172,7 @@ Friend Class frmConvertRecords
                                 "UPDATE {0} SET {1}={2} WHERE {1}={3} {4}",
                                 ActiveBrowser.FullTableName, FieldName, KP.Value, KP.Key,
                                 IIf((ActiveBrowser.ShowAllOwnerRecords = True And
-                                Project.IsMinUserRole(clsProject.enumRoles.Editor)), "",
+                                Project.IsMinUserRole(clsProject.enumRoles.ProjectManager)), "",
                                 String.Format("AND Owner={0}", Project.DB.SQLTextString(clsApplicationSettings.UserName))))
                         End If
                         ' A null or negative result from either query counts as failure for the

@@ -68,10 +68,10 @@ Public Class frmCopyTables
                 ' master/working type) or (Support and any type at or above Support_Table).
                 If cboTableType.Text.StartsWith("All") _
                    OrElse cboTableType.Text.StartsWith("Working") And
-                      (type = clsProject.enumTableTypes.Master_Table Or
-                       type = clsProject.enumTableTypes.Working_Table) _
+                      (type = clsProject.enumTableTypes.Master Or
+                       type = clsProject.enumTableTypes.Working) _
                    OrElse cboTableType.Text.StartsWith("Support") And _
-                          type >= clsProject.enumTableTypes.Support_Table Then
+                          type >= clsProject.enumTableTypes.Stations Then
                     lstTables.Items.Add(table_name)
                 End If
             Next

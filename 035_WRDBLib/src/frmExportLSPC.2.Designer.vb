@@ -13,7 +13,7 @@ Partial Class frmExportLSPC
     Friend WithEvents dgCrosstabProc As System.Windows.Forms.DataGridView
     Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents btnPreview As System.Windows.Forms.Button
-    Friend WithEvents TabPreview As Dotnetrix.Controls.TabControl
+    Friend WithEvents TabPreview As WRDB.Controls.TabControl
     Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
     Friend WithEvents dgTimeseries As System.Windows.Forms.DataGridView

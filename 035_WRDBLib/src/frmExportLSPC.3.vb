@@ -97,8 +97,8 @@ Partial Public Class frmExportLSPC
                 For Each Sta In Project.DB.GetRecordList("Stations", "Station_ID", "")
                     If Not lstSta.Contains(Sta) Then lstSta.Add(Sta)
                 Next
-                dgvStations.SetColumnFormat(Controls.DGVEditor.enumColumnTypes.ComboBox, 0, lstSta)
-                dgvStations.SetColumnFormat(Controls.DGVEditor.enumColumnTypes.ComboBox, 1, DB.GetRecordList("Watershed_Physical", "SubBasin", ""))
+                dgvStations.SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, 0, lstSta)
+                dgvStations.SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, 1, DB.GetRecordList("Watershed_Physical", "SubBasin", ""))
 				.AllowUserToAddRows = True
 				.AllowUserToDeleteRows = True
 				.ShowRowErrors = False
@@ -124,8 +124,8 @@ Partial Public Class frmExportLSPC
                     If Not lstPCodes.Contains(pcode) Then lstPCodes.Add(pcode)
                 Next
                 cboFlowPCode.Items.AddRange(lstPCodes.ToArray)
-                dgvPCodes.SetColumnFormat(Controls.DGVEditor.enumColumnTypes.ComboBox, 1, lstPCodes)
-                dgvPCodes.SetColumnFormat(Controls.DGVEditor.enumColumnTypes.ComboBox, 2, lstPCodes)
+                dgvPCodes.SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, 1, lstPCodes)
+                dgvPCodes.SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, 2, lstPCodes)
 
 				.AllowUserToAddRows = True
 				.AllowUserToDeleteRows = True

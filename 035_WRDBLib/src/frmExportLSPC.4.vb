@@ -149,7 +149,7 @@ Partial Public Class frmExportLSPC
                 ' Both queries order by station and then date, so each station's rows arrive
                 ' together. The fill and padding logic below depends on that order.
                 If chkStairstep.Checked Then
-                    SQL = String.Format("Select Station_ID, {3}, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({5}) GROUP BY Station_ID, {4}, PCode ORDER BY Station_ID, {4}, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.Monthly), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.Yearly), strStaList)
+                    SQL = String.Format("Select Station_ID, {3}, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({5}) GROUP BY Station_ID, {4}, PCode ORDER BY Station_ID, {4}, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.MM01YYYY), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.YYYYMM), strStaList)
                 Else
                     SQL = String.Format("Select Station_ID, Date_Time, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({3}) GROUP BY Station_ID, Date_Time, PCode ORDER BY Station_ID, Date_Time, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), strStaList)
                 End If

@@ -309,9 +309,9 @@ Partial Public Class frmExportLSPC
         Me.Close()
     End Sub
 
-    Private Sub dgvCrossTab_AfterContextMenu(sender As Object, e As ContextMenuEventArgs) _
+    Private Sub dgvCrossTab_AfterContextMenu(sender As Object, e As WRDB.Controls.ContextMenuEventArgs) _
         Handles dgvCrossTabProc.AfterContextMenu
-        If (e.ContextMenuType = ContextMenuEventArgs.ContextMenuTypeEnum.AutoCalc) Then
+        If (e.ContextMenuType = WRDB.Controls.ContextMenuEventArgs.ContextMenuTypeEnum.Fill) Then
             '  This is triggered once an auto calc routine has been run on the grid
             ApplyTableStyles()
         End If

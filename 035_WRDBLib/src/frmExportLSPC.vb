@@ -38,7 +38,7 @@ Partial Public Class frmExportLSPC
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents chkOutlier As System.Windows.Forms.CheckBox
-    Friend WithEvents TabStationStats As Dotnetrix.Controls.TabControl
+    Friend WithEvents TabStationStats As WRDB.Controls.TabControl
     Friend WithEvents TabPage14 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
     Friend WithEvents zgStationStats As ZedGraph.ZedGraphControl

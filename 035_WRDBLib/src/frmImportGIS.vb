@@ -80,7 +80,7 @@ Public Class frmImportGIS
 
             ' The user is asked for a journal description only when the journal setting is
             ' AddEntries or higher. The entry itself is always added, tagged "BASINS".
-            If modWRDB.MainWRDB.PromptJournal >= enumPromptJournal.AddEntries Then frmJournal.GetJournalDescription()
+            If modWRDB.MainWRDB.PromptJournal >= clsWRDB.enumJournalPrompt.Import Then frmJournal.GetJournalDescription()
             frmJournal.AddJournalEntry(ActiveTableName, frmJournal.enumJournalEntry.Import, _
                 ActiveBrowser.GetRecordCount - RecordCount, , "BASINS")
 
@@ -243,7 +243,7 @@ Public Class frmImportGIS
                         ' Loads the support tables the import engine wrote to PrivateDir, Stations
                         ' through Remarks in enum order. The first table that fails to import
                         ' stops the rest.
-                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Remarks
+                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Agency
                             If Project.ImportTable(Project.TableName(i), .PrivateDir & Project.TableName(i) & ".txt", True) = False Then Exit For
                         Next
                     End If
@@ -373,7 +373,7 @@ Public Class frmImportGIS
                 If .ShowPreview(Me) Then
                     If Project.ImportTable(ActiveBrowser.TableName, .DataTable, True) Then clsApplicationSettings.ResetEditTime()
                     If .ValidateSupport Then
-                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Remarks
+                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Agency
                             If Project.ImportTable(Project.TableName(i), .PrivateDir & Project.TableName(i) & ".txt", True) = False Then Exit For
                         Next
                     End If
@@ -538,7 +538,7 @@ Public Class frmImportGIS
                 If .ShowPreview(Me) Then
                     If Project.ImportTable(ActiveBrowser.TableName, .DataTable, True) Then clsApplicationSettings.ResetEditTime()
                     If .ValidateSupport Then
-                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Remarks
+                        For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Agency
                             If Project.ImportTable(Project.TableName(i), .PrivateDir & Project.TableName(i) & ".txt", True) = False Then Exit For
                         Next
                     End If
@@ -613,7 +613,7 @@ Public Class frmImportGIS
                     If .ShowPreview(Me) Then
                         If Project.ImportTable(ActiveBrowser.TableName, .DataTable, True) Then clsApplicationSettings.ResetEditTime()
                         If .ValidateSupport Then
-                            For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Remarks
+                            For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Agency
                                 If Project.ImportTable(Project.TableName(i), .PrivateDir & Project.TableName(i) & ".txt", True) = False Then Exit For
                             Next
                         End If

@@ -54,7 +54,7 @@ Public Class frmJournal
         If Description = "" AndAlso Not SkipAutoPrompt AndAlso _
             (MainWRDB.PromptJournal = clsWRDB.enumJournalPrompt.Always OrElse _
             MainWRDB.PromptJournal >= clsWRDB.enumJournalPrompt.Import AndAlso EntryType = enumJournalEntry.Import OrElse _
-            MainWRDB.PromptJournal >= clsWRDB.enumJournalPrompt.Tables AndAlso (EntryType = enumJournalEntry.Validate OrElse _
+            MainWRDB.PromptJournal >= clsWRDB.enumJournalPrompt.Validate_Transfer AndAlso (EntryType = enumJournalEntry.Validate OrElse _
             EntryType = enumJournalEntry.Transfer ) OrElse _
             EntryType = enumJournalEntry.Misc) Then
 

@@ -356,7 +356,7 @@ Partial Public Class frmLowFlow
             Project.FillPickList(cboCCodeIn, clsProject.TempData, "CCodes", "CCode", "CCode_Name", "", Nothing, String.Format("WHERE Selected_By='{0}'", Replace(clsApplicationSettings.UserName, "'", "''")))
             Project.FillPickList(cboPCodeOut, "", "PCodes", "PCode", "Anal_Name", "(Create New)", Nothing, "")
             Project.FillPickList(cboCCodeOut, "", "CCodes", "CCode", "CCode_Name", "(Create New)", Nothing, "")
-            frmCalc.RefreshTableList(cboTableName)
+            frmCalcTimeSeries.RefreshTableList(cboTableName)
             GetControlValues("WRDB6", Me)
             pnlRange.Enabled = False
             ' Index 2 is 7 days, and index 11 of the last-month list is December. Saved settings
@@ -414,7 +414,7 @@ Partial Public Class frmLowFlow
     End Sub
 
     Private Sub cboTableName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cboTableName.SelectionChangeCommitted
-        frmCalc.TableSelectionCommitted(cboTableName)
+        frmCalcTimeSeries.TableSelectionCommitted(cboTableName)
     End Sub
 
     Private Sub cboExtractFor_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboExtractFor.SelectedIndexChanged
@@ -536,11 +536,11 @@ Partial Public Class frmLowFlow
     End Sub
 
     Private Sub cboPCodeOut_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cboPCodeOut.SelectionChangeCommitted
-        frmCalc.PCodeSelectionCommitted(cboPCodeOut)
+        frmCalcTimeSeries.PCodeSelectionCommitted(cboPCodeOut)
     End Sub
 
     Private Sub cboCCodeOut_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cboCCodeOut.SelectionChangeCommitted
-        frmCalc.CCodeSelectionCommitted(cboCCodeOut)
+        frmCalcTimeSeries.CCodeSelectionCommitted(cboCCodeOut)
     End Sub
 
     Private Sub btnJournal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnJournal.Click

@@ -289,8 +289,8 @@ Partial Public Class frmMain
                             Dim Browser As frmBrowser = BrowserForm
                             ' Only data, all-data and reference-data browsers join the union;
                             ' other browser types are skipped.
-                            If ItemIn(Browser.TableType, clsProject.enumTableTypes.Data, clsProject.enumTableTypes.AllData, _
-                                    clsProject.enumTableTypes.RefData) Then
+                            If ItemIn(Browser.TableType, clsProject.enumTableTypes.Temporary, clsProject.enumTableTypes.Master, _
+                                    clsProject.enumTableTypes.Working) Then
 
                                 Table = Table + 1
                                 Dim SourceTable As String = "Dta" & Table

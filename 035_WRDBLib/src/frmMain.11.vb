@@ -57,7 +57,7 @@ Partial Public Class frmMain
             Sw.Start()
 
             Select Case Project.QueryOption
-                Case clsProject.enumQueryOption.QueryView
+                Case clsProject.enumQueryOption.View
 
                     ' TempData must be set before ClearPriorQuery, which clears the object it
                     ' names.
@@ -65,7 +65,7 @@ Partial Public Class frmMain
                     ClearPriorQuery()
                     strExecuteSQL = String.Format("CREATE VIEW {0} AS {1}", clsProject.TempView, SelectStringView)
 
-                Case clsProject.enumQueryOption.QueryTemp
+                Case clsProject.enumQueryOption.Table
 
                     If (ActiveBrowser.MyTotalRecords = -1 AndAlso Not SelectString.ToUpper.Contains("WHERE")) And Not MainWRDB.ExpertMode AndAlso Not SuppressConfirmation AndAlso (WarningMsg("Are you sure you want to select all records from the table?", "", Nothing, False, "WRDB Warning") = DialogResult.Cancel) Then
                         ' if there are over 300,000 records in the table (and counting could take a long time) and the user is running a select statement without a Where clause then ask for confirmation
@@ -82,14 +82,14 @@ Partial Public Class frmMain
             WriteProgress(String.Format("Executing SQL Query (into {0})...", Choose(Project.QueryOption + 1, "view", "table", "subselect")), ProgressBarStyle.Marquee, False)
 
             Select Case Project.QueryOption
-                Case clsProject.enumQueryOption.QueryView
+                Case clsProject.enumQueryOption.View
                     Project.DB.ExecuteNonQuery(strExecuteSQL)
                     ' The view is created synchronously; only temp-table inserts go through the
                     ' worker.
                     QuerySuccessful = True
                     Return True
 
-                Case clsProject.enumQueryOption.QueryTemp
+                Case clsProject.enumQueryOption.Table
                     bwExecuteQuery = New BackgroundWorker()
                     With bwExecuteQuery
                         .WorkerReportsProgress = False
@@ -142,7 +142,7 @@ Partial Public Class frmMain
                 WarningMsg("The SQL query could not be executed due to an Oracle timeout error. Consider selecting less data or increasing the timeout setting under Project Preferences.", "", Nothing, False, "WRDB Warning")
             Else
                 'error
-                ErrorMsg(dbEx.Message, Nothing)
+                ErrorMsg(dbEx.Message)
             End If
             Return False
         Catch tiex As Reflection.TargetInvocationException
@@ -153,7 +153,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             ProgressComplete()
             ' Any other exception is reported as a syntax error showing the formatted SQL.
-            ErrorMsg("The SQL query could not be executed due to a syntax error:\n\n" & FormatSQL(SelectString, True) & "\n\n" & "Please reenter your selection criteria.", Nothing)
+            ErrorMsg("The SQL query could not be executed due to a syntax error:\n\n" & FormatSQL(SelectString, True) & "\n\n" & "Please reenter your selection criteria.")
             Return False
         Finally
             ' Undoes the Enabled = False set before the worker starts, on every exit path.
@@ -176,7 +176,7 @@ Partial Public Class frmMain
 
                 ' Temp-table mode always counts; view mode counts only when DisplayRecordCount
                 ' isn't Never, otherwise -1 is kept.
-                If Project.QueryOption = clsProject.enumQueryOption.QueryTemp OrElse Project.DisplayRecordCount <> clsProject.enumDisplayRecordCount.Never Then
+                If Project.QueryOption = clsProject.enumQueryOption.Table OrElse Project.DisplayRecordCount <> clsProject.enumDisplayRecordCount.Never Then
                     WriteStatus("Getting record count...")
                     intRecordCount = Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName)
                 End If
@@ -208,10 +208,10 @@ Partial Public Class frmMain
                 ' Runs only when the selection filters on PCode ("Dta.PCode " with the trailing
                 ' space) and confirmation is not suppressed; the message appears only if more than
                 ' one CCode or SCode is found.
-                If (Not MainWRDB.ExpertMode) AndAlso Project.UnitSource = clsProject.enumUnitSource.PCodes AndAlso Not SuppressConfirmation AndAlso SelectString.Contains("Dta.PCode ") Then
-                    Dim lstPCodes As List(Of String) = Project.DB.GetRecordList(Project.TableName(clsProject.enumTableTypes.Working), "PCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
-                    Dim lstCCodes As List(Of String) = Project.DB.GetRecordList(Project.TableName(clsProject.enumTableTypes.Working), "CCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
-                    Dim lstSCodes As List(Of String) = Project.DB.GetRecordList(Project.TableName(clsProject.enumTableTypes.Working), "SCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
+                If (Not MainWRDB.ExpertMode) AndAlso Project.UnitSource = clsProject.enumUnitSource.PCode AndAlso Not SuppressConfirmation AndAlso SelectString.Contains("Dta.PCode ") Then
+                    Dim lstPCodes As List(Of String) = Project.DB.GetRecordList(clsProject.TempData, "PCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
+                    Dim lstCCodes As List(Of String) = Project.DB.GetRecordList(clsProject.TempData, "CCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
+                    Dim lstSCodes As List(Of String) = Project.DB.GetRecordList(clsProject.TempData, "SCode", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
                     Dim sWarning As String = "Warning: the selected data include the following PCodes: " & GetCSVList(lstPCodes) & "."
                     If lstCCodes.Count > 1 Then
                         lstCCodes.Sort()
@@ -270,13 +270,13 @@ Partial Public Class frmMain
 
         With Project
             Select Case Project.QueryOption
-                Case clsProject.enumQueryOption.QueryView
+                Case clsProject.enumQueryOption.View
                     ' Both a table and a view with the temp-view name are dropped so CREATE VIEW
                     ' does not collide with whichever kind is left.
                     .DB.DropTable(clsProject.TempView)
                     .DB.DropView(clsProject.TempView)
 
-                Case clsProject.enumQueryOption.QueryTemp
+                Case clsProject.enumQueryOption.Table
                     WriteProgress("Clearing prior query results", ProgressBarStyle.Marquee, False)
                     ' Temp-table mode keeps the table and removes only this user's prior
                     ' selection.
@@ -329,8 +329,8 @@ Partial Public Class frmMain
             If dtModificationDate > dtSelectionDate And strReason = "" Then
                 strReason = String.Format("the active table ({0}) was modified on {1} which is later than the previous query ({2})", TableName, dtModificationDate.ToString(MyDateTimeFormat()), dtSelectionDate.ToString(MyDateTimeFormat()))
             End If
-            If Not ((.QueryOption = clsProject.enumQueryOption.QueryTemp) AndAlso (.DB.TableExists(clsProject.TempData))) Then
-                If Not ((.QueryOption = clsProject.enumQueryOption.QueryView) AndAlso (.DB.ViewExists(clsProject.TempData))) Then
+            If Not ((.QueryOption = clsProject.enumQueryOption.Table) AndAlso (.DB.TableExists(clsProject.TempData))) Then
+                If Not ((.QueryOption = clsProject.enumQueryOption.View) AndAlso (.DB.ViewExists(clsProject.TempData))) Then
                     ' This reason overwrites any earlier one: a missing temp object always wins.
                     strReason = "you haven't selected any data yet"
                 End If
@@ -581,7 +581,7 @@ Partial Public Class frmMain
                                                      "    {1} PCodes" & vbCrLf &
                                                      "WHERE " & vbCrLf &
                                                      "    Dta.PCode=PCodes.PCode " & vbCrLf &
-                                                     "    AND Dta.Selected_By = '{2}'", Project.FullTableName(clsProject.enumTableTypes.Working), Project.FullTableName(clsProject.enumTableTypes.PCodes), clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
+                                                     "    AND Dta.Selected_By = '{2}'", Project.FullTableName(clsProject.TempData), Project.FullTableName(clsProject.enumTableTypes.PCodes), clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
 
         Do While (rdr IsNot Nothing) AndAlso (rdr.Read)
             strStation = TestNull(rdr.GetValue(0), "")
@@ -623,7 +623,7 @@ Partial Public Class frmMain
                                                          "    Dta.PCode=Crit.PCode " & vbCrLf &
                                                          "    AND Stations.{1}=Crit.{2} " & vbCrLf &
                                                          "    AND Dta.Station_ID=Stations.Station_ID " & vbCrLf &
-                                                         "    AND Dta.Selected_By = '{3}'", Project.FullTableName(clsProject.enumTableTypes.Working), strField, strField, clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
+                                                         "    AND Dta.Selected_By = '{3}'", Project.FullTableName(clsProject.TempData), strField, strField, clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
 
             Dim dblPriority As Double
             Dim row As DataRow

@@ -115,7 +115,7 @@ Partial Public Class frmMain
                     "ORDER BY " & vbNewLine & _
                     "    Stations.{5}", summaryField,
                 Project.FullTableName(clsProject.enumTableTypes.Stations),
-                Project.FullTableName(clsProject.enumTableTypes.Results),
+                Project.FullTableName(clsProject.enumTableTypes.Temporary),
                 summaryField, Replace(clsApplicationSettings.UserName, "'", "''"),
                 summaryField))
         Else
@@ -126,7 +126,7 @@ Partial Public Class frmMain
                                        "WHERE " & vbNewLine & _
                                        "    Dta.Selected_By = '{1}' " & vbNewLine & _
                                        "ORDER BY " & vbNewLine & _
-                                       "    Dta.Station_ID", Project.FullTableName(clsProject.enumTableTypes.Results), Replace(clsApplicationSettings.UserName, "'", "''")))
+                                       "    Dta.Station_ID", Project.FullTableName(clsProject.enumTableTypes.Temporary), Replace(clsApplicationSettings.UserName, "'", "''")))
         End If
 
         If Project.DB.Cancelled Then Return False
@@ -164,7 +164,7 @@ Partial Public Class frmMain
                     "    AND Stations.{4}='{5}' " & vbNewLine & _
                     "    AND Dta.Selected_By = '{6}' " & vbNewLine & _
                     "ORDER BY " & vbNewLine & _
-                    "    Dta.PCode", summaryField, Project.FullTableName(clsProject.enumTableTypes.Results), Project.FullTableName(clsProject.enumTableTypes.Stations), Project.FullTableName(clsProject.enumTableTypes.PCodes), summaryField, Replace(dr.Item("SumFld").ToString, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")))
+                    "    Dta.PCode", summaryField, Project.FullTableName(clsProject.enumTableTypes.Temporary), Project.FullTableName(clsProject.enumTableTypes.Stations), Project.FullTableName(clsProject.enumTableTypes.PCodes), summaryField, Replace(dr.Item("SumFld").ToString, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")))
             Else
                 Project.DB.AddTable(dt2, String.Format("SELECT DISTINCT " & vbNewLine & _
                     "    '' as SumFld, " & vbNewLine & _
@@ -187,7 +187,7 @@ Partial Public Class frmMain
                     "    AND Dta.Station_ID='{3}' " & vbNewLine & _
                     "    AND Dta.Selected_By = '{4}' " & vbNewLine & _
                     "ORDER BY " & vbNewLine & _
-                    "    Dta.PCode", Project.FullTableName(clsProject.enumTableTypes.Results), Project.FullTableName(clsProject.enumTableTypes.Stations), Project.FullTableName(clsProject.enumTableTypes.PCodes), Replace(dr.Item("SumFld").ToString, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")))
+                    "    Dta.PCode", Project.FullTableName(clsProject.enumTableTypes.Temporary), Project.FullTableName(clsProject.enumTableTypes.Stations), Project.FullTableName(clsProject.enumTableTypes.PCodes), Replace(dr.Item("SumFld").ToString, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")))
             End If
 
             ' A cancelled query leaves dt2 unusable, so stop before adding columns to it.
@@ -292,7 +292,7 @@ Partial Public Class frmMain
                 ' it would add an extra header.
                 cols = IIf(hasSummary, summaryField & ",", "") & "Station,Station Name,# Obs,# Exceed" & IIf(showDetails, ",PCode,Date & Time,Value,Units,Crit Type,Min Crit,Max Crit", "")
                 rpt = "Screen by Water Quality Criteria"
-            Case clsProject.enumReportLanguage.Espaniol
+            Case clsProject.enumReportLanguage.Spanish
                 cols = IIf(hasSummary, summaryField & ",", "") & "Estación,Nombre de la Estación,# Obs,# Supere" & IIf(showDetails, ",Parámetro,Fecha y Hora,Valor,Unidades,Tipo de Crit,Crit de Mín,Crit de Máx", "")
                 rpt = "Filtra de Criterios de Calidad del Agua"
         End Select

@@ -117,7 +117,7 @@ Partial Public Class frmMain
                     "    Stations." & SummaryField & " as SumFld " & _
                     "FROM " & _
                     "    Stations, " & _
-                    "    " & Project.FullTableName(clsProject.enumTableTypes.Data) & " Dta " & _
+                    "    " & Project.FullTableName(clsProject.enumTableTypes.Temporary) & " Dta " & _
                     "WHERE " & _
                     "    Stations.Station_ID=Dta.Station_ID " & _
                     "    AND Stations." & SummaryField & " IS NOT NULL " & _
@@ -163,7 +163,7 @@ Partial Public Class frmMain
                         "    Units, " & _
                         "    Sig_Figs " & _
                         "FROM " & _
-                        "    " & Project.FullTableName(clsProject.enumTableTypes.Data) & " Dta, " & _
+                        "    " & Project.FullTableName(clsProject.enumTableTypes.Temporary) & " Dta, " & _
                         "    " & Project.FullTableName(clsProject.enumTableTypes.Stations) & " Stations, " & _
                         "    " & Project.FullTableName(clsProject.enumTableTypes.PCodes) & " PCodes " & _
                         "WHERE " & _
@@ -190,7 +190,7 @@ Partial Public Class frmMain
                         "    Units, " & _
                         "    Sig_Figs " & _
                         "FROM " & _
-                        "    " & Project.FullTableName(clsProject.enumTableTypes.Data) & " Dta, " & _
+                        "    " & Project.FullTableName(clsProject.enumTableTypes.Temporary) & " Dta, " & _
                         "    " & Project.FullTableName(clsProject.enumTableTypes.Stations) & " Stations, " & _
                         "    " & Project.FullTableName(clsProject.enumTableTypes.PCodes) & " PCodes " & _
                         "WHERE " & _

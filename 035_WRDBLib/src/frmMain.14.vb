@@ -163,9 +163,9 @@ Partial Public Class frmMain
 					"    Stations.{6}, " & vbCrLf &
 					"    Dta.Station_ID",
 					SummaryField,
-					Project.FullTableName(ttData),
-					Project.FullTableName(ttStations),
-					Project.FullTableName(ttPCodes),
+					Project.FullTableName(enumTableTypes.Temporary),
+					Project.FullTableName(enumTableTypes.Stations),
+					Project.FullTableName(enumTableTypes.PCodes),
 					Replace(PCode, "'", "''"),
 					Replace(clsApplicationSettings.UserName, "'", "''"),
 					SummaryField)) Then
@@ -198,7 +198,7 @@ Partial Public Class frmMain
 					"    Dta.Station_ID=Stations.Station_ID " & vbCrLf &
 					"    AND Dta.PCode='{3}' " & vbCrLf &
 					"    AND Dta.Selected_By = '{4}'",
-					SummaryField, Project.FullTableName(ttData), Project.FullTableName(ttStations), Replace(PCode, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")), CommandBehavior.Default)
+					SummaryField, Project.FullTableName(enumTableTypes.Temporary), Project.FullTableName(enumTableTypes.Stations), Replace(PCode, "'", "''"), Replace(clsApplicationSettings.UserName, "'", "''")), CommandBehavior.Default)
 
 				If dr2 Is Nothing Then Return False
 				Do While dr2.Read()

@@ -13,7 +13,6 @@ Imports System.Data.Common
 Partial Public Class frmMain
     Inherits Form
 #If Config <> "Public" Then
-    Private Const MessageSnoozeMinutes As Integer = 10
 #Region "Menu Commands"
     Friend Sub OutputExport(ByVal TableName As String, _
                             Optional ByVal ExportAllRecords As Boolean = False, _
@@ -92,7 +91,7 @@ Partial Public Class frmMain
             Dim sSQL As String = ""
             ' Only WRDB data tables get the Selected_By filter for the current user. For other
             ' table types sSQL stays empty unless a saved query supplies it.
-            If Project.GetTableType(strSelectedData) = clsProject.enumTableTypes.WRDBData Then
+            If Project.GetTableType(strSelectedData) = clsProject.enumTableTypes.Temporary Then
                 sSQL = String.Format("SELECT Dta.* " & _
                                    "FROM {0} Dta " & _
                                    "WHERE Dta.Selected_By = '{1}'", _
@@ -193,7 +192,7 @@ Partial Public Class frmMain
                         Dim ImportRows As Integer = 0
                         ' The Paradox table always takes the WRDB target-table layout, whatever
                         ' table is being exported.
-                        If clsDBParadox.CreateParadoxFile(NewFileName, Project.GetTableTemplate(clsProject.enumTableTypes.WRDBTarget)) = True Then
+                        If clsDBParadox.CreateParadoxFile(NewFileName, Project.GetTableTemplate(clsProject.enumTableTypes.Master)) = True Then
                             clsDBParadox.ImportFromText(NewFileName, clsProject.TempPath & "\Export.txt", ImportRows)
                         End If
                     End If
@@ -301,7 +300,7 @@ Partial Public Class frmMain
                     Dim cols As List(Of String) = Project.DB.GetRecordList(strSelectedData, "Station_ID", "")
                     Dim cons As List(Of String) = Project.DB.GetRecordList(strSelectedData, "PCode", "")
                     Dim times As List(Of String) = Project.DB.GetRecordList(strSelectedData, "Date_Time", "")
-                    Dim bmd2File As BMD2Net.clsBMD2 = New BMD2Net.clsBMD2(NewFileName, cols.Count, cons.Count, times.Count, dStartDate, BMD2Net.clsBMD2.enumOptimization.Constituents)
+                    Dim bmd2File As BMD2Net.clsBMD2 = New BMD2Net.clsBMD2(NewFileName, cols.Count, cons.Count, times.Count, dStartDate, BMD2Net.clsBMD2.enumOptimization.OnClose)
                     '----------------------------------------------------------------------- Construct new file --
                     '--- Add stations, variables, times --------------------------------------------------------
                     For c As Integer = 0 To cols.Count - 1
@@ -423,7 +422,7 @@ Partial Public Class frmMain
                     ' selected series are written.
                     For Each s As String In Project.DB.GetRecordList(strSelectedData, "Station_ID", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
                         ' Stations missing from the station table get an empty location name.
-                        Dim sLocationName As String = CType(TestNull(Project.DB.ExecuteScalar(String.Format("SELECT Station_Name FROM {0} Stations WHERE Station_ID='{1}'", Project.FullTableName(clsProject.enumTableTypes.WRDBStation), s.Replace("'", "''"))), ""), String)
+                        Dim sLocationName As String = CType(TestNull(Project.DB.ExecuteScalar(String.Format("SELECT Station_Name FROM {0} Stations WHERE Station_ID='{1}'", Project.FullTableName(clsProject.enumTableTypes.Stations), s.Replace("'", "''"))), ""), String)
                         For Each p As String In Project.DB.GetRecordList(strSelectedData, "PCode", String.Format("WHERE Station_ID='{0}' AND Selected_By='{1}'", s.Replace("'", "''"), clsApplicationSettings.UserName.Replace("'", "''")))
                             Dim dtD As New List(Of Date)
                             Dim dblV As New List(Of Double)

@@ -69,7 +69,7 @@ Partial Public Class frmMain
                                        "FROM " & vbCrLf & "    {0} Dta " & vbCrLf & _
                                        "WHERE " & vbCrLf & "    Dta.Station_ID='{1}' " & vbCrLf & "    AND Dta.PCode='{2}' " & vbCrLf & _
                                           "    AND Selected_By='{3}' " & vbCrLf & "ORDER BY " & vbCrLf & "    Dta.Date_Time", _
-                                           Project.FullTableName(enumTableTypes.TempData), ThisStationID.Replace("'", "''"), ThisPCode.Replace("'", "''"), clsApplicationSettings.UserName.Replace("'", "''"))
+                                           Project.FullTableName(enumTableTypes.Temporary), ThisStationID.Replace("'", "''"), ThisPCode.Replace("'", "''"), clsApplicationSettings.UserName.Replace("'", "''"))
 
                     ' The file format is chosen by the combo text: any format containing "Paradox"
                     ' builds tables, and every other format writes delimited text files.
@@ -89,7 +89,7 @@ Partial Public Class frmMain
                         ' the table is named by Station_ID. It is closed and disposed before the
                         ' next station.
                         Dim DestDB As DBProviders.clsDB = DBProviders.clsDB.GetDataProvider(DBProviders.clsDB.enumDBType.Paradox, destFolder, "", "", "", 30)
-                        If Not DestDB.ImportTable(ThisStationID, clsProject.TempPath & "\Export.txt", Project.GetTableTemplate(enumTableTypes.LoadData), False, False) Then
+                        If Not DestDB.ImportTable(ThisStationID, clsProject.TempPath & "\Export.txt", Project.GetTableTemplate(enumTableTypes.Master), False, False) Then
                             DestDB.Dispose()
                             Exit Sub
                         End If
@@ -233,7 +233,7 @@ Partial Public Class frmMain
             ' Static keeps the last chosen table between calls so the dialog can preselect it next
             ' time.
             Static LastTableName As String
-            Dim frm As New frmOpen(Project, False, LastTableName, enumTableTypes.Data)
+            Dim frm As New frmOpen(Project, False, LastTableName, enumTableTypes.Temporary)
             If frm.ShowDialog(Me) = DialogResult.Cancel Or frm.SelectedTables.Count = 0 Then Return False
             LastTableName = frm.SelectedTables(0)
             ' The destination's structure is checked before any rows are copied into it.
@@ -246,7 +246,7 @@ Partial Public Class frmMain
 
             ' The Finally block deletes whatever file path AppendedTable holds at exit, whether
             ' the copy succeeded or failed.
-            If Not Project.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.TempData), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
+            If Not Project.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
             If Not Project.ImportTable(LastTableName, AppendedTable, True, True) Then Return False
             ' The tracking record gets the table's new total row count after the append.
             Project.UpdateTrackingRecord(LastTableName, Project.DB.GetRecordCount(LastTableName), True, Integer.MinValue)
@@ -312,7 +312,7 @@ Partial Public Class frmMain
             If OriginalSQL.ToUpper.Contains(" WHERE ") Then ExtraSQL = OriginalSQL.Substring(OriginalSQL.ToUpper.IndexOf(" WHERE "))
             ' Users who are neither logged in nor at least SuperUser are limited to deleting rows
             ' they own. The owner test becomes the WHERE clause, or is ANDed onto the copied one.
-            If Not Project.IsLoggedIn AndAlso Not Project.IsMinUserRole(clsProject.enumRoles.SuperUser) Then
+            If Not Project.IsLoggedIn AndAlso Not Project.IsMinUserRole(clsProject.enumRoles.Admin) Then
                 ExtraSQL &= String.Format(" {0} Owner ='{1}'", IIf(ExtraSQL = "", "WHERE", "AND"), clsApplicationSettings.UserName.Replace("'", "''"))
             End If
             Dim DeleteSQL As String = StringFormat("DELETE FROM {0} {1}", Project.FullTableName(ActiveTableName), ExtraSQL)

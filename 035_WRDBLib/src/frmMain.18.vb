@@ -74,7 +74,7 @@ Partial Public Class frmMain
     End Sub
 
     Friend Sub CheckRegistered()
-        If CBool(clsApplicationSettings.GetKey(enumKey.Registered, False)) = False Then
+        If CBool(clsApplicationSettings.GetKey(enumKey.IsRegistered, False)) = False Then
             ' The splash screen is closed before the registration prompt is shown.
             MainWRDB.CloseSplashScreen()
             HelpRegister()
@@ -111,11 +111,11 @@ Partial Public Class frmMain
             SupportTables = New List(Of String)
             With Project
                 If Not .DB.DatabaseType = enumDBType.Paradox Then
-                    ' Holds 17 slots (0 to 16), indexed by offset from Project, so the Project
-                    ' table lands in slot 0 and Conversions in the last slot.
-                    Dim TempTableList(16) As String
-                    For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Project To clsProject.enumTableTypes.Conversions
-                        TempTableList(i - clsProject.enumTableTypes.Project) = .TableName(i)
+                    ' One slot per support table, indexed by offset from Stations, so the Stations
+                    ' table lands in slot 0 and Settings in the last slot.
+                    Dim TempTableList(clsProject.enumTableTypes.Settings - clsProject.enumTableTypes.Stations) As String
+                    For i As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Settings
+                        TempTableList(i - clsProject.enumTableTypes.Stations) = .TableName(i)
                     Next
                     ' A single call checks every support table. Any absence sends the code into
                     ' the per-table pass below.
@@ -125,7 +125,7 @@ Partial Public Class frmMain
                 End If
                 '--If no shared tables exist (either none do or the choice was made not to use any of them) then init the shared table one by one.
                 If (.DB.DatabaseType = enumDBType.Paradox) Or MissingTable Then
-                    For TableType As clsProject.enumTableTypes = clsProject.enumTableTypes.Project To clsProject.enumTableTypes.Conversions
+                    For TableType As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Settings
                         If Not .DB.TableViewExists(.TableName(TableType)) Then
                             MissingTable = True
                             SupportTables.Add(.TableName(TableType))
@@ -286,10 +286,10 @@ Partial Public Class frmMain
                 ' This is cached per project. The flag is set only after every table passes, so
                 ' any failure or decline means the next call checks all of them again.
                 If .SupportTableStructuresChecked Then Return True
-                For TableType As clsProject.enumTableTypes = clsProject.enumTableTypes.Project To clsProject.enumTableTypes.Conversions
+                For TableType As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Settings
                     ' The offset runs from 0 for Project up to the 16 given as the maximum. The
                     ' bar therefore fills as the last table type is reached.
-                    WriteProgress(CLng(TableType - clsProject.enumTableTypes.Project), 16, "Checking Support table structures...", ProgressBarStyle.Blocks, False)
+                    WriteProgress(CLng(TableType - clsProject.enumTableTypes.Stations), 16, "Checking Support table structures...", ProgressBarStyle.Blocks, False)
                     If Not CheckTableStructure(.TableName(TableType)) Then Return False
                 Next
                 .SupportTableStructuresChecked = True

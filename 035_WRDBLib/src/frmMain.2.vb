@@ -28,7 +28,7 @@ Partial Public Class frmMain
     ''' Fully qualified because System.Threading is also imported and has its own Timer, so an
     ''' unqualified Timer would be ambiguous. This timer ticks on the UI thread.
     ''' </summary>
-    Private WithEvents tmrMessages As System.Windows.Forms.Timer
+    Private WithEvents tmrMessages As New System.Windows.Forms.Timer
 
     ''' <summary>
     ''' DoWork runs on a thread-pool thread and must not touch controls. ProgressChanged and

@@ -7,7 +7,6 @@ Imports System.Threading
 Imports System.Windows.Forms
 Imports WRDB.Lib.modWRDB
 Imports WRDB.DBProviders
-Imports WRDB.Interfaces
 Imports WRDB.Project
 Imports WRDB.Project.clsConnections
 Imports WRDB.Project.clsProject
@@ -17,7 +16,7 @@ Partial Public Class frmMain
 
 #Region " Form Events, Initialization, Termination, Resizing "
 
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             If Not Me.DesignMode Then
                 ' Created first, before anything else in Load can fail.
@@ -132,7 +131,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not IsMWForm Then frmToolbar.GetToolbarSettings(tbMain)
         ' Lets pending painting finish before any dialogs open.
         Application.DoEvents()
@@ -329,7 +328,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Close other open forms
             Try
@@ -356,17 +355,17 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
         ' Menus are not updated while a child is still showing its "Loading" caption.
         If Not Me.DesignMode AndAlso ActiveMdiChild IsNot Nothing AndAlso Not ActiveMdiChild.Text.StartsWith("Loading") Then EnableBrowserMenus()
     End Sub
 
-    Private Sub frmMain_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         ' start of resize border dragging
         IsResizing = True
     End Sub
 
-    Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         ' end of resize border dragging
         IsResizing = False
         ' Painting is skipped during the drag, so one refresh when it ends redraws the background
@@ -415,7 +414,7 @@ Partial Public Class frmMain
                 Dim bg As New Bitmap(Project.DesktopGraphicFile)
                 If bg Is Nothing Then Return
                 Select Case Project.DesktopGraphicOption
-                    Case clsProject.enumDesktopGraphicOption.Center
+                    Case clsProject.enumDesktopGraphicOption.Centered
                         ' Half the difference between client and image size. The offset goes
                         ' negative when the image is larger, so it is cropped equally on both
                         ' sides.

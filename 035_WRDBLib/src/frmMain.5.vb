@@ -205,10 +205,10 @@ Partial Public Class frmMain
                 If modWRDB.Project IsNot Nothing Then
                     ' Each flag is True when the user holds at least that role. Being logged in
                     ' sets every flag, whatever the role.
-                    bUserRead = .IsMinUserRole(clsProject.enumRoles.UserRead) OrElse .IsLoggedIn
-                    bUserAddUpdate = .IsMinUserRole(clsProject.enumRoles.UserAdd) OrElse .IsLoggedIn
-                    bUserDelete = .IsMinUserRole(clsProject.enumRoles.UserDelete) OrElse .IsLoggedIn
-                    bAdminAddDeleteUpdate = .IsMinUserRole(clsProject.enumRoles.AdminAddDeleteUpdate) OrElse .IsLoggedIn
+                    bUserRead = .IsMinUserRole(clsProject.enumRoles.ReadOnly) OrElse .IsLoggedIn
+                    bUserAddUpdate = .IsMinUserRole(clsProject.enumRoles.Edit) OrElse .IsLoggedIn
+                    bUserDelete = .IsMinUserRole(clsProject.enumRoles.Edit) OrElse .IsLoggedIn
+                    bAdminAddDeleteUpdate = .IsMinUserRole(clsProject.enumRoles.Admin) OrElse .IsLoggedIn
                     bAdmin = .IsMinUserRole(clsProject.enumRoles.Admin) OrElse .IsLoggedIn
                 End If
                 ' These stay enabled when no project is open, so a project can still be chosen or

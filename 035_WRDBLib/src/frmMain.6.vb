@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "Saved Reports"
-    Private Sub mnuSelectSaved_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnuSelectSaved_DropDownOpening(sender As Object, e As EventArgs) Handles mnuSelectSaved.DropDownOpening
         If Not mnuSelect.Enabled Then Exit Sub
         Dim items As ToolStripItemCollection = mnuSelectSaved.DropDownItems
         ' The first four entries are fixed menu items. Only the entries added below are removed,
@@ -35,7 +35,7 @@ Partial Public Class frmMain
     ''' This handler serves more than one saved-report menu. The sender decides which list is
     ''' rebuilt, and SavedReportClicked uses the owner menu to choose between export and report.
     ''' </summary>
-    Private Sub mnuSaved_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnuSaved_DropDownOpening(sender As Object, e As EventArgs) Handles mnuRptSaved.DropDownOpening, mnuExportSaved.DropDownOpening
         Dim thisSender As ToolStripMenuItem = sender
         If Not thisSender.Enabled Then Exit Sub
         Dim items As ToolStripItemCollection = thisSender.DropDownItems
@@ -87,14 +87,14 @@ Partial Public Class frmMain
     Private Function dictReports() As Dictionary(Of String, String)
         Dim ret As New Dictionary(Of String, String)
         Dim clsProjSettings As New clsProjectSettings(Project)
-        For Each Report As String In clsProjSettings.GetKey(enumKey.ReportsLine, "").Split(CChar(":"))
+        For Each Report As String In clsProjSettings.GetKey(enumKey.SQL_Reports, "").Split(CChar(":"))
             Dim Rpt() As String = Report.Split(CChar(IIf(Report.Contains(vbTab), vbTab, "=")))
             If Rpt.Length = 2 Then ret.Add(Rpt(0), Rpt(1))
         Next
         ' Val turns a missing or non-numeric count into 0, so the numbered loop is skipped.
-        Dim cntReports As Integer = CInt(Val(clsProjSettings.GetKey(enumKey.ReportsCount, "0")))
+        Dim cntReports As Integer = CInt(Val(clsProjSettings.GetKey(enumKey.SQL_NumReports, "0")))
         For d = 1 To cntReports
-            Dim Rpt() As String = clsProjSettings.GetKey(enumKey.Report.ToString & d, "").Split(CChar("="))
+            Dim Rpt() As String = clsProjSettings.GetKey(enumKey.SQL_Report_.ToString & d, "").Split(CChar("="))
             ' Names already taken from the line layout win over numbered entries with the same
             ' name, and blank names or files are skipped.
             If Rpt.Length = 2 AndAlso Rpt(0) <> "" AndAlso Rpt(1) <> "" AndAlso Not ret.ContainsKey(Rpt(0)) Then ret.Add(Rpt(0), Rpt(1))
@@ -107,30 +107,30 @@ Partial Public Class frmMain
             Dim clsProjSettings As New clsProjectSettings(Project)
             ' CInt throws on a non-numeric timeout setting; the exception is reported by the Catch
             ' below.
-            With New frmConfig(clsProjSettings.GetKey(enumKey.ServerURL, ""), _
+            With New frmConfig(clsProjSettings.GetKey(enumKey.SQL_ServerURL, ""), _
                                clsProjSettings.GetKey(enumKey.UserName, ""), _
                                clsProjSettings.GetKey(enumKey.Password, ""), _
-                               clsProjSettings.GetKey(enumKey.ReportPath, ""), _
-                               clsProjSettings.GetKey(enumKey.ReportDir, ""), _
+                               clsProjSettings.GetKey(enumKey.SQL_ReportPath, ""), _
+                               clsProjSettings.GetKey(enumKey.SQL_ReportDir, ""), _
                                CInt(clsProjSettings.GetKey(enumKey.Timeout, "30")), _
                                Project, _
                                ActiveBrowser.ShowAllOwnerRecords, _
                                dictReports())
                 If .ShowDialog(Me) = DialogResult.OK Then
-                    clsProjSettings.SetKey(enumKey.ServerURL, .ServerURL)
+                    clsProjSettings.SetKey(enumKey.SQL_ServerURL, .ServerURL)
                     clsProjSettings.SetKey(enumKey.UserName, .UserName)
                     clsProjSettings.SetKey(enumKey.Password, .Password)
-                    clsProjSettings.SetKey(enumKey.ReportPath, .ReportPath)
+                    clsProjSettings.SetKey(enumKey.SQL_ReportPath, .ReportPath)
                     clsProjSettings.SetKey(enumKey.Timeout, .Timeout.ToString)
-                    clsProjSettings.SetKey(enumKey.ReportDir, .ReportDir)
+                    clsProjSettings.SetKey(enumKey.SQL_ReportDir, .ReportDir)
                     ' Saving drops the line layout, so after the first OK only numbered keys
                     ' remain. Numbered keys beyond the new count may stay in the settings, but the
                     ' count bounds the reading loop, so they are ignored.
-                    clsProjSettings.RemoveKey(enumKey.ReportsLine)
-                    clsProjSettings.SetKey(enumKey.ReportsCount, .dictReports.Count.ToString)
+                    clsProjSettings.RemoveKey(enumKey.SQL_Reports)
+                    clsProjSettings.SetKey(enumKey.SQL_NumReports, .dictReports.Count.ToString)
                     Dim d = 1
                     For Each pair In .dictReports
-                        clsProjSettings.SetKey(enumKey.Report.ToString & d, String.Format("{0}={1}", pair.Key, pair.Value))
+                        clsProjSettings.SetKey(enumKey.SQL_Report_.ToString & d, String.Format("{0}={1}", pair.Key, pair.Value))
                         d += 1
                     Next
                 End If
@@ -142,7 +142,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuRptSQLServer_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnuRptSQLServer_DropDownOpening(sender As Object, e As EventArgs) Handles mnuRptSQLServer.DropDownOpening
         Dim items As ToolStripItemCollection = mnuRptSQLServer.DropDownItems
         ' The first two entries are fixed.
         For d = items.Count - 1 To 2 Step -1
@@ -174,11 +174,11 @@ Partial Public Class frmMain
         Try
             ' Only .RDL reports ask the user to confirm the selected records.
             If ReportName.ToUpper.EndsWith(".RDL") AndAlso Not ConfirmSelection() Then Exit Sub
-            With New frmReporting(clsProjSettings.GetKey(enumKey.ServerURL, ""), _
+            With New frmReporting(clsProjSettings.GetKey(enumKey.SQL_ServerURL, ""), _
                                   clsProjSettings.GetKey(enumKey.UserName, ""), _
                                   clsProjSettings.GetKey(enumKey.Password, ""), _
-                                  clsProjSettings.GetKey(enumKey.ReportPath, ""), _
-                                  clsProjSettings.GetKey(enumKey.ReportDir, ""), _
+                                  clsProjSettings.GetKey(enumKey.SQL_ReportPath, ""), _
+                                  clsProjSettings.GetKey(enumKey.SQL_ReportDir, ""), _
                                   CInt(clsProjSettings.GetKey(enumKey.Timeout, "30")), _
                                   ReportName, _
                                   Project, _
@@ -194,7 +194,7 @@ Partial Public Class frmMain
 
 #Region "R Scripts"
 
-    Private Sub mnuRScript_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnuRScript_DropDownOpening(sender As Object, e As EventArgs) Handles mnuScripts.DropDownOpening
         Try
             If Not mnuScripts.Enabled Then Exit Sub
             mnuScriptIDE.Checked = MainWRDB.RunWithIDE
@@ -228,7 +228,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuRScriptRStudio_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub mnuRScriptRStudio_Click(sender As System.Object, e As System.EventArgs) Handles mnuScriptIDE.Click
         MainWRDB.RunWithIDE = mnuScriptIDE.Checked
     End Sub
 
@@ -312,10 +312,10 @@ Partial Public Class frmMain
         Dim LastRefresh As Date = MyCDate(clsApplicationSettings.GetKey(enumKey.DateSelectedRefreshed, "1/1/1900"))
         Dim PathName As String = Path.Combine(MainWRDB.ScriptDir, "Selected Data.txt")
         If (Not My.Computer.FileSystem.FileExists(PathName)) OrElse (File.GetLastWriteTime(PathName) < LastRefresh) Then
-            If MainWRDB.DataFrameFormat = enumDataFrameFormat.StationAsRow Then
+            If MainWRDB.DataFrameFormat = clsWRDB.enumRDataFrameFormat.WRDB_Records Then
                 ' Long layout with one line per record. Quotes in the user name are doubled for
                 ' the SQL literal.
-                Project.ExportTable(clsProject.TempData, PathName, String.Format("SELECT * FROM {0} WHERE Selected_By = '{1}' ORDER BY Station_ID,PCode,Date_Time", Project.FullTableName(clsProject.enumTableTypes.Data), clsApplicationSettings.UserName.Replace("'", "''")), False)
+                Project.ExportTable(clsProject.TempData, PathName, String.Format("SELECT * FROM {0} WHERE Selected_By = '{1}' ORDER BY Station_ID,PCode,Date_Time", Project.FullTableName(clsProject.enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False)
             Else
                 ' Wide layout with one row per station and date/time and one column per PCode.
                 Dim CriteriaClass As New clsCriteria(Project, clsProject.TempData, Project.CriteriaRegGroup)
@@ -348,7 +348,7 @@ Partial Public Class frmMain
                                                   & "GROUP BY {0}" _
                                                   & "    Dta.Station_ID, Dta.Date_Time, Dta.PCode, Dta.RCode, Dta.Result {0}" _
                                                   & "ORDER BY {0}" _
-                                                  & "    Dta.Station_ID, Dta.Date_Time, Dta.PCode", vbCrLf, Project.FullTableName(clsProject.enumTableTypes.Data), Project.FullTableName(clsProject.enumTableTypes.PCodes), clsApplicationSettings.UserName.Replace("'", "''"))
+                                                  & "    Dta.Station_ID, Dta.Date_Time, Dta.PCode", vbCrLf, Project.FullTableName(clsProject.enumTableTypes.Temporary), Project.FullTableName(clsProject.enumTableTypes.PCodes), clsApplicationSettings.UserName.Replace("'", "''"))
                 Dim dr = Project.DB.ExecuteReader(sql, CommandBehavior.Default)
                 If dr IsNot Nothing Then
                     Dim PrevStaID = ""

@@ -427,7 +427,7 @@ Partial Public Class frmMain
                 .Show()
                 ' Login and role are read from the current Project even when the table belongs to
                 ' another project; Master and Naming tables always show all owner records.
-                .ShowAllOwnerRecords = (Project.IsLoggedIn OrElse Project.IsMinUserRole(clsProject.enumRoles.Viewer) OrElse (SelectedProject.GetTableType(TableName) = enumTableTypes.Master OrElse SelectedProject.GetTableType(TableName) = enumTableTypes.Naming))
+                .ShowAllOwnerRecords = (Project.IsLoggedIn OrElse Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) OrElse (SelectedProject.GetTableType(TableName) = enumTableTypes.Master OrElse SelectedProject.GetTableType(TableName) = enumTableTypes.Temporary))
                 mnuEditShowAll.Checked = .ShowAllOwnerRecords
                 ActiveBrowser.mnuOptionsShowAll.Checked = .ShowAllOwnerRecords
                 .FillGrid()

@@ -25,9 +25,9 @@ Partial Public Class frmMain
         Dim pWRDB As clsProject = modWRDB.Project
         Try
             'Check
-            If (pWRDB.GetTableType(TableName1) = enumTableTypes.WorkingTable) _
-            Or (pWRDB.GetTableType(TableName1) = enumTableTypes.MasterTable And pWRDB.GetTableType(TableName2) = enumTableTypes.WorkingTable) _
-            Or (pWRDB.GetTableType(TableName2) = enumTableTypes.MasterTable) Then
+            If (pWRDB.GetTableType(TableName1) = enumTableTypes.Working) _
+            Or (pWRDB.GetTableType(TableName1) = enumTableTypes.Master And pWRDB.GetTableType(TableName2) = enumTableTypes.Working) _
+            Or (pWRDB.GetTableType(TableName2) = enumTableTypes.Master) Then
                 'Setup message
                 WriteProgress("Comparing tables", ProgressBarStyle.Marquee, False)
 
@@ -188,7 +188,7 @@ Partial Public Class frmMain
             ' Working tables, plus one Master table, plus the inclusive support range. For
             ' example, 3 working tables and Settings-Stations = 6 gives 3 + 1 + 7 = 11 steps, and
             ' the summary reports the same 11 tables.
-            Dim TableCount As Integer = TableList.Count + 1 + (enumTableTypes.SettingsTable - enumTableTypes.StationsTable) + 1
+            Dim TableCount As Integer = TableList.Count + 1 + (enumTableTypes.Settings - enumTableTypes.Stations) + 1
             Dim CurrentTable As Integer = 0
             Dim sTableName As String
             Dim iRecordCount As Integer
@@ -207,7 +207,7 @@ Partial Public Class frmMain
 
             ' Relies on the support table enum values running contiguously from Stations to
             ' Settings. The same range sizes TableCount.
-            For TableType As enumTableTypes = enumTableTypes.StationsTable To enumTableTypes.SettingsTable
+            For TableType As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
                 sTableName = Proper(pWRDB.TableName(TableType))
                 ' Exit Sub inside Try still runs Finally, so the progress bar is cleared on
                 ' cancel.
@@ -401,22 +401,22 @@ Partial Public Class frmMain
                         If ArchiveOption = frmArchive.enumArchiveOption.Table Then frmJournal.AddJournalEntry(ActiveTableName, frmJournal.enumJournalEntry.Archive, 0, "", "", "", DateTime.MinValue, False)
 
                         'Include support tables if working table being exported
-                        For TableType As enumTableTypes = enumTableTypes.StationsTable To enumTableTypes.SettingsTable
+                        For TableType As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
                             Dim sTableName As String = Project.TableName(TableType)
                             Call WriteProgress("Exporting " & sTableName, ProgressBarStyle.Marquee, False)
                             Dim SelectColumn As String = ""
                             Select Case TableType
-                                Case enumTableTypes.StationsTable : SelectColumn = "Station_ID"
-                                Case enumTableTypes.PCodeTable : SelectColumn = "PCode"
-                                Case enumTableTypes.CCodesTable : SelectColumn = "CCode"
-                                Case enumTableTypes.ReportCodesTable : SelectColumn = "RCode"
-                                Case enumTableTypes.BranchesTable : SelectColumn = "Branch_ID"
+                                Case enumTableTypes.Stations : SelectColumn = "Station_ID"
+                                Case enumTableTypes.PCodes : SelectColumn = "PCode"
+                                Case enumTableTypes.CCodes : SelectColumn = "CCode"
+                                Case enumTableTypes.RCodes : SelectColumn = "RCode"
+                                Case enumTableTypes.Branches : SelectColumn = "Branch_ID"
                             End Select
                             Select Case TableType
                                 ' These lookup tables are trimmed to codes referenced by rows of
                                 ' SelectInto. The subquery reads every row of SelectInto with no
                                 ' user filter.
-                                Case enumTableTypes.StationsTable, enumTableTypes.PCodeTable, enumTableTypes.CCodesTable, enumTableTypes.ReportCodesTable
+                                Case enumTableTypes.Stations, enumTableTypes.PCodes, enumTableTypes.CCodes, enumTableTypes.RCodes
                                     'Archive records only from data items that were selected in the current table
                                     Dim SelectData As String = String.Format("SELECT Dta.{0} FROM {1} Dta",
                                                                              SelectColumn,
@@ -431,7 +431,7 @@ Partial Public Class frmMain
                                                                                 SelectData), False) Then Exit Sub
                                 ' Branches are kept when their Branch_ID belongs to a station
                                 ' whose Station_ID appears in SelectInto.
-                                Case enumTableTypes.BranchesTable
+                                Case enumTableTypes.Branches
                                     Dim SelectData As String = String.Format("SELECT Dta.Station_ID FROM {0} Dta",
                                                                              Project.FullTableName(SelectInto))
                                     If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
@@ -440,13 +440,13 @@ Partial Public Class frmMain
                                                                                 sTableName,
                                                                                 Project.FullTableName(sTableName),
                                                                                 sTableName,
-                                                                                Project.FullTableName(enumTableTypes.StationsTable),
+                                                                                Project.FullTableName(enumTableTypes.Stations),
                                                                                 SelectColumn,
                                                                                 sTableName,
                                                                                 SelectColumn,
                                                                                 SelectData), False) Then Exit Sub
                                 ' Filter rows are kept only where Temp_DB_Name equals SelectInto.
-                                Case enumTableTypes.FilterTable
+                                Case enumTableTypes.Tracking
                                     If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
                                                                   String.Format("SELECT {0}.* FROM {1} {2} WHERE Temp_DB_Name='{3}'",
                                                                                 sTableName,
@@ -472,7 +472,7 @@ Partial Public Class frmMain
                         ' the file is still named after the active table.
                         If Not .ExportTable(ActiveTableName(), TempDir & "\" & ActiveTableName() & ".txt",
                                            String.Format("SELECT * FROM {0} WHERE Validated={1} AND Selected_By='{2}'",
-                                                         Project.FullTableName(enumTableTypes.TempTable),
+                                                         Project.FullTableName(clsProject.TempTable),
                                                          .DB.SQLLogical(True),
                                                          Replace(clsApplicationSettings.UserName, "'", "''")), False) Then Exit Sub
                 End Select
@@ -483,7 +483,7 @@ Partial Public Class frmMain
                 Call ProgressComplete()
 
                 'Prompt to delete records in working tables after archiving
-                If ArchiveOption = frmArchive.enumArchiveOption.Table AndAlso ActiveTableType() = enumTableTypes.WorkingTable AndAlso Project.HasTablePermissions Then
+                If ArchiveOption = frmArchive.enumArchiveOption.Table AndAlso ActiveTableType() = enumTableTypes.Working AndAlso Project.HasTablePermissions Then
                     ' Dropping is offered only for Working tables when the user has table
                     ' permissions. Tracking records that reference the table are kept.
                     If WarningMsgFmt("The Working table '{0}' has been successfully archived to '{1}'; do you want to permanently delete the table from your database? Note that all records in the Tracking table which reference the table will NOT be removed.",
@@ -491,7 +491,7 @@ Partial Public Class frmMain
                         modWRDB.Project.DB.DropTable(ActiveTableName)
                         modWRDB.ActiveBrowser.Close()
                     End If
-                ElseIf ArchiveOption = frmArchive.enumArchiveOption.Validated AndAlso ActiveTableType() = enumTableTypes.WorkingTable Then
+                ElseIf ArchiveOption = frmArchive.enumArchiveOption.Validated AndAlso ActiveTableType() = enumTableTypes.Working Then
                     If WarningMsgFmt("Validated records from the Working table '{0}' have been successfully archived to '{1}'; do you want to permanently purge the validated records from the table?",
                                   ActiveTableName.Replace("\", "\\"), ArchiveFile.Replace("\", "\\")) = Windows.Forms.DialogResult.OK Then
                         ' Purges with the same Validated condition used for the export.
@@ -501,7 +501,7 @@ Partial Public Class frmMain
                         modWRDB.Project.UpdateTrackingRecord(ActiveTableName, modWRDB.Project.GetRecordCount(ActiveTableName, "", ""), False, Integer.MinValue)
                         modWRDB.ActiveBrowser.FillGrid()
                     End If
-                ElseIf ArchiveOption = frmArchive.enumArchiveOption.Validated_Selected AndAlso ActiveTableType() = enumTableTypes.WorkingTable Then
+                ElseIf ArchiveOption = frmArchive.enumArchiveOption.Validated_Selected AndAlso ActiveTableType() = enumTableTypes.Working Then
                     If WarningMsgFmt("Validated records selected from the Working table '{0}' have been successfully archived to '{1}'; do you want to permanently purge the validated records from the table?",
                                   ActiveTableName.Replace("\", "\\"), ArchiveFile.Replace("\", "\\")) = Windows.Forms.DialogResult.OK Then
                         ' Deletes only validated rows whose RecID is among the current user's

@@ -229,8 +229,8 @@ Partial Public Class frmMain
           ' Either being logged in or holding at least the Supervisor role skips the warning. If
           ' the user continues, EditShowAll flips ShowAllOwnerRecords to False and refills the
           ' grid, so only the user's own records stay visible for editing.
-          If mnuEditGrid.Checked AndAlso .ShowAllOwnerRecords AndAlso Not (Project.IsLoggedIn OrElse Project.IsMinUserRole(enumRoles.Supervisor)) Then
-            If WarningMsg(String.Format("Because you are not logged in as Supervisor or have the {0} role, you do not have permission to edit displayed records that don't belong to you. Do you want to continue, editing only records that you own?", enumRoles.Supervisor), "", Nothing, False, "WRDB Warning") = DialogResult.Cancel Then
+          If mnuEditGrid.Checked AndAlso .ShowAllOwnerRecords AndAlso Not (Project.IsLoggedIn OrElse Project.IsMinUserRole(enumRoles.Admin)) Then
+            If WarningMsg(String.Format("Because you are not logged in as Supervisor or have the {0} role, you do not have permission to edit displayed records that don't belong to you. Do you want to continue, editing only records that you own?", enumRoles.Admin), "", Nothing, False, "WRDB Warning") = DialogResult.Cancel Then
               mnuEditGrid.Checked = False
               Exit Sub
             End If
@@ -393,14 +393,14 @@ Partial Public Class frmMain
   Friend Sub InitializeImport(ByRef WRDBImport As WRDB.Import.clsWRDBImport, ByVal AllSupportTables As Boolean)
     Try
       With WRDBImport
-        Dim tt As Project.enumTableTypes
+        Dim tt As enumTableTypes
         ' Set field defaults for each of the supporting tables
-        For tt = enumTableTypes.SampleType To enumTableTypes.Quality
+        For tt = enumTableTypes.Stations To enumTableTypes.Agency
           ' Choose is 1-based and is indexed by the numeric value of each table type, so the list
           ' position of every entry must equal that enum value and its order must follow
           ' enumTableTypes. When AllSupportTables is False, SampleType and Analyte keep whatever
           ' valid lists they already had.
-          If AllSupportTables = True OrElse (tt <> enumTableTypes.SampleType AndAlso tt <> enumTableTypes.Analyte) Then _
+          If AllSupportTables = True OrElse (tt <> enumTableTypes.Stations AndAlso tt <> enumTableTypes.PCodes) Then _
             .SetValidList(CInt(Choose(tt, Nothing, Nothing, enumTables.SampleType, _
               enumTables.Sample, enumTables.Transfer, 10, enumTables.Analyte, enumTables.Reason, _
               enumTables.Limit, enumTables.Precision, enumTables.Relationship, _
@@ -413,7 +413,7 @@ Partial Public Class frmMain
         Try
           rd = Project.DB.ExecuteReader( _
             String.Format("SELECT PCodes.PCode,PCodes.Min_Limit,PCodes.Max_Limit FROM {0} PCodes ORDER BY PCodes.PCode", _
-            Project.FullTableName(enumTableTypes.Analyte)), CommandBehavior.Default)
+            Project.FullTableName(enumTableTypes.PCodes)), CommandBehavior.Default)
           If rd IsNot Nothing Then
             Do While rd.Read
               ' Rows with a null or empty PCode are skipped. A null limit becomes Double.MinValue

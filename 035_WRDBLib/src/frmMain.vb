@@ -16,7 +16,7 @@ Imports WRDB.Downloads
 Imports WRDB.External
 Imports WRDB.Graphing
 Imports WRDB.Import
-Imports WRDB.Import.ICIS
+Imports WRDB.ImportICIS
 Imports WRDB.Interfaces
 Imports WRDB.Providers.clsResultsProviderBase
 Imports WRDB.Providers.DataProviderFactory
@@ -62,17 +62,10 @@ Partial Public Class frmMain
    Friend WithEvents tbEditTS As System.Windows.Forms.ToolStripButton
    Friend WithEvents tbOpenAlt As System.Windows.Forms.ToolStripButton
    Friend WithEvents mnuMgmtScheduleImports As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuRptCCode As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuRptSaved As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
    Friend WithEvents tbSavedRpt As System.Windows.Forms.ToolStripComboBox
-   Friend WithEvents mnuRptSavedEdit As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuRptSavedDelete As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents tbRBRpt As System.Windows.Forms.ToolStripComboBox
    Friend WithEvents mnuCalcSynth As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuExportSaved As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuExportSavedEdit As System.Windows.Forms.ToolStripMenuItem
-   Friend WithEvents mnuExportSavedDelete As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
    Friend WithEvents mnuEditCompress As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents mnuOutputMove As System.Windows.Forms.ToolStripMenuItem
@@ -154,15 +147,6 @@ Partial Public Class frmMain
    ''' NullReferenceException.
    ''' </summary>
    Private lstFiles As List(Of String)
-
-   ''' <summary>
-   ''' MEF exports this field under the contract name "Shell" with the contract type
-   ''' ContainerControl. An importer must ask for both that name and that type, or it will not
-   ''' match. MEF can read a Private field, so the Private modifier does not hide the export. MEF
-   ''' reads the value stored here, so an importer gets Nothing if the field has not been assigned.
-   ''' </summary>
-   <Export("Shell", GetType(System.Windows.Forms.ContainerControl))>
-   Private Shell As System.Windows.Forms.ContainerControl
 
    ''' <summary>
    ''' Private. Nothing until assigned, and Nothing is not the same as an empty string for calls

@@ -15,7 +15,7 @@ Public Class frmNewInstall
     Private Sub frmNewInstall_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The designer text ends with "installed in", so the path completes the sentence; the My
         ' Documents part is shown as a placeholder.
-        optInstall.Text &= Project.clsApplicationSettings.AppDataPath.Replace(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "<My Documents>")
-        optBrowse.Text &= "; the current directory is: " & Project.clsApplicationSettings.AppDataPath.Replace(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "<My Documents>")
+        optInstall.Text &= Global.WRDB.Project.clsApplicationSettings.AppDataPath.Replace(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "<My Documents>")
+        optBrowse.Text &= "; the current directory is: " & Global.WRDB.Project.clsApplicationSettings.AppDataPath.Replace(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "<My Documents>")
     End Sub
 End Class

@@ -98,7 +98,7 @@ Partial Class frmOpenAlternate
             Me.SelectedProject = New WRDB.Project.clsProject(Me.lstProjects.Text, False)
             Me.SelectedProject.CreateTableTemplates()
 
-            For Each strTable As String In SelectedProject.GetTableList(WRDB.Project.clsProject.enumTableTypes.PGSQL_STAT_TABLE, WRDB.Project.clsProject.enumTableTypes.PGSQL_GEOM_TABLE)
+            For Each strTable As String In SelectedProject.GetTableList(WRDB.Project.clsProject.enumTableTypes.Master, WRDB.Project.clsProject.enumTableTypes.Working)
                 lst.Items.Add(strTable)
             Next
 

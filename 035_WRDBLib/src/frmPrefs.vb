@@ -585,11 +585,11 @@ Public Class frmPrefs
         <System.ComponentModel.Category("7. Reporting and Graphing")> _
         <System.ComponentModel.Description("Specify the report scaling option; this determines how wide reports are " _
                                           & "scaled to fit on the printed page.")> _
-        Public Property ReportScaling() As Project.clsProject.enumReportScaling
+        Public Property ReportScaling() As Global.WRDB.Controls.DGVEditor.enumReportScaling
             Get
                 Return Project.ReportScaling
             End Get
-            Set(ByVal value As Project.clsProject.enumReportScaling)
+            Set(ByVal value As Global.WRDB.Controls.DGVEditor.enumReportScaling)
                 Project.ReportScaling = value
             End Set
         End Property
@@ -1134,7 +1134,7 @@ Public Class frmPrefs
         Public ReadOnly Property WorkspaceFile() As String
             Get
                 ' Called for its effect before AppDataPath is read; its return value is ignored.
-                IsAppDataPathValid()
+                MainForm.IsAppDataPathValid()
                 Return Path.Combine(clsApplicationSettings.AppDataPath, "WRDB6.ini")
             End Get
         End Property
@@ -1277,7 +1277,7 @@ Public Class frmPrefs
                     Dim UserName As String = rw.Item("UserName").ToString.Trim
                     Dim RoleString As String = rw.Item("Role").ToString.Trim
                     If UserName <> "" And RoleString <> "" Then
-                        Dim Role As clsProject.enumRoles = clsProject.enumRoles.ReadWrite
+                        Dim Role As clsProject.enumRoles = clsProject.enumRoles.Edit
                         If [Enum].TryParse(RoleString, Role) Then
                             ' Keys are compared by UserRoles' own comparer. A repeated user name
                             ' is not added, and it makes the save fail below.
@@ -1300,7 +1300,7 @@ Public Class frmPrefs
                 .UserRoleDefault = CType(System.Enum.Parse(GetType(clsProject.enumRoles), cboDefaultRole.Text), clsProject.enumRoles)
                 ' Runs after UserRoles and UserRoleDefault are rebuilt, so the edited roles are
                 ' the ones tested before SavePreferences.
-                If .UserRole = clsProject.enumRoles.Prohibited Then
+                If .UserRole = clsProject.enumRoles.NoRole Then
                     WarningMsg("You must not change your own role to 'Prohibited' or you will not be able to access the project again.", "", Nothing, False, "WRDB Warning")
                     Return False
                 End If
@@ -1440,7 +1440,7 @@ Public Class frmPrefs
                         cboDefaultRole.Text = Project.UserRoleDefault.ToString
                         ' Column 1 (Role) becomes a lookup of enumRoles names, which is what
                         ' SaveForm parses.
-                        .SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.LookupList, 1, TypeList)
+                        .SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, 1, TypeList)
 
                         With .DataGridView
                             .AllowUserToAddRows = True

@@ -1,6 +1,5 @@
 Imports System.Windows.Forms
 Imports System.Data.Common
-Imports WRDB.Interfaces
 Imports WRDB.Common
 Imports WRDB.Project
 Imports WRDB.DataSource
@@ -434,7 +433,7 @@ Public Class frmRanges
 
             If Not IsMWForm Then
                 MainForm.CheckGisData()
-                frmMap = New frmGIS(ActiveProject, ActiveTableName(), clsProject.TempData, frmGIS.enumMode.Station, MainWRDB.WRDBStationTypes, ActiveProject.GisBasemapStations, clsProject.enumGisOutputOption.eGisOutputAllStationChars)
+                frmMap = New frmGIS(ActiveProject, ActiveTableName(), clsProject.TempData, frmGIS.enumMode.Station, MainWRDB.WRDBStationTypes, ActiveProject.GisBasemapStations, clsProject.enumGisOutputOption.Stations)
                 If frmMap.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     SelectedStations = frmMap.SelectedStations()
                 End If

@@ -43,7 +43,7 @@ Public Class frmReportAvail
                  "SELECT DISTINCT Dta.{0} " & _
                  "FROM {1} Dta " & _
                  "WHERE Dta.Station_ID IS NOT NULL AND Dta.PCode IS NOT NULL AND Selected_By='{2}' " & _
-                 "ORDER BY Dta.{3} ASC", FieldName, Project.FullTableName(enumTableTypes.Data), Replace(clsApplicationSettings.UserName, "'", "''"), FieldName), CommandBehavior.Default)
+                 "ORDER BY Dta.{3} ASC", FieldName, Project.FullTableName(enumTableTypes.Temporary), Replace(clsApplicationSettings.UserName, "'", "''"), FieldName), CommandBehavior.Default)
             While dbRead IsNot Nothing AndAlso dbRead.HasRows And dbRead.Read
                 lstFieldValues.Add(TestNull(dbRead.GetValue(0), ""))
             End While
@@ -64,7 +64,7 @@ Public Class frmReportAvail
                     "FROM {2} Dta " & _
                     "WHERE Dta.Station_ID IS NOT NULL AND Dta.PCode IS NOT NULL AND Selected_By='{3}' " & _
                     "ORDER BY Dta.Station_ID {4} ' - ' {5} Dta.PCode DESC", _
-                    Project.DB.SQLConcat(), Project.DB.SQLConcat(), Project.FullTableName(enumTableTypes.Data), Replace(clsApplicationSettings.UserName, "'", "''"), Project.DB.SQLConcat, Project.DB.SQLConcat()), CommandBehavior.Default)
+                    Project.DB.SQLConcat(), Project.DB.SQLConcat(), Project.FullTableName(enumTableTypes.Temporary), Replace(clsApplicationSettings.UserName, "'", "''"), Project.DB.SQLConcat, Project.DB.SQLConcat()), CommandBehavior.Default)
                 While dbRead IsNot Nothing AndAlso dbRead.HasRows And dbRead.Read
                     lstStaPCode.Add(dbRead.GetString(0))
                 End While
@@ -135,7 +135,7 @@ Public Class frmReportAvail
                 For Each FieldValue In lstFieldValues
 
                     'Create curve
-                    Dim Curve As New LineItem(TestNull(FieldValue, "NULL"))
+                    Dim Curve As New LineItem(CStr(TestNull(FieldValue, "NULL")))
                     Dim MinDate As Date = Date.MaxValue
                     Dim MaxDate As Date = Date.MinValue
 
@@ -147,7 +147,7 @@ Public Class frmReportAvail
                         "SELECT Dta.Station_ID, Dta.PCode, Dta.Date_Time " & _
                         "FROM {0} Dta " & _
                         "WHERE Dta.Station_ID IS NOT NULL AND Dta.PCode IS NOT NULL AND Dta.Date_Time IS NOT NULL AND {1} AND Selected_By='{2}' " & _
-                        "ORDER BY Dta.Station_ID, Dta.PCode, Dta.Date_Time", Project.FullTableName(enumTableTypes.Data), strWhere, Replace(clsApplicationSettings.UserName, "'", "''")), CommandBehavior.Default)
+                        "ORDER BY Dta.Station_ID, Dta.PCode, Dta.Date_Time", Project.FullTableName(enumTableTypes.Temporary), strWhere, Replace(clsApplicationSettings.UserName, "'", "''")), CommandBehavior.Default)
                     While dbRead IsNot Nothing AndAlso dbRead.HasRows AndAlso dbRead.Read
 
 

@@ -19,13 +19,13 @@ Public Class frmSQLReport
         ' Index 0 stands for the working table. Other code maps it to "Working" in the dataset and
         ' to the Dta alias in SQL.
         lstTables.Items.Add("Current Browser")
-        For eType As clsProject.enumTableTypes = clsProject.enumTableTypes.Station To clsProject.enumTableTypes.Track
+        For eType As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Tracking
             Select Case eType
                 ' Only Station to RCode and SDI to Track are listed. QCode and any other type in
                 ' the range are skipped.
-                Case clsProject.enumTableTypes.Station To clsProject.enumTableTypes.RCode, clsProject.enumTableTypes.SDI To clsProject.enumTableTypes.Track
+                Case clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.RCodes, clsProject.enumTableTypes.StationGroup To clsProject.enumTableTypes.Tracking
                     lstTables.Items.Add(modWRDB.Project.TableName(eType))
-                Case clsProject.enumTableTypes.QCode
+                Case clsProject.enumTableTypes.QCodes
                 Case Else
             End Select
         Next
@@ -95,7 +95,7 @@ Public Class frmSQLReport
                 ' The Dta alias does not name a real table, so it is mapped straight to the Data
                 ' type instead of being looked up by name.
                 If Me.GetTable(s.Replace("Group By ", "")) = "Dta" Then
-                    thisType = clsProject.enumTableTypes.Data
+                    thisType = clsProject.enumTableTypes.Temporary
                 Else
                     thisType = modWRDB.Project.GetTableType(GetTable(s.Replace("Group By ", "")))
                 End If
@@ -119,7 +119,7 @@ Public Class frmSQLReport
             'The working data table uses the alias Dta; all other tables use their own table name
             baseTableName = "Dta"
             ' Any type below Station in the enum keeps the Dta alias.
-            If baseType >= clsProject.enumTableTypes.Station Then
+            If baseType >= clsProject.enumTableTypes.Stations Then
                 baseTableName = modWRDB.Project.TableName(baseType)
             End If
             SQL &= String.Format(" FROM {0} {1}", modWRDB.Project.FullTableName(baseType), baseTableName)
@@ -131,45 +131,45 @@ Public Class frmSQLReport
                 ' table, it depends on the joined table. Both sides of ON use the same column
                 ' name, e.g. "{base}.Station_ID=Dta.Station_ID".
                 Select Case joinType
-                    Case clsProject.enumTableTypes.Data
+                    Case clsProject.enumTableTypes.Temporary
                         Select Case baseType
-                            Case clsProject.enumTableTypes.Station, clsProject.enumTableTypes.SDI
+                            Case clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.StationGroup
                                 baseID = "Station_ID"
-                            Case clsProject.enumTableTypes.Reference, clsProject.enumTableTypes.Primary
+                            Case clsProject.enumTableTypes.Criteria, clsProject.enumTableTypes.Validation
                                 baseID = "PCode"
-                            Case clsProject.enumTableTypes.Project
+                            Case clsProject.enumTableTypes.Stations
                                 baseID = "Agency"
-                            Case clsProject.enumTableTypes.Branch
+                            Case clsProject.enumTableTypes.Branches
                                 baseID = "Branch_ID"
-                            Case clsProject.enumTableTypes.CCode
+                            Case clsProject.enumTableTypes.CCodes
                                 baseID = "CCode"
-                            Case clsProject.enumTableTypes.QCode
+                            Case clsProject.enumTableTypes.QCodes
                                 baseID = "QCode"
-                            Case clsProject.enumTableTypes.RCode
+                            Case clsProject.enumTableTypes.RCodes
                                 baseID = "RCode"
-                            Case clsProject.enumTableTypes.Track
+                            Case clsProject.enumTableTypes.Tracking
                                 baseID = "Track_ID"
                         End Select
-                    Case clsProject.enumTableTypes.Station, clsProject.enumTableTypes.SDI
+                    Case clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.StationGroup
                         baseID = "Station_ID"
-                    Case clsProject.enumTableTypes.Reference, clsProject.enumTableTypes.Primary
+                    Case clsProject.enumTableTypes.Criteria, clsProject.enumTableTypes.Validation
                         baseID = "PCode"
-                    Case clsProject.enumTableTypes.Project
+                    Case clsProject.enumTableTypes.Stations
                         baseID = "Agency"
-                    Case clsProject.enumTableTypes.Branch
+                    Case clsProject.enumTableTypes.Branches
                         baseID = "Branch_ID"
-                    Case clsProject.enumTableTypes.CCode
+                    Case clsProject.enumTableTypes.CCodes
                         baseID = "CCode"
-                    Case clsProject.enumTableTypes.QCode
+                    Case clsProject.enumTableTypes.QCodes
                         baseID = "QCode"
-                    Case clsProject.enumTableTypes.RCode
+                    Case clsProject.enumTableTypes.RCodes
                         baseID = "RCode"
-                    Case clsProject.enumTableTypes.Track
+                    Case clsProject.enumTableTypes.Tracking
                         baseID = "Track_ID"
                 End Select
 
                 Dim joinTableName As String = ""
-                If joinType = clsProject.enumTableTypes.Data Then
+                If joinType = clsProject.enumTableTypes.Temporary Then
                     joinTableName = "Dta"
                 Else
                     joinTableName = modWRDB.Project.TableName(joinType)
@@ -180,7 +180,7 @@ Public Class frmSQLReport
 
             ' Rows are filtered to the current user only when Data is the base table. Quotes are
             ' doubled so the name stays a valid SQL literal, and a null name becomes "".
-            If baseType = clsProject.enumTableTypes.Data Then
+            If baseType = clsProject.enumTableTypes.Temporary Then
                 SQL &= String.Format(" WHERE Selected_By='{0}'", (clsApplicationSettings.UserName & "").Replace("'", "''"))
             End If
 

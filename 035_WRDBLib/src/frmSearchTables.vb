@@ -1,6 +1,5 @@
 Imports WRDB.Controls
 Imports WRDB.Project
-Imports WRDB.Interfaces
 Imports WRDB.Providers
 
 ''' <summary>
@@ -63,7 +62,7 @@ Public Class frmSearchTables
 
                     Dim strTable As String = tables(i)
                     Dim TableType As clsProject.enumTableTypes = .GetTableType(strTable)
-                    If TableType = clsProject.enumTableTypes.Working Or TableType = clsProject.enumTableTypes.TCMP_Comp Then
+                    If TableType = clsProject.enumTableTypes.Working Or TableType = clsProject.enumTableTypes.Master Then
 
                         ' Progress counts every table, including skipped ones. A False return ends
                         ' the search, but the Finally block still restores the buttons and cursor.

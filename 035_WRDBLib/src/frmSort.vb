@@ -31,7 +31,7 @@ Public Class frmSort
     Private Sub FillAvailableList()
         lstAvailable.Items.Clear()
 
-        For Each clm As DataColumn In modWRDB.Project.GetTableTemplate(WRDB.Project.clsProject.enumTableTypes.ResultsTable).Columns
+        For Each clm As DataColumn In modWRDB.Project.GetTableTemplate(WRDB.Project.clsProject.enumTableTypes.Temporary).Columns
             ' Skips RECID and any field already in the sort list in either direction, so each
             ' field can be added once; this relies on the exact " ASC"/" DESC" suffixes added in
             ' btnAdd_Click.

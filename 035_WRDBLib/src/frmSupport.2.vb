@@ -33,7 +33,7 @@ Partial Public Class frmSupport
 #End Region
 #Region " Form Methods"
 
-    Private Sub frmSupport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmSupport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
 
@@ -229,7 +229,7 @@ Partial Public Class frmSupport
 
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
 
         ' Find changes
         Try
@@ -243,7 +243,7 @@ Partial Public Class frmSupport
                 Dim rowChanges As Integer = 0
                 ' The loop covers every enum value from Stations to Validate, so each support
                 ' table must fall in that range.
-                For tableN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validate
+                For tableN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validation
                     If Not Project.DataSet.Tables(Project.TableName(tableN)).GetChanges Is Nothing Then
                         rowChanges += Project.DataSet.Tables(Project.TableName(tableN)).GetChanges.Rows.Count
                     End If
@@ -281,7 +281,7 @@ Partial Public Class frmSupport
             If Not CheckCriteriaTable() Then Return False
 
             ' Write all changed support tables to database
-            For tN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validate
+            For tN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validation
 
                 Dim tableName As String = Project.TableName(tN)
                 Dim dt As DataTable = Project.DataSet.Tables(tableName)
@@ -377,7 +377,7 @@ Partial Public Class frmSupport
 
     End Function
 
-    Private Sub frmSupport_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmSupport_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         If Not MdiParent Is Nothing Then Me.ShowInTaskbar = False
 
@@ -406,7 +406,7 @@ Partial Public Class frmSupport
             ' Validate.
             If SingleTable = -1 Then
                 tStart = enumTableTypes.Stations
-                tEnd = enumTableTypes.Validate
+                tEnd = enumTableTypes.Validation
             Else
                 tStart = SingleTable
                 tEnd = tStart

@@ -26,7 +26,7 @@ Partial Public Class frmSupport
     Private WithEvents dgeCriteria As WRDB.Controls.DGVEditor
     Private WithEvents dgeJournal As WRDB.Controls.DGVEditor
 
-    Private Sub frmSupport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmSupport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' MainForm may be Nothing, so it is guarded before ending progress and activating it.
         If MainForm IsNot Nothing Then

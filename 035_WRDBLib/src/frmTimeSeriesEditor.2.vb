@@ -451,7 +451,7 @@ Partial Public Class frmTimeSeriesEditor
                 .Clear()
                 ' "(Selected Data)" is always at index 0, ahead of the project table names.
                 .Add("(Selected Data)")
-                .AddRange(Project.GetTableList(clsProject.enumTableTypes.tDayList, clsProject.enumTableTypes.tHDataList).ToArray)
+                .AddRange(Project.GetTableList(clsProject.enumTableTypes.Master, clsProject.enumTableTypes.Working).ToArray)
             End With
 
             RefreshMonPCodes()

@@ -509,8 +509,8 @@ Partial Public Class frmTimeSeriesEditor
                                  TestNull(cboMonCCode.Text, Nothing), _
                                  "WHERE Station_ID='" & Replace(Project.GetPickList(cboMonStationID), "'", "''") & "' " & _
                                  "AND PCode='" & Replace(Project.GetPickList(cboMonPCode), "'", "''") & "'" & _
-                                 String.Format(" AND Selected_By='{0}'", Replace(ApplicationSettings.UserName, "'", "''")) & _
-                                 IIf(((Project.IsMinUserRole(clsProject.enumRoles.Curator) = True) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords), "", String.Format(" AND Owner ='{0}'", Replace(ApplicationSettings.UserName, "'", "''"))))
+                                 String.Format(" AND Selected_By='{0}'", Replace(clsApplicationSettings.UserName, "'", "''")) & _
+                                 IIf(((Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) = True) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords), "", String.Format(" AND Owner ='{0}'", Replace(clsApplicationSettings.UserName, "'", "''"))))
 
             Me.UseWaitCursor = False
 
@@ -535,7 +535,7 @@ Partial Public Class frmTimeSeriesEditor
                                  TestNull(cboFldCCode.Text, Nothing), _
                                  "WHERE Station_ID='" & Replace(Project.GetPickList(cboFldStationID), "'", "''") & "' " & _
                                  "AND PCode='" & Replace(Project.GetPickList(cboFldPCode), "'", "''") & "'" & _
-                                 IIf(ActiveBrowser.ShowAllOwnerRecords, "", String.Format(" AND Owner='{0}'", Replace(ApplicationSettings.UserName, "'", "''"))))
+                                 IIf(ActiveBrowser.ShowAllOwnerRecords, "", String.Format(" AND Owner='{0}'", Replace(clsApplicationSettings.UserName, "'", "''"))))
 
             Me.UseWaitCursor = False
 

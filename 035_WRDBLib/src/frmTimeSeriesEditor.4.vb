@@ -261,7 +261,7 @@ Partial Public Class frmTimeSeriesEditor
             ' Stations are limited to those selected by the current user. Owner is added only when
             ' the user is below Editor role, not logged in, and not showing all owners. Single
             ' quotes are doubled in every embedded value.
-            Project.FillPickList(cboMonPCode, clsProject.TempData, "PCodes", "PCode", "Anal_Name", "(Select PCode)", TestNull(cboMonPCode.Text, "(Select PCode)"), $"WHERE Station_ID='{Replace(Project.GetPickList(cboMonStationID), "'", "''")}' AND Selected_By='{Replace(clsApplicationSettings.UserName, "'", "''")}'" & IIf(Project.IsMinUserRole(clsProject.enumRoles.Editor) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords, "", $" AND Owner ='{Replace(clsApplicationSettings.UserName, "'", "''")}'"))
+            Project.FillPickList(cboMonPCode, clsProject.TempData, "PCodes", "PCode", "Anal_Name", "(Select PCode)", TestNull(cboMonPCode.Text, "(Select PCode)"), $"WHERE Station_ID='{Replace(Project.GetPickList(cboMonStationID), "'", "''")}' AND Selected_By='{Replace(clsApplicationSettings.UserName, "'", "''")}'" & IIf(Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords, "", $" AND Owner ='{Replace(clsApplicationSettings.UserName, "'", "''")}'"))
             ' A count of 2 means the placeholder plus exactly one real entry, so that entry is
             ' picked automatically. Otherwise the placeholder at index 0 is shown.
             cboMonPCode.SelectedIndex = IIf(cboMonPCode.Items.Count = 2, 1, 0)
@@ -295,7 +295,7 @@ Partial Public Class frmTimeSeriesEditor
             Me.UseWaitCursor = True
             System.Windows.Forms.Application.DoEvents()
 
-            Project.FillPickList(cboMonStationID, clsProject.TempData, "Stations", "Station_ID", "Station_Name", "(Select Station ID)", TestNull(cboFldStationID.Text, "(Select Station ID)"), $"WHERE Selected_By='{Replace(clsApplicationSettings.UserName, "'", "''")}'" & IIf(Project.IsMinUserRole(clsProject.enumRoles.Editor) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords, "", $" AND Owner ='{Replace(clsApplicationSettings.UserName, "'", "''")}'"))
+            Project.FillPickList(cboMonStationID, clsProject.TempData, "Stations", "Station_ID", "Station_Name", "(Select Station ID)", TestNull(cboFldStationID.Text, "(Select Station ID)"), $"WHERE Selected_By='{Replace(clsApplicationSettings.UserName, "'", "''")}'" & IIf(Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords, "", $" AND Owner ='{Replace(clsApplicationSettings.UserName, "'", "''")}'"))
             cboMonStationID.SelectedIndex = IIf(cboMonStationID.Items.Count = 2, 1, 0)
 
             Me.UseWaitCursor = False
@@ -402,7 +402,7 @@ Partial Public Class frmTimeSeriesEditor
         If Not cboMonCCode.Text.StartsWith("(") Then sWhere &= String.Format(" AND CCode = '{0}'", Replace(Project.GetPickList(cboMonCCode), "'", "''"))
         If Not cboMonQCode.Text.StartsWith("(") Then sWhere &= String.Format(" AND QCode = '{0}'", Replace(Project.GetPickList(cboMonQCode), "'", "''"))
         ' The owner filter follows the same role, login and show-all rule as the pick lists.
-        If Not (Project.IsMinUserRole(clsProject.enumRoles.Editor) Or ActiveBrowser.ShowAllOwnerRecords Or Project.IsLoggedIn) Then sWhere &= String.Format(" AND Owner = '{0}'", Replace(clsApplicationSettings.UserName, "'", "''"))
+        If Not (Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) Or ActiveBrowser.ShowAllOwnerRecords Or Project.IsLoggedIn) Then sWhere &= String.Format(" AND Owner = '{0}'", Replace(clsApplicationSettings.UserName, "'", "''"))
         If sCriteria <> "" Then sWhere &= String.Format(" AND {0}", sCriteria)
 
         Return sWhere

@@ -36,12 +36,12 @@ Partial Public Class frmTimeSeriesEditor
     Friend WithEvents tbLyrSel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tbLyrChg As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tbSelectWin As System.Windows.Forms.ToolStripButton
-    Friend WithEvents lblMonStationID As Label
-    Friend WithEvents lblMonPCode As Label
-    Friend WithEvents lblMonCCode As Label
-    Friend WithEvents lblMonLCode As Label
+    Friend WithEvents lblMonStationID As System.Windows.Forms.Label
+    Friend WithEvents lblMonPCode As System.Windows.Forms.Label
+    Friend WithEvents lblMonCCode As System.Windows.Forms.Label
+    Friend WithEvents lblMonLCode As System.Windows.Forms.Label
     Friend WithEvents cboMonQCode As System.Windows.Forms.ComboBox
-    Friend WithEvents lblMonQCode As Label
+    Friend WithEvents lblMonQCode As System.Windows.Forms.Label
     Friend WithEvents lnkMonShow As System.Windows.Forms.LinkLabel
     Friend WithEvents cboFldQCode As System.Windows.Forms.ComboBox
     Friend WithEvents lblFldTable As System.Windows.Forms.Label

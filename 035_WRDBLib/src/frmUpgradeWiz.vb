@@ -270,7 +270,7 @@ StartUpgrade:
                                     ' Fixed and Projects tables are copied without appending to
                                     ' existing records; all other tables append.
                                     Select Case .GetTableType(sOldTable)
-                                        Case clsProject.enumTableTypes.Fixed, clsProject.enumTableTypes.Projects
+                                        Case clsProject.enumTableTypes.Settings, clsProject.enumTableTypes.Tracking
                                             bAppendRecords = False
                                     End Select
                                     Try

@@ -49,7 +49,7 @@ Public Class ProjectTests
         Settings.Save()
         Assert.Equal("Reg", OpenProject().CriteriaRegGroup)
 
-        Assert.Throws(Of ArgumentException)(Sub() OpenProject("NotListed"))
+        Assert.Null(OpenProject("NotListed").DB)
     End Sub
 
     <Fact>
@@ -100,6 +100,27 @@ Public Class ProjectTests
         p.UserRoles(Environment.UserName) = clsProject.enumRoles.Edit
         Assert.True(p.IsMinUserRole(clsProject.enumRoles.Edit))
         Assert.False(p.IsMinUserRole(clsProject.enumRoles.Admin))
+    End Sub
+
+    <Fact>
+    Public Sub KeepsSelectionsAndMessagesForTheMainProgram()
+        Dim p As clsProject = OpenProject()
+        ' The main program's Select All: the user's earlier selection goes (the table is made on first use), the new one is inserted.
+        p.DB.DropTable("TEMP_T026")
+        p.DeleteRecordsSelectedByUser("TEMP_T026")
+        Dim Sql As String = "INSERT INTO TEMP_T026 SELECT 1, 'S1', NULL, 'DO', NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, 7.5, NULL, NULL, NULL, NULL, '{0}'"
+        p.DB.ExecuteNonQuery(String.Format(Sql, clsApplicationSettings.UserName))
+        p.DB.ExecuteNonQuery(String.Format(Sql.Replace("SELECT 1", "SELECT 2"), "ZZZ"))
+        p.DeleteRecordsSelectedByUser("TEMP_T026")
+        Assert.Equal(1, p.GetRecordCount("TEMP_T026"))
+        Assert.True(p.IsSupportTable("Stations") AndAlso p.IsDataTable("Master") AndAlso Not p.IsSupportTable("Settings"))
+
+        p.SendMessage(Environment.UserName, clsUserMsg.enumPriority.Urgent, "Change my role")
+        Dim Msgs As List(Of clsUserMsg) = p.GetMessages()
+        Assert.Equal("Change my role", Msgs.Last.Message)
+        Assert.Equal(clsUserMsg.enumPriority.Urgent, Msgs.Last.Priority)
+        p.ClearMessages()
+        Assert.Empty(p.GetMessages())
     End Sub
 
 End Class
