@@ -26,13 +26,6 @@ Public MustInherit Class clsData
         ' file types that 030 names and no reader of this version makes
         Dat_Winter_2015
         ContUtahDaily
-        ' names other parts use for the same kinds of file
-        Mdb = OleDB
-        xls = OleDB
-        xlsx = OleDB
-        csv = Text
-        tsv = Text
-        txt = Text
 	End Enum
 
 	Public Enum enumLinkageType
@@ -41,7 +34,6 @@ Public MustInherit Class clsData
 		ParseIJK
 		IJtoIJ
         Metadata
-        IJKtoIJK = IJtoIJ ' the name another part uses
 	End Enum
 
 	Public Enum enumAggregateFunction
@@ -58,10 +50,6 @@ Public MustInherit Class clsData
 		Pct90
 		Pct95
 		Sum
-        ' names other parts use for the same functions
-        Average = Mean
-        Minimum = Min
-        Maximum = Max
 	End Enum
 
 	Protected Enum enumDataTableColumns

@@ -271,10 +271,10 @@ Public Class clsProjectSettings
             If .SQLDir = "" And .DB.DataSource <> "" Then
 
                 Select Case .DB.DatabaseType
-                    Case clsDB.enumDBType.MSAccess
+                    Case clsDB.enumDBType.Access
                         .SQLDir = .WorkingDir
 
-                    Case clsDB.enumDBType.MSAccess2007, clsDB.enumDBType.SQLServerCompact35, clsDB.enumDBType.SQLServerCompact40
+                    Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.SQL_Server_CE
                         .SQLDir = IO.Path.GetDirectoryName(.DB.DataSource)
 
                 End Select
@@ -290,10 +290,10 @@ Public Class clsProjectSettings
             If .RptDir = "" And .DB.DataSource <> "" Then
 
                 Select Case .DB.DatabaseType
-                    Case clsDB.enumDBType.MSAccess
+                    Case clsDB.enumDBType.Access
                         .RptDir = .WorkingDir
 
-                    Case clsDB.enumDBType.MSAccess2007, clsDB.enumDBType.SQLServerCompact35, clsDB.enumDBType.SQLServerCompact40
+                    Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.SQL_Server_CE
                         .RptDir = IO.Path.GetDirectoryName(.DB.DataSource)
 
                 End Select

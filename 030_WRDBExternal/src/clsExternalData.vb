@@ -493,10 +493,10 @@ Public Class clsExternalData
                                 Dim DataType As clsData.enumDataType = ActiveDataSource.DataType
                                 ' 014 reads .csv and .txt files with one reader, whose type csv, tsv and txt
                                 ' all name (enumDataType.Text): the extension tells a txt file apart.
-                                Dim IsTxtFile As Boolean = DataType = clsData.enumDataType.txt AndAlso Path.GetExtension(ActiveDataSource.FileName).Equals(".txt", StringComparison.OrdinalIgnoreCase)
+                                Dim IsTxtFile As Boolean = DataType = clsData.enumDataType.Text AndAlso Path.GetExtension(ActiveDataSource.FileName).Equals(".txt", StringComparison.OrdinalIgnoreCase)
                                 ' Files of these types hold several tables, so the active table
                                 ' must be switched before reading.
-                                If DataType = clsData.enumDataType.ContUtahDaily OrElse DataType = clsData.enumDataType.xls OrElse DataType = clsData.enumDataType.xlsx Then
+                                If DataType = clsData.enumDataType.ContUtahDaily OrElse DataType = clsData.enumDataType.OleDB OrElse DataType = clsData.enumDataType.OleDB Then
                                     ActiveDataSource.ActiveTable = tbl
                                 End If
                                 ActiveDataSource.FieldIndex("Station_ID")
@@ -515,7 +515,7 @@ Public Class clsExternalData
                                                 ' Wide layout. Every column in PCodes is a
                                                 ' parameter, apart from WRDB fields and
                                                 ' "Distance..." columns.
-                                                Case Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.Mdb, clsData.enumDataType.csv, clsData.enumDataType.tsv)
+                                                Case Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.OleDB, clsData.enumDataType.Text, clsData.enumDataType.Text)
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
                                                         ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
                                                         Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
@@ -524,7 +524,7 @@ Public Class clsExternalData
                                                             ' station is trimmed, so the selected list must hold
                                                             ' the untrimmed value.
                                                             If TableMapping.alSelectedStations.Contains(wqStation) AndAlso TableMapping.alSelectedParameters.Contains(wqPCode) Then
-                                                                If ActiveDataSource.DataType = clsData.enumDataType.csv Then
+                                                                If ActiveDataSource.DataType = clsData.enumDataType.Text Then
                                                                     ' Keeps the first space-separated word, uppercased:
                                                                     ' "RIV01 upstream" becomes "RIV01".
                                                                     wqStation = wqStation.Split(Chr(32))(0).Trim.ToUpper
@@ -538,7 +538,7 @@ Public Class clsExternalData
                                                                 ' Dat and Mdb columns are split at "(", the others
                                                                 ' at a space, then the code is cut to 10 characters:
                                                                 ' "DO (mg/L)" gives "DO".
-                                                                Dim ParamCode As String = Left(wqPCode.ToUpper.Split(CChar(IIf(ActiveDataSource.DataType = clsData.enumDataType.Dat_Winter_2015 Or ActiveDataSource.DataType = clsData.enumDataType.Mdb, "(", " ")))(0), 10).Trim.ToUpper
+                                                                Dim ParamCode As String = Left(wqPCode.ToUpper.Split(CChar(IIf(ActiveDataSource.DataType = clsData.enumDataType.Dat_Winter_2015 Or ActiveDataSource.DataType = clsData.enumDataType.OleDB, "(", " ")))(0), 10).Trim.ToUpper
                                                                 Dim wqResult As Object = GetItem(ActiveDataSource, wqPCode)
                                                                 If IsDate(wqDate) AndAlso wqDate >= TableMapping.MinDate AndAlso wqDate <= TableMapping.MaxDate Then
                                                                     NewTable.InsertRecordFast(New clsDataRecord(wqStation, wqDate, ParamCode, wqResult, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
@@ -558,7 +558,7 @@ Public Class clsExternalData
                                                         Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
                                                         If Not (ActiveDataSource.IsWRDBField(wqPCode) Or wqPCode.StartsWith("Distance", StringComparison.OrdinalIgnoreCase)) Then
                                                             If TableMapping.alSelectedStations.Contains(wqStation) AndAlso TableMapping.alSelectedParameters.Contains(wqPCode) Then
-                                                                If ActiveDataSource.DataType = clsData.enumDataType.csv Then
+                                                                If ActiveDataSource.DataType = clsData.enumDataType.Text Then
                                                                     wqStation = wqStation.Split(Chr(32))(0).Trim.ToUpper
                                                                 End If
                                                                 Dim wqDate As Date = Nothing

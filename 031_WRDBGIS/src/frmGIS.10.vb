@@ -330,7 +330,7 @@ Partial Public Class frmGIS
                                         ' number throws.
                                         If Not strNum = "" Then strLabel = TestNull(.dsData.StationIDs(strNum - 1), "")
 
-                                    Case enumLinkageType.ParseIJK, enumLinkageType.IJKtoIJK
+                                    Case enumLinkageType.ParseIJK, enumLinkageType.IJtoIJ
                                         ' The key is "I,J,layer", where layer is the combo item
                                         ' for this pass. Example: I=5, J=7, item "2" gives
                                         ' "5,7,2".

@@ -140,7 +140,7 @@ Partial Public Class frmGIS
                                 Next
                             End If
 
-                        Case enumLinkageType.ParseIJK, enumLinkageType.IJKtoIJK
+                        Case enumLinkageType.ParseIJK, enumLinkageType.IJtoIJ
                             For i As Integer = 0 To .DataLayer.DataSet.Features.Count - 1
                                 ' The key is "I,J", plus ",layer" when a layer is shown. cboLayer
                                 ' is only refilled further down, so the suffix here uses whatever
@@ -186,7 +186,7 @@ Partial Public Class frmGIS
                             mnuDataLayer.DropDownItems.Clear()
                             cboLayer.SelectedIndex = -1
                             cboLayer.Enabled = False
-                        Case enumLinkageType.ParseIJK, enumLinkageType.IJKtoIJK
+                        Case enumLinkageType.ParseIJK, enumLinkageType.IJtoIJ
                             cboLayer.Items.Clear()
                             mnuDataLayer.DropDownItems.Clear()
                             For Each lyr As Integer In .dsData.Layers
@@ -230,7 +230,7 @@ Partial Public Class frmGIS
                                 Dim StationID As String = CStr(Station(.DataField))
                                 If Not DataLayerIDs.Contains(StationID) Then DataLayerIDs.Add(StationID)
                             Next
-                        Case enumLinkageType.ParseIJK, enumLinkageType.IJKtoIJK
+                        Case enumLinkageType.ParseIJK, enumLinkageType.IJtoIJ
                             ' Only IDs starting with "I=" are parsed. Split on "=" must give at
                             ' least three pieces, and Val keeps only the leading number of each
                             ' piece, so a piece such as "12,J" reads as 12.

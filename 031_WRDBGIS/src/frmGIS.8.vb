@@ -85,7 +85,7 @@ Partial Public Class frmGIS
                     End If
 
                     'Also update the vectors
-                    If .DataShowVectors = True Then .CurrentVectors = .dsData.GetResults(.StationList, .DataXParm, .DataYParm, .ThisDate, .NextDate, clsData.enumAggregateFunction.Average)
+                    If .DataShowVectors = True Then .CurrentVectors = .dsData.GetResults(.StationList, .DataXParm, .DataYParm, .ThisDate, .NextDate, clsData.enumAggregateFunction.Mean)
                 End With
             End If
 
@@ -254,10 +254,10 @@ Partial Public Class frmGIS
                     Dim ColumnTypes As New List(Of clsDB.enumColType)
 
                     ColumnNames.Add("Station_ID")
-                    ColumnTypes.Add(clsDB.enumColType.Int)
+                    ColumnTypes.Add(clsDB.enumColType.[Integer])
 
                     ColumnNames.Add(dbf.GetValidObjectName(av))
-                    ColumnTypes.Add(clsDB.enumColType.Real)
+                    ColumnTypes.Add(clsDB.enumColType.[Double])
 
                     'Make sure we don't have any shape files heading our way
                     DeleteShapeFiles(FNDefault)

@@ -128,8 +128,8 @@ Partial Public Class frmGIS
                         Else
                             ' Remove values which are less than the minimum values for scaling
                             If .ScalingOption = enumScalingOption.DataRange Or .ScalingOption = enumScalingOption.DataLog Or .ScalingOption = enumScalingOption.Threshold Or Aggregate = enumAggregate.None Then
-                                SumMinValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, .MinDate, .MaxDate, clsData.enumAggregateFunction.Minimum)
-                                SumMaxValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, .MinDate, .MaxDate, clsData.enumAggregateFunction.Maximum)
+                                SumMinValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, .MinDate, .MaxDate, clsData.enumAggregateFunction.Min)
+                                SumMaxValues = .dsData.GetResults(.StationList, .DataLinkageType, cboVariable.Text, .MinDate, .MaxDate, clsData.enumAggregateFunction.Max)
                                 ' Threshold scaling takes the user's fixed limits in place of the
                                 ' data extremes.
                                 If .ScalingOption = enumScalingOption.Threshold Then
@@ -212,7 +212,7 @@ Partial Public Class frmGIS
                         ' SumVectors is empty, MaxVector stays Double.MinValue.
                         .MinVector = 0
                         .MaxVector = Double.MinValue
-                        Dim VectorStat As clsData.enumAggregateFunction = clsData.enumAggregateFunction.Maximum
+                        Dim VectorStat As clsData.enumAggregateFunction = clsData.enumAggregateFunction.Max
                         If Statistic() = enumStatistic.Count Then VectorStat = clsData.enumAggregateFunction.Sum
                         Dim SumVectors As Dictionary(Of String, Tuple(Of Single, Single)) = .dsData.GetResults(.StationList, .DataXParm, .DataYParm, .MinDate, .MaxDate, VectorStat)
                         For Each VectorValue As KeyValuePair(Of String, Tuple(Of Single, Single)) In SumVectors
@@ -278,7 +278,7 @@ Partial Public Class frmGIS
                                 ' Each database dialect needs its own date-part syntax. The string
                                 ' begins with a comma because it is appended to "GROUP BY
                                 ' Dta.Station_ID", so each period becomes its own row per station.
-                                Case clsDB.enumDBType.Generic_Access97, clsDB.enumDBType.Generic_Access2007, clsDB.enumDBType.Generic_ODBC, clsDB.enumDBType.Generic_OLEDB, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase_File, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", DATEPART(HOUR,Date_Time), DAY(Date_Time), MONTH(Date_Time), YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%H',Date_Time), STRFTIME('%d',Date_Time), STRFTIME('%m',Date_Time), STRFTIME('%Y',Date_Time)"
@@ -288,9 +288,9 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Hour
                         Case enumAggregate.Day
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Generic_Access97, clsDB.enumDBType.Generic_Access2007, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase_File, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", DATE(Date_Time)"
-                                Case clsDB.enumDBType.Generic_ODBC, clsDB.enumDBType.Generic_OLEDB
+                                Case clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown
                                     Select_DateTimeCommaString = ", CONVERT(DATE,Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", DATE(Date_Time)"
@@ -300,7 +300,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Day
                         Case enumAggregate.Month
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Generic_Access97, clsDB.enumDBType.Generic_Access2007, clsDB.enumDBType.Generic_ODBC, clsDB.enumDBType.Generic_OLEDB, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase_File, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", MONTH(Date_Time), YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%m',Date_Time), STRFTIME('%Y',Date_Time)"
@@ -310,7 +310,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Month
                         Case enumAggregate.Growing
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Generic_Access97, clsDB.enumDBType.Generic_Access2007, clsDB.enumDBType.Generic_ODBC, clsDB.enumDBType.Generic_OLEDB, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase_File, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", YEAR(Date_Time)"
                                     ' The growing season is 15 March to 15 November inclusive,
                                     ' tested as month * 100 + day. For example, 2 April gives 402,
@@ -328,7 +328,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Year
                         Case enumAggregate.Annual
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Generic_Access97, clsDB.enumDBType.Generic_Access2007, clsDB.enumDBType.Generic_ODBC, clsDB.enumDBType.Generic_OLEDB, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase_File, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%Y',Date_Time)"

@@ -507,7 +507,7 @@ Partial Public Class frmGraph
                                     ' prompt.
                                     If Not .CreateExternalTable(DataSources(TableCount), TableFiles(TableCount)) Then t.TableIsValid = False
                                 Case clsTable.enumTableType.Database
-                                    Dim dbType As clsDB.enumDBType = clsDB.enumDBType.Unidentified
+                                    Dim dbType As clsDB.enumDBType = clsDB.enumDBType.Unknown
                                     ' AndAlso skips CreateDatabaseTable when the saved type text
                                     ' does not parse to clsDB.enumDBType.
                                     If Not ((System.Enum.TryParse(DatabaseTypes(TableCount), dbType)) AndAlso _

@@ -708,8 +708,8 @@ Public Class clsImportICIS
             ' SQLite's STRFTIME returns text, so the year is compared as a quoted string there.
             ' The other dialects compare numbers.
             Select Case _Project.DB.DatabaseType
-                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9, _
-                            clsDB.enumDBType.OLEDB_Access, clsDB.enumDBType.OLEDB_SQL_Server, clsDB.enumDBType.OLEDB_Oracle
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle, _
+                            clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.Oracle
                     StrYear = String.Format("YEAR(Date_Time)={0}", Year)
                 Case clsDB.enumDBType.SQLite
                     StrYear = String.Format("STRFTIME('%Y',Date_Time)='{0}'", Year)
@@ -725,7 +725,7 @@ Public Class clsImportICIS
             _Project.DB.DropTable(WorkTable)
             Dim strSql As String = ""
             Select Case _Project.DB.DatabaseType
-                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle9
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle
                     strSql = SqlWork.Replace("*", "* INTO " & WorkTable)
                 Case clsDB.enumDBType.SQLite, clsDB.enumDBType.MySQL
                     strSql = String.Format("CREATE TABLE {0} AS {1}", WorkTable, SqlWork)

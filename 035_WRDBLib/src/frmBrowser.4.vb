@@ -370,7 +370,7 @@ Partial Public Class frmBrowser
                     ' already exists. All other types use TOP n. For example, MaxRecords = 1000 on
                     ' MySQL gives "... WHERE ... ORDER BY x LIMIT 1000".
                     Select Case .DB.DatabaseType
-                        Case clsDB.enumDBType.Firebird, clsDB.enumDBType.FirebirdEmbedded
+                        Case clsDB.enumDBType.Firebird, clsDB.enumDBType.Firebird_Embedded
                             strSQL = String.Format("SELECT FIRST {1} {2} FROM {0} Dta {3} {4}", .DB.AddBrackets(FullTableName), MaxRecords, strFields, strQueryWhere, strOrderBy)
                         Case clsDB.enumDBType.MySQL, clsDB.enumDBType.SQLite, clsDB.enumDBType.PostGreSQL
                             strSQL = String.Format("SELECT {2} FROM {0} Dta {3} {4} LIMIT {1}", .DB.AddBrackets(FullTableName), MaxRecords, strFields, strQueryWhere, strOrderBy)

@@ -23,7 +23,7 @@ Partial Public Class frmExportLSPC
 			Dim WindowName As String = "WRDB6"
 			GetWindowPos(WindowName, Me)
 
-			DB = DBProviders.clsDB.GetDataProvider(clsDB.enumDBType.MDB, _MDBFile)
+			DB = DBProviders.clsDB.GetDataProvider(clsDB.enumDBType.Access, _MDBFile)
             dgvStations = New Controls.DGVEditor(dgStations)
             dgvPCodes = New Controls.DGVEditor(dgPCodes)
             dgvDefaults = New Controls.DGVEditor(dgDefaults)

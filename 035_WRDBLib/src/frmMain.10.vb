@@ -265,7 +265,7 @@ Partial Public Class frmMain
                                                            "Dta.Owner AS Owner, " & vbNewLine & _
                                                            "Dta.Track_ID AS Track_ID, " & vbNewLine & _
                                                            "{0} AS Selected_By", _
-                                           Project.DB.SQLCastAs("'" & Replace(clsApplicationSettings.UserName, "'", "''") & "'", DBProviders.clsDB.enumCastType.Character, 3)) & _
+                                           Project.DB.SQLCastAs("'" & Replace(clsApplicationSettings.UserName, "'", "''") & "'", DBProviders.clsDB.enumCastType.String_, 3)) & _
                                            IIf(Project.IsBLOBTable(ActualTableName), ", " & vbNewLine & _
                                                "Dta.Object_Type AS Object_Type, " & vbNewLine & _
                                                "Dta.Object_Value as Object_Value", "")
@@ -391,7 +391,7 @@ Partial Public Class frmMain
                                                       "Owner AS Owner, " & vbNewLine & _
                                                       "Track_ID AS Track_ID," & vbNewLine & _
                                                       "{0} AS Selected_By ", _
-                                              Project.DB.SQLCastAs("'" & Replace(clsApplicationSettings.UserName, "'", "''") & "'", DBProviders.clsDB.enumCastType.Character, 3))
+                                              Project.DB.SQLCastAs("'" & Replace(clsApplicationSettings.UserName, "'", "''") & "'", DBProviders.clsDB.enumCastType.String_, 3))
 
         SelectString = SelectString.Replace("<Data_Fields>", ReservedFields)
         ' The rerun always uses SelectActiveCreate, whatever option built the stored query.

@@ -360,7 +360,7 @@ Partial Public Class frmMain
             Select Case Project.DB.DatabaseType
                 ' Only client/server providers can reach other projects' tables on the same
                 ' server.
-                Case clsDB.enumDBType.MSSQLSERVER, clsDB.enumDBType.ORACLE, clsDB.enumDBType.MYSQL, clsDB.enumDBType.FIREBIRD
+                Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.ORACLE, clsDB.enumDBType.MYSQL, clsDB.enumDBType.FIREBIRD
                     frmInfoMsg.ShowInfoMsg("Open Alternate Data Table", "This will allow you to open Working or Master tables from other Projects that store their data on the same server as the current project. This feature is only available for projects utilizing client/server data providers SQL Server, Oracle, MySQL, and Firebird.\n\nPlease note that alternate data tables likely utilize a completely different set of Support tables than the current project, so you may see unfamiliar Station IDs and/or PCodes (for example) that have no corresponding support records in this project. You can still perform all query operations on the table but will not see the corresponding descriptions, etc.")
                     Dim oForm As New frmOpenAlternate()
                     ProgressComplete()

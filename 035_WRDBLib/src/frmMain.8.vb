@@ -45,7 +45,7 @@ Partial Public Class frmMain
                 'Run query
                 Dim sSQL As String
                 Select Case pWRDB.DB.DatabaseType
-                    Case clsDB.enumDBType.SQLServer, clsDB.enumDBType.Firebird, clsDB.enumDBType.MySQL
+                    Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.Firebird, clsDB.enumDBType.MySQL
                         OrderBy = "u.Station_ID,u.Date_Time,u.PCode,u.LEW_Pct,u.Depth_M,u.CCode,u.LCode,u.SCode,u.QCode,u.RCode,u.Result,u.Validated,u.Track_ID"
                         sSQL = String.Format("SELECT " & vbCrLf &
                                      "    u.* " & vbCrLf &
@@ -297,7 +297,7 @@ Partial Public Class frmMain
                 If Project Is Nothing OrElse
                         (Project.DB.DatabaseType <> clsDB.enumDBType.Access AndAlso
                          Project.DB.DatabaseType <> clsDB.enumDBType.Firebird AndAlso
-                         Project.DB.DatabaseType <> clsDB.enumDBType.SQLServerCE AndAlso
+                         Project.DB.DatabaseType <> clsDB.enumDBType.SQL_Server_CE AndAlso
                          Project.DB.DatabaseType <> clsDB.enumDBType.SQLite) Then
                     f.lnkDatabase.Enabled = False
                 End If

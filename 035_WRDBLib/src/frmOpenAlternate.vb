@@ -120,7 +120,7 @@ Partial Class frmOpenAlternate
     Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click
 
         Try
-            If Me.SelectedProject.DB.DatabaseType = WRDB.DBProviders.clsDB.enumDBType.SQLServer Then
+            If Me.SelectedProject.DB.DatabaseType = WRDB.DBProviders.clsDB.enumDBType.SQL_Server Then
                 ' SQL Server needs a three-part name with the DBO schema; other providers take
                 ' database.table. For example, database "Water" and table "Results" give
                 ' "Water.DBO.Results" or "Water.Results".

@@ -1360,7 +1360,7 @@ Public Class frmPrefs
                     ' The list walks the enum's numeric range, so every provider must be declared
                     ' from Access12_mdb_JET_OLEDB_4_0 through SQLite, and list order follows
                     ' declaration order.
-                    For provider As clsDB.enumDBType = clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0 To clsDB.enumDBType.SQLite
+                    For provider As clsDB.enumDBType = clsDB.enumDBType.Access To clsDB.enumDBType.SQLite
                         Dim ProviderName As String = provider.ToString.Replace("_", " ")
                         .Items.Add(ProviderName)
                     Next
@@ -1497,25 +1497,25 @@ Public Class frmPrefs
 
                 Dim DefExt As String
                 Select Case SelectedDatabaseType()
-                    Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0 : DefExt = ".mdb"
+                    Case clsDB.enumDBType.Access : DefExt = ".mdb"
                     Case clsDB.enumDBType.Firebird : DefExt = ".fdb"
                     Case clsDB.enumDBType.SQLite : DefExt = ".sdb"
-                    Case clsDB.enumDBType.SQL_Server_Compact : DefExt = ".sdf"
+                    Case clsDB.enumDBType.SQL_Server_CE : DefExt = ".sdf"
                     Case Else : DefExt = ""
                 End Select
 
                 ' if file databases
                 Select Case SelectedDatabaseType()
-                    Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, _
-                         clsDB.enumDBType.SQL_Server_Compact, _
+                    Case clsDB.enumDBType.Access, _
+                         clsDB.enumDBType.SQL_Server_CE, _
                          clsDB.enumDBType.Firebird, _
                          clsDB.enumDBType.SQLite, _
-                         clsDB.enumDBType.CSV_Text_Files
+                         clsDB.enumDBType.CSV
                         ' File providers resolve the entered path with DefExt as the default
                         ' extension, for example .sdb for SQLite. CSV passes an empty extension
                         ' because its source is a directory.
                         tmpSource = AbsolutePath(tmpSource, DefExt)
-                    Case clsDB.enumDBType.Firebird_Server
+                    Case clsDB.enumDBType.Firebird
                         ' Firebird server databases are files in the server's root directory, so a
                         ' name of Water becomes \Water.fdb. cboDatabaseType_SelectedIndexChanged
                         ' strips it back to Water for display.
@@ -1544,12 +1544,12 @@ Public Class frmPrefs
                 If .DB.TestConnection = False Then
                     MainForm.ProgressComplete()
                     Select Case .DB.DatabaseType
-                        Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, clsDB.enumDBType.SQL_Server_Compact, _
+                        Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, _
                                 clsDB.enumDBType.Firebird, clsDB.enumDBType.SQLite
                             If MessageBox.Show(String.Format("Database {0} was not found. Do you want to create it?", .DB.DataSource), _
                                                "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.No Then Return False
                             Select Case .DB.DatabaseType
-                                Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, clsDB.enumDBType.SQL_Server_Compact, clsDB.enumDBType.SQLite
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.SQLite
                                     ' Only Access, SQL Server Compact and SQLite files get a
                                     ' password re-entry before creation; embedded Firebird files
                                     ' are created without it. A blank password skips the re-entry.
@@ -1571,7 +1571,7 @@ Public Class frmPrefs
                             If .DB.CreateDatabase(.DB.DataSource) = False Then Return False
                             txtDataSource.Text = RelativePath(.DB.DataSource)
 
-                        Case clsDB.enumDBType.CSV_Text_Files
+                        Case clsDB.enumDBType.CSV
                             ' For CSV enter directory in DataSource
                             If .DB.DataSource.EndsWith("\") = False Then .DB.DataSource &= "\"
                             If My.Computer.FileSystem.DirectoryExists(.DB.DataSource) = False Then
@@ -1581,13 +1581,13 @@ Public Class frmPrefs
                                     Return False
                                 End If
                             End If
-                        Case clsDB.enumDBType.MSSQL_Server_2005_2008_Server, clsDB.enumDBType.MySQL
+                        Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.MySQL
                             ' For servers if database is not found, prompt user to create it
                             ' Query the server for the database list
                             If .DB.LastException IsNot Nothing Then Throw .DB.LastException
                             ' Connect to the server's system database to list existing databases
                             .DB = clsDB.GetDataProvider(SelectedDatabaseType(), tmpSource, _
-                                IIf(.DB.DatabaseType = clsDB.enumDBType.MSSQL_Server_2005_2008_Server, "master", "mysql"), _
+                                IIf(.DB.DatabaseType = clsDB.enumDBType.SQL_Server, "master", "mysql"), _
                                 txtUserName.Text, txtPswd.Text, CInt(Val(txtTimeout.Text)))
                             ' From here on, .DB is a provider on the server's system database
                             ' (master or mysql), opened to list existing databases. DatabaseName
@@ -1654,7 +1654,7 @@ Public Class frmPrefs
                                      & "and security settings.", "", .DB.LastException, False, "WRDB Warning")
                             End Try
 
-                        Case clsDB.enumDBType.Firebird_Server
+                        Case clsDB.enumDBType.Firebird
                             Try
                                 .DB.OpenConnection()
                             Catch ex As DbSqlException
@@ -1678,7 +1678,7 @@ Public Class frmPrefs
                                 End If
                             End Try
 
-                        Case clsDB.enumDBType.Postgres
+                        Case clsDB.enumDBType.PostgreSQL
                             Try
                                 If .DB.Connection Is Nothing Then Return False
                                 If .DB.OpenConnection = False Then
@@ -1761,23 +1761,23 @@ Public Class frmPrefs
                     cboDatabaseType.SelectedIndex = -1
                 End If
 
-                Dim FileDB As Boolean = (SelectedDatabaseType() = clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0 _
+                Dim FileDB As Boolean = (SelectedDatabaseType() = clsDB.enumDBType.Access _
                                          Or SelectedDatabaseType() = clsDB.enumDBType.Firebird _
                                          Or SelectedDatabaseType() = clsDB.enumDBType.SQLite _
-                                         Or SelectedDatabaseType() = clsDB.enumDBType.SQL_Server_Compact)
+                                         Or SelectedDatabaseType() = clsDB.enumDBType.SQL_Server_CE)
 
                 Dim NeedsCredentials As Boolean
                 Select Case SelectedDatabaseType()
                     ' These ranges depend on the declaration order of clsDB.enumDBType. Inserting
                     ' or moving a member changes which providers show user name and password.
-                    Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0 To clsDB.enumDBType.Firebird_Server, _
+                    Case clsDB.enumDBType.Access To clsDB.enumDBType.Firebird, _
                          clsDB.enumDBType.MySQL To clsDB.enumDBType.SQLite
                         NeedsCredentials = True
                     Case Else
                         NeedsCredentials = False
                 End Select
 
-                Dim HasDB As Boolean = (SelectedDatabaseType() <> clsDB.enumDBType.Firebird_Server)
+                Dim HasDB As Boolean = (SelectedDatabaseType() <> clsDB.enumDBType.Firebird)
 
                 lblNotes.Visible = True
                 btnDataSource.Enabled = True
@@ -1798,7 +1798,7 @@ Public Class frmPrefs
                     If SelectedDatabaseType() = clsDB.enumDBType.Oracle Then
                         lblDatabaseName.Text = "Schema Name:"
                     End If
-                    If SelectedDatabaseType() = clsDB.enumDBType.Firebird_Server Then
+                    If SelectedDatabaseType() = clsDB.enumDBType.Firebird Then
                         ' A stored \Water.fdb is shown as Water.
                         If .DB IsNot Nothing Then txtDatabaseName.Text = Path.GetFileNameWithoutExtension(.DB.DatabaseName)
                     End If
@@ -1808,12 +1808,12 @@ Public Class frmPrefs
                     Dim port As Integer = 0
                     Dim Prefix As String = ""
                     Select Case SelectedDatabaseType()
-                        Case clsDB.enumDBType.Firebird_Server : port = 3050 : Prefix = " The .fdb database file MUST be " _
+                        Case clsDB.enumDBType.Firebird : port = 3050 : Prefix = " The .fdb database file MUST be " _
                             & "stored in the root directory of the server."
                         Case clsDB.enumDBType.MySQL : port = 3306
                         Case clsDB.enumDBType.Oracle : port = 1521
-                        Case clsDB.enumDBType.MSSQL_Server_2005_2008_Server : port = 1433
-                        Case clsDB.enumDBType.Postgres : port = 5432
+                        Case clsDB.enumDBType.SQL_Server : port = 1433
+                        Case clsDB.enumDBType.PostgreSQL : port = 5432
                         Case Else
                             ' Do nothing
                     End Select
@@ -1822,14 +1822,14 @@ Public Class frmPrefs
                                                   & "(and workgroup's) firewall to allow traffic through this port.{1}", port, Prefix)
                 End If
 
-                lblDatabaseName.Visible = Not (FileDB Or SelectedDatabaseType() = clsDB.enumDBType.CSV_Text_Files)
-                txtDatabaseName.Visible = Not (FileDB Or SelectedDatabaseType() = clsDB.enumDBType.CSV_Text_Files)
+                lblDatabaseName.Visible = Not (FileDB Or SelectedDatabaseType() = clsDB.enumDBType.CSV)
+                txtDatabaseName.Visible = Not (FileDB Or SelectedDatabaseType() = clsDB.enumDBType.CSV)
                 btnDatabaseName.Enabled = Not (FileDB Or SelectedDatabaseType() = clsDB.enumDBType.Oracle _
-                                                     Or SelectedDatabaseType() = clsDB.enumDBType.CSV_Text_Files)
+                                                     Or SelectedDatabaseType() = clsDB.enumDBType.CSV)
 
                 ' Only SQL Server can use Windows NT login, so there's a useless checkbox on the form if 
                 ' another provider is selected
-                If Me.SelectedDatabaseType() = clsDB.enumDBType.MSSQL_Server_2005_2008_Server Then
+                If Me.SelectedDatabaseType() = clsDB.enumDBType.SQL_Server Then
                     ' A blank stored user name means Windows security, and a new project starts
                     ' with the box checked.
                     chkWindowsSecurity.Visible = True
@@ -1848,8 +1848,8 @@ Public Class frmPrefs
 
                 If NeedsCredentials And .DB IsNot Nothing Then
                     ' These server types have the option of not using usernames/passwords
-                    If (Me.SelectedDatabaseType() = clsDB.enumDBType.MSSQL_Server_2005_2008_Server _
-                      OrElse Me.SelectedDatabaseType() = clsDB.enumDBType.Postgres) _
+                    If (Me.SelectedDatabaseType() = clsDB.enumDBType.SQL_Server _
+                      OrElse Me.SelectedDatabaseType() = clsDB.enumDBType.PostgreSQL) _
                       AndAlso String.IsNullOrEmpty(.DB.UserName) Then
                         ' For Postgres the box stays hidden, but checking it still runs
                         ' chkWindowsSecurity_CheckedChanged, which hides and clears user name and
@@ -1902,7 +1902,7 @@ Public Class frmPrefs
         GetDatabase(txt)
 
         Select Case SelectedDatabaseType()
-            Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, clsDB.enumDBType.SQL_Server_Compact, _
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, _
                     clsDB.enumDBType.Firebird, clsDB.enumDBType.SQLite
                 Try
                     ' Assign project SQL directory before MDBDir is reset
@@ -1943,10 +1943,10 @@ Public Class frmPrefs
         Try
             Dim DefExt As String
             Dim Filters As String
-            If SelectedDatabaseType() = clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0 Then
+            If SelectedDatabaseType() = clsDB.enumDBType.Access Then
                 DefExt = ".mdb"
                 Filters = "Microsoft Access Database (*.mdb)|*.mdb"
-            ElseIf SelectedDatabaseType() = clsDB.enumDBType.SQL_Server_Compact Then
+            ElseIf SelectedDatabaseType() = clsDB.enumDBType.SQL_Server_CE Then
                 DefExt = ".sdf"
                 Filters = "SQL Server CE Database (*.sdf)|*.sdf"
             ElseIf SelectedDatabaseType() = clsDB.enumDBType.Firebird Then
@@ -1963,7 +1963,7 @@ Public Class frmPrefs
             Filters &= "|All Files (*.*)|*.*"
 
             Select Case SelectedDatabaseType()
-                Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, clsDB.enumDBType.SQL_Server_Compact, _
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, _
                         clsDB.enumDBType.Firebird, clsDB.enumDBType.SQLite
                     Dim fdb As New OpenFileDialog
                     Dim InitialDir As String
@@ -1994,7 +1994,7 @@ Public Class frmPrefs
                                         IO.Path.GetDirectoryName(fdb.FileName))
                     End If
                     fdb = Nothing
-                Case clsDB.enumDBType.MSSQL_Server_2005_2008_Server, clsDB.enumDBType.MySQL, clsDB.enumDBType.Postgres
+                Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.MySQL, clsDB.enumDBType.PostgreSQL
                     Dim Available As New List(Of String)
                     ' prj is the same object as Project, so this replaces Project.DB with a
                     ' provider on the system database. TestConnection rebuilds .DB from the text
@@ -2002,9 +2002,9 @@ Public Class frmPrefs
                     Dim prj As Project.clsProject = Project ' Just to make code more readable
                     Dim SystemDb As String = ""
                     Select Case SelectedDatabaseType()
-                        Case clsDB.enumDBType.MSSQL_Server_2005_2008_Server : SystemDb = "master"
+                        Case clsDB.enumDBType.SQL_Server : SystemDb = "master"
                         Case clsDB.enumDBType.MySQL : SystemDb = "mysql"
-                        Case clsDB.enumDBType.Postgres : SystemDb = "postgres"
+                        Case clsDB.enumDBType.PostgreSQL : SystemDb = "postgres"
                     End Select
                     prj.DB = clsDB.GetDataProvider(SelectedDatabaseType(), txtDataSource.Text, _
                         SystemDb, _
@@ -2150,7 +2150,7 @@ Public Class frmPrefs
         ' Set SQL directory when database directory changes
 
         Select Case SelectedDatabaseType()
-            Case clsDB.enumDBType.Access12_mdb_JET_OLEDB_4_0, clsDB.enumDBType.SQL_Server_Compact, _
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, _
                     clsDB.enumDBType.Firebird, clsDB.enumDBType.SQLite
                 Try
                     If txtDataSource.Text.Trim <> "" Then

@@ -515,38 +515,6 @@ Partial Public MustInherit Class clsDB
     [Text]
     [CSV]
     [Unknown]
-    ' Names other parts use for the same databases.
-    [Access_2000] = Access
-    [Access_2007] = Access
-    [Access12_mdb_JET_OLEDB_4_0] = Access
-    [Generic_Access97] = Access
-    [Generic_Access2007] = Access
-    [MSAccess] = Access
-    [MSAccess2007] = Access
-    [MDB] = Access
-    [OLEDB_Access] = Access
-    [SQLServer] = SQL_Server
-    [MSSQLServer] = SQL_Server
-    [MSSQL_Server_2005_2008_Server] = SQL_Server
-    [enumMSSQL] = SQL_Server
-    [OLEDB_SQL_Server] = SQL_Server
-    [SQL_Server_Compact] = SQL_Server_CE
-    [SQLServerCE] = SQL_Server_CE
-    [SQLServerCompact35] = SQL_Server_CE
-    [SQLServerCompact40] = SQL_Server_CE
-    [Oracle9] = Oracle
-    [OLEDB_Oracle] = Oracle
-    [Firebird_Server] = Firebird
-    [enumFirebird] = Firebird
-    [FirebirdEmbedded] = Firebird_Embedded
-    [Postgres] = PostgreSQL
-    [SQLite3] = SQLite
-    [DBase_File] = DBase
-    [FileSystem_dBase] = DBase
-    [CSV_Text_Files] = CSV
-    [Unidentified] = Unknown
-    [Generic_ODBC] = Unknown
-    [Generic_OLEDB] = Unknown
   End Enum
   '------------------------------------------------------------------------------------------------
   Public Enum enumColType As Integer
@@ -555,8 +523,6 @@ Partial Public MustInherit Class clsDB
     [Integer]
     [Boolean]
     [Date]
-    [Int] = [Integer]
-    [Real] = [Double]
   End Enum
 
   Public Enum enumEndTransaction As Integer
@@ -571,12 +537,6 @@ Partial Public MustInherit Class clsDB
     [DateTime]
     [Integer_]
     [Boolean_]
-    ' Names other parts use for the same casts.
-    [String] = String_
-    [Character] = String_
-    [Integer] = Integer_
-    [Boolean] = Boolean_
-    [Variant] = Number
   End Enum
 
   Public Enum enumDateFormat As Integer
