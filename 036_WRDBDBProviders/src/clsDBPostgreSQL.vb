@@ -108,6 +108,20 @@ Public Class clsDBPostgreSQL
         Try
             cnPost.Open()
             npgsqlCmd.ExecuteNonQuery()
+            ' The program's SQL uses ROUND(value, digits) and YEAR/MONTH/DAY(date) as Access and SQL Server have them;
+            ' the new database gets functions of those names.
+            sb.Database = DatabaseName
+            Using cnNew As New NpgsqlConnection(sb.ConnectionString)
+                cnNew.Open()
+                For Each sql As String In {"CREATE FUNCTION round(double precision, integer) RETURNS double precision AS 'SELECT round($1::numeric, $2)::double precision' LANGUAGE sql IMMUTABLE",
+                                           "CREATE FUNCTION year(timestamp) RETURNS integer AS 'SELECT extract(year FROM $1)::integer' LANGUAGE sql IMMUTABLE",
+                                           "CREATE FUNCTION month(timestamp) RETURNS integer AS 'SELECT extract(month FROM $1)::integer' LANGUAGE sql IMMUTABLE",
+                                           "CREATE FUNCTION day(timestamp) RETURNS integer AS 'SELECT extract(day FROM $1)::integer' LANGUAGE sql IMMUTABLE"}
+                    Using cmd As New NpgsqlCommand(sql, cnNew)
+                        cmd.ExecuteNonQuery()
+                    End Using
+                Next
+            End Using
             Return True
         Catch ex As Exception
             Throw New System.ApplicationException("Unable to create PostgreSQL database: " & DatabaseName, ex)

@@ -110,18 +110,16 @@ Public Class GISTests
     Private Shared ReadOnly Project As New Lazy(Of clsProject)(
         Function()
             clsApplicationSettings.SetTempAppDataPath(Path.Combine(Dir, "AppData"))
-            Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "wrdb031", "postgres", "postgres")
-            Try : db.CreateDatabase("wrdb031") : Catch ex As ApplicationException : End Try
+            Dim Host As String = If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1")
+            clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, Host, "postgres", "postgres", "postgres").ExecuteNonQuery("DROP DATABASE IF EXISTS wrdb031")
+            Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, Host, "wrdb031", "postgres", "postgres")
+            db.CreateDatabase("wrdb031")
             Dim p As New clsProject("Test031", True)
             p.CreateTempProject(db)
             For Each t In {clsProject.enumTableTypes.Temporary, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes}
                 If p.TableExists(t) Then p.DeleteTable(p.TableName(t))
                 Assert.True(p.CreateTable(t))
             Next
-            ' The summary SQL is written with the date and rounding functions of Access and SQL
-            ' Server; these give PostgreSQL the same.
-            db.ExecuteNonQuery("CREATE OR REPLACE FUNCTION round(double precision, integer) RETURNS double precision AS 'SELECT round($1::numeric, $2)::double precision' LANGUAGE sql IMMUTABLE")
-            db.ExecuteNonQuery("CREATE OR REPLACE FUNCTION year(timestamp) RETURNS integer AS 'SELECT extract(year FROM $1)::integer' LANGUAGE sql IMMUTABLE")
             db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Type, Latitude, Longitude) VALUES ('S1','Lake',33,-84), ('S2','River',34,-83)")
             db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Anal_Name) VALUES ('DO','Dissolved oxygen')")
             clsApplicationSettings.UserName = "GIS"
