@@ -362,6 +362,8 @@ Public Class clsProject
 
     ''' <summary>The tables of the database that are of any of the given types.</summary>
     Public Function GetTableList(ByVal ParamArray TableTypes() As enumTableTypes) As List(Of String)
+        ' With no type given: the Working tables (the output tables lists and the project summary, which adds the Master).
+        If TableTypes.Length = 0 Then TableTypes = {enumTableTypes.Working}
         Return GetTableListAll().Where(Function(t) TableTypes.Contains(GetTableType(t))).ToList
     End Function
 

@@ -378,8 +378,8 @@ Friend Class clsSeriesTimeSeries
                         Dim esum As Double
                         Dim intNumLessThan As Integer = 0
                         Dim eMed, eMean, eMin, eMax As Double
-                        ' esum is the total for the period, and it is the value plotted for
-                        ' aggregated lines and bars, not the mean.
+                        ' esum takes CalcStats' Mean argument, so the value plotted for
+                        ' aggregated lines and bars is the period mean.
                         modProbability.CalcStats(Values(key).ToArray, eMed, esum, eMean, intNumLessThan, eMin, eMax)
 
                         'For non-aggregated "none" points and line, add each point

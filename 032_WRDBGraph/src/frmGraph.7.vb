@@ -33,14 +33,30 @@ Partial Public Class frmGraph
             Dim strArchive = frmDialog.FileName
             frmDialog = Nothing
 
+            Dim HasRemote As Boolean = WriteArchive(strArchive)
+            frmInfoMsg.ShowInfoMsg("Send to Archive", "Archive file {0} has been created containing the .Graph file and all the data files referenced by it." & IIf(HasRemote, " Note that one or more referenced tables were contained in client/server databases for which the data could not be archived.", ""), strArchive)
+        Catch ex As Exception
+            ErrorMsg("Unable to create archive file.", ex)
+        Finally
+            WriteProgress(Me)
+            Enabled = True
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the archive file: the files of every open table, then the graph file. Returns True
+    ''' when a table is in a client/server database, whose data cannot be archived.
+    ''' </summary>
+    Friend Function WriteArchive(strArchive As String) As Boolean
             ' The user has already confirmed overwriting, and the old archive is removed so the
             ' new one starts empty.
             If My.Computer.FileSystem.FileExists(strArchive) Then My.Computer.FileSystem.DeleteFile(strArchive)
             Dim z = ZipFile.Create(strArchive)
 
       Dim HasRemote As Boolean = False
-      ' The form stays disabled while files are added; Finally re-enables it even if archiving
-      ' fails.
+      ' The form stays disabled while files are added; the caller's Finally re-enables it even if
+      ' archiving fails.
       Enabled = False
       For Each tbl In OpenTables
         Dim s = ""
@@ -86,15 +102,8 @@ Partial Public Class frmGraph
             z.CommitUpdate()
 
             z.Close()
-            frmInfoMsg.ShowInfoMsg("Send to Archive", "Archive file {0} has been created containing the .Graph file and all the data files referenced by it." & IIf(HasRemote, " Note that one or more referenced tables were contained in client/server databases for which the data could not be archived.", ""), strArchive)
-        Catch ex As Exception
-            ErrorMsg("Unable to create archive file.", ex)
-        Finally
-            WriteProgress(Me)
-            Enabled = True
-        End Try
-
-    End Sub
+            Return HasRemote
+    End Function
 
     Private Sub mnuViewZoomMode_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles mnuViewZoomMode.DropDownItemClicked
         ' The clicked item's position plus one becomes the zoom option, so the menu items must

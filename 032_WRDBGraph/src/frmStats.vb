@@ -42,8 +42,8 @@ Public Class frmStats
                     sLabel = Series.Table.Calibration.Name
                 End If
                 With .Nodes.Add(sLabel)
-                    'create the child stats nodes
-                    For Each sNodeText As String In StringSplit(Series.StatsText, "\n", False, True)
+                    'create the child stats nodes (StatsText holds its "\n" as line breaks)
+                    For Each sNodeText As String In StringSplit(Series.StatsText.Replace(ControlChars.CrLf, "\n"), "\n", False, True)
                         .Nodes.Add(sNodeText)
                         'do statistics summary
                         Dim parts As String() = sNodeText.Split(":")

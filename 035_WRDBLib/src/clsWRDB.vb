@@ -226,7 +226,12 @@ Public Class clsWRDB
     End Sub
 
     Public Sub ShowMainFormMW() Implements Interfaces.clsWRDB.ShowMainFormMW
-        'To show the main form for use in a parent window.
+        'To show the main form for use in a parent window: showing it runs its Load and Shown (which open
+        'the last project); the host has taken its controls, so the emptied form itself is hidden again.
+        'Its MDI area now sits in the host's panel, which Mono can't take as the form's, so browsers open as windows.
+        MainFormMW.IsMdiContainer = False
+        MainFormMW.Show()
+        MainFormMW.Visible = False
     End Sub
     Public Sub CloseMainFormMW() Implements Interfaces.clsWRDB.CloseMainFormMW
         If MainForm IsNot Nothing Then MainForm.Close()

@@ -419,7 +419,7 @@ Partial Public Class frmBrowser
             Case clsProject.enumTableTypes.Temporary
                 ' QueryOption 0, 1 and 2 map to View, Table and Subquery; the +1 is needed because
                 ' Choose is 1-based. A missing last-used date shows as 1/1/1900.
-                Me.Text = String.Format("Selected from {0} at {1} ({2})", clsApplicationSettings.GetKey(enumKey.LastQueryTable, ""), MyCDate(clsApplicationSettings.GetKey(enumKey.LastQueryTime, "1/1/1900")).ToString(MyDateTimeFormat), Choose(MyProject.QueryOption + 1, "View", "Table", "Subquery"))
+                Me.Text = String.Format("Selected from {0} at {1} ({2})", clsApplicationSettings.GetKey(enumKey.ActiveDB, ""), MyCDate(clsApplicationSettings.GetKey(enumKey.ActiveQueryDate, "1/1/1900")).ToString(MyDateTimeFormat), Choose(MyProject.QueryOption + 1, "View", "Table", "Subquery"))
             Case clsProject.enumTableTypes.External
                 ' Temporary tables keep their existing caption. Otherwise the caption given
                 ' through SetCaption(String) is used, or the table name if none was given.

@@ -299,6 +299,8 @@ Partial Public Class frmMain
     Friend Function IsSelectionCurrent(Optional ByVal TableName As String = "", Optional ByRef Reason As String = "") As Boolean
         With Project
             If TableName = "" Then TableName = ActiveTableName()
+            ' The selected-records browser shows the selection itself, which is current for the table it came from.
+            If ActiveBrowser IsNot Nothing AndAlso TableName = ActiveTableName() AndAlso ActiveTableType() = clsProject.enumTableTypes.Temporary Then TableName = clsApplicationSettings.GetKey(modSettings.enumKey.ActiveDB, "")
 
             Dim strReason As String
             Dim strCurrentProject As String

@@ -422,7 +422,6 @@ Partial Public Class frmSupport
                 ' turns it back into a table name and position.
                 bw.ReportProgress(tableN)
 
-                Application.DoEvents()
                 Dim strOrder As String = ""
                 ' The ORDER BY is built from the template's primary-key columns. For example, keys
                 ' A and B give " ORDER BY A,B". A table with no key is read unordered.
@@ -442,7 +441,6 @@ Partial Public Class frmSupport
                 Catch ex As Exception
                     WarningMsg(ex.Message, "", Nothing, False, "WRDB Warning")
                 End Try
-                Application.DoEvents()
 
             Next
 
