@@ -63,36 +63,6 @@ Public Class GISTests
         Return FileName
     End Function
 
-    ''' <summary>
-    ''' Runs Body on an STA thread that is, for its run, the WinForms thread of the process, as the
-    ''' program's own UI thread is: Mono's WindowsFormsSynchronizationContext sends every callback
-    ''' (frmGIS.WriteProgress) to one control, made by the first thread that made any control, and
-    ''' that is another test's thread here.
-    ''' </summary>
-    Private Shared Sub OnUIThread(Body As Action)
-        Dim err As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Dim fld As FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.Static Or BindingFlags.NonPublic)
-                                Dim Old As Object = fld?.GetValue(Nothing)
-                                Try
-                                    If fld IsNot Nothing Then
-                                        Dim c As New Control
-                                        c.CreateControl()
-                                        fld.SetValue(Nothing, c)
-                                    End If
-                                    Body()
-                                Catch ex As Exception
-                                    err = ex
-                                Finally
-                                    fld?.SetValue(Nothing, Old)
-                                End Try
-                            End Sub) With {.IsBackground = True}
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(50000), "The GIS window hung.")
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
-    End Sub
-
     ''' <summary>Shows the form and waits until its Shown handler has finished (it enables the form).</summary>
     Private Shared Sub ShowAndWait(frm As frmGIS)
         frm.Show()

@@ -54,7 +54,7 @@ Public Class WRDBLibTests
         MainWRDB = CType(FormatterServices.GetUninitializedObject(GetType(clsWRDB)), clsWRDB)
         MainWRDB.ExpertMode = True
         WRDBForms = New Collection
-        If MainForm Is Nothing Then MainForm = New frmMain
+        MainForm = New frmMain
         SetProject(ProjectName, True, False)
         Assert.Equal(ProjectName, modWRDB.Project.Name)
         Assert.Equal(clsDB.enumDBType.PostgreSQL, modWRDB.Project.DB.DatabaseType)
@@ -69,55 +69,61 @@ Public Class WRDBLibTests
     ''' <summary>Select menu: a query built for the active table, one narrowed from it, one typed as SQL, and a saved query's prompt.</summary>
     <Fact>
     Public Sub SelectsRecordsByEachQueryKind()
-        Dim f As frmMain = OpenProject()
-        Dim sql As String = f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'")
-        Assert.Contains("FROM", sql)
-        Assert.True(f.SelectData(sql, clsWRDB.enumSelectOption.SelectActiveCreate))
-        Assert.Equal(3, SelectedCount())
-        Assert.True(f.IsSelectionCurrent())
-        ' The selected-records browser names the table and stands for it when it is the active window.
-        Dim Selected As New frmBrowser(clsProject.TempData, clsProject.enumTableTypes.Temporary, modWRDB.Project)
-        Assert.StartsWith("Selected from " & clsApplicationSettings.GetKey(modSettings.enumKey.ActiveDB, "?") & " at ", Selected.Text)
-        Assert.DoesNotContain("1900", Selected.Text)
-        ActiveBrowser = Selected
-        Assert.True(f.IsSelectionCurrent())
-        ActiveBrowser = New frmBrowser("Master", clsProject.enumTableTypes.Master, modWRDB.Project, "Master")
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim sql As String = f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'")
+            Assert.Contains("FROM", sql)
+            Assert.True(f.SelectData(sql, clsWRDB.enumSelectOption.SelectActiveCreate))
+            Assert.Equal(3, SelectedCount())
+            Assert.True(f.IsSelectionCurrent())
+            ' The selected-records browser names the table and stands for it when it is the active window.
+            Dim Selected As New frmBrowser(clsProject.TempData, clsProject.enumTableTypes.Temporary, modWRDB.Project)
+            Assert.StartsWith("Selected from " & clsApplicationSettings.GetKey(modSettings.enumKey.ActiveDB, "?") & " at ", Selected.Text)
+            Assert.DoesNotContain("1900", Selected.Text)
+            ActiveBrowser = Selected
+            Assert.True(f.IsSelectionCurrent())
+            ActiveBrowser = New frmBrowser("Master", clsProject.enumTableTypes.Master, modWRDB.Project, "Master")
 
-        Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Result > 5.5 AND Dta.Result < 21"), clsWRDB.enumSelectOption.SelectActiveCreate))
-        Assert.Equal(3, SelectedCount())
+            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Result > 5.5 AND Dta.Result < 21"), clsWRDB.enumSelectOption.SelectActiveCreate))
+            Assert.Equal(3, SelectedCount())
 
-        ' A saved query asks for the value of each {prompt} in it.
-        Dim Saved As String = "SELECT Dta.* FROM Master Dta WHERE Dta.Station_ID='{Station}'"
-        Assert.Equal("Station", GetSQLPrompt(Saved))
-        Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
-        Assert.Equal(2, SelectedCount())
+            ' A saved query asks for the value of each {prompt} in it.
+            Dim Saved As String = "SELECT Dta.* FROM Master Dta WHERE Dta.Station_ID='{Station}'"
+            Assert.Equal("Station", GetSQLPrompt(Saved))
+            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+            Assert.Equal(2, SelectedCount())
+        End Sub)
     End Sub
 
     ''' <summary>Reports menu: the summary by station and PCode of the selected records, written to the report table.</summary>
     <Fact>
     Public Sub SummarizesSelectedRecords()
-        Dim f As frmMain = OpenProject()
-        Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
-        f.OutputReport(frmMain.enumReportType.SumStaPCode)
-        Dim Rpt As New DataTable
-        Assert.True(modWRDB.Project.DB.AddTable(Rpt, "SELECT * FROM {0} ORDER BY Station_ID", modWRDB.Project.FullTableName(clsProject.RptData)))
-        Assert.Equal({"S1", "S2"}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Station_ID"))))
-        Assert.Equal({2.0, 1.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Num"))))
-        Assert.Equal({6.0, 6.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Avg_Result"))))
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+            f.OutputReport(frmMain.enumReportType.SumStaPCode)
+            Dim Rpt As New DataTable
+            Assert.True(modWRDB.Project.DB.AddTable(Rpt, "SELECT * FROM {0} ORDER BY Station_ID", modWRDB.Project.FullTableName(clsProject.RptData)))
+            Assert.Equal({"S1", "S2"}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Station_ID"))))
+            Assert.Equal({2.0, 1.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Num"))))
+            Assert.Equal({6.0, 6.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Avg_Result"))))
+        End Sub)
     End Sub
 
     ''' <summary>Output menu: the selected records exported to a tab-delimited file.</summary>
     <Fact>
     Public Sub ExportsSelectedRecordsToFile()
-        Dim f As frmMain = OpenProject()
-        Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='TEMP'"), clsWRDB.enumSelectOption.SelectActiveCreate))
-        Dim FileName As String = ""
-        f.OutputExport("Master", False, True, FileName)
-        Dim Lines() As String = File.ReadAllLines(FileName)
-        Assert.Equal(3, Lines.Length)
-        ' PostgreSQL gives the column names in lower case.
-        Dim Col As Integer = Array.IndexOf(Lines(0).ToLower.Split(vbTab(0)), "station_id")
-        Assert.Equal({"S1", "S2"}, Lines.Skip(1).Select(Function(l) l.Split(vbTab(0))(Col).Trim(""""c)).OrderBy(Function(s) s))
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='TEMP'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+            Dim FileName As String = ""
+            f.OutputExport("Master", False, True, FileName)
+            Dim Lines() As String = File.ReadAllLines(FileName)
+            Assert.Equal(3, Lines.Length)
+            ' PostgreSQL gives the column names in lower case.
+            Dim Col As Integer = Array.IndexOf(Lines(0).ToLower.Split(vbTab(0)), "station_id")
+            Assert.Equal({"S1", "S2"}, Lines.Skip(1).Select(Function(l) l.Split(vbTab(0))(Col).Trim(""""c)).OrderBy(Function(s) s))
+        End Sub)
     End Sub
 
 End Class
