@@ -268,7 +268,10 @@ Public Class clsTable
             TableType = enumTableType.External
             DataSource = ConnectionName
             TableFile = TableConnectionName
-            Dim ext As New WRDB.External.clsExternalData(Nothing, ConnectionName, TableConnectionName)
+            ' GetData makes its ExtData table only in a project it is given: a temporary one receives the data.
+            WRDBProject = New WRDB.Project.clsProject("External", True)
+            If Not WRDBProject.CreateTempProject(clsDB.enumDBType.SQLite, Path.Combine(WRDB.Project.clsProject.TempPath, "External.sdb")) Then TableIsValid = False : Return False
+            Dim ext As New WRDB.External.clsExternalData(WRDBProject, ConnectionName, TableConnectionName)
             Dim tbl As String = ""
             If Not ext.GetData(WRDBProject, tbl) Then TableIsValid = False : Return False
             TableName = tbl
@@ -362,7 +365,7 @@ Public Class clsTable
         StationSupport.Clear()
         PCodeSupport.Clear()
         BranchName.Clear()
-        If WRDBProject Is Nothing OrElse TableName = "" Then Return
+        If WRDBProject Is Nothing Then Return
         With WRDBProject.DB
             Dim HasStations As Boolean = .TableExists("Stations")
             Dim HasPCodes As Boolean = .TableExists("PCodes")

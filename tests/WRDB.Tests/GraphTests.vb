@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports BMD2Net
@@ -26,22 +25,6 @@ Public Class GraphTests
         f.Close()
         Return fn
     End Function
-
-    <Fact>
-    Public Sub Bmd2TableGivesTheResultsListsAndSupportOfItsSegments()
-        Dim t As New clsTable("", True)
-        Dim fn As String = MakeBmd2()
-        Assert.True(t.CreateBMD2Table(fn, ""))
-        Dim r As DataTable = t.GetResults("B", "DO", #1/1/1000#, #1/1/1000#, Double.MinValue, Double.MaxValue, Double.MinValue, Double.MaxValue)
-        Assert.Equal({10.0, 11.0, 12.0}, r.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))).ToArray)
-        Assert.Equal(#1/1/2000 2:00:00 AM#, CDate(r.Rows(2)(0)))
-        Assert.Equal(3, t.GetDateList("B", "DO").Count)
-        Assert.Equal(2.5, t.StationSupport("B").RiverMile)
-        Assert.Equal({"All Branches", "Main"}, t.GetBranchList.ToArray)
-        Assert.Equal({"DO", "T"}, t.GetPCodeList("").ToArray)
-        t.Dispose()
-        File.Delete(fn)
-    End Sub
 
     <Fact>
     Public Sub ResultCodesDecideWhatIsPlottedAndWhatIsCounted()
@@ -88,53 +71,178 @@ Public Class GraphTests
     End Sub
 
     ''' <summary>
+    ''' Runs Body on a UI thread of its own, as the graph program runs. Dialogs that open (errors)
+    ''' are closed and fail the test; the windows Body opened are closed on that thread, and none
+    ''' may stay open, nor their error handler stay joined.
+    ''' </summary>
+    Private Shared Sub OnGraphThread(Body As Action)
+        Dim Dialogs As New List(Of String)
+        OnUIThread(
+            Sub()
+                Dim Before As Form() = Application.OpenForms.Cast(Of Form).ToArray
+                Dim Opened = Function() Application.OpenForms.Cast(Of Form).Except(Before).ToArray
+                Using Watch As New System.Windows.Forms.Timer With {.Interval = 200}
+                    AddHandler Watch.Tick, Sub()
+                                               For Each f As Form In Opened().Where(Function(x) x.Modal)
+                                                   Dialogs.Add(f.Text) : f.BeginInvoke(New Action(AddressOf f.Close))
+                                               Next
+                                           End Sub
+                    Watch.Start()
+                    Try
+                        Body()
+                    Finally
+                        Watch.Stop()
+                        For Each f As Form In Opened()
+                            f.Close()
+                            If TypeOf f Is frmGraph Then RemoveHandler Application.ThreadException, CType([Delegate].CreateDelegate(GetType(ThreadExceptionEventHandler), f, "ExceptionHandler"), ThreadExceptionEventHandler)
+                        Next
+                    End Try
+                End Using
+                Assert.Empty(Opened().Select(Function(f) f.Text))
+            End Sub)
+        Assert.Empty(Dialogs)
+    End Sub
+
+    ''' <summary>The program's path: a graph window on a BMD2 file, of one graph type, with one series added.</summary>
+    Private Shared Function ShowBmd2(fn As String, GraphType As WRDB.Interfaces.clsGraph.enumGraphType, StationID As String, PCode As String) As frmGraph
+        Dim g As New clsGraph
+        g.ShowGraph(Nothing, fn, GraphType, True)
+        g.AddSeries(StationID, PCode)
+        Return modGraph.GraphForm
+    End Function
+
+    ''' <summary>
     ''' The graph program's own path: a BMD2 file shown as a time series, a series added through the
-    ''' graph interface, saved to a .graph file and read back into a new window. Dialogs that open
-    ''' (errors) are closed and fail the test.
+    ''' graph interface, saved to a .graph file and read back into a new window.
     ''' </summary>
     <Fact>
     Public Sub GraphShowsAddsSavesAndReloadsABmd2Series()
         Dim fn As String = MakeBmd2()
         Dim GraphFile As String = Path.ChangeExtension(fn, ".graph")
-        Dim Dialogs As New List(Of String)
-        Dim err As Exception = Nothing
-        Dim th As New Thread(
+        OnGraphThread(
             Sub()
-                Try
-                    Dim Watch As New System.Windows.Forms.Timer With {.Interval = 200}
-                    AddHandler Watch.Tick, Sub()
-                                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                                   If f.Modal Then Dialogs.Add(f.Text) : f.Close()
-                                               Next
-                                           End Sub
-                    Watch.Start()
-                    Dim g As New clsGraph
-                    g.ShowGraph(Nothing, fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, True)
-                    g.AddSeries("B", "DO")
-                    Dim Form1 As Form = Application.OpenForms.Cast(Of Form).First(Function(x) TypeOf x Is frmGraph)
-                    Assert.Equal({10.0, 11.0, 12.0}, Points(Form1))
-                    Form1.GetType.GetMethod("SaveSettings", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form1, New Object() {GraphFile, False, False})
-                    Form1.Close()
-                    Dim Form2 As New frmGraph
-                    Form2.Show()
-                    Form2.LoadSettings(GraphFile)
-                    Assert.Equal({10.0, 11.0, 12.0}, Points(Form2))
-                    Form2.Close()
-                    Watch.Stop()
-                Catch ex As Exception
-                    err = ex
-                End Try
+                Dim Form1 As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, "B", "DO")
+                Dim Shown As String = Points(Form1)
+                Assert.Equal("36526,10 36526.0416666667,11 36526.0833333333,12", Shown)
+                Form1.SaveSettings(GraphFile, False, False)
+                Form1.Close()
+                Dim Form2 As New frmGraph
+                Form2.Show()
+                Form2.LoadSettings(GraphFile)
+                Assert.Equal(Shown, Points(Form2))
             End Sub)
-        th.SetApartmentState(ApartmentState.STA)
-        th.Start()
-        Assert.True(th.Join(60000), "The graph window hung.")
         File.Delete(fn) : File.Delete(GraphFile)
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
-        Assert.Empty(Dialogs)
     End Sub
 
-    ''' <summary>The Y values of the first curve of the graph window's shown ZedGraph pane.</summary>
-    Private Shared Function Points(f As Control) As Double()
+    ''' <summary>The archive of a saved graph holds its data file, then the graph file.</summary>
+    <Fact>
+    Public Sub ArchiveHoldsTheDataFilesAndTheGraphFile()
+        Dim fn As String = MakeBmd2()
+        Dim GraphFile As String = Path.ChangeExtension(fn, ".graph"), ZipName As String = Path.ChangeExtension(fn, ".zip")
+        OnGraphThread(
+            Sub()
+                Dim f As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, "B", "DO")
+                f.SaveSettings(GraphFile, False, False)
+                modGraph.GroupFileName = GraphFile
+                Assert.False(f.WriteArchive(ZipName))
+                modGraph.GroupFileName = ""
+                f.Enabled = True ' as the menu's Finally does: Mono does not close a disabled form
+            End Sub)
+        Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(ZipName)
+            Assert.Equal({Path.GetFileName(fn), Path.GetFileName(GraphFile)}, z.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Select(Function(e) Path.GetFileName(e.Name)))
+        End Using
+        File.Delete(fn) : File.Delete(GraphFile) : File.Delete(ZipName)
+    End Sub
+
+    ''' <summary>
+    ''' Each series type computes its points from the table: a profile along the branch at the first
+    ''' time, plotting positions i/(n+1) for probability, percent of time exceeded for duration.
+    ''' </summary>
+    <Theory>
+    <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.Profile, "Main", "1,0 2.5,10")>
+    <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.Probability, "B", "0.25,10 0.5,11 0.75,12")>
+    <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.FlowDuration, "B", "100,10 50,11 0,12")>
+    Public Sub SeriesTypesComputeTheirPointsFromTheTable(GraphType As WRDB.Interfaces.clsGraph.enumGraphType, StationID As String, Expected As String)
+        Dim fn As String = MakeBmd2()
+        OnGraphThread(Sub() Assert.Equal(Expected, Points(ShowBmd2(fn, GraphType, StationID, "DO"))))
+        File.Delete(fn)
+    End Sub
+
+    ''' <summary>
+    ''' A histogram spreads the values over equal intervals (bars of four points) with the share of
+    ''' values in each; a scatter series pairs the Y station's values with the X station's at the same times.
+    ''' </summary>
+    <Fact>
+    Public Sub HistogramAndScatterSeriesComputeTheirPoints()
+        Dim fn As String = MakeBmd2()
+        OnGraphThread(
+            Sub()
+                Dim h As ZedGraph.CurveItem = Curve(ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Histogram, "B", "DO"))
+                Assert.Equal({1 / 3, 0, 0, 1 / 3, 0, 0, 0, 1 / 3}, Enumerable.Range(0, h.NPts \ 4).Select(Function(i) h.Points(4 * i + 1).Y))
+                Assert.Equal({10.0, 12.0}, {h.Points(0).X, Math.Round(h.Points(h.NPts - 1).X, 4)})
+                Dim f As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Scatter, "B", "T")
+                Dim s As clsSeriesScatter = CType(f.ActiveGraphTab(0).Series(0), clsSeriesScatter)
+                s.StationIDX = "B" : s.PCodeX = "DO"
+                s.GetData()
+                Assert.Equal("10,30 11,31 12,32", Points(f))
+            End Sub)
+        File.Delete(fn)
+    End Sub
+
+    ''' <summary>A day's aggregation plots one point, the mean of the day's values, at midday.</summary>
+    <Fact>
+    Public Sub AggregationPlotsThePeriodMeanAtItsMiddle()
+        Dim fn As String = MakeBmd2()
+        OnGraphThread(
+            Sub()
+                Dim f As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, "B", "DO")
+                f.ActiveGraphTab(0).SetSeriesAggregationPeriod(enumAggregationPeriod.Day)
+                Assert.Equal(#1/1/2000 12:00:00 PM#.ToOADate & ",11", Points(f))
+            End Sub)
+        File.Delete(fn)
+    End Sub
+
+    ''' <summary>
+    ''' The fits: least squares on the values (linear), on logs of both (power) or of Y (exponential),
+    ''' the 1:1 line over the X range; and a normal probability fit from the mean and deviation,
+    ''' which also fills the Q10 note.
+    ''' </summary>
+    <Fact>
+    Public Sub FitsGiveTheirCurvesAndStatistics()
+        Dim Fit = Function(t As modProbability.enumCurveFit, x() As Double, y() As Double, ByRef Stats As String) As ZedGraph.LineItem
+                      Dim c As New ZedGraph.LineItem(""), n As New ZedGraph.LineItem("")
+                      c.Points = New ZedGraph.PointPairList(x, y)
+                      frmSeries.ComputeScatterFit(t, c, n, Stats)
+                      Return n
+                  End Function
+        Dim st As String = ""
+        Dim l As ZedGraph.LineItem = Fit(modProbability.enumCurveFit.Linear, {1, 2, 3}, {3, 4, 6}, st)
+        Assert.Equal({4 / 3 + 1.5, 4 / 3 + 4.5}, {l.Points(0).Y, l.Points(1).Y})
+        Assert.Equal("Num Pts = 3\nSlope = 1.500\nIntercept = 1.333\nCorr. Coef = 0.982", st)
+        Dim pw As ZedGraph.LineItem = Fit(modProbability.enumCurveFit.Power, {1, 2, 4}, {2, 8, 32}, st)
+        Assert.All(Enumerable.Range(0, pw.NPts).Select(Function(i) pw.Points(i)), Sub(q) Assert.Equal(2 * q.X ^ 2, q.Y, 9))
+        Dim ex As ZedGraph.LineItem = Fit(modProbability.enumCurveFit.Exponential, {0, 1, 2}, {1, Math.E, Math.E ^ 2}, st)
+        Assert.All(Enumerable.Range(0, ex.NPts).Select(Function(i) ex.Points(i)), Sub(q) Assert.Equal(Math.Exp(q.X), q.Y, 9))
+        Assert.Equal("1,1 3,3", Points(Fit(modProbability.enumCurveFit.OneToOne, {1, 2, 3}, {3, 4, 6}, st)))
+
+        Dim fn As String = MakeBmd2()
+        OnGraphThread(
+            Sub()
+                Dim g As New clsGraph
+                g.ShowGraph(Nothing, fn, WRDB.Interfaces.clsGraph.enumGraphType.Probability, True)
+                g.AddSeries("B", "DO", enumProbOption.LessThan_Incr, enumProbFit.Normal, "Q10 =")
+                Dim t As clsGraphTab = modGraph.ActiveGraphTab(0)
+                Dim crv As ZedGraph.CurveItem = t.Series(1).ZedCurve
+                Assert.Equal(0.25, crv.Points(0).X, 3)
+                Assert.Equal(11 + modProbability.NormalInv(0.25), crv.Points(0).Y, 9)
+                Assert.StartsWith("Num Pts = 3\nMean = 11.000\nStd Dev = 1.000", t.Series(1).StatsText.Replace(vbCrLf, "\n"))
+                Assert.Equal("Q10 = " & (11 + modProbability.NormalInv(0.1)).ToString("N2"), t.GraphOptions.NoteText)
+            End Sub)
+        File.Delete(fn)
+    End Sub
+
+    ''' <summary>The first curve of the graph window's shown ZedGraph pane.</summary>
+    Private Shared Function Curve(f As Control) As ZedGraph.CurveItem
         Dim z As ZedGraph.ZedGraphControl = Nothing
         Dim Find As Action(Of Control) = Nothing
         Find = Sub(c As Control)
@@ -144,8 +252,13 @@ Public Class GraphTests
                    Next
                End Sub
         Find(f)
-        Dim crv As ZedGraph.CurveItem = z.GraphPane.CurveList(0)
-        Return Enumerable.Range(0, crv.NPts).Select(Function(i) crv.Points(i).Y).ToArray
+        Return z.GraphPane.CurveList(0)
+    End Function
+
+    ''' <summary>A curve's points as "x,y x,y ...", of a curve or of a window's first curve.</summary>
+    Private Shared Function Points(c As Object) As String
+        Dim crv As ZedGraph.CurveItem = If(TypeOf c Is ZedGraph.CurveItem, CType(c, ZedGraph.CurveItem), Curve(CType(c, Control)))
+        Return String.Join(" ", Enumerable.Range(0, crv.NPts).Select(Function(i) crv.Points(i).X & "," & crv.Points(i).Y))
     End Function
 
 End Class
