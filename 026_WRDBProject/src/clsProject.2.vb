@@ -209,10 +209,10 @@ Partial Public Class clsProject
         Return Messages
     End Function
 
-    ''' <summary>Deletes the messages left for the current user.</summary>
+    ''' <summary>Deletes the messages GetMessages shows the current user (its own and those sent to all users).</summary>
     Public Sub ClearMessages()
         With MessageProject()
-            .ExecuteSQL("DELETE FROM {0} WHERE SectionName={1} AND KeyName LIKE {2}", .FullTableName(enumTableTypes.Settings), SectionName(enumSection.UserMsg), GetUserName() & vbTab & "%")
+            .ExecuteSQL("DELETE FROM {0} WHERE SectionName={1} AND (KeyName LIKE {2} OR KeyName LIKE {3})", .FullTableName(enumTableTypes.Settings), SectionName(enumSection.UserMsg), GetUserName() & vbTab & "%", vbTab & "%")
         End With
     End Sub
 

@@ -352,7 +352,8 @@ Public Class clsProject
     ''' </summary>
     Public Function GetTableType(ByVal TblName As String) As enumTableTypes
         Dim tn As String = DB.TableName(TblName)
-        If tn.Equals(TempData, StringComparison.OrdinalIgnoreCase) Then Return enumTableTypes.Temporary
+        ' The TEMP_ prefix is reserved for the program's temporary tables (selection, view, report).
+        If tn.Equals(TempData, StringComparison.OrdinalIgnoreCase) OrElse tn.StartsWith(TempPrefix, StringComparison.OrdinalIgnoreCase) Then Return enumTableTypes.Temporary
         If tn.Equals(TableName(enumTableTypes.Master), StringComparison.OrdinalIgnoreCase) OrElse MasterTableList.Contains(tn, StringComparer.OrdinalIgnoreCase) Then Return enumTableTypes.Master
         For t As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
             If tn.Equals(TableName(t), StringComparison.OrdinalIgnoreCase) Then Return t

@@ -62,8 +62,10 @@ Partial Public Class frmBrowser
             dgBrowser.ReadOnly = Not MyAllowEditing
             For Each col As DataGridViewColumn In dgBrowser.Columns
                 ' The record key and the embedded object are kept out of sight; the object menu works on them.
-                If col.Name = "RecID" OrElse col.Name = "Object_Value" Then col.Visible = False
-                If col.Name = "RecID" OrElse col.Name = "Create_Update" Then col.ReadOnly = True
+                ' (Some providers, e.g. PostgreSQL, give the field names in lower case.)
+                Dim Name As String = col.Name.ToUpper
+                If Name = "RECID" OrElse Name = "OBJECT_VALUE" Then col.Visible = False
+                If Name = "RECID" OrElse Name = "CREATE_UPDATE" Then col.ReadOnly = True
             Next
             UpdateNumRecords()
         Catch ex As Exception
@@ -232,12 +234,17 @@ Partial Public Class frmBrowser
 
     ''' <summary>Shows the pick lists of the coded fields as drop-downs while editing.</summary>
     Private Sub mnuOptionsDropdowns_Click(sender As Object, e As EventArgs) Handles mnuOptionsDropdowns.Click
-        mnuOptionsDropdowns.Checked = Not mnuOptionsDropdowns.Checked
+        ' The item checks itself (CheckOnClick).
         If MainForm IsNot Nothing Then MainForm.mnuEditDropdowns.Checked = mnuOptionsDropdowns.Checked
         If dgvBrowser Is Nothing Then Return
-        For Each Field As String In New String() {"Station_ID", "PCode", "CCode", "LCode", "SCode", "QCode", "RCode", "Agency"}
-            If Not dgBrowser.Columns.Contains(Field) Then Continue For
-            Dim col As Integer = dgBrowser.Columns(Field).Index
+        ' The coded fields that have a support table of their own (LCode and SCode have none).
+        For Each Field As String In New String() {"Station_ID", "PCode", "CCode", "QCode", "RCode", "Agency"}
+            ' Found whatever the case of the field name (Mono's column lookup by name is case-sensitive).
+            Dim col As Integer = -1
+            For Each c As DataGridViewColumn In dgBrowser.Columns
+                If String.Equals(c.Name, Field, StringComparison.OrdinalIgnoreCase) Then col = c.Index
+            Next
+            If col = -1 Then Continue For
             If mnuOptionsDropdowns.Checked Then
                 Dim Table As String = If(Field = "Station_ID", "Stations", If(Field = "PCode", "PCodes", If(Field = "Agency", "Agencies", Field.Substring(0, 1) & "Codes")))
                 dgvBrowser.SetColumnFormat(WRDB.Controls.DGVEditor.enumColumnTypes.ComboBox, col, MyProject.DB.GetRecordList(Table, Field, ""))

@@ -26,9 +26,9 @@ Public Class frmCalcDO
                              String.Format("WHERE Selected_By='{0}'", Replace(UserName, "'", "''")))
         Project.FillPickList(cboTemp, clsProject.TempData, "PCodes", "PCode", "Anal_Name", , , _
                              String.Format("WHERE Selected_By='{0}'", Replace(UserName, "'", "''")))
-        Project.FillPickList(cboDoSat, , "PCodes", "PCode", "Anal_Name")
-        Project.FillPickList(cboPctSat, , "PCodes", "PCode", "Anal_Name")
-        Project.FillPickList(cboDoDef, , "PCodes", "PCode", "Anal_Name")
+        Project.FillPickList(cboDoSat, , "PCodes", "PCode", "Anal_Name", "(None)")
+        Project.FillPickList(cboPctSat, , "PCodes", "PCode", "Anal_Name", "(None)")
+        Project.FillPickList(cboDoDef, , "PCodes", "PCode", "Anal_Name", "(None)")
         Project.FillPickList(cboCCode, , "CCodes", "CCode", "CCode_Name", "(Create New)")
 
         'Build a list of tables that can be used as destinations for the calculated values

@@ -32,6 +32,7 @@ Partial Class frmFind
         '
         Me.txtFind.Location = New System.Drawing.Point(88, 12)
         Me.txtFind.Name = "txtFind"
+        Me.txtFind.TabIndex = 0
         Me.txtFind.Size = New System.Drawing.Size(260, 20)
         Me.txtFind.Text = ""
         '
@@ -39,6 +40,7 @@ Partial Class frmFind
         '
         Me.btnFindNext.Location = New System.Drawing.Point(192, 44)
         Me.btnFindNext.Name = "btnFindNext"
+        Me.btnFindNext.TabIndex = 1
         Me.btnFindNext.Size = New System.Drawing.Size(75, 25)
         Me.btnFindNext.Text = "&Find Next"
         '
@@ -46,6 +48,7 @@ Partial Class frmFind
         '
         Me.btnClose.Location = New System.Drawing.Point(273, 44)
         Me.btnClose.Name = "btnClose"
+        Me.btnClose.TabIndex = 2
         Me.btnClose.Size = New System.Drawing.Size(75, 25)
         Me.btnClose.Text = "Close"
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel

@@ -303,7 +303,8 @@ Partial Public Class frmLowFlow
                     ' handler.
                     Dim dgv As DGVEditor = CType(Choose(x, dgvDaily, dgvDeleted, dgvMissing, dgvAnnual, dgvPlotting), DGVEditor)
                     dgv.RenumberRows()
-                    dgv.DataGridView.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+                    ' Mono sizes the headers of a grid without rows to 0 and then refuses that width.
+                    If dgv.DataGridView.Rows.Count > 0 Then dgv.DataGridView.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
                 Next
                 Return True
             Catch ex As DBProviders.DbSqlException

@@ -236,9 +236,9 @@ Partial Public Class frmMain
     ''' </summary>
     Friend Function SelectBuildQuery(ByVal SelectOption As clsWRDB.enumSelectOption, ByVal WhereClause As String) As String
         Try
-            ' This is the previously stored selection query. Append and drilldown embed it as a
-            ' subquery, so they need a stored query to exist.
-            Dim OldView As String = clsApplicationSettings.GetKey(modSettings.enumKey.UnselectedView, "")
+            ' This is the previously stored selection query (SelectData stores it as ActiveQuerySelect). Append and
+            ' drilldown embed it as a subquery, so they need a stored query to exist.
+            Dim OldView As String = clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, "")
             Dim ActualTableName As String = Project.DB.AddBrackets(ActiveBrowser.FullTableName)
 
             Dim sql As String = ""
@@ -361,7 +361,7 @@ Partial Public Class frmMain
     ''' </summary>
     ''' <returns>True if successful, False otherwise.</returns>
     Friend Function ReselectData() As Boolean
-        Dim SelectString As String = FormatSQL(clsApplicationSettings.GetKey(modSettings.enumKey.UnselectedView, ""), True)
+        Dim SelectString As String = FormatSQL(clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, ""), True)
 
         ' With no stored query there is nothing to redo, so the function reports failure without
         ' running a query.

@@ -125,6 +125,8 @@ Partial Public Class frmMain
                             ' The result is rounded to 3 decimals, so 2.34567 is written as 2.346.
                             swExport.WriteLine(String.Format("{0}{1}{2}", StringDateValue, delimeter, Math.Round(DblResult, 3)))
                         Loop
+                        ' The next station's query runs on the same connection (PostgreSQL refuses it while a reader is open).
+                        If dbrdr IsNot Nothing Then dbrdr.Close()
                         swExport.Close()
                         swExport.Dispose()
                     End If

@@ -27,7 +27,7 @@ Partial Public Class frmMain
     Private Sub mnuFileUser_DropDownOpening(sender As Object, e As EventArgs) Handles mnuFileUser.DropDownOpening
         ' Messages need a shared project; setting or disabling it is the supervisor's job.
         Dim HasShared As Boolean = clsConnections.SharedProjectName <> "" AndAlso MainWRDB.EnableMessaging
-        Dim IsSupervisor As Boolean = Project IsNot Nothing AndAlso Project.IsLoggedIn
+        Dim IsSupervisor As Boolean = Project IsNot Nothing AndAlso (Project.IsLoggedIn OrElse Project.IsMinUserRole(clsProject.enumRoles.Admin))
         mnuUserProject.Enabled = IsSupervisor
         mnuUserDisable.Enabled = IsSupervisor AndAlso clsConnections.SharedProjectName <> ""
         mnuUserReport.Enabled = HasShared
@@ -107,6 +107,8 @@ Partial Public Class frmMain
         Dim name As String = tbSavedRpt.Text
         tbSavedRpt.SelectedIndex = -1
         Dim pth As String = Path.Combine(Project.RptDir, Path.ChangeExtension(name, ".rpt"))
+        ' The list shows lower-case names in proper case; outside Windows file names are case-sensitive.
+        If Not File.Exists(pth) AndAlso Directory.Exists(Project.RptDir) Then pth = If(Directory.GetFiles(Project.RptDir, "*.rpt").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(pth), StringComparison.OrdinalIgnoreCase)), pth)
         If My.Computer.FileSystem.FileExists(pth) Then OutputReport(enumReportType.SavedReport, False, name, My.Computer.FileSystem.ReadAllText(pth))
     End Sub
 

@@ -96,13 +96,15 @@ Partial Public Class frmMain
     ''' </summary>
     Friend Sub FileMgmtProjectRestore()
         If Not TestConnection() Then Return
+        Using dlg As New OpenFileDialog With {.Title = "Select Archive", .Filter = "Archive File (*.zip)|*.zip", .InitialDirectory = GetSetting("WRDB6", "Archive", "Directory", MyDataPath())}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then RestoreArchive(dlg.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>The work of Restore from Archive after its dialog; ApplyToAll, when given, is the choice for every table that exists.</summary>
+    Friend Sub RestoreArchive(ByVal ArchiveFile As String, Optional ByVal ApplyToAll As frmArchiveRestore.enumResult = frmArchiveRestore.enumResult.None)
         Dim TempDir As String = Path.Combine(clsProject.TempPath, "unzip")
         Try
-            Dim ArchiveFile As String
-            Using dlg As New OpenFileDialog With {.Title = "Select Archive", .Filter = "Archive File (*.zip)|*.zip", .InitialDirectory = GetSetting("WRDB6", "Archive", "Directory", MyDataPath())}
-                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-                ArchiveFile = dlg.FileName
-            End Using
             If Directory.Exists(TempDir) Then Directory.Delete(TempDir, True)
             WriteProgress("Extracting from archive file " & ArchiveFile, ProgressBarStyle.Marquee)
             With New FastZip
@@ -110,7 +112,6 @@ Partial Public Class frmMain
             End With
             EnableMenus(False)
             Dim Files() As String = Directory.GetFiles(TempDir, "*.txt")
-            Dim ApplyToAll As frmArchiveRestore.enumResult = frmArchiveRestore.enumResult.None
             For i As Integer = 0 To Files.Length - 1
                 Dim TableName As String = Path.GetFileNameWithoutExtension(Files(i))
                 Dim Action As frmArchiveRestore.enumResult = frmArchiveRestore.enumResult.NewTable
@@ -294,7 +295,7 @@ Partial Public Class frmMain
     Friend Sub FileUserProject()
         If Project Is Nothing OrElse Not SupervisorEnabled() Then Return
         clsConnections.SharedProjectName = Project.Name
-        Project.SavePreferences()
+        clsConnections.SetProjectInfo(Project)
         tmrMessages.Interval = MessageTimerMinutes * 60 * 1000
         tmrMessages.Start()
         WarningMsg(String.Format("Project {0} is now the Shared Project; user status and messages are kept in it.", Project.Name), "", Nothing, False, "Set Shared Project")
@@ -303,7 +304,7 @@ Partial Public Class frmMain
     Friend Sub FileUserDisable()
         If Project Is Nothing OrElse Not SupervisorEnabled() Then Return
         clsConnections.SharedProjectName = ""
-        Project.SavePreferences()
+        clsConnections.SetProjectInfo(Project)
         tmrMessages.Stop()
     End Sub
 

@@ -129,6 +129,8 @@ Partial Public Class frmMain
         Try
             If ActiveBrowser Is Nothing OrElse Not TestConnection() Then Return
             Dim FileName As String = Path.Combine(TestNull(Project.SQLDir, MyDataPath()), Path.ChangeExtension(QueryName, ".sql"))
+            ' The menu shows lower-case names in proper case; outside Windows file names are case-sensitive.
+            If Not File.Exists(FileName) AndAlso Directory.Exists(Path.GetDirectoryName(FileName)) Then FileName = If(Directory.GetFiles(Path.GetDirectoryName(FileName), "*.sql").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(FileName), StringComparison.OrdinalIgnoreCase)), FileName)
             If Not File.Exists(FileName) Then
                 WarningMsgFmt("The saved query {0} could not be found.", FileName.Replace("\", "\\"))
                 Return

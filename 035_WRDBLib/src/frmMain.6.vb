@@ -22,8 +22,8 @@ Partial Public Class frmMain
         For Each pth In My.Computer.FileSystem.GetFiles(CStr(TestNull(Project.SQLDir, MyDataPath())), FileIO.SearchOption.SearchTopLevelOnly, "*.sql")
             Dim item As String = Path.GetFileNameWithoutExtension(pth)
             ' Names typed all in lower case are shown in proper case, while mixed-case names are
-            ' kept as typed. The menu text is later used as the file name, which still matches
-            ' because Windows file names ignore case.
+            ' kept as typed. The menu text is later used as the file name, so SelectSaved looks
+            ' it up ignoring case.
             If item = item.ToLower() Then item = Proper(item)
             Dim itm As New ToolStripMenuItem(item)
             items.Add(itm)
@@ -64,6 +64,8 @@ Partial Public Class frmMain
     Private Sub SavedReportClicked(sender As Object, e As System.EventArgs)
         Dim name As String = DirectCast(sender, ToolStripItem).Text
         Dim pth As String = Path.Combine(Project.RptDir, Path.ChangeExtension(name, ".rpt"))
+        ' The menu shows lower-case names in proper case; outside Windows file names are case-sensitive.
+        If Not File.Exists(pth) AndAlso Directory.Exists(Project.RptDir) Then pth = If(Directory.GetFiles(Project.RptDir, "*.rpt").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(pth), StringComparison.OrdinalIgnoreCase)), pth)
         If My.Computer.FileSystem.FileExists(pth) Then
             Dim sql As String = My.Computer.FileSystem.ReadAllText(pth)
             ' Items under the export menu run the file as an export, and all others run it as a

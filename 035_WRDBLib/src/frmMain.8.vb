@@ -355,133 +355,9 @@ Partial Public Class frmMain
             ' message shows TotalSeconds/60, e.g. 90 s as 1.50 minutes.
             sw.Start()
 
-            'Get temp directory
+            If Not WriteArchive(ArchiveOption, ArchiveFile) Then Exit Sub
+
             With Project
-                Dim TempDir As String = clsProject.TempPath & "\zip"
-                ' Cleared first because a failed export exits before zipping and leaves files
-                ' behind, which would otherwise end up in this archive.
-                If My.Computer.FileSystem.DirectoryExists(TempDir) Then My.Computer.FileSystem.DeleteDirectory(TempDir, FileIO.DeleteDirectoryOption.DeleteAllContents)
-                My.Computer.FileSystem.CreateDirectory(TempDir)
-
-                'Save user settings
-                SaveSetting("WRDB6", "Archive", "Directory", IO.Path.GetDirectoryName(ArchiveFile))
-
-                'Copy archive for backup type
-                Select Case ArchiveOption
-                    Case frmArchive.enumArchiveOption.Project
-                        Dim TableList() As String = Project.GetTableListAll.ToArray
-                        For i As Integer = 0 To TableList.Length - 1
-                            If .IsDataTable(TableList(i)) OrElse .IsSupportTable(TableList(i)) OrElse .IsSettingsTable(TableList(i)) Then    'only export data and support tables
-                                Call WriteProgressOverall(i, TableList.Length - 1, "Creating Archive")
-                                ' Any failed export abandons the whole archive. No zip is written
-                                ' and TempDir stays until the next run clears it.
-                                If Not .ExportTable(TableList(i), TempDir & "\" & TableList(i) & ".txt", "", False) Then
-                                    Call ProgressCompleteOverall()
-                                    Exit Sub
-                                End If
-                            End If
-                        Next
-                        Call ProgressCompleteOverall()
-
-                    Case frmArchive.enumArchiveOption.Database
-                        ' Overwrite is True, so a file of the same name left in TempDir is
-                        ' replaced.
-                        My.Computer.FileSystem.CopyFile(Project.DB.DataSource, TempDir & "\" & IO.Path.GetFileName(Project.DB.DataSource), True)
-
-                    Case frmArchive.enumArchiveOption.Table, frmArchive.enumArchiveOption.Selected
-                        ' Selected exports from TempData, limited to rows whose SELECTED_BY is the
-                        ' current user, with quotes doubled for the SQL literal. Both cases write
-                        ' a file named after the active table.
-                        Dim SelectInto As String = IIf(ArchiveOption = frmArchive.enumArchiveOption.Table, ActiveTableName(), TempData)
-                        Call WriteProgress("Exporting " & SelectInto, ProgressBarStyle.Marquee, False)
-                        If Not .ExportTable(SelectInto, TempDir & "\" & ActiveTableName() & ".txt",
-                                           IIf(ArchiveOption = frmArchive.enumArchiveOption.Table, "", String.Format("SELECT * FROM {0} WHERE SELECTED_BY='{1}'", Project.FullTableName(SelectInto), Replace(clsApplicationSettings.UserName, "'", "''"))), False) Then Exit Sub
-
-                        'add journal entry
-                        If ArchiveOption = frmArchive.enumArchiveOption.Table Then frmJournal.AddJournalEntry(ActiveTableName, frmJournal.enumJournalEntry.Archive, 0, "", "", "", DateTime.MinValue, False)
-
-                        'Include support tables if working table being exported
-                        For TableType As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
-                            Dim sTableName As String = Project.TableName(TableType)
-                            Call WriteProgress("Exporting " & sTableName, ProgressBarStyle.Marquee, False)
-                            Dim SelectColumn As String = ""
-                            Select Case TableType
-                                Case enumTableTypes.Stations : SelectColumn = "Station_ID"
-                                Case enumTableTypes.PCodes : SelectColumn = "PCode"
-                                Case enumTableTypes.CCodes : SelectColumn = "CCode"
-                                Case enumTableTypes.RCodes : SelectColumn = "RCode"
-                                Case enumTableTypes.Branches : SelectColumn = "Branch_ID"
-                            End Select
-                            Select Case TableType
-                                ' These lookup tables are trimmed to codes referenced by rows of
-                                ' SelectInto. The subquery reads every row of SelectInto with no
-                                ' user filter.
-                                Case enumTableTypes.Stations, enumTableTypes.PCodes, enumTableTypes.CCodes, enumTableTypes.RCodes
-                                    'Archive records only from data items that were selected in the current table
-                                    Dim SelectData As String = String.Format("SELECT Dta.{0} FROM {1} Dta",
-                                                                             SelectColumn,
-                                                                             Project.FullTableName(SelectInto))
-                                    If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
-                                                                  String.Format("SELECT {0}.* FROM {1} {2} WHERE {3}.{4} IN ({5})",
-                                                                                sTableName,
-                                                                                Project.FullTableName(sTableName),
-                                                                                sTableName,
-                                                                                sTableName,
-                                                                                SelectColumn,
-                                                                                SelectData), False) Then Exit Sub
-                                ' Branches are kept when their Branch_ID belongs to a station
-                                ' whose Station_ID appears in SelectInto.
-                                Case enumTableTypes.Branches
-                                    Dim SelectData As String = String.Format("SELECT Dta.Station_ID FROM {0} Dta",
-                                                                             Project.FullTableName(SelectInto))
-                                    If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
-                                                                  String.Format("SELECT {0}.* FROM {1} {2}, {3} Stations " &
-                                                                                "WHERE Stations.{4}={5}.{6} AND Stations.Station_ID IN ({7})",
-                                                                                sTableName,
-                                                                                Project.FullTableName(sTableName),
-                                                                                sTableName,
-                                                                                Project.FullTableName(enumTableTypes.Stations),
-                                                                                SelectColumn,
-                                                                                sTableName,
-                                                                                SelectColumn,
-                                                                                SelectData), False) Then Exit Sub
-                                ' Filter rows are kept only where Temp_DB_Name equals SelectInto.
-                                Case enumTableTypes.Tracking
-                                    If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
-                                                                  String.Format("SELECT {0}.* FROM {1} {2} WHERE Temp_DB_Name='{3}'",
-                                                                                sTableName,
-                                                                                Project.FullTableName(sTableName),
-                                                                                sTableName,
-                                                                                SelectInto), False) Then Exit Sub
-                                ' Any other support table is exported whole.
-                                Case Else
-                                    If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt", "", False) Then Exit Sub
-                            End Select
-                        Next
-
-                    Case frmArchive.enumArchiveOption.Validated
-                        Call WriteProgress("Exporting validated records", ProgressBarStyle.Marquee, False)
-                        ' SQLLogical(True) supplies the provider's literal for true, so the same
-                        ' query works across database types.
-                        If Not .ExportTable(ActiveTableName(), TempDir & "\" & ActiveTableName() & ".txt",
-                            String.Format("SELECT * FROM {0} WHERE Validated={1}", Project.FullTableName(ActiveTableName()), .DB.SQLLogical(True)), False) Then Exit Sub
-
-                    Case frmArchive.enumArchiveOption.Validated_Selected
-                        Call WriteProgress("Exporting validated records from selected records", ProgressBarStyle.Marquee, False)
-                        ' Reads from the temp table limited to the current user's selections, but
-                        ' the file is still named after the active table.
-                        If Not .ExportTable(ActiveTableName(), TempDir & "\" & ActiveTableName() & ".txt",
-                                           String.Format("SELECT * FROM {0} WHERE Validated={1} AND Selected_By='{2}'",
-                                                         Project.FullTableName(clsProject.TempTable),
-                                                         .DB.SQLLogical(True),
-                                                         Replace(clsApplicationSettings.UserName, "'", "''")), False) Then Exit Sub
-                End Select
-
-                'Zip the archive
-                Call WriteProgress(String.Format("Saving to zip file {0}", ArchiveFile), ProgressBarStyle.Marquee, False)
-                Call ArchiveFolderContents(ArchiveFile, TempDir)
-                Call ProgressComplete()
-
                 'Prompt to delete records in working tables after archiving
                 If ArchiveOption = frmArchive.enumArchiveOption.Table AndAlso ActiveTableType() = enumTableTypes.Working AndAlso Project.HasTablePermissions Then
                     ' Dropping is offered only for Working tables when the user has table
@@ -525,6 +401,138 @@ Partial Public Class frmMain
             Call ProgressComplete()
         End Try
     End Sub
+
+    ''' <summary>Writes the archive of the chosen content to ArchiveFile (the work of Backup to Archive after its dialogs); False when an export failed.</summary>
+    Friend Function WriteArchive(ByVal ArchiveOption As frmArchive.enumArchiveOption, ByVal ArchiveFile As String) As Boolean
+        'Get temp directory
+        With Project
+            Dim TempDir As String = clsProject.TempPath & "\zip"
+            ' Cleared first because a failed export exits before zipping and leaves files
+            ' behind, which would otherwise end up in this archive.
+            If My.Computer.FileSystem.DirectoryExists(TempDir) Then My.Computer.FileSystem.DeleteDirectory(TempDir, FileIO.DeleteDirectoryOption.DeleteAllContents)
+            My.Computer.FileSystem.CreateDirectory(TempDir)
+
+            'Save user settings
+            SaveSetting("WRDB6", "Archive", "Directory", IO.Path.GetDirectoryName(ArchiveFile))
+
+            'Copy archive for backup type
+            Select Case ArchiveOption
+                Case frmArchive.enumArchiveOption.Project
+                    Dim TableList() As String = Project.GetTableListAll.ToArray
+                    For i As Integer = 0 To TableList.Length - 1
+                        If .IsDataTable(TableList(i)) OrElse .IsSupportTable(TableList(i)) OrElse .IsSettingsTable(TableList(i)) Then    'only export data and support tables
+                            Call WriteProgressOverall(i, TableList.Length - 1, "Creating Archive")
+                            ' Any failed export abandons the whole archive. No zip is written
+                            ' and TempDir stays until the next run clears it.
+                            If Not .ExportTable(TableList(i), TempDir & "\" & TableList(i) & ".txt", "", False) Then
+                                Call ProgressCompleteOverall()
+                                Exit Function
+                            End If
+                        End If
+                    Next
+                    Call ProgressCompleteOverall()
+
+                Case frmArchive.enumArchiveOption.Database
+                    ' Overwrite is True, so a file of the same name left in TempDir is
+                    ' replaced.
+                    My.Computer.FileSystem.CopyFile(Project.DB.DataSource, TempDir & "\" & IO.Path.GetFileName(Project.DB.DataSource), True)
+
+                Case frmArchive.enumArchiveOption.Table, frmArchive.enumArchiveOption.Selected
+                    ' Selected exports from TempData, limited to rows whose SELECTED_BY is the
+                    ' current user, with quotes doubled for the SQL literal. Both cases write
+                    ' a file named after the active table.
+                    Dim SelectInto As String = IIf(ArchiveOption = frmArchive.enumArchiveOption.Table, ActiveTableName(), TempData)
+                    Call WriteProgress("Exporting " & SelectInto, ProgressBarStyle.Marquee, False)
+                    If Not .ExportTable(SelectInto, TempDir & "\" & ActiveTableName() & ".txt",
+                                       IIf(ArchiveOption = frmArchive.enumArchiveOption.Table, "", String.Format("SELECT * FROM {0} WHERE SELECTED_BY='{1}'", Project.FullTableName(SelectInto), Replace(clsApplicationSettings.UserName, "'", "''"))), False) Then Exit Function
+
+                    'add journal entry
+                    If ArchiveOption = frmArchive.enumArchiveOption.Table Then frmJournal.AddJournalEntry(ActiveTableName, frmJournal.enumJournalEntry.Archive, 0, "", "", "", DateTime.MinValue, False)
+
+                    'Include support tables if working table being exported
+                    For TableType As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
+                        Dim sTableName As String = Project.TableName(TableType)
+                        Call WriteProgress("Exporting " & sTableName, ProgressBarStyle.Marquee, False)
+                        Dim SelectColumn As String = ""
+                        Select Case TableType
+                            Case enumTableTypes.Stations : SelectColumn = "Station_ID"
+                            Case enumTableTypes.PCodes : SelectColumn = "PCode"
+                            Case enumTableTypes.CCodes : SelectColumn = "CCode"
+                            Case enumTableTypes.RCodes : SelectColumn = "RCode"
+                            Case enumTableTypes.Branches : SelectColumn = "Branch_ID"
+                        End Select
+                        Select Case TableType
+                            ' These lookup tables are trimmed to codes referenced by rows of
+                            ' SelectInto. The subquery reads every row of SelectInto with no
+                            ' user filter.
+                            Case enumTableTypes.Stations, enumTableTypes.PCodes, enumTableTypes.CCodes, enumTableTypes.RCodes
+                                'Archive records only from data items that were selected in the current table
+                                Dim SelectData As String = String.Format("SELECT Dta.{0} FROM {1} Dta",
+                                                                         SelectColumn,
+                                                                         Project.FullTableName(SelectInto))
+                                If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
+                                                              String.Format("SELECT {0}.* FROM {1} {2} WHERE {3}.{4} IN ({5})",
+                                                                            sTableName,
+                                                                            Project.FullTableName(sTableName),
+                                                                            sTableName,
+                                                                            sTableName,
+                                                                            SelectColumn,
+                                                                            SelectData), False) Then Exit Function
+                            ' Branches are kept when their Branch_ID belongs to a station
+                            ' whose Station_ID appears in SelectInto.
+                            Case enumTableTypes.Branches
+                                Dim SelectData As String = String.Format("SELECT Dta.Station_ID FROM {0} Dta",
+                                                                         Project.FullTableName(SelectInto))
+                                If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
+                                                              String.Format("SELECT {0}.* FROM {1} {2}, {3} Stations " &
+                                                                            "WHERE Stations.{4}={5}.{6} AND Stations.Station_ID IN ({7})",
+                                                                            sTableName,
+                                                                            Project.FullTableName(sTableName),
+                                                                            sTableName,
+                                                                            Project.FullTableName(enumTableTypes.Stations),
+                                                                            SelectColumn,
+                                                                            sTableName,
+                                                                            SelectColumn,
+                                                                            SelectData), False) Then Exit Function
+                            ' Filter rows are kept only where Temp_DB_Name equals SelectInto.
+                            Case enumTableTypes.Tracking
+                                If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
+                                                              String.Format("SELECT {0}.* FROM {1} {2} WHERE Temp_DB_Name='{3}'",
+                                                                            sTableName,
+                                                                            Project.FullTableName(sTableName),
+                                                                            sTableName,
+                                                                            SelectInto), False) Then Exit Function
+                            ' Any other support table is exported whole.
+                            Case Else
+                                If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt", "", False) Then Exit Function
+                        End Select
+                    Next
+
+                Case frmArchive.enumArchiveOption.Validated
+                    Call WriteProgress("Exporting validated records", ProgressBarStyle.Marquee, False)
+                    ' SQLLogical(True) supplies the provider's literal for true, so the same
+                    ' query works across database types.
+                    If Not .ExportTable(ActiveTableName(), TempDir & "\" & ActiveTableName() & ".txt",
+                        String.Format("SELECT * FROM {0} WHERE Validated={1}", Project.FullTableName(ActiveTableName()), .DB.SQLLogical(True)), False) Then Exit Function
+
+                Case frmArchive.enumArchiveOption.Validated_Selected
+                    Call WriteProgress("Exporting validated records from selected records", ProgressBarStyle.Marquee, False)
+                    ' Reads from the temp table limited to the current user's selections, but
+                    ' the file is still named after the active table.
+                    If Not .ExportTable(ActiveTableName(), TempDir & "\" & ActiveTableName() & ".txt",
+                                       String.Format("SELECT * FROM {0} WHERE Validated={1} AND Selected_By='{2}'",
+                                                     Project.FullTableName(clsProject.TempTable),
+                                                     .DB.SQLLogical(True),
+                                                     Replace(clsApplicationSettings.UserName, "'", "''")), False) Then Exit Function
+            End Select
+
+            'Zip the archive
+            Call WriteProgress(String.Format("Saving to zip file {0}", ArchiveFile), ProgressBarStyle.Marquee, False)
+            Call ArchiveFolderContents(ArchiveFile, TempDir)
+            Call ProgressComplete()
+        End With
+        Return True
+    End Function
 
     ''' <summary>
     ''' Zips every file in FolderName into ZipFile, then deletes FolderName.

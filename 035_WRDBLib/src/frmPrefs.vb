@@ -1424,6 +1424,9 @@ Public Class frmPrefs
                     .AllowUserToAddRows = True
                     .AllowUserToDeleteRows = True
 
+                    ' Mono regenerates the bound columns when a grid without a handle is first shown, which
+                    ' would move the Role drop-down column set below; a handle made before binding keeps them.
+                    Dim hdl As IntPtr = .Handle
                     .DataSource = dtSecurity
 
                     .Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

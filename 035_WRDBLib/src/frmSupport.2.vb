@@ -241,9 +241,9 @@ Partial Public Class frmSupport
             Else
 
                 Dim rowChanges As Integer = 0
-                ' The loop covers every enum value from Stations to Validate, so each support
+                ' The loop covers every enum value from Stations to Tracking, so each support
                 ' table must fall in that range.
-                For tableN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validation
+                For tableN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Tracking
                     If Not Project.DataSet.Tables(Project.TableName(tableN)).GetChanges Is Nothing Then
                         rowChanges += Project.DataSet.Tables(Project.TableName(tableN)).GetChanges.Rows.Count
                     End If
@@ -281,7 +281,7 @@ Partial Public Class frmSupport
             If Not CheckCriteriaTable() Then Return False
 
             ' Write all changed support tables to database
-            For tN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Validation
+            For tN As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Tracking
 
                 Dim tableName As String = Project.TableName(tN)
                 Dim dt As DataTable = Project.DataSet.Tables(tableName)
@@ -403,10 +403,10 @@ Partial Public Class frmSupport
             Dim tStart As enumTableTypes
             Dim tEnd As enumTableTypes
             ' -1 is the default from LoadTables and means load every table from Stations to
-            ' Validate.
+            ' Tracking.
             If SingleTable = -1 Then
                 tStart = enumTableTypes.Stations
-                tEnd = enumTableTypes.Validation
+                tEnd = enumTableTypes.Tracking
             Else
                 tStart = SingleTable
                 tEnd = tStart

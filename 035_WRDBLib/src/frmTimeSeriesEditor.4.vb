@@ -36,7 +36,8 @@ Partial Public Class frmTimeSeriesEditor
                         .Scale.FontSpec.Size = 10
                     End With
                     With .XAxis
-                        .Type = CType(9, AxisType)
+                        ' A date axis (9 is no AxisType of the ZedGraph package: it throws "Invalid AxisType").
+                        .Type = AxisType.Date
                         .Title.Text = "Date"
                         .Scale.Format = MyDateFormat()
                         .Scale.FontSpec.Size = 10

@@ -143,7 +143,6 @@ Partial Class frmTimeSeriesEditor
         Me.Zed.ScrollMinY2 = 0.0R
         Me.Zed.Size = New System.Drawing.Size(459, 583)
         Me.Zed.TabIndex = 1
-        Me.Zed.Visible = False
         '
         'ToolStripEx1
         '

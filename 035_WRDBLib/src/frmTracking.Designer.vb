@@ -33,6 +33,7 @@ Partial Class frmTracking
         '
         Me.txtTableName.Location = New System.Drawing.Point(108, 12)
         Me.txtTableName.Name = "txtTableName"
+        Me.txtTableName.TabIndex = 0
         Me.txtTableName.Size = New System.Drawing.Size(300, 20)
         Me.txtTableName.Text = ""
         Me.txtTableName.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
@@ -50,6 +51,7 @@ Partial Class frmTracking
         '
         Me.btnOK.Location = New System.Drawing.Point(252, 293)
         Me.btnOK.Name = "btnOK"
+        Me.btnOK.TabIndex = 1
         Me.btnOK.Size = New System.Drawing.Size(75, 25)
         Me.btnOK.Text = "OK"
         Me.btnOK.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
@@ -58,6 +60,7 @@ Partial Class frmTracking
         '
         Me.btnCancel.Location = New System.Drawing.Point(333, 293)
         Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 2
         Me.btnCancel.Size = New System.Drawing.Size(75, 25)
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel

@@ -78,6 +78,8 @@ Friend Module modWRDB
             If Not MainWRDB.DataProviderAvailable(ProjectName) Then Return
             Project = New clsProject(ProjectName, False)
             clsApplicationSettings.SetKey(modSettings.enumKey.LastProject, ProjectName)
+            ' The Shared Project's user status report lists this user as active (CloseWRDB marks the session closed).
+            Project.SaveUserInfo(clsUserInfo.enumStatus.Active)
             If MainForm IsNot Nothing Then
                 SetTitlebarText()
                 MainForm.mnuFileLogin.Checked = Project.IsLoggedIn
@@ -101,7 +103,8 @@ Friend Module modWRDB
 
     Friend Sub SetTitlebarText()
         If MainForm Is Nothing Then Return
-        Dim Title As String = "WRDB - " & CurrentProjectName
+        ' The project's Title Bar Text (preferences) stands in for its name when it is set.
+        Dim Title As String = "WRDB - " & If(Project IsNot Nothing AndAlso Project.TitlebarText <> "", Project.TitlebarText, CurrentProjectName)
         If Project IsNot Nothing AndAlso Project.IsLoggedIn Then Title &= " (Supervisor)"
         MainForm.Text = Title
         MainForm.StatusBarPanelText.Text = CurrentProjectName

@@ -113,12 +113,16 @@ Public Class ProjectTests
         p.DB.ExecuteNonQuery(String.Format(Sql.Replace("SELECT 1", "SELECT 2"), "ZZZ"))
         p.DeleteRecordsSelectedByUser("TEMP_T026")
         Assert.Equal(1, p.GetRecordCount("TEMP_T026"))
+        ' TEMP_ names are reserved for the program's own tables: no Working table.
+        Assert.DoesNotContain("temp_t026", p.GetTableList(clsProject.enumTableTypes.Working).Select(Function(t) t.ToLower))
         Assert.True(p.IsSupportTable("Stations") AndAlso p.IsDataTable("Master") AndAlso Not p.IsSupportTable("Settings"))
 
         p.SendMessage(Environment.UserName, clsUserMsg.enumPriority.Urgent, "Change my role")
         Dim Msgs As List(Of clsUserMsg) = p.GetMessages()
         Assert.Equal("Change my role", Msgs.Last.Message)
         Assert.Equal(clsUserMsg.enumPriority.Urgent, Msgs.Last.Priority)
+        ' Clearing removes what the user is shown: the own messages and those sent to all users.
+        p.SendMessage("", clsUserMsg.enumPriority.Standard, "Backup at noon")
         p.ClearMessages()
         Assert.Empty(p.GetMessages())
     End Sub

@@ -66,7 +66,7 @@ Public Class WRDBLibTests
         Return modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName)
     End Function
 
-    ''' <summary>Select menu: a query built for the active table, one narrowed from it, one typed as SQL, and a saved query's prompt.</summary>
+    ''' <summary>Select menu: a query built for the active table, one narrowed from it, one typed as SQL, a saved query, and a drill-down into and an append to the previous selection.</summary>
     <Fact>
     Public Sub SelectsRecordsByEachQueryKind()
         OnUIThread(Sub()
@@ -87,11 +87,21 @@ Public Class WRDBLibTests
             Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Result > 5.5 AND Dta.Result < 21"), clsWRDB.enumSelectOption.SelectActiveCreate))
             Assert.Equal(3, SelectedCount())
 
-            ' A saved query asks for the value of each {prompt} in it.
-            Dim Saved As String = "SELECT Dta.* FROM Master Dta WHERE Dta.Station_ID='{Station}'"
+            ' A saved query asks for the value of each {prompt} in it; the menu shows a lower-case file name in proper case.
+            Dim Saved As String = f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='{Station}'")
             Assert.Equal("Station", GetSQLPrompt(Saved))
-            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+            modWRDB.Project.SQLDir = Directory.CreateDirectory(AppData).FullName
+            File.WriteAllText(Path.Combine(AppData, "s2 only.sql"), Saved.Replace("{Station}", "S2"))
+            f.SelectSaved("S2 Only")
             Assert.Equal(2, SelectedCount())
+
+            ' Drill down into the previous selection, then append to it.
+            Dim Drill As String = f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectDrilldown, "WHERE Dta.Result > 10")
+            Assert.Contains("'S2'", Drill)
+            Assert.True(f.SelectData(Drill, clsWRDB.enumSelectOption.SelectDrilldown))
+            Assert.Equal(1, SelectedCount())
+            Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveAppend, "WHERE Dta.Station_ID='S1' AND Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveAppend))
+            Assert.Equal(3, SelectedCount())
         End Sub)
     End Sub
 
@@ -123,6 +133,235 @@ Public Class WRDBLibTests
             ' PostgreSQL gives the column names in lower case.
             Dim Col As Integer = Array.IndexOf(Lines(0).ToLower.Split(vbTab(0)), "station_id")
             Assert.Equal({"S1", "S2"}, Lines.Skip(1).Select(Function(l) l.Split(vbTab(0))(Col).Trim(""""c)).OrderBy(Function(s) s))
+        End Sub)
+    End Sub
+
+    ''' <summary>The codes the calculations read and write: FLOW (maximum criterion 15), the output PCodes, and CCode 1.</summary>
+    Private Shared Sub AddCalcCodes()
+        With modWRDB.Project.DB
+            .ExecuteNonQuery("DELETE FROM PCodes WHERE PCode IN ('FLOW','NEWDATA','AGGR','LOADS','TSI','WQI','LOWFLOW')")
+            .ExecuteNonQuery("INSERT INTO PCodes (PCode, Max_Criteria) VALUES ('FLOW', 15), ('NEWDATA', NULL), ('AGGR', NULL), ('LOADS', NULL), ('TSI', NULL), ('WQI', NULL), ('LOWFLOW', NULL)")
+            .ExecuteNonQuery("DELETE FROM CCodes WHERE CCode='1'")
+            .ExecuteNonQuery("INSERT INTO CCodes (CCode, CCode_Name) VALUES ('1', 'Calculated')")
+        End With
+    End Sub
+
+    ''' <summary>A new Working table holding Records (the table Calc035 stays empty for the results), made the active table, with all its records selected.</summary>
+    Private Shared Sub SelectFromWorkingTable(f As frmMain, Records As IEnumerable(Of clsDataRecord))
+        AddCalcCodes()
+        For Each tn As String In {"CalcIn035", "Calc035"}
+            If modWRDB.Project.DB.TableExists(tn) Then modWRDB.Project.DB.DropTable(tn)
+            Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, tn))
+        Next
+        Dim dt As New clsDataTable(modWRDB.Project, "CalcIn035")
+        For Each r As clsDataRecord In Records : Assert.True(dt.InsertRecord(r)) : Next
+        dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+        ActiveBrowser = New frmBrowser("CalcIn035", clsProject.enumTableTypes.Working, modWRDB.Project, "CalcIn035")
+        Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, ""), clsWRDB.enumSelectOption.SelectActiveCreate))
+    End Sub
+
+    ''' <summary>Chooses the entry of a pick list whose code is Key.</summary>
+    Private Shared Sub Pick(cbo As ComboBox, Key As String)
+        cbo.SelectedIndex = cbo.Items.Cast(Of Object).ToList.FindIndex(Function(i) modWRDB.Project.GetPickList(i.ToString).Trim = Key)
+        Assert.True(cbo.SelectedIndex <> -1, cbo.Name & ": " & String.Join("|", cbo.Items.Cast(Of Object)))
+    End Sub
+
+    ''' <summary>Closes the browsers a job opened and the main window, on this thread, so no later test finds them.</summary>
+    Private Shared Sub CloseWindows()
+        CloseAllForms()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType.Assembly Is GetType(frmMain).Assembly AndAlso Not o.InvokeRequired).ToList
+            frm.Close()
+        Next
+        MainForm.Dispose()
+        MainForm = Nothing
+    End Sub
+
+    ''' <summary>Runs one kind of Calculate | New Data... WQI on the selected records into Calc035; the new records of PCodeOut.</summary>
+    Private Shared Function RunCalc(Mode As frmCalc.enumCalc, PCodeOut As String, Inputs As Action(Of frmCalc)) As List(Of clsDataRecord)
+        Using Calc As New frmCalc(Mode)
+            Calc.Show()
+            Inputs(Calc)
+            Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+            Pick(Calc.cboPCodeOut, PCodeOut)
+            Calc.btnCalc.PerformClick()
+        End Using
+        Return New clsDataTable(modWRDB.Project, "Calc035").SelectRecords(String.Format("PCode='{0}'", PCodeOut), "Station_ID, Date_Time")
+    End Function
+
+    ''' <summary>Calculate menu, general kinds: each one's new records, added to a Working table, from DO, TEMP and FLOW at two times.</summary>
+    <Fact>
+    Public Sub CalculatesEachGeneralKind()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Dim t1 As Date = #6/1/2020 8:00:00 AM#, t2 As Date = #6/15/2020 8:00:00 AM#
+                SelectFromWorkingTable(f, {New clsDataRecord("S1", t1, "DO", 8.0), New clsDataRecord("S1", t2, "DO", 6.0), New clsDataRecord("S1", t1, "TEMP", 20.0),
+                                           New clsDataRecord("S1", t2, "TEMP", 25.0), New clsDataRecord("S1", t1, "FLOW", 10.0), New clsDataRecord("S1", t2, "FLOW", 20.0)})
+                Dim Values = Function(r As List(Of clsDataRecord)) r.Select(Function(x) Math.Round(CDbl(x.Result), 2))
+                ' (DO + TEMP) x 2 + 1
+                Dim NewData = RunCalc(frmCalc.enumCalc.NewData, "NEWDATA", Sub(c)
+                                                                             Pick(c.cboIn1, "DO") : Pick(c.cboIn2, "TEMP") : c.cboOp.SelectedIndex = 0
+                                                                             c.txtFactor.Text = "2" : c.txtOffset.Text = "1"
+                                                                         End Sub)
+                Assert.Equal({57.0, 63.0}, Values(NewData))
+                Assert.Equal({t1, t2}, NewData.Select(Function(x) x.DateTime))
+                ' Monthly average, dated at the start of the month
+                Dim Aggr = RunCalc(frmCalc.enumCalc.Aggregate, "AGGR", Sub(c)
+                                                                         Pick(c.cboIn1, "DO") : c.cboOp.SelectedIndex = 0 : c.cboPeriod.SelectedIndex = 2
+                                                                     End Sub)
+                Assert.Equal({7.0}, Values(Aggr))
+                Assert.Equal(#6/1/2020#, Aggr.Single.DateTime)
+                ' DO x FLOW x 5.394
+                Assert.Equal({431.52, 647.28}, Values(RunCalc(frmCalc.enumCalc.Load, "LOADS", Sub(c)
+                                                                                                   Pick(c.cboIn1, "DO") : Pick(c.cboIn2, "FLOW") : c.txtFactor.Text = "5.394"
+                                                                                               End Sub)))
+                ' Carlson's index of chlorophyll a (DO stands in for it here): 9.81 ln(x) + 30.6
+                Assert.Equal({51.0, 48.18}, Values(RunCalc(frmCalc.enumCalc.TSI, "TSI", Sub(c) Pick(c.cboIn1, "DO"))))
+                ' CCME index of FLOW against its maximum 15 in June: one of two tests fails by 1/3
+                Assert.Equal({34.92}, Values(RunCalc(frmCalc.enumCalc.WQI, "WQI", Sub(c)
+                                                                                       c.clbIn.SetItemChecked(c.clbIn.Items.IndexOf("FLOW"), True) : c.cboPeriod.SelectedIndex = 0
+                                                                                   End Sub)))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Calculate | DO Saturation: the saturation, percent saturation and deficit of each DO and temperature pair, before they are written.</summary>
+    <Fact>
+    Public Sub CalculatesDOSaturation()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                SelectFromWorkingTable(f, {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0),
+                                           New clsDataRecord("S1", #6/2/2020#, "DO", 7.0), New clsDataRecord("S1", #6/2/2020#, "TEMP", 25.0)})
+                Using Calc As New frmCalcDO
+                    Calc.Show()
+                    Pick(Calc.cboDO, "DO") : Pick(Calc.cboTemp, "TEMP") : Pick(Calc.cboDoSat, "NEWDATA") : Pick(Calc.cboPctSat, "AGGR") : Pick(Calc.cboDoDef, "LOADS") : Pick(Calc.cboCCode, "1")
+                    Calc.TabControl1.SelectedIndex = 1
+                    Dim Rows As List(Of DataRow) = modWRDB.Project.DataSet.Tables("CrossTab").Rows.Cast(Of DataRow).OrderBy(Function(r) CDate(r("Date_Time"))).ToList
+                    Assert.Equal({9.09, 8.26}, Rows.Select(Function(r) CDbl(r("DO_Sat"))))
+                    Assert.Equal({88.01, 84.75}, Rows.Select(Function(r) CDbl(r("Pct_Sat"))))
+                    Assert.Equal({1.09, 1.26}, Rows.Select(Function(r) CDbl(r("DO_Def"))))
+                End Using
+            Finally
+                If modWRDB.Project.DataSet.Tables.Contains("CrossTab") Then modWRDB.Project.DataSet.Tables.Remove("CrossTab")
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Calculate | Low Flow: the annual series of 7-day minima of two calendar years of daily flows.</summary>
+    <Fact>
+    Public Sub CalculatesAnnualLowFlows()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Dim Flow = Function(d As Date) If(d >= #8/10/2020# AndAlso d <= #8/16/2020#, 2.0, If(d >= #9/1/2021# AndAlso d <= #9/7/2021#, 5.0, 10.0))
+                SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", Flow(d), "1")))
+                Using Calc As New frmLowFlow
+                    Calc.Show()
+                    Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
+                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+                    Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
+                    Assert.True(Calc.CalcLowFlow())
+                    Dim Annual As List(Of DataGridViewRow) = Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                    Assert.Equal({#8/13/2020#, #9/4/2021#}, Annual.Select(Function(r) CDate(r.Cells(0).Value)))
+                    Assert.Equal({2.0, 5.0}, Annual.Select(Function(r) CDbl(r.Cells(1).Value)))
+                    Dim Plotting As List(Of DataGridViewRow) = Calc.dgPlotting.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                    Assert.Equal({1 / 3, 2 / 3}, Plotting.Select(Function(r) CDbl(r.Cells(0).Value)))
+                End Using
+            Finally
+                ' The series waits in an open transaction for Finish's confirmation: closing the connection rolls it back.
+                modWRDB.Project.DB.CloseConnection()
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Reports menu: the annual summary, a sorted listing, the laboratory-limit screen and a saved report, each written to the report table.</summary>
+    <Fact>
+    Public Sub WritesEachReportTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                Dim Written = Function() As List(Of DataRow)
+                                  Dim Rpt As New DataTable
+                                  Assert.True(modWRDB.Project.DB.AddTable(Rpt, "SELECT * FROM {0}", modWRDB.Project.FullTableName(clsProject.RptData)))
+                                  Return Rpt.Rows.Cast(Of DataRow).ToList
+                              End Function
+                Dim Report = Function(Kind As frmMain.enumReportType, Sql As String) As List(Of DataRow)
+                                 f.OutputReport(Kind, True, "", Sql)
+                                 Return Written()
+                             End Function
+                Dim Annual = Report(frmMain.enumReportType.SumAnnual, "")
+                Assert.Equal({"S1 2020 2 6", "S2 2020 1 6"}, Annual.Select(Function(r) String.Format("{0} {1} {2} {3}", r("Station_ID"), r("Year_Of"), r("Num"), CDbl(r("Avg_Result")))))
+                Assert.Equal({"S1 5", "S2 6", "S1 7"}, Report(frmMain.enumReportType.SortDate, "").Select(Function(r) String.Format("{0} {1}", r("Station_ID"), r("Result"))))
+                modWRDB.Project.DB.ExecuteNonQuery("UPDATE PCodes SET Min_Limit=5.5 WHERE PCode='DO'")
+                Try
+                    Assert.Equal({"S1 5"}, Report(frmMain.enumReportType.ScreenLab, "").Select(Function(r) String.Format("{0} {1}", r("Station_ID"), r("Result"))))
+                Finally
+                    modWRDB.Project.DB.ExecuteNonQuery("UPDATE PCodes SET Min_Limit=NULL WHERE PCode='DO'")
+                End Try
+                ' A saved report runs from its menu, which shows a lower-case file name in proper case.
+                modWRDB.Project.RptDir = Directory.CreateDirectory(AppData).FullName
+                File.WriteAllText(Path.Combine(AppData, "stapcode.rpt"), "SELECT Station_ID, COUNT(*) AS N FROM Master GROUP BY Station_ID ORDER BY Station_ID")
+                ' As opening the menu does, without a drop-down window (Mono's menu manager would keep it, made on this thread, as the active menu).
+                GetType(ToolStripDropDownItem).GetMethod("OnDropDownShow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.mnuRptSaved, {EventArgs.Empty})
+                f.mnuRptSaved.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Stapcode").PerformClick()
+                Assert.Equal({"S1 3", "S2 2"}, Written().Select(Function(r) String.Format("{0} {1}", r("Station_ID"), r("N"))))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>File | Backup to Archive of the whole project and Restore from it: a dropped Working table comes back with its records, an existing table is overwritten, not doubled.</summary>
+    <Fact>
+    Public Sub ArchivesAndRestoresProject()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Dim db As clsDB = modWRDB.Project.DB
+                If db.TableExists("Arc035") Then db.DropTable("Arc035")
+                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "Arc035"))
+                Dim dt As New clsDataTable(modWRDB.Project, "Arc035")
+                Assert.True(dt.InsertRecord(New clsDataRecord("S1", #7/1/2020#, "DO", 9.5)) AndAlso dt.InsertRecord(New clsDataRecord("S2", #7/2/2020#, "TEMP", 24.0)))
+                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                Dim Zip As String = Path.Combine(AppData, "Test035 Backup.zip")
+                Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Project, Zip))
+                db.DropTable("Arc035")
+                f.RestoreArchive(Zip, frmArchiveRestore.enumResult.Overwrite)
+                Dim Records As List(Of clsDataRecord) = New clsDataTable(modWRDB.Project, "Arc035").SelectRecords("", "Station_ID")
+                Assert.Equal({"S1 DO 9.5", "S2 TEMP 24"}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, CDbl(r.Result))))
+                Assert.Equal(5, modWRDB.Project.GetRecordCount("Master", "", ""))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>File | Open Support Tables: a table description typed on the Tracking tab is written when the form closes (expert mode: without asking).</summary>
+    <Fact>
+    Public Sub WritesEditedTrackingRow()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                Dim Support As New frmSupport
+                Support.Show()
+                Dim Loading As Stopwatch = Stopwatch.StartNew
+                Do While Support.UseWaitCursor AndAlso Loading.ElapsedMilliseconds < 20000 : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+                Dim Tracking As DataTable = modWRDB.Project.DataSet.Tables(modWRDB.Project.TableName(clsProject.enumTableTypes.Tracking))
+                Assert.NotNull(Tracking)
+                Dim r As DataRow = Tracking.NewRow
+                r("Temp_DB_Name") = "Sup035" : r("Description") = "Field data 2021"
+                Tracking.Rows.Add(r)
+                Support.btnClose.PerformClick()
+                Assert.Equal("Field data 2021", modWRDB.Project.DB.ExecuteScalar("SELECT Description FROM Tracking WHERE Temp_DB_Name='Sup035'"))
+            Finally
+                CloseWindows()
+            End Try
         End Sub)
     End Sub
 
