@@ -108,6 +108,8 @@ Friend Class clsGraphTab
                 .Table = Table
                 .StationID = StationID
                 .PCode = PCode
+                ' A new scatter series starts with its own station and PCode on the X axis too.
+                If TypeOf s Is clsSeriesScatter Then CType(s, clsSeriesScatter).StationIDX = StationID : CType(s, clsSeriesScatter).PCodeX = PCode
                 ' With no date given, a series that shows one date starts at the first of its date list.
                 If DateTime <> Nothing Then
                     .DateTime = DateTime

@@ -182,6 +182,7 @@ Public Class GraphTests
                 Assert.Equal({10.0, 12.0}, {h.Points(0).X, Math.Round(h.Points(h.NPts - 1).X, 4)})
                 Dim f As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Scatter, "B", "T")
                 Dim s As clsSeriesScatter = CType(f.ActiveGraphTab(0).Series(0), clsSeriesScatter)
+                Assert.Equal({"B", "T"}, {s.StationIDX, s.PCodeX}) ' a new scatter series starts one-to-one
                 s.StationIDX = "B" : s.PCodeX = "DO"
                 s.GetData()
                 Assert.Equal("10,30 11,31 12,32", Points(f))
