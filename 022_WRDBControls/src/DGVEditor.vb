@@ -1489,6 +1489,9 @@ Public Class DGVEditor
                 ' The current cell is restored by coordinates, because the row object it
                 ' pointed to was removed.
                 .CurrentCell = .Item(colCur, rowCur)
+                ' Mono can enter edit mode here with no editing control; that edit never ends, so the
+                ' current cell could not leave the row (on Windows only a just-entered check box matches).
+                If .IsCurrentCellInEditMode AndAlso .EditingControl Is Nothing Then .CancelEdit()
 
                 For Each item In arComboItems
                     ' The old value is put back only when it is one of the choices. A combo
@@ -1860,6 +1863,9 @@ Public Class DGVEditor
                 .Rows.RemoveAt(row)
                 .Rows.Insert(row, newRow)
                 .CurrentCell = .Item(colCur, rowCur)
+                ' Mono can enter edit mode here with no editing control; that edit never ends, so the
+                ' current cell could not leave the row (on Windows only a just-entered check box matches).
+                If .IsCurrentCellInEditMode AndAlso .EditingControl Is Nothing Then .CancelEdit()
                 .EditMode = DataGridViewEditMode.EditOnEnter
             End With
         Catch ex As Exception
