@@ -107,8 +107,7 @@ Partial Public Class frmMain
         Dim name As String = tbSavedRpt.Text
         tbSavedRpt.SelectedIndex = -1
         Dim pth As String = Path.Combine(Project.RptDir, Path.ChangeExtension(name, ".rpt"))
-        ' The list shows lower-case names in proper case; outside Windows file names are case-sensitive.
-        If Not File.Exists(pth) AndAlso Directory.Exists(Project.RptDir) Then pth = If(Directory.GetFiles(Project.RptDir, "*.rpt").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(pth), StringComparison.OrdinalIgnoreCase)), pth)
+        pth = SavedFile(pth)
         If My.Computer.FileSystem.FileExists(pth) Then OutputReport(enumReportType.SavedReport, False, name, My.Computer.FileSystem.ReadAllText(pth))
     End Sub
 

@@ -124,13 +124,20 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>A saved query's or report's file, found whatever its case: the menus show lower-case names in proper
+    ''' case, and outside Windows file names are case-sensitive.</summary>
+    Private Shared Function SavedFile(ByVal FileName As String) As String
+        Dim Dir As String = Path.GetDirectoryName(FileName)
+        If File.Exists(FileName) OrElse Not Directory.Exists(Dir) Then Return FileName
+        Return If(Directory.GetFiles(Dir).FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(FileName), StringComparison.OrdinalIgnoreCase)), FileName)
+    End Function
+
     ''' <summary>Runs a saved query, asking for the value of each {prompt} it holds.</summary>
     Friend Sub SelectSaved(ByVal QueryName As String)
         Try
             If ActiveBrowser Is Nothing OrElse Not TestConnection() Then Return
             Dim FileName As String = Path.Combine(TestNull(Project.SQLDir, MyDataPath()), Path.ChangeExtension(QueryName, ".sql"))
-            ' The menu shows lower-case names in proper case; outside Windows file names are case-sensitive.
-            If Not File.Exists(FileName) AndAlso Directory.Exists(Path.GetDirectoryName(FileName)) Then FileName = If(Directory.GetFiles(Path.GetDirectoryName(FileName), "*.sql").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(FileName), StringComparison.OrdinalIgnoreCase)), FileName)
+            FileName = SavedFile(FileName)
             If Not File.Exists(FileName) Then
                 WarningMsgFmt("The saved query {0} could not be found.", FileName.Replace("\", "\\"))
                 Return

@@ -64,8 +64,7 @@ Partial Public Class frmMain
     Private Sub SavedReportClicked(sender As Object, e As System.EventArgs)
         Dim name As String = DirectCast(sender, ToolStripItem).Text
         Dim pth As String = Path.Combine(Project.RptDir, Path.ChangeExtension(name, ".rpt"))
-        ' The menu shows lower-case names in proper case; outside Windows file names are case-sensitive.
-        If Not File.Exists(pth) AndAlso Directory.Exists(Project.RptDir) Then pth = If(Directory.GetFiles(Project.RptDir, "*.rpt").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(pth), StringComparison.OrdinalIgnoreCase)), pth)
+        pth = SavedFile(pth)
         If My.Computer.FileSystem.FileExists(pth) Then
             Dim sql As String = My.Computer.FileSystem.ReadAllText(pth)
             ' Items under the export menu run the file as an export, and all others run it as a
