@@ -407,7 +407,7 @@ Partial Public MustInherit Class clsDB
                     End If
                     If .DataType Is GetType(String) Then
                         Select Case dbType
-                            Case enumDBType.SQL_Server
+                            Case enumDBType.SQL_Server, enumDBType.PostgreSQL
                                 colName &= "VARCHAR(" & IIf(.MaxLength = -1, 255, .MaxLength) & ")"
                             Case enumDBType.SQL_Server_CE
                                 colName &= "NVARCHAR(" & IIf(.MaxLength = -1, 255, .MaxLength) & ")"

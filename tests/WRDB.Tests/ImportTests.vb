@@ -31,11 +31,11 @@ Public Class ImportTests
         db.ExecuteNonQuery("INSERT INTO Stations (Station_ID) VALUES ('S1'),('S2')")
         db.ExecuteNonQuery("INSERT INTO PCodes (PCode) VALUES ('DO'),('TEMP')")
         db.ExecuteNonQuery("INSERT INTO ConvGrp (ConvGroup, ConvFrom, ConvTo) VALUES ('G1','DISSOX','DO')")
-        Directory.CreateDirectory(Dir)
         Return p
     End Function
 
     Private Shared Function WriteFile(Name As String, ParamArray Lines As String()) As String
+        Directory.CreateDirectory(Dir)
         Dim FileName As String = Path.Combine(Dir, Name)
         File.WriteAllText(FileName, String.Join(vbLf, Lines).Replace("|", vbTab) & vbLf)
         Return FileName
