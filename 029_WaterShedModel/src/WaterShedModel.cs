@@ -25,9 +25,8 @@ namespace WaterShedModel
 
             //Lidar Data Provider Menu
             menuItem1 = new ToolStripMenuItem("LiDAR Data Provider");
-            // This item gets no Click handler, because menuItem2 is reassigned below before the
-            // handlers are attached.
             ToolStripMenuItem menuItem2 = new ToolStripMenuItem("Load Grid Data");
+            menuItem2.Click += new EventHandler(menuItem2_Click);
             ToolStripMenuItem menuItem3 = new ToolStripMenuItem("LAS Viewer");
             ToolStripMenuItem menuItem4 = new ToolStripMenuItem("LAS2DEM");
             ToolStripMenuItem menuItem5 = new ToolStripMenuItem("LAS2SHP");
@@ -64,10 +63,6 @@ namespace WaterShedModel
             menuItem2.DropDownItems.Add(menuItem16);
             _mapWin.MainMenu.Items.Add(menuItem2);
 
-
-            // By this point menuItem2 refers to the "WaterShedModeling" item, not "Load Grid
-            // Data".
-            menuItem2.Click += new EventHandler(menuItem2_Click);
             menuItem3.Click += new EventHandler(menuItem3_Click);
             menuItem4.Click += new EventHandler(menuItem4_Click);
             menuItem5.Click += new EventHandler(menuItem5_Click);
@@ -81,8 +76,7 @@ namespace WaterShedModel
 
                 
         /// <summary>
-        /// Handler for the "WaterShedModeling" top-level menu, since menuItem2 is reassigned to
-        /// that item before the Click events are wired.
+        /// Handler for the "Load Grid Data" item.
         /// </summary>
         private void menuItem2_Click(object sender, EventArgs e)
         {
