@@ -161,15 +161,16 @@ Partial Public Class frmBMDUtil
                     GetNumSelected(NumSeg, NumVar, NumTime, 0, 0)
 
                     ' Each file contributes steps from its chosen start up to the step before the
-                    ' next file's start. The last file runs to its end. Example: file 1 has the
-                    ' second file's start at index 60, so it contributes steps 0 to 59, which is
-                    ' 60 steps. Add a second file of 80 steps and Cntr is 140.
+                    ' next file's start, or to its own end when the next file starts after it. The
+                    ' last file runs to its end. Example: file 1 has the second file's start at
+                    ' index 60, so it contributes steps 0 to 59, which is 60 steps. Add a second
+                    ' file of 80 steps and Cntr is 140.
                     Dim Cntr As Integer = 0
                     For K As Integer = 0 To lstFileIndexes.Count - 1
                         Dim iFile As Integer = lstFileIndexes(K)
                         Dim i1 As Integer = lstDta(iFile).TimeIndex(lstStarting(K))
                         Dim i2 As Integer = lstDta(iFile).NumTimes - 1
-                        If K < lstFileIndexes.Count - 1 Then i2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
+                        If K < lstFileIndexes.Count - 1 AndAlso lstStarting(K + 1) <= lstDta(iFile).Time(i2) Then i2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
                         Cntr += i2 - i1 + 1
                     Next
                     ' Cntr goes into the new file together with NumSeg and NumVar. The ranges in
@@ -222,7 +223,7 @@ Partial Public Class frmBMDUtil
                             Dim iLast As Integer = 0
                             Dim iFirst As Integer = lstDta(iFile).TimeIndex(lstStarting(K))
                             Dim iLast2 As Integer = lstDta(iFile).NumTimes - 1
-                            If K < lstFileIndexes.Count - 1 Then iLast2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
+                            If K < lstFileIndexes.Count - 1 AndAlso lstStarting(K + 1) <= lstDta(iFile).Time(iLast2) Then iLast2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
                             ' The flag is reset for each file, so a cancel stops only the file in
                             ' progress. The merged output then holds fewer steps than Cntr.
                             IsCancelled = False

@@ -293,11 +293,10 @@ Public Class frmSummaryRpt
 
                         Data(Loc) = New List(Of Double)
                         With dta(Loc)
-                            ' Both ends are clamped to NumTimes, and the ending index itself is
-                            ' excluded. For example, a start index of 3 and an end index of 10
-                            ' read t = 3 to 9, which is 7 values. If both indexes are at or past
-                            ' NumTimes, the list is empty.
-                            For t As Long = Math.Min(.NumTimes, .TimeIndex(BMDUtilForm.dtStarting.Value)) To Math.Min(.NumTimes, .TimeIndex(BMDUtilForm.dtEnding.Value)) - 1
+                            ' Both ends are included, as in the other views. For example, a
+                            ' start index of 3 and an end index of 10 read t = 3 to 10, which is
+                            ' 8 values.
+                            For t As Long = Math.Min(.NumTimes, .TimeIndex(BMDUtilForm.dtStarting.Value)) To Math.Min(.NumTimes - 1, .TimeIndex(BMDUtilForm.dtEnding.Value))
                                 Data(Loc).Add(.Conc(.VarIndex(Param), .SegmentIndex(Sta), t))
                             Next
                         End With
@@ -305,7 +304,7 @@ Public Class frmSummaryRpt
                         'calculate statistics
                         CalcStats(Data(Loc).ToArray(), Stats(Loc).Sum, Stats(Loc).Mean, Stats(Loc).StdDev, Stats(Loc).Count, Stats(Loc).Min, Stats(Loc).Max, Stats(Loc).ContainsNAN)
                         If Stats(Loc).ContainsNAN Then NANExists = True
-                        ' This form reads Percentiles by fixed index: 0 is the 5th, 1 the 10th, 10
+                        ' This form reads Percentiles by fixed index: 0 is the 5th, 1 the 10th, 9
                         ' the median, 17 the 90th and 18 the 95th percentile.
                         CalcStats(Data(Loc).ToArray(), Stats(Loc).Percentiles)
 
@@ -379,7 +378,7 @@ Public Class frmSummaryRpt
                             'columns for each data
                             HTML.AppendTableRow("Count:", Stats(0).Count.ToString("N0"), Stats(1).Count.ToString("N0"))
                             HTML.AppendTableRow("Mean:", Stats(0).Mean.ToString("N3"), Stats(1).Mean.ToString("N3"))
-                            HTML.AppendTableRow("Median:", Stats(0).Percentiles(10).ToString("N3"), Stats(1).Percentiles(10).ToString("N3"))
+                            HTML.AppendTableRow("Median:", Stats(0).Percentiles(9).ToString("N3"), Stats(1).Percentiles(9).ToString("N3"))
                             HTML.AppendTableRow("Std Dev:", Stats(0).StdDev.ToString("N3"), Stats(1).StdDev.ToString("N3"))
                             HTML.AppendTableRow("Min:", Stats(0).Min.ToString("N3"), Stats(1).Min.ToString("N3"))
                             HTML.AppendTableRow("Max:", Stats(0).Max.ToString("N3"), Stats(1).Max.ToString("N3"))
@@ -396,7 +395,7 @@ Public Class frmSummaryRpt
                         Else
                             HTML.AppendTableRow("Count:", Stats(0).Count.ToString("N0"))
                             HTML.AppendTableRow("Mean:", Stats(0).Mean.ToString("N3"))
-                            HTML.AppendTableRow("Median:", Stats(0).Percentiles(10).ToString("N3"))
+                            HTML.AppendTableRow("Median:", Stats(0).Percentiles(9).ToString("N3"))
                             HTML.AppendTableRow("Std Dev:", Stats(0).StdDev.ToString("N3"))
                             HTML.AppendTableRow("Min:", Stats(0).Min.ToString("N3"))
                             HTML.AppendTableRow("Max:", Stats(0).Max.ToString("N3"))
@@ -421,7 +420,7 @@ Public Class frmSummaryRpt
                         HTML.AppendTableCell(Sta)
                         HTML.AppendTableCell(Stats(0).Mean.ToString("N3"))
                         If chkGeoMeans.Checked Then HTML.AppendTableCell(GeoMean(0).ToString("N3"))
-                        HTML.AppendTableCell(Stats(0).Percentiles(10).ToString("N3"))
+                        HTML.AppendTableCell(Stats(0).Percentiles(9).ToString("N3"))
                         HTML.AppendTableCell(Stats(0).Percentiles(0).ToString("N3"))
                         HTML.AppendTableCell(Stats(0).Percentiles(18).ToString("N3"))
                         If chkFlowWeighted.Checked Then
@@ -435,7 +434,7 @@ Public Class frmSummaryRpt
                             'show the RHS data
                             HTML.AppendTableCell(Stats(1).Mean.ToString("N3"))
                             If chkGeoMeans.Checked Then HTML.AppendTableCell(GeoMean(1).ToString("N3"))
-                            HTML.AppendTableCell(Stats(1).Percentiles(10).ToString("N3"))
+                            HTML.AppendTableCell(Stats(1).Percentiles(9).ToString("N3"))
                             HTML.AppendTableCell(Stats(1).Percentiles(0).ToString("N3"))
                             HTML.AppendTableCell(Stats(1).Percentiles(18).ToString("N3"))
                             If chkFlowWeighted.Checked Then

@@ -1,5 +1,8 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
 Imports BMD2Net
+Imports BMDUtil
 Imports WRDB.DataSource
 Imports Xunit
 
@@ -58,6 +61,84 @@ Public Class BMDUtilTests
         Assert.Equal({5, 2}, {r.NumTimes, r.NumVars})
         Assert.Equal({110.0F, 114.0F}, {r.Conc(1, 0, 0), r.Conc(1, 0, 4)})
         r.Close()
+    End Sub
+
+    ''' <summary>A BMD2 file of segment S1 and variable DO, hourly from 1/1/2020 FirstHour:00, holding Offset + the hour.</summary>
+    Private Shared Function WriteBmd2(FirstHour As Integer, Count As Integer, Optional Offset As Single = 0) As String
+        Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".bmd2")
+        Dim b As New clsBMD2(fn, 1, 1, Count, #1/1/2020#, clsBMD2.enumOptimization.OnClose)
+        b.SegmentName(0) = "S1" : b.VariableName(0) = "DO"
+        b.BeginFrames()
+        For h As Integer = FirstHour To FirstHour + Count - 1
+            b.SetNextFrame(#1/1/2020#.AddHours(h), New Single(,) {{Offset + h}})
+        Next
+        b.EndFrames()
+        b.Close()
+        Return fn
+    End Function
+
+    ''' <summary>
+    ''' Runs Body on a UI thread with the main window loaded and these files opened, as File > Open leaves it. A file
+    ''' dialog is answered with SaveAs and the merge dialog is accepted; any other dialog fails the test.
+    ''' </summary>
+    Private Shared Sub WithFiles(Files() As String, SaveAs As String, Body As Action(Of frmBMDUtil))
+        Dim Others As New List(Of String)
+        OnUIThread(Sub()
+                       Using frm As New frmBMDUtil, Watch As New Timer With {.Interval = 200}
+                           AddHandler Watch.Tick, Sub()
+                                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                                          Dim fd = f.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Select(Function(x) x.GetValue(f)).OfType(Of FileDialog).FirstOrDefault
+                                                          If fd Is Nothing Then
+                                                              If Not TypeOf f Is frmMerge Then Others.Add(f.Text)
+                                                              f.DialogResult = DialogResult.OK
+                                                          Else
+                                                              ' Mono's file dialog: its file name box and its Save button.
+                                                              CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fd), Control).Text = SaveAs
+                                                              CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fd), Button).PerformClick()
+                                                          End If
+                                                      Next
+                                                  End Sub
+                           Watch.Start()
+                           GISTests.Call_(frm, "frmBMDUtil_Load", Nothing, EventArgs.Empty)
+                           GISTests.Call_(frm, "OpenDta", CObj(Files))
+                           Body(frm)
+                       End Using
+                   End Sub)
+        Assert.Empty(Others)
+    End Sub
+
+    ''' <summary>File > Extract > Merged into a BMD file; returns its steps as hour of 1/1/2020 = value.</summary>
+    Private Shared Function Merge(ParamArray Files() As String) As String
+        Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".bmd")
+        WithFiles(Files, fn, Sub(frm) CType(GISTests.Get_(frm, "mnuExtractMerged"), ToolStripMenuItem).PerformClick())
+        Dim r As New clsBMD(fn, False)
+        Dim Steps As String = String.Join(" ", Enumerable.Range(0, r.NumTimes).Select(Function(t) (r.Time(t) - #1/1/2020#).TotalHours & "=" & r.Conc(0, 0, t)))
+        r.Close()
+        Return Steps
+    End Function
+
+    <Fact>
+    Public Sub MergeTakesEachFileUpToTheNextFilesStart()
+        ' Files that follow each other keep every step; a file that overlaps the next gives only its steps before it.
+        Dim a As String = WriteBmd2(0, 6)
+        Assert.Equal("0=0 1=1 2=2 3=3 4=4 5=5 6=6 7=7 8=8 9=9 10=10 11=11", Merge(a, WriteBmd2(6, 6)))
+        Assert.Equal("0=0 1=1 2=2 3=1003 4=1004 5=1005 6=1006 7=1007 8=1008", Merge(a, WriteBmd2(3, 6, 1000)))
+    End Sub
+
+    <Fact>
+    Public Sub SummaryReportCountsTheSelectedTimesAndShowsTheirMedian()
+        ' Values 0 to 11, of which 00:00 to 10:00 are selected: 11 values, median 5.
+        Dim Report As String = Nothing
+        WithFiles({WriteBmd2(0, 12)}, Nothing,
+                  Sub(frm)
+                      CType(GISTests.Get_(frm, "dtEnding"), DateTimePicker).Value = #1/1/2020 10:00:00 AM#
+                      CType(GISTests.Get_(frm, "mnuViewSummary"), ToolStripMenuItem).PerformClick()
+                      Using rpt As frmSummaryRpt = Application.OpenForms.OfType(Of frmSummaryRpt).Single
+                          Report = rpt.CreateReport("S1", "DO")
+                      End Using
+                  End Sub)
+        Assert.Contains("<td align=""left"">Count:</td><td align=""left"">11</td>", Report)
+        Assert.Contains("<td align=""left"">Median:</td><td align=""left"">5.000</td>", Report)
     End Sub
 
 End Class

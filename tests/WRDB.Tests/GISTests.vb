@@ -23,14 +23,14 @@ Public Class GISTests
 #Region "Helpers"
 
     ''' <summary>A field, property or method (by name) of the form's own, non-public members.</summary>
-    Private Shared Function Get_(o As Object, Name As String) As Object
+    Friend Shared Function Get_(o As Object, Name As String) As Object
         Dim t As Type = If(TypeOf o Is Type, CType(o, Type), o.GetType)
         Dim f = t.GetField(Name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public)
         If f IsNot Nothing Then Return f.GetValue(If(TypeOf o Is Type, Nothing, o))
         Return t.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
     End Function
 
-    Private Shared Function Call_(o As Object, Name As String, ParamArray Args() As Object) As Object
+    Friend Shared Function Call_(o As Object, Name As String, ParamArray Args() As Object) As Object
         Dim t As Type = If(TypeOf o Is Type, CType(o, Type), o.GetType)
         Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).
                   First(Function(x) x.Name = Name AndAlso x.GetParameters.Length = Args.Length)
