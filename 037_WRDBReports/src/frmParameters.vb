@@ -48,11 +48,9 @@ Public Class frmParameters
                                     .WordWrap = False
                                     .Height *= 5
                                     .AcceptsReturn = True
-                                    If Parm.Value IsNot Nothing Then
-                                        .Text = Parm.Value
-                                    End If
                                 End With
                             End If
+                            If Parm.Value IsNot Nothing Then input.Text = Parm.Value
                         Else
                             Dim cbo As New ComboBox()
                             cbo.DropDownStyle = ComboBoxStyle.DropDownList

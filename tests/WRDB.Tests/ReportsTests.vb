@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Microsoft.Reporting.WinForms
 Imports WRDB.DBProviders
 Imports WRDB.Project
@@ -128,6 +129,23 @@ Public Class ReportsTests
         Assert.Equal("0/0/0.05", Cell("E-Car", 202003))
         Assert.Equal("//", Cell("Cl Residual", 201910))
         Assert.Equal(12 * 12, dt.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ParameterPromptShowsAndKeepsATextDefault()
+        ' A single-value text parameter with a default: its box shows it, so accepting the prompt keeps it.
+        Dim FileName As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".rdl")
+        Call <Report><ReportParameters><ReportParameter Name="Agency"><DataType>String</DataType><DefaultValue><Values><Value>EPA</Value></Values></DefaultValue></ReportParameter></ReportParameters></Report>.Save(FileName)
+        Dim Info As New clsReportInfo(FileName)
+        Info.Initialize()
+        Info.SetParameterDefaults(Nothing)
+        OnUIThread(Sub()
+                       Using frm As frmParameters = Activator.CreateInstance(GetType(frmParameters), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {Nothing, Info}, Nothing)
+                           frm.Show()
+                           GISTests.Call_(frm, "OK_Button_Click", Nothing, EventArgs.Empty)
+                       End Using
+                   End Sub)
+        Assert.Equal("EPA", Info.ReportParameters(0).Value)
     End Sub
 
 End Class
