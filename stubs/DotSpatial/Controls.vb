@@ -453,8 +453,11 @@ Namespace DotSpatial.Controls
         Public Sub SetCustomSetting(key As String, value As Object)
             Settings(key) = value
         End Sub
+        ''' <summary>A setting read back from a project file is text: an enumeration's is its member's name.</summary>
         Public Function GetCustomSetting(Of T)(key As String, defaultValue As T) As T
-            Return If(Settings.ContainsKey(key), CType(Settings(key), T), defaultValue)
+            If Not Settings.ContainsKey(key) Then Return defaultValue
+            If GetType(T).IsEnum AndAlso TypeOf Settings(key) Is String Then Return [Enum].Parse(GetType(T), Settings(key))
+            Return CType(Settings(key), T)
         End Function
         ''' <summary>Changes are not tracked here: a project is saved when the program asks.</summary>
         Public Sub StartTrackingChanges()
@@ -498,7 +501,7 @@ Namespace DotSpatial.Controls
         Public Property DockManager As Docking.IDockManager
         Public Property HeaderControl As Header.IHeaderControl
         Public Property ProgressHandler As IProgressHandler
-        Public Property SerializationManager As SerializationManager
+        Public Property SerializationManager As SerializationManager = New SerializationManager(Me)
         Public Property ShowExtensionsDialogMode As ShowExtensionsDialogMode
         ''' <summary>Extensions are plug-ins found in Directories; none ships here, so none is loaded.</summary>
         Public Sub LoadExtensions()
