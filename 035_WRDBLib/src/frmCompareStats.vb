@@ -202,8 +202,12 @@ Public Class frmCompareStats
             tblName2, stsList2, pcodeList2, ccodeList2, strtDate2, endDate2) Then
 
             wkb.Activate()
-            ' Brings the Excel window to the front once the workbook is filled.
-            AppActivate(app.Caption)
+            ' Brings the Excel window to the front once the workbook is filled; there may be none to find (the
+            ' user closed it, or Mono finds no window by its title).
+            Try
+                AppActivate(app.Caption)
+            Catch ex As ArgumentException
+            End Try
             wkb = Nothing
             app = Nothing
         Else

@@ -120,6 +120,39 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Reports | Comparative Statistics: the statistics of two stations' DO records and the analysis of variance between them, written to the workbook's cells (records without an RCode, as the RCodes table is empty).</summary>
+    <Fact>
+    Public Sub WritesComparativeStatistics()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                If modWRDB.Project.DB.TableExists("CS035") Then modWRDB.Project.DB.DropTable("CS035")
+                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "CS035"))
+                Dim dt As New clsDataTable(modWRDB.Project, "CS035")
+                Dim Up = {5.0, 7.0, 6.0, 8.0, 6.5, 7.5}, Down = {4.0, 4.5, 5.5, 3.5, 5.0, 4.2}
+                For i As Integer = 0 To 5
+                    Assert.True(dt.InsertRecord(New clsDataRecord("S1", #6/1/2020#.AddDays(7 * i), "DO", Up(i))) AndAlso dt.InsertRecord(New clsDataRecord("S2", #6/1/2020#.AddDays(7 * i), "DO", Down(i))))
+                Next
+                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                modCompareStats.app = New Microsoft.Office.Interop.Excel.Application With {.SheetsInNewWorkbook = 1}
+                Assert.True(modCompareStats.PerformAnalysis("", True, modCompareStats.enumConsolidate.StationID, "CS035", "S1", "DO", "(All)", #6/1/2020#, #7/31/2020#, "CS035", "S2", "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                Dim Cell = Function(r As Integer, c As Integer) modCompareStats.wkb.Worksheets("Summary Stats").Cells(r, c).Value
+                Dim LogMean = Function(v As Double()) v.Average(Function(x) Math.Log(x))
+                ' Log-transformed statistics (table at A9): count, mean, the 25th percentile of the fitted normal, Student's t (4 degrees of freedom)
+                Assert.Equal({6.0, 6.0}, {Cell(11, 2), Cell(11, 3)})
+                Assert.Equal(LogMean(Up), CDbl(Cell(14, 2)), 10)
+                Assert.Equal(LogMean(Down), CDbl(Cell(14, 3)), 10)
+                Assert.Equal(LogMean(Up) - 0.67448975 * 0.16922945, CDbl(Cell(19, 2)), 6)
+                Assert.Equal(2.7764451, CDbl(Cell(23, 2)), 6)
+                ' Analysis of variance (table at F14): the probability that the means are the same
+                Assert.Equal(0.0017546, CDbl(Cell(19, 7)), 6)
+                Assert.Equal("PASS: MEANS ARE DIFFERENT", Cell(18, 8))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>Output menu: the selected records exported to a tab-delimited file.</summary>
     <Fact>
     Public Sub ExportsSelectedRecordsToFile()
