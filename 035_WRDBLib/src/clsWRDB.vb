@@ -149,7 +149,7 @@ Public Class clsWRDB
     Public Function GetMainFormMW() As Form Implements Interfaces.clsWRDB.GetMainFormMW
         IsMWForm = True
 
-        MainFormMW = New frmMain
+        MainFormMW = New frmMainMW
 
         MainFormMW.Visible = False
 

@@ -308,8 +308,7 @@ Public Class frmConsolidate
                     Station_ID = .CellValue(0, i)
 
                     'Set up row filter on layer's datatable to find matching records
-                    ' The PCode list (cboPCode) of the MapWindow main form is read by name: frmMain has none.
-                    PCode = modCommon.StringSplit(CObj(MainForm).cboPCode.Text, " - ", False)(0)
+                    PCode = modCommon.StringSplit(CType(MainForm, frmMainMW).cboPCode.Text, " - ", False)(0)
 
                     ' Single quotes are doubled so IDs containing a quote still form a valid
                     ' RowFilter expression.

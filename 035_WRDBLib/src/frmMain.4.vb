@@ -276,6 +276,10 @@ Partial Public Class frmMain
                     OutputGIS(clsProject.enumGisOutputOption.Grid)
                 Case mnuOutputGISBoth.Name
                     OutputGIS(clsProject.enumGisOutputOption.Both)
+                Case mnuGISConsolidate.Name
+                    GISConsolidate()
+                Case mnuGISImport.Name
+                    GISImport()
                 Case mnuOutputView.Name
                     OutputView()
                 Case mnuRptStaPCode.Name
@@ -400,6 +404,65 @@ Partial Public Class frmMain
             ' event, so the menu stays usable after a failed action.
             ErrorMsg("", ex)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' GIS | Consolidate Statistics (in the MapWindow host): the selected records' statistics by station and PCode,
+    ''' which frmConsolidate rolls up into the polygons of a layer of the host's map, through the WRDB layer.
+    ''' </summary>
+    Private Sub GISConsolidate()
+        If Not ConfirmSelection() Then Return
+        ' Shapes go to the project's GIS folder when one is set and exists, else to the temporary folder.
+        MainWRDB.WRDBShapeDirectory = If(Project.GisDirectory <> "" AndAlso My.Computer.FileSystem.DirectoryExists(Project.GisDirectory), Project.GisDirectory, clsProject.TempPath)
+        AddWRDBLayer()
+        Dim dtResults As DataTable = SelectedRecordsTable(String.Format("SELECT Dta.Station_ID, Dta.PCode, COUNT(Dta.Result) AS NumResult, MIN(Dta.Result) AS MinResult, MAX(Dta.Result) AS MaxResult, AVG(Dta.Result) AS AvgResult FROM {0} Dta WHERE Dta.Selected_By={1} GROUP BY Dta.Station_ID, Dta.PCode",
+                                                                        Project.FullTableName(clsProject.TempData), Project.DB.ParameterName("SelBy")))
+        Using frm As New frmConsolidate(dtResults)
+            frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Puts the WRDB layer on the MapWindow host's map in place of any earlier one: a point shapefile in the WRDB shape
+    ''' directory of the selected records' stations that have a location, its first field Station_ID.
+    ''' </summary>
+    Private Sub AddWRDBLayer()
+        With MainWRDB
+            Dim Index As Integer = atcMwGisUtility.GisUtil.LayerIndex(.WRDBLayerName)
+            If Index >= 0 Then .MapWin.Layers.Remove(Index)
+            Dim Stations As DataTable = SelectedRecordsTable(String.Format("SELECT DISTINCT Stations.Station_ID, Stations.Latitude, Stations.Longitude FROM {0} Dta INNER JOIN {1} Stations ON Dta.Station_ID=Stations.Station_ID WHERE Dta.Selected_By={2} AND Stations.Latitude IS NOT NULL AND Stations.Longitude IS NOT NULL",
+                                                                           Project.FullTableName(clsProject.TempData), Project.FullTableName(clsProject.enumTableTypes.Stations), Project.DB.ParameterName("SelBy")))
+            Dim FileName As String = IO.Path.Combine(.WRDBShapeDirectory, .WRDBLayerName & ".shp")
+            MapWinGeoProc.DataManagement.DeleteShapefile(FileName)
+            Dim sf As New MapWinGIS.Shapefile
+            sf.CreateNew(FileName, MapWinGIS.ShpfileType.SHP_POINT)
+            sf.EditInsertField(New MapWinGIS.Field With {.Name = "Station_ID", .Type = MapWinGIS.FieldType.STRING_FIELD}, 0)
+            For Each Station As DataRow In Stations.Rows
+                Dim shp As New MapWinGIS.Shape
+                If shp.Create(MapWinGIS.ShpfileType.SHP_POINT) AndAlso shp.InsertPoint(New MapWinGIS.Point With {.x = CDbl(Station("Longitude")), .y = CDbl(Station("Latitude"))}, 0) AndAlso sf.EditInsertShape(shp, sf.NumShapes) Then
+                    sf.EditCellValue(0, sf.NumShapes - 1, Station("Station_ID"))
+                End If
+            Next
+            sf.StopEditingShapes(True, True)
+            sf.Close()
+            .MapWin.Layers.MoveLayer(.MapWin.Layers.Add(FileName, .WRDBLayerName).Handle, 0, atcMwGisUtility.GisUtil.GroupHandle(.WRDBGroupName))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' GIS | Import Data from BASINS (in the MapWindow host): the data that BASINS downloaded into the folder of the
+    ''' host's project, imported by frmImportGIS into the active table.
+    ''' </summary>
+    Private Sub GISImport()
+        If ActiveBrowser Is Nothing OrElse Not TestConnection() OrElse Not CheckDataTableStructure(ActiveTableName, Nothing) Then Return
+        If Not CheckSupportTablesExist() OrElse Not CheckSupportTableStructures() Then Return
+        Dim ProjectFile As String = MainWRDB.MapWin.Project.FileName
+        Using WRDBImport As New WRDB.Import.clsWRDBImport(PrintDoc, Project)
+            InitializeImport(WRDBImport, True)
+            Using frm As New frmImportGIS(If(ProjectFile = "", "", IO.Path.GetDirectoryName(ProjectFile)), WRDBImport)
+                If frm.ShowDialog(Me) = DialogResult.OK Then RefreshAllForms()
+            End Using
+        End Using
     End Sub
 
 End Class

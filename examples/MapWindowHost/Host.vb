@@ -2,7 +2,8 @@
 ' window with the stand-in host (stubs/MapWindow: toolbar, menus, side panels, status bar; no map is
 ' drawn), loads each plug-in named on the command line (default WRDBMapWin.dll beside it), calls its
 ' Initialize with the host, hands it every toolbar/menu click through ItemClicked and calls Terminate
-' on closing. With /click:<item> it clicks that item once the window is shown, e.g.
+' on closing. Shapefiles (.shp) named on the command line are the map's layers, and a .mwprj file its
+' project. With /click:<item> it clicks that item once the window is shown, e.g.
 '   MONO_IOMAP=all xvfb-run -a mono bin/MapWindowHost.exe "/click:Water Resources Database"
 ' which opens WRDB's main window in a side panel (run bin/WRDB.exe once before, so that the plug-in
 ' finds WRDBLib.dll).
@@ -28,7 +29,12 @@ Module Host
         Dim mapWin As New MapWin(frm)
         AddHandler mapWin.ItemClicked, AddressOf HandOn
 
-        Dim files = args.Where(Function(a) Not a.StartsWith("/click:")).DefaultIfEmpty("WRDBMapWin.dll")
+        For Each file In args.Where(Function(a) a.EndsWith(".shp", StringComparison.OrdinalIgnoreCase))
+            mapWin.Layers.Add(IO.Path.GetFullPath(file))
+        Next
+        Dim project = args.FirstOrDefault(Function(a) a.EndsWith(".mwprj", StringComparison.OrdinalIgnoreCase))
+        If project IsNot Nothing Then mapWin.Project.FileName = IO.Path.GetFullPath(project)
+        Dim files = args.Where(Function(a) a.EndsWith(".dll", StringComparison.OrdinalIgnoreCase)).DefaultIfEmpty("WRDBMapWin.dll")
         For Each file In files
             For Each t In Assembly.LoadFrom(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file)).GetTypes
                 If GetType(IPlugin).IsAssignableFrom(t) AndAlso Not t.IsAbstract Then Plugins.Add(CType(Activator.CreateInstance(t), IPlugin))

@@ -2,7 +2,7 @@
 ' interface and the host's toolbar, menus, docked panels, status bar and layer list, with only the
 ' members the plug-in 018 and 035 call. MapWin is a plain host object over a Form (no map drawing):
 ' the toolbar, menus and panels are real controls on it, and a click on a button or menu item raises
-' ItemClicked, which the host hands to its plug-ins.
+' ItemClicked, which the host hands to its plug-ins. Its project is only a file name.
 Imports System.Windows.Forms
 
 Namespace MapWindow.Interfaces
@@ -41,7 +41,13 @@ Namespace MapWindow.Interfaces
         ReadOnly Property UIPanel As UIPanel
         ReadOnly Property Layers As Layers
         ReadOnly Property StatusBar As StatusBar
+        ReadOnly Property Project As Project
     End Interface
+
+    ''' <summary>The host's open project: its file (a project's data lie in the folder beside it).</summary>
+    Public Class Project
+        Public Property FileName As String = ""
+    End Class
 
     ''' <summary>Where in the legend a click fell (passed to the legend events).</summary>
     Public Class ClickLocation
@@ -64,6 +70,7 @@ Namespace MapWindow.Interfaces
         Public ReadOnly Property UIPanel As UIPanel Implements IMapWin.UIPanel
         Public ReadOnly Property Layers As New Layers Implements IMapWin.Layers
         Public ReadOnly Property StatusBar As StatusBar Implements IMapWin.StatusBar
+        Public ReadOnly Property Project As New Project Implements IMapWin.Project
 
         Public Sub New(HostForm As Form)
             Form = HostForm

@@ -1,7 +1,8 @@
 ' Stand-in for MapWinGIS, the MapWindow 4 map library (an ActiveX/COM component, not to be had here),
-' with only the members 035 (clsMWCallback, frmConsolidate) and the host's layer list call. A
-' Shapefile reads and writes its file through NetTopologySuite.IO.Esri.Shapefile and keeps its shapes
-' and attribute table in memory while it is edited; the colour scheme classes only hold their values.
+' with only the members 035 (clsMWCallback, frmConsolidate, the WRDB layer of frmMain's GIS menu) and the
+' host's layer list call. A Shapefile reads and writes its file through NetTopologySuite.IO.Esri.Shapefile
+' and keeps its shapes and attribute table in memory while it is edited; the colour scheme classes only
+' hold their values.
 Imports Esri = NetTopologySuite.IO.Esri
 Imports NetTopologySuite.Geometries
 
@@ -12,6 +13,10 @@ Namespace MapWinGIS
         Sub Progress(Key As String, Percent As Integer, Message As String)
         Sub [Error](Key As String, ErrorMsg As String)
     End Interface
+
+    Public Enum ShpfileType
+        SHP_POINT = 1
+    End Enum
 
     Public Enum FieldType
         STRING_FIELD
@@ -30,13 +35,26 @@ Namespace MapWinGIS
         Public Property y As Double
     End Class
 
-    ''' <summary>One shape of a shapefile (its geometry).</summary>
+    ''' <summary>One shape of a shapefile (its geometry); a new one is a point.</summary>
     Public Class Shape
         Friend Geometry As Geometry
+
+        Public Sub New()
+        End Sub
 
         Friend Sub New(Geometry As Geometry)
             Me.Geometry = Geometry
         End Sub
+
+        Public Function Create(ShpType As ShpfileType) As Boolean
+            Return ShpType = ShpfileType.SHP_POINT
+        End Function
+
+        ''' <summary>Sets the point of a point shape.</summary>
+        Public Function InsertPoint(NewPoint As Point, ByRef PointIndex As Integer) As Boolean
+            Geometry = New NetTopologySuite.Geometries.Point(NewPoint.x, NewPoint.y)
+            Return True
+        End Function
     End Class
 
     Public Class Utils
@@ -91,6 +109,15 @@ Namespace MapWinGIS
                 Next
             End Using
             FileName = ShapefileName
+            Return True
+        End Function
+
+        ''' <summary>Starts a new, empty shapefile of points, written by StopEditingShapes.</summary>
+        Public Function CreateNew(ShapefileName As String, ShapefileType As ShpfileType) As Boolean
+            Close()
+            FileName = ShapefileName
+            ShapeType = Esri.ShapeType.Point
+            Projection = Nothing
             Return True
         End Function
 
@@ -151,6 +178,12 @@ Namespace MapWinGIS
         Public Function EditInsertField(NewField As Field, FieldIndex As Integer) As Boolean
             Dim col As DataColumn = Table.Columns.Add(NewField.Name, If(NewField.Type = FieldType.STRING_FIELD, GetType(String), If(NewField.Type = FieldType.INTEGER_FIELD, GetType(Integer), GetType(Double))))
             col.SetOrdinal(Math.Min(FieldIndex, Table.Columns.Count - 1))
+            Return True
+        End Function
+
+        Public Function EditInsertShape(NewShape As Shape, ByRef ShapeIndex As Integer) As Boolean
+            Shapes.Insert(ShapeIndex, NewShape)
+            Table.Rows.InsertAt(Table.NewRow, ShapeIndex)
             Return True
         End Function
 
