@@ -439,9 +439,10 @@ Partial Public Class frmMain
             sf.EditInsertField(New MapWinGIS.Field With {.Name = "Station_ID", .Type = MapWinGIS.FieldType.STRING_FIELD}, 0)
             For Each Station As DataRow In Stations.Rows
                 Dim shp As New MapWinGIS.Shape
-                If shp.Create(MapWinGIS.ShpfileType.SHP_POINT) AndAlso shp.InsertPoint(New MapWinGIS.Point With {.x = CDbl(Station("Longitude")), .y = CDbl(Station("Latitude"))}, 0) AndAlso sf.EditInsertShape(shp, sf.NumShapes) Then
-                    sf.EditCellValue(0, sf.NumShapes - 1, Station("Station_ID"))
-                End If
+                shp.Create(MapWinGIS.ShpfileType.SHP_POINT)
+                shp.InsertPoint(New MapWinGIS.Point With {.x = CDbl(Station("Longitude")), .y = CDbl(Station("Latitude"))}, 0)
+                sf.EditInsertShape(shp, sf.NumShapes)
+                sf.EditCellValue(0, sf.NumShapes - 1, Station("Station_ID"))
             Next
             sf.StopEditingShapes(True, True)
             sf.Close()
