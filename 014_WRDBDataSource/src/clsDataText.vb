@@ -300,14 +300,13 @@ Public Class clsDataText
         Open(mFilename, mDelimiters, mHasHeaders, mIsTabular, True)
     End Sub
 
-    Public Overloads Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
+    Public Overrides Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
         If Not StationIDs.Contains(StationID) Then Throw New ApplicationException("Text file does not contain the station: " & StationID)
 
         Dim RESULT_Index As Integer = -1, _STATION_ID As Integer = -1, _PCodeIndex As Integer = -1
 
-        ' A column named after the parameter means a wide layout, so every row is taken without a
-        ' station filter. Otherwise PCODE and STATION_ID select the rows by exact, case-sensitive
-        ' match.
+        ' A column named after the parameter means a wide layout, so every row of the station is
+        ' taken. Otherwise PCODE and STATION_ID select the rows by exact, case-sensitive match.
         If ContainsFieldName(PCode) Then
             RESULT_Index = FieldIndex(PCode)
         ElseIf ContainsFieldName("RESULT") And ContainsFieldName("PCODE") Then
@@ -326,7 +325,8 @@ Public Class clsDataText
 
         Dim dt As DataTable = SetupDataTable(enumDataTableColumns.Date_Result)
 
-        Rewind()
+        ' Choosing the station rewinds the file, and Read then skips the rows of other stations.
+        ActiveStationID = StationID
         While read()
             If _PCodeIndex = -1 Then
                 dt.Rows.Add(mItems(Date_Index), mItems(RESULT_Index))

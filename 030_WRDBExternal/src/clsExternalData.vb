@@ -501,7 +501,10 @@ Public Class clsExternalData
                                 End If
                                 ActiveDataSource.FieldIndex("Station_ID")
                                 ActiveDataSource.FieldIndex("Date_Time")
-                                ActiveDataSource.FieldIndex("PCode")
+                                ' The wide cases below take each parameter from a column of its own, which the
+                                ' readers list as PCodes only when the table has no PCode column (014
+                                ' clsDataText.PCodes); with one, a row holds one result (the long layout, Case Else).
+                                Dim IsLongLayout As Boolean = ActiveDataSource.FieldIndex("PCode") <> -1
                                 ' An empty selection means "all". The available stations and
                                 ' parameters are copied into the selected lists, which then stay
                                 ' filled for later tables.
@@ -515,7 +518,7 @@ Public Class clsExternalData
                                                 ' Wide layout. Every column in PCodes is a
                                                 ' parameter, apart from WRDB fields and
                                                 ' "Distance..." columns.
-                                                Case Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.OleDB, clsData.enumDataType.Text, clsData.enumDataType.Text)
+                                                Case Not IsLongLayout AndAlso Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.OleDB, clsData.enumDataType.Text, clsData.enumDataType.Text)
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
                                                         ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
                                                         Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
@@ -552,7 +555,7 @@ Public Class clsExternalData
                                                             'This is a WRDB field or is distance from source when using Winter 2015 data
                                                         End If
                                                     Next
-                                                Case IsTxtFile
+                                                Case Not IsLongLayout AndAlso IsTxtFile
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
                                                         ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
                                                         Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))

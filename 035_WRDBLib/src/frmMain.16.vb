@@ -90,8 +90,11 @@ Partial Public Class frmMain
             End If
             Dim sSQL As String = ""
             ' Only WRDB data tables get the Selected_By filter for the current user. For other
-            ' table types sSQL stays empty unless a saved query supplies it.
+            ' table types sSQL stays empty unless a saved query supplies it, and the other formats'
+            ' queries below take every record (SelectedBy stays a condition that always holds).
+            Dim SelectedBy As String = "1=1"
             If Project.GetTableType(strSelectedData) = clsProject.enumTableTypes.Temporary Then
+                SelectedBy = String.Format("Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''"))
                 sSQL = String.Format("SELECT Dta.* " & _
                                    "FROM {0} Dta " & _
                                    "WHERE Dta.Selected_By = '{1}'", _
@@ -265,10 +268,10 @@ Partial Public Class frmMain
                                                                                          "FROM " & vbCrLf & _
                                                                                          "    {0} Dta " & vbCrLf & _
                                                                                          "WHERE " & vbCrLf & _
-                                                                                         "    Selected_By='{1}' " & vbCrLf & _
+                                                                                         "    {1} " & vbCrLf & _
                                                                                          "ORDER BY " & vbCrLf & _
                                                                                          "    Dta.Station_ID,Dta.PCode,Dta.Date_Time", _
-                                                                                         Project.FullTableName(strSelectedData), clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
+                                                                                         Project.FullTableName(strSelectedData), SelectedBy), CommandBehavior.Default)
                         Dim dtime As Date
                         Dim station As String
                         Dim pcode As String
@@ -343,7 +346,7 @@ Partial Public Class frmMain
                                                       "    Dta.Date_Time IS NOT NULL AND" & vbCrLf & _
                                                       "    Dta.Station_ID IS NOT NULL AND" & vbCrLf & _
                                                       "    Dta.Result IS NOT NULL AND" & vbCrLf & _
-                                                      "    Selected_By='{1}' " & vbCrLf & _
+                                                      "    {1} " & vbCrLf & _
                                                       "GROUP BY" & vbCrLf & _
                                                       "    Dta.Date_Time," & vbCrLf & _
                                                       "    Dta.Station_ID," & vbCrLf & _
@@ -352,7 +355,7 @@ Partial Public Class frmMain
                                                       "    Dta.Date_Time," & vbCrLf & _
                                                       "    Dta.Station_ID," & vbCrLf & _
                                                       "    Dta.PCode", _
-                                                      Project.FullTableName(strSelectedData), clsApplicationSettings.UserName.Replace("'", "''"))
+                                                      Project.FullTableName(strSelectedData), SelectedBy)
                     Debug.WriteLine(sql)
                     Dim drx As DbDataReader = Project.DB.ExecuteReader(sql, CommandBehavior.Default)
                     Dim prevTime As Date = DateTime.MinValue
@@ -420,10 +423,10 @@ Partial Public Class frmMain
                     wdm.InitializeWrite(NewFileName)
                     ' The station and PCode lists here are filtered by Selected_By, so only
                     ' selected series are written.
-                    For Each s As String In Project.DB.GetRecordList(strSelectedData, "Station_ID", String.Format("WHERE Selected_By='{0}'", clsApplicationSettings.UserName.Replace("'", "''")))
+                    For Each s As String In Project.DB.GetRecordList(strSelectedData, "Station_ID", String.Format("WHERE {0}", SelectedBy))
                         ' Stations missing from the station table get an empty location name.
                         Dim sLocationName As String = CType(TestNull(Project.DB.ExecuteScalar(String.Format("SELECT Station_Name FROM {0} Stations WHERE Station_ID='{1}'", Project.FullTableName(clsProject.enumTableTypes.Stations), s.Replace("'", "''"))), ""), String)
-                        For Each p As String In Project.DB.GetRecordList(strSelectedData, "PCode", String.Format("WHERE Station_ID='{0}' AND Selected_By='{1}'", s.Replace("'", "''"), clsApplicationSettings.UserName.Replace("'", "''")))
+                        For Each p As String In Project.DB.GetRecordList(strSelectedData, "PCode", String.Format("WHERE Station_ID='{0}' AND {1}", s.Replace("'", "''"), SelectedBy))
                             Dim dtD As New List(Of Date)
                             Dim dblV As New List(Of Double)
                             Dim drxD As DbDataReader = Project.DB.ExecuteReader(String.Format("SELECT " & vbCrLf & _
@@ -434,10 +437,10 @@ Partial Public Class frmMain
                                                                                               "WHERE " & vbCrLf & _
                                                                                               "    Dta.Station_ID='{1}' " & vbCrLf & _
                                                                                               "    AND Dta.PCode='{2}' " & vbCrLf & _
-                                                                                              "    AND Selected_By='{3}' " & vbCrLf & _
+                                                                                              "    AND {3} " & vbCrLf & _
                                                                                               "ORDER BY " & vbCrLf & _
                                                                                               "    Dta.Date_Time", _
-                                                                                              Project.FullTableName(strSelectedData), s.Replace("'", "''"), p.Replace("'", "''"), clsApplicationSettings.UserName.Replace("'", "''")), CommandBehavior.Default)
+                                                                                              Project.FullTableName(strSelectedData), s.Replace("'", "''"), p.Replace("'", "''"), SelectedBy), CommandBehavior.Default)
                             While Not drxD Is Nothing AndAlso drxD.Read
                                 dtD.Add(drxD.GetDateTime(0))
                                 dblV.Add(CType(drxD.GetValue(1), Double))
@@ -493,7 +496,7 @@ Partial Public Class frmMain
                                                       "WHERE " & vbCrLf & _
                                                       "    Dta.Date_Time IS NOT NULL AND" & vbCrLf & _
                                                       "    Dta.Station_ID IS NOT NULL AND" & vbCrLf & _
-                                                      "    Selected_By='{1}' " & vbCrLf & _
+                                                      "    {1} " & vbCrLf & _
                                                       "GROUP BY" & vbCrLf & _
                                                       "    Dta.Station_ID," & vbCrLf & _
                                                       "    Dta.PCode," & vbCrLf & _
@@ -502,7 +505,7 @@ Partial Public Class frmMain
                                                       "    Dta.Station_ID," & vbCrLf & _
                                                       "    Dta.Date_Time," & vbCrLf & _
                                                       "    Dta.PCode", _
-                                                      Project.FullTableName(strSelectedData), clsApplicationSettings.UserName.Replace("'", "''"))
+                                                      Project.FullTableName(strSelectedData), SelectedBy)
                     Dim drx As DbDataReader = Project.DB.ExecuteReader(sql, CommandBehavior.Default)
                     Dim prevDate As Date = DateTime.MinValue
                     Dim newDate As Date

@@ -48,6 +48,19 @@ Public Class DataSourceTests
         d.Close()
     End Sub
 
+    ''' <summary>File | Convert Data File reads a text file through the reader's GetDataTable: one column each for station, date, PCode and result, or one column a parameter.</summary>
+    <Fact>
+    Public Sub ReadsTextFileSeriesOfStationAndPCode()
+        Dim d As clsData = clsData.Instantiate(NewFile("long.txt", "Station_ID|Date_Time|PCode|Result" & vbCrLf &
+            "S1|6/1/2020|00300|7.5" & vbCrLf & "S2|6/1/2020|00300|6" & vbCrLf & "S1|6/2/2020|00010|21" & vbCrLf & "S1|6/3/2020|00300|8" & vbCrLf))
+        Dim dt As DataTable = d.GetDataTable("S1", "00300")
+        Assert.Equal({"6/1/2020 7.5", "6/3/2020 8"}, dt.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0:M/d/yyyy} {1}", CDate(r(0)), CDbl(r(1)))))
+        d.Close()
+        Dim w As clsData = clsData.Instantiate(NewFile("wide.csv", "Station_ID,Date_Time,00300" & vbCrLf & "S1,6/1/2020,7.5" & vbCrLf & "S2,6/1/2020,6" & vbCrLf))
+        Assert.Equal({6.0}, w.GetDataTable("S2", "00300").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
+        w.Close()
+    End Sub
+
     <Fact>
     Public Sub WritesAndReadsBmd()
         Dim fn As String = NewFile("a.bmd")

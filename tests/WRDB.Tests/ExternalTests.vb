@@ -106,6 +106,23 @@ Public Class ExternalTests
         Assert.Equal({"RIV01 DO 4.5", "RIV01 TEMP 20", "RIV02 DO 5", "RIV02 TEMP "}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, r.Result)))
     End Sub
 
+    ''' <summary>File | Open Data File on a text file of one result a row (columns for station, date, PCode and result): the selected station's selected PCodes.</summary>
+    <Fact>
+    Public Sub GetDataReadsLongDataFileRowByRow()
+        Dim p As clsProject = OpenProject()
+        Dim File As String = Path.Combine(Path.GetTempPath, "wrdb030long.txt")
+        IO.File.WriteAllText(File, String.Join(vbTab, "Station_ID", "Date_Time", "PCode", "Result") & vbCrLf & String.Join(vbCrLf,
+            {"S1|6/1/2020|00300|7.5", "S1|6/1/2020|00010|21", "S2|6/1/2020|00300|6", "S1|6/2/2020|00300|8"}).Replace("|", vbTab) & vbCrLf)
+        Dim Fields As New ArrayList({"Station_ID", "PCode", "Date_Time", "Result"})
+        clsConnections.TableMappingInfo("DataFiles", "wrdb030long.txt") = New clsTableMapping("wrdb030long.txt", "wrdb030long.txt", False, Fields,
+            New ArrayList({"S1", "S2"}), New ArrayList({"S1"}), New ArrayList({"00010", "00300"}), New ArrayList({"00300"}), Date.MinValue, Date.MaxValue)
+        Using Source As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(File)
+            Assert.True(New clsExternalData(p, Source, False) With {.TableConnectionName = "wrdb030long.txt"}.GetData(Nothing, ""))
+        End Using
+        Dim Records As List(Of clsDataRecord) = New clsDataTable(p, clsProject.ExtData).SelectRecords("", "Date_Time")
+        Assert.Equal({"S1 00300 7.5 6/1/2020", "S1 00300 8 6/2/2020"}, Records.Select(Function(r) String.Format("{0} {1} {2} {3:M/d/yyyy}", r.StationID, r.PCode, r.Result, r.DateTime)))
+    End Sub
+
     <Fact>
     Public Sub BuildSQLFillsUnmappedStationAndFiltersDates()
         Dim p As clsProject = OpenProject()
