@@ -132,7 +132,7 @@ Public Class frmImportSB19
     End Sub
 
     Private Sub btnConfigure_Click(sender As Object, e As EventArgs) Handles btnConfigure.Click
-        Dim strExe As String = txtProgram.Text & "\datcnvw.exe"
+        Dim strExe As String = txtProgram.Text & "\DatCnvW.exe"
         If Not My.Computer.FileSystem.FileExists(strExe) Then
             WarningMsg("The Seabird data conversion program was not found on the indicated path: " & strExe, "", Nothing, False, "WRDB Warning")
         Else : DatCnvProcess = Process.Start(strExe)

@@ -169,12 +169,33 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Runs Job while a timer answers the windows it opens: a file dialog with FileName, any other window noted (its title) and closed.</summary>
+    Private Shared Function RunAnswering(Job As Action, Optional FileName As String = "") As List(Of String)
+        Dim Dialogs As New List(Of String)
+        Using Answer As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler Answer.Tick, Sub()
+                                        For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList
+                                            Dim dlg As FileDialog = w.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(x) x.GetValue(w)).OfType(Of FileDialog).FirstOrDefault
+                                            If dlg Is Nothing Then
+                                                Dialogs.Add(w.Text) : w.BeginInvoke(New Action(AddressOf w.Close))
+                                            Else
+                                                Dim Part = Function(Name As String) CType(GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg), Control)
+                                                Part("fileNameComboBox").Text = FileName
+                                                CType(Part("openSaveButton"), Button).PerformClick()
+                                            End If
+                                        Next
+                                    End Sub
+            Answer.Start()
+            Job()
+        End Using
+        Return Dialogs
+    End Function
+
     ''' <summary>File | Save Data File of a Working table (no Selected_By column) as a BMD2 file, the format chosen in the save dialog: all its records.</summary>
     <Fact>
     Public Sub SavesWorkingTableAsBmd2()
         OnUIThread(Sub()
             Dim f As frmMain = OpenProject()
-            Dim Dialogs As New List(Of String)
             Try
                 If modWRDB.Project.DB.TableExists("Save035") Then modWRDB.Project.DB.DropTable("Save035")
                 Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "Save035"))
@@ -184,29 +205,30 @@ Public Class WRDBLibTests
                 Next
                 dt.Close(clsDataTable.enumEndTransaction.Commit, True)
                 Dim FileName As String = Path.Combine(AppData, "Save035.bmd2")
+                ' The dialog's filter is the one chosen last; the menu passes the active table.
                 SaveSetting("WRDB6", "OutputExport", "FilterIndex", "7")
-                ' The save dialog is answered with the file name (its filter is the last one chosen); any other window is noted and closed.
-                Using Answer As New System.Windows.Forms.Timer With {.Interval = 200}
-                    AddHandler Answer.Tick, Sub()
-                                                For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList
-                                                    Dim dlg As FileDialog = w.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(x) x.GetValue(w)).OfType(Of FileDialog).FirstOrDefault
-                                                    If dlg Is Nothing Then
-                                                        Dialogs.Add(w.Text) : w.BeginInvoke(New Action(AddressOf w.Close))
-                                                    Else
-                                                        Dim Part = Function(Name As String) CType(GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg), Control)
-                                                        Part("fileNameComboBox").Text = FileName
-                                                        CType(Part("openSaveButton"), Button).PerformClick()
-                                                    End If
-                                                Next
-                                            End Sub
-                    Answer.Start()
-                    f.OutputExport("Save035", True) ' as the menu calls it for the active table
-                End Using
-                Assert.Empty(Dialogs)
+                Assert.Empty(RunAnswering(Sub() f.OutputExport("Save035", True), FileName))
                 Dim Saved As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(FileName)
                 Assert.Equal({"S1", "S2"}, Saved.StationIDs.OrderBy(Function(s) s))
                 Assert.Equal({5.0, 7.0}, Saved.GetDataTable("S1", "DO").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
                 Saved.Close()
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Edit | Import | Seabird SB-19: the form's Configure starts the conversion program in the folder given (the stand-in, built beside the tests).</summary>
+    <Fact>
+    Public Sub StartsSeabirdConversionProgramFromImportForm()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                Using frm As New frmImportSB19
+                    frm.Show()
+                    frm.txtProgram.Text = AppDomain.CurrentDomain.BaseDirectory
+                    Assert.Empty(RunAnswering(AddressOf frm.btnConfigure.PerformClick))
+                End Using
             Finally
                 CloseWindows()
             End Try
