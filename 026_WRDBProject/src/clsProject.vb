@@ -327,6 +327,11 @@ Public Class clsProject
         End Select
     End Function
 
+    ''' <summary>The name of a table as the database lists it, from its full (qualified or bracketed) name.</summary>
+    Public Function TableName(ByVal TblName As String) As String
+        Return DB.TableName(TblName)
+    End Function
+
     Public Function FullTableName(ByVal TableType As enumTableTypes) As String
         Return DB.FullTableName(TableName(TableType))
     End Function

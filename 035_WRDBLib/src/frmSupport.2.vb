@@ -458,7 +458,7 @@ Partial Public Class frmSupport
 
         With Project
             ' For example, the third table loaded shows as 3 of 16.
-            MainForm.WriteProgressOverall(e.ProgressPercentage - enumTableTypes.Stations + 1, 16, "Loading " & .TableName(e.ProgressPercentage) & " table...")
+            MainForm.WriteProgressOverall(e.ProgressPercentage - enumTableTypes.Stations + 1, 16, "Loading " & .TableName(CType(e.ProgressPercentage, enumTableTypes)) & " table...")
         End With
 
     End Sub

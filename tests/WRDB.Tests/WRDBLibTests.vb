@@ -235,6 +235,25 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>A job that changed a table ends by closing the browser of selected records (Edit > Delete Selected, Paste, imports).</summary>
+    <Fact>
+    Public Sub ClosesSelectedRecordsBrowserAfterTableChanges()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                Dim Selected As New frmBrowser(clsProject.TempData, clsProject.enumTableTypes.Undefined, modWRDB.Project)
+                Selected.Show()
+                Assert.Contains(Selected, WRDBForms.Cast(Of Form))
+                Dim Master As New frmBrowser("Master", clsProject.enumTableTypes.Master, modWRDB.Project, "Master")
+                Master.CloseSelectedRecordsBrowser()
+                Assert.DoesNotContain(Selected, WRDBForms.Cast(Of Form))
+                Assert.Same(Master, ActiveBrowser)
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>The codes the calculations read and write: FLOW (maximum criterion 15), the output PCodes, and CCode 1.</summary>
     Private Shared Sub AddCalcCodes()
         With modWRDB.Project.DB
