@@ -15,35 +15,41 @@ Public Class clsWRDBImport
     Implements IDisposable
 
     ''' <summary>
-    ''' The support tables whose key values are valid lists. The value of Stations to Agencies follows
-    ''' clsProject.enumTableTypes (Stations to Agency); the other names are those other callers use.
+    ''' The support tables whose key values are valid lists; the other names are those other callers
+    ''' use. frmMain.InitializeImport hands each table type its list by the values of its aliases,
+    ''' with 10 for RCodes.
     ''' </summary>
     Public Enum enumTables
         Stations = 1
         PCodes
         CCodes
-        RCodes
         QCodes
         Branches
         StationGroups
         PCodeGroups
         ConvGroups
         Agencies
+        RCodes
         tStationTable = Stations
         tPCodeTable = PCodes
         SampleType = Stations
-        Analyte = PCodes
-        Sample = CCodes
-        Reason = RCodes
-        Qualifier2 = QCodes
-        Relationship = Branches
+        Sample = PCodes
+        Transfer = CCodes
+        Analyte = QCodes
+        Reason = Branches
         Limit = StationGroups
         Precision = PCodeGroups
-        Transfer = ConvGroups
+        Relationship = ConvGroups
+        Qualifier2 = Agencies
     End Enum
 
     ''' <summary>The key field of each support table, in enumTables order.</summary>
-    Private Shared ReadOnly KeyFields As String() = {"Station_ID", "PCode", "CCode", "RCode", "QCode", "Branch_ID", "StationGroup", "PCodeGroup", "ConvGroup", "Agency"}
+    Private Shared ReadOnly KeyFields As String() = {"Station_ID", "PCode", "CCode", "QCode", "Branch_ID", "StationGroup", "PCodeGroup", "ConvGroup", "Agency", "RCode"}
+
+    ''' <summary>The project's table type of each support table, in enumTables order.</summary>
+    Private Shared ReadOnly TableTypes As clsProject.enumTableTypes() = {clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes, clsProject.enumTableTypes.CCodes,
+        clsProject.enumTableTypes.QCodes, clsProject.enumTableTypes.Branches, clsProject.enumTableTypes.StationGroup, clsProject.enumTableTypes.PCodeGroup,
+        clsProject.enumTableTypes.ConvGroup, clsProject.enumTableTypes.Agency, clsProject.enumTableTypes.RCodes}
 
     ''' <summary>Columns that name a field of the data table (upper case).</summary>
     Private Shared ReadOnly DataFields As String() = {"DATE_TIME", "STATION_ID", "PCODE", "RESULT", "CCODE", "RCODE", "QCODE", "LCODE", "SCODE", "AGENCY", "LEW_PCT", "DEPTH_M"}
@@ -254,7 +260,7 @@ Public Class clsWRDBImport
     Private Function ValidList(ByVal Table As enumTables) As List(Of String)
         Dim List As List(Of String) = Nothing
         If Not ValidLists.TryGetValue(Table, List) Then
-            Dim TableType As clsProject.enumTableTypes = CType(Table + 2, clsProject.enumTableTypes)
+            Dim TableType As clsProject.enumTableTypes = TableTypes(Table - 1)
             List = If(Project.TableExists(TableType), Project.DB.GetRecordList(Project.TableName(TableType), KeyFields(Table - 1)), New List(Of String))
             ValidLists(Table) = List
         End If
@@ -276,7 +282,7 @@ Public Class clsWRDBImport
     ''' </summary>
     Private Sub Validate(ByVal Table As enumTables, ByVal Value As String, ByVal RowNum As Integer)
         If Value = "" OrElse IsValid(Table, Value) Then Return
-        AddLog("Row {0}: {1} '{2}' is not in the {3} support table; it will be added there.", RowNum, KeyFields(Table - 1), Value, Project.TableName(CType(Table + 2, clsProject.enumTableTypes)))
+        AddLog("Row {0}: {1} '{2}' is not in the {3} support table; it will be added there.", RowNum, KeyFields(Table - 1), Value, Project.TableName(TableTypes(Table - 1)))
         ValidSets(Table).Add(Value)
         If Not NewSupport.ContainsKey(Table) Then NewSupport.Add(Table, New List(Of String))
         NewSupport(Table).Add(Value)
@@ -285,7 +291,7 @@ Public Class clsWRDBImport
     ''' <summary>Adds the codes found missing during the import to their support tables.</summary>
     Private Sub AddSupportRecords()
         For Each kv As KeyValuePair(Of enumTables, List(Of String)) In NewSupport
-            Dim TableType As clsProject.enumTableTypes = CType(kv.Key + 2, clsProject.enumTableTypes)
+            Dim TableType As clsProject.enumTableTypes = TableTypes(kv.Key - 1)
             If Not Project.TableExists(TableType) Then Project.CreateTable(TableType)
             For Each Value As String In kv.Value
                 Using cmd As DbCommand = CreateCommand(Project.DB, String.Format("INSERT INTO {0} ({1}) VALUES ({{0}})", Project.FullTableName(TableType), KeyFields(kv.Key - 1)), Value)

@@ -398,7 +398,7 @@ Partial Public Class frmMain
         For tt = enumTableTypes.Stations To enumTableTypes.Agency
           ' Choose is 1-based and is indexed by the numeric value of each table type, so the list
           ' position of every entry must equal that enum value and its order must follow
-          ' enumTableTypes. When AllSupportTables is False, SampleType and Analyte keep whatever
+          ' enumTableTypes. When AllSupportTables is False, Stations and PCodes keep whatever
           ' valid lists they already had.
           If AllSupportTables = True OrElse (tt <> enumTableTypes.Stations AndAlso tt <> enumTableTypes.PCodes) Then _
             .SetValidList(CInt(Choose(tt, Nothing, Nothing, enumTables.SampleType, _

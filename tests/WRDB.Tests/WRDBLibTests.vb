@@ -254,6 +254,33 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Edit > Import with validation: each support table's codes are checked against that table; an unknown station, a result that is no number and one outside its PCode's range are reported row by row.</summary>
+    <Fact>
+    Public Sub ValidatesImportAgainstEachSupportTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            With modWRDB.Project.DB
+                .ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('S1','S2')")
+                .ExecuteNonQuery("INSERT INTO Stations (Station_ID) VALUES ('S1'),('S2')")
+                .ExecuteNonQuery("UPDATE PCodes SET Min_Limit=0, Max_Limit=20 WHERE PCode='DO'")
+            End With
+            Dim FileName As String = Path.Combine(Directory.CreateDirectory(AppData).FullName, "validate.txt")
+            File.WriteAllLines(FileName, {"Station_ID|Date_Time|PCode|Result", "S1|2021-05-01 10:00|DO|8", "S2|2021-05-01 10:00|TEMP|21",
+                                          "S9|2021-05-02 10:00|DO|7", "S2|2021-05-03 10:00|DO|abc", "S1|2021-05-04 10:00|DO|25"}.Select(Function(l) l.Replace("|", vbTab)))
+            Using imp As New WRDB.Import.clsWRDBImport(New Printing.PrintDocument, modWRDB.Project) With {.ImportFilename = FileName}
+                f.InitializeImport(imp, True)
+                Assert.True(imp.Import(True))
+                Dim Log As String = File.ReadAllText(Path.Combine(clsProject.TempPath, "WRDBImport.log"))
+                Assert.DoesNotContain("Row 1:", Log)
+                Assert.DoesNotContain("Row 2:", Log)
+                Assert.Contains("Row 3: Station_ID 'S9' is not in the Stations support table", Log)
+                Assert.Contains("Row 4: the result 'abc' is not a number", Log)
+                Assert.Contains("Row 5: the result 25 of DO is outside its valid range (0 to 20)", Log)
+                Assert.Equal({"S1 DO 8", "S2 TEMP 21", "S9 DO 7", "S1 DO 25"}, imp.DataTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("Station_ID"), r("PCode"), r("Result"))))
+            End Using
+        End Sub)
+    End Sub
+
     ''' <summary>The codes the calculations read and write: FLOW (maximum criterion 15), the output PCodes, and CCode 1.</summary>
     Private Shared Sub AddCalcCodes()
         With modWRDB.Project.DB
