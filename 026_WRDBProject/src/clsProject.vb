@@ -30,6 +30,7 @@ Public Class clsProject
         PCodeGroup
         ConvGroup
         Agency
+        FIPSCodes
         Criteria
         Validation
         Tracking
@@ -309,7 +310,7 @@ Public Class clsProject
 #Region "Table names"
 
     Private Shared ReadOnly SupportTableNames As String() = {"Stations", "PCodes", "CCodes", "RCodes", "QCodes", "Branches",
-        "StaGrp", "PCodeGrp", "ConvGrp", "Agencies", "Criteria", "Validation", "Tracking", "Journal", "Settings"}
+        "StaGrp", "PCodeGrp", "ConvGrp", "Agencies", "FIPSCodes", "Criteria", "Validation", "Tracking", "Journal", "Settings"}
 
     ''' <summary>The name of the table of the given type (the current master table for Master).</summary>
     ''' <summary>Writes the project's preferences (its settings) back to the project.</summary>

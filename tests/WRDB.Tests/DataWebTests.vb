@@ -122,11 +122,10 @@ Public Class DataWebTests
         Try : db.CreateDatabase("wrdb020") : Catch ex As ApplicationException : End Try
         Dim p As New clsProject("Test020", True)
         p.CreateTempProject(db)
-        For Each t In {clsProject.enumTableTypes.Master, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes, clsProject.enumTableTypes.Agency, clsProject.enumTableTypes.Validation}
+        For Each t In {clsProject.enumTableTypes.Master, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes, clsProject.enumTableTypes.Agency, clsProject.enumTableTypes.FIPSCodes, clsProject.enumTableTypes.Validation}
             p.DeleteTable(p.TableName(t), True)
             Assert.True(p.CreateTable(t))
         Next
-        If Not db.TableExists("FIPSCodes") Then db.ExecuteNonQuery("CREATE TABLE FIPSCodes (County_Name VARCHAR(50), State VARCHAR(2), FIPS_Code VARCHAR(5))")
 
         Dim Messages As New List(Of String)
         Dim Imported As Integer

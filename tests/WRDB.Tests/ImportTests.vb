@@ -87,7 +87,7 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportsIcisFilesAndReportsYear()
         Dim p As clsProject = IcisProject.Value
-        p.DB.ExecuteNonQuery("CREATE TABLE FIPSCodes (FIPS_Code INTEGER, County_Name VARCHAR(50))")
+        p.DB.ExecuteNonQuery("INSERT INTO FIPSCodes (FIPS_Code, County_Name, State) VALUES ('13121', 'Fulton', 'GA')")
         Dim Folder As String = Path.Combine(Dir, "icis")
         Directory.CreateDirectory(Folder)
         For Each f As String() In New String()() {
@@ -107,6 +107,8 @@ Public Class ImportTests
         Dim icis As New clsImportICIS(p) With {.ImportURL = Folder}
         Assert.True(icis.ImportICIS())
         Assert.Equal({"GA0001234+001-1"}, p.DB.GetRecordList("Stations", "Station_ID"))
+        ' The station's county comes from its FIPS county code (GA121 is 13121).
+        Assert.Equal({"Fulton"}, p.DB.GetRecordList("Stations", "County_Name"))
         Assert.Equal(4, p.GetRecordCount("Master"))
 
         ' One row per PCode, with monthly values, limits and violations: V below a minimum, T for
