@@ -104,12 +104,12 @@ Partial Public Class clsProject
         Next
     End Sub
 
-    ''' <summary>Creates each support table that the project lacks; False if one can't be created.</summary>
+    ''' <summary>Creates each support table that the project lacks, and its Temporary table; False if one can't be created.</summary>
     Public Function CreateAllSupportTables() As Boolean
         For t As enumTableTypes = enumTableTypes.Stations To enumTableTypes.Settings
             If Not TableExists(t) AndAlso Not CreateTable(t) Then Return False
         Next
-        Return True
+        Return TableExists(enumTableTypes.Temporary, TempTable) OrElse CreateTable(enumTableTypes.Temporary, TempTable)
     End Function
 
     ''' <summary>

@@ -121,7 +121,8 @@ Public Class clsProject
     Public Const DataPrefix As String = "DATA_"
     ''' <summary>The table that holds query results (the Temporary table type); a program may rename it.</summary>
     Public Shared TempData As String = TempPrefix & "DATA"
-    Public Shared TempTable As String = TempPrefix & "TABLE"
+    ''' <summary>The Temporary table that a selection fills when the query option is Table; it is made with the project's tables.</summary>
+    Public Shared TempTable As String = TempData
     ''' <summary>The working table, shared by all users, that receives external data opened for a look (see DeleteOwnerRecords).</summary>
     Public Shared ExtData As String = DataPrefix & "EXTERNAL"
 

@@ -102,6 +102,15 @@ Public Class ProjectTests
         Assert.False(p.IsMinUserRole(clsProject.enumRoles.Admin))
     End Sub
 
+    ''' <summary>The tables the main program makes for a project include the Temporary table, which the time series editor reads before any selection.</summary>
+    <Fact>
+    Public Sub CreatesTemporaryTableWithSupportTables()
+        Dim p As clsProject = OpenProject()
+        p.DB.DropTable(clsProject.TempData)
+        Assert.True(p.CreateAllSupportTables())
+        Assert.Empty(New clsDataTable(p, clsProject.TempData).SelectRecords(String.Format("Selected_By='{0}'", clsApplicationSettings.UserName), "Date_Time"))
+    End Sub
+
     <Fact>
     Public Sub KeepsSelectionsAndMessagesForTheMainProgram()
         Dim p As clsProject = OpenProject()
