@@ -46,7 +46,7 @@ Public Class frmCopyTables
         FillTableList()
     End Sub
 
-    Private Sub FillTableList()
+    Friend Sub FillTableList()
         Try
             lstTables.Items.Clear()
             ' No provider for the project leaves the table list empty.

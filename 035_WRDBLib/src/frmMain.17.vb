@@ -230,12 +230,12 @@ Partial Public Class frmMain
             If Not TestConnection() Then Return False
             If Not ConfirmSelection() Then Return False
             frmInfoMsg.ShowInfoMsg("Save to Table", StringFormat("The most recent query criteria were:\n\n{0}\n\nwhich resulted in the selection of {1:N0} records.\n\n" &
-                    "These records will be appended to an existing table (or you can create a new table) using the following selection form.", FormatSQL(clsApplicationSettings.GetKey(modSettings.enumKey.SelectSQL, "No Prior SQL String!"), True), ActiveBrowser.GetSelectedRecordCount))
+                    "These records will be appended to an existing table (or you can create a new table) using the following selection form.", FormatSQL(clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, "No Prior SQL String!"), True), ActiveBrowser.GetSelectedRecordCount))
 
             ' Static keeps the last chosen table between calls so the dialog can preselect it next
             ' time.
             Static LastTableName As String
-            Dim frm As New frmOpen(Project, False, LastTableName, enumTableTypes.Temporary)
+            Dim frm As New frmOpen(Project, False, LastTableName, enumTableTypes.Master, enumTableTypes.Working)
             If frm.ShowDialog(Me) = DialogResult.Cancel Or frm.SelectedTables.Count = 0 Then Return False
             LastTableName = frm.SelectedTables(0)
             ' The destination's structure is checked before any rows are copied into it.
@@ -247,8 +247,8 @@ Partial Public Class frmMain
             EnableMenus(False)
 
             ' The Finally block deletes whatever file path AppendedTable holds at exit, whether
-            ' the copy succeeded or failed.
-            If Not Project.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
+            ' the copy succeeded or failed (the database names the file it writes through AppendedTable).
+            If Not Project.DB.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
             If Not Project.ImportTable(LastTableName, AppendedTable, True, True) Then Return False
             ' The tracking record gets the table's new total row count after the append.
             Project.UpdateTrackingRecord(LastTableName, Project.DB.GetRecordCount(LastTableName), True, Integer.MinValue)
@@ -310,7 +310,7 @@ Partial Public Class frmMain
             ' FROM T Dta WHERE Dta.PCode='X'" gives " WHERE PCode='X'". With no WHERE in the saved
             ' query, every row of the source table is deleted, unless the owner filter below is
             ' added.
-            Dim OriginalSQL As String = clsApplicationSettings.GetKey(modSettings.enumKey.SelectSQL, "").Replace("Dta.", "")
+            Dim OriginalSQL As String = clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, "").Replace("Dta.", "")
             If OriginalSQL.ToUpper.Contains(" WHERE ") Then ExtraSQL = OriginalSQL.Substring(OriginalSQL.ToUpper.IndexOf(" WHERE "))
             ' Users who are neither logged in nor at least SuperUser are limited to deleting rows
             ' they own. The owner test becomes the WHERE clause, or is ANDed onto the copied one.

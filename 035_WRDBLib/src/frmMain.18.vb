@@ -74,7 +74,7 @@ Partial Public Class frmMain
     End Sub
 
     Friend Sub CheckRegistered()
-        If CBool(clsApplicationSettings.GetKey(enumKey.IsRegistered, False)) = False Then
+        If CBool(clsApplicationSettings.GetKey(enumKey.RegSoftware, CStr(False))) = False Then
             ' The splash screen is closed before the registration prompt is shown.
             MainWRDB.CloseSplashScreen()
             HelpRegister()

@@ -114,6 +114,8 @@ Partial Public Class frmMain
             Dim Files() As String = Directory.GetFiles(TempDir, "*.txt")
             For i As Integer = 0 To Files.Length - 1
                 Dim TableName As String = Path.GetFileNameWithoutExtension(Files(i))
+                ' A table restored under a new name keeps the type (fields) of the archived table.
+                Dim TableType As enumTableTypes = Project.GetTableType(TableName)
                 Dim Action As frmArchiveRestore.enumResult = frmArchiveRestore.enumResult.NewTable
                 If Project.DB.TableExists(TableName) Then
                     Action = ApplyToAll
@@ -132,8 +134,8 @@ Partial Public Class frmMain
                     If Action = frmArchiveRestore.enumResult.Overwrite Then Project.DB.ExecuteNonQuery("DELETE FROM {0}", Project.DB.AddBrackets(Project.FullTableName(TableName)))
                 End If
                 WriteProgressOverall(i, Files.Length - 1, "Restoring " & TableName)
-                If Not Project.DB.TableExists(TableName) Then Project.CreateTable(enumTableTypes.Working, TableName)
-                If Not Project.ImportTable(TableName, Files(i), False, False) Then Exit For
+                If Not Project.DB.TableExists(TableName) Then Project.CreateTable(TableType, TableName)
+                If Not Project.DB.ImportTable(TableName, Files(i), Project.GetTableTemplate(TableType), False, False) Then Exit For
                 Project.UpdateTrackingRecord(TableName, Project.GetRecordCount(TableName, "", ""), True, Integer.MinValue)
                 frmJournal.AddJournalEntry(TableName, frmJournal.enumJournalEntry.Restore, Project.GetRecordCount(TableName, "", ""), "", ArchiveFile, "", Date.MinValue, True)
             Next
@@ -169,12 +171,10 @@ Partial Public Class frmMain
         Try
             Dim SourceName As String, Tables As New List(Of String)
             Using frm As New frmCopyTables
-                ' After the form's own Load: the table type asked for is picked and the list filled for it.
+                ' After the form's own Load: the table type asked for is picked and, when a project is picked, the list filled for it.
                 AddHandler frm.Load, Sub()
                                          frm.cboTableType.SelectedIndex = TableTypeIndex
-                                         Dim ndx As Integer = frm.cboProject.SelectedIndex
-                                         frm.cboProject.SelectedIndex = -1
-                                         frm.cboProject.SelectedIndex = ndx
+                                         If frm.cboProject.SelectedIndex <> -1 Then frm.FillTableList()
                                      End Sub
                 If frm.ShowDialog(Me) <> DialogResult.OK OrElse frm.lstTables.SelectedItems.Count = 0 Then Return
                 SourceName = frm.cboProject.Text

@@ -41,7 +41,7 @@ Partial Public Class frmMain
     Friend Sub SelectSQL()
         If ActiveBrowser Is Nothing OrElse Not TestConnection() Then Return
         Dim Last As String = clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, "")
-        If Last = "" Then Last = String.Format("SELECT * FROM {0} Dta WHERE ", ActiveBrowser.FullTableName)
+        If Last = "" Then Last = SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE ")
         Dim sql As String = InputBox("Enter the SQL SELECT statement that selects the records:", "Select Using SQL", Last)
         If sql.Trim = "" Then Return
         SelectData(sql, clsWRDB.enumSelectOption.SelectActiveCreate, False)

@@ -1,26 +1,27 @@
 Imports WRDB.Project
 
 ''' <summary>
-''' Picks one table (or several, when MultiSelect) of a type from a project's tables; OK returns them in
+''' Picks one table (or several, when MultiSelect) of the given types from a project's tables; OK returns them in
 ''' SelectedTables. A new Working table can be made here when the open project is the one listed.
 ''' </summary>
 Public Class frmOpen
 
     Private ReadOnly SelectedProject As clsProject
-    Private ReadOnly TableType As clsProject.enumTableTypes
+    Private ReadOnly TableTypes As clsProject.enumTableTypes()
     Private ReadOnly DefaultTable As String
 
     Friend ReadOnly Property SelectedTables As New List(Of String)
 
-    Friend Sub New(ByVal SelectedProject As clsProject, ByVal MultiSelect As Boolean, ByVal DefaultTable As String, ByVal TableType As clsProject.enumTableTypes)
+    Friend Sub New(ByVal SelectedProject As clsProject, ByVal MultiSelect As Boolean, ByVal DefaultTable As String, ByVal ParamArray TableTypes() As clsProject.enumTableTypes)
         InitializeComponent()
         Me.SelectedProject = SelectedProject
-        Me.TableType = TableType
+        Me.TableTypes = TableTypes
         Me.DefaultTable = If(DefaultTable, "")
         lstTables.SelectionMode = If(MultiSelect, SelectionMode.MultiExtended, SelectionMode.One)
-        Text = If(TableType = clsProject.enumTableTypes.Master, "Open Master Table", If(MultiSelect, "Open Table", "Select Table"))
+        Dim MasterOnly As Boolean = TableTypes.SequenceEqual({clsProject.enumTableTypes.Master})
+        Text = If(MasterOnly, "Open Master Table", If(MultiSelect, "Open Table", "Select Table"))
         If SelectedProject IsNot Project Then Text &= " from " & SelectedProject.Name
-        btnNew.Visible = SelectedProject Is Project AndAlso TableType <> clsProject.enumTableTypes.Master
+        btnNew.Visible = SelectedProject Is Project AndAlso Not MasterOnly
     End Sub
 
     Private Sub frmOpen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -29,7 +30,7 @@ Public Class frmOpen
 
     Private Sub FillList(ByVal SelectName As String)
         lstTables.Items.Clear()
-        For Each TableName As String In SelectedProject.GetTableList(TableType)
+        For Each TableName As String In SelectedProject.GetTableList(TableTypes)
             lstTables.Items.Add(TableName)
         Next
         If SelectName <> "" AndAlso lstTables.Items.Contains(SelectName) Then lstTables.SelectedItem = SelectName

@@ -487,6 +487,167 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Runs Job while a timer answers the dialogs it opens: Answer handles those it knows (True); the others (messages,
+    ''' error windows) are closed with OK, and their texts returned.
+    ''' </summary>
+    Private Shared Function AnswerDialogs(Job As Action, Answer As Func(Of Form, Boolean)) As List(Of String)
+        Dim Seen As New List(Of String), Done As New HashSet(Of Form)
+        Using tmr As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler tmr.Tick, Sub()
+                                     For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal AndAlso Not Done.Contains(o)).ToList
+                                         Done.Add(d)
+                                         If Answer(d) Then Continue For
+                                         Dim Msg As Reflection.FieldInfo = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                         Seen.Add(If(Msg IsNot Nothing, CStr(Msg.GetValue(d)), d.Text & ": " & String.Join(" ", d.Controls.Find("txtErrorMsg", True).Select(Function(c) c.Text))))
+                                         d.BeginInvoke(Sub() d.DialogResult = DialogResult.OK)
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Job()
+        End Using
+        Return Seen
+    End Function
+
+    ''' <summary>File | Restore from Archive with "Restore to new table" for all: every archived table comes back whole under its new name, with its own fields.</summary>
+    <Fact>
+    Public Sub RestoresArchiveToNewTables()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim p As clsProject = modWRDB.Project
+            Try
+                For Each tn As String In p.GetTableListAll.Where(Function(t) t.ToLower.EndsWith("_restored")) : p.DB.DropTable(tn) : Next
+                Dim Counts As Dictionary(Of String, Integer) = p.GetTableListAll.Where(Function(t) p.IsDataTable(t) OrElse p.IsSupportTable(t) OrElse p.IsSettingsTable(t)).ToDictionary(Function(t) t, Function(t) p.GetRecordCount(t, "", ""))
+                Dim Zip As String = Path.Combine(AppData, "Test035 New.zip")
+                Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Project, Zip))
+                Assert.Empty(AnswerDialogs(Sub() f.RestoreArchive(Zip, frmArchiveRestore.enumResult.NewTable), Function(d) False))
+                For Each t In Counts
+                    Assert.Equal(p.DB.GetColumnList(t.Key), p.DB.GetColumnList(t.Key & "_Restored"))
+                    Assert.Equal(t.Value, p.GetRecordCount(t.Key & "_Restored", "", ""))
+                Next
+            Finally
+                For Each tn As String In p.GetTableListAll.Where(Function(t) t.ToLower.EndsWith("_restored")) : p.DeleteTable(tn) : Next
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>File | Copy Support Tables: the window opens on the open project's support tables; Stations picked from another project replaces the open project's.</summary>
+    <Fact>
+    Public Sub CopiesSupportTableFromAnotherProject()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "wrdb035b", "postgres", "postgres")
+                Try : db.CreateDatabase("wrdb035b") : Catch ex As ApplicationException : End Try
+                Dim Other As New clsProject("Test035b", True)
+                Other.CreateTempProject(db)
+                Assert.True(Other.CreateTable(clsProject.enumTableTypes.Stations))
+                db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Name) VALUES ('S1', 'Upstream'), ('S2', 'Downstream')")
+                clsConnections.SetProjectInfo(Other)
+                clsConnections.ResetProjectList()
+                Dim Listed As New List(Of String)
+                Assert.Empty(AnswerDialogs(AddressOf f.FileMgmtSupport,
+                                           Function(d)
+                                               Dim frm As frmCopyTables = TryCast(d, frmCopyTables)
+                                               If frm Is Nothing OrElse frm.lstTables.Items.Count = 0 Then Return False
+                                               Listed.AddRange(frm.lstTables.Items.Cast(Of String).Select(Function(t) t.ToLower))
+                                               frm.cboProject.SelectedItem = "Test035b"
+                                               frm.lstTables.SelectedItem = frm.lstTables.Items.Cast(Of String).First(Function(t) t.ToLower = "stations")
+                                               frm.btnOK.PerformClick()
+                                               Return True
+                                           End Function))
+                Assert.Contains("pcodes", Listed)
+                Assert.DoesNotContain("master", Listed)
+                Dim Rows As New DataTable
+                Assert.True(modWRDB.Project.DB.AddTable(Rows, "SELECT Station_ID, Station_Name FROM Stations ORDER BY Station_ID"))
+                Assert.Equal({"S1 Upstream", "S2 Downstream"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1)))
+            Finally
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations")
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Select | Using SQL before any query: the offered statement, completed by the user, selects the records as this user's.</summary>
+    <Fact>
+    Public Sub SelectsUsingOfferedSQL()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                clsApplicationSettings.SetKey(modSettings.enumKey.ActiveQuerySelect, "")
+                Assert.Empty(AnswerDialogs(AddressOf f.SelectSQL,
+                                           Function(d)
+                                               Dim Box As TextBox = d.Controls.OfType(Of TextBox).FirstOrDefault
+                                               If Box Is Nothing Then Return False
+                                               Box.Text &= "Dta.PCode='DO'"
+                                               d.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text = "OK").PerformClick()
+                                               Return True
+                                           End Function))
+                Assert.Equal(3, SelectedCount())
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>The register prompt at the start, answered "Cancel (bypass permanently)", is not asked at the next start.</summary>
+    <Fact>
+    Public Sub RegisterPromptBypassedForGood()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim Old As String = clsApplicationSettings.GetKey(modSettings.enumKey.RegSoftware, CStr(False))
+            Try
+                clsApplicationSettings.SetKey(modSettings.enumKey.RegSoftware, CStr(False))
+                Dim Prompts As Integer = 0
+                Dim Cancel = Function(d As Form)
+                                 If d.Text <> "Register Software" Then Return False
+                                 Prompts += 1
+                                 d.BeginInvoke(Sub() d.DialogResult = DialogResult.Cancel)
+                                 Return True
+                             End Function
+                Assert.Empty(AnswerDialogs(AddressOf f.CheckRegistered, Cancel))
+                Assert.Equal(1, Prompts)
+                Assert.Empty(AnswerDialogs(AddressOf f.CheckRegistered, Cancel))
+                Assert.Equal(1, Prompts)
+            Finally
+                clsApplicationSettings.SetKey(modSettings.enumKey.RegSoftware, Old)
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Output | Move to Table: the selected records of a Working table go to another Working table picked from the project's data tables, and leave the source.</summary>
+    <Fact>
+    Public Sub MovesSelectedRecordsToWorkingTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                SelectFromWorkingTable(f, {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S2", #6/1/2020#, "DO", 7.0),
+                                           New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0), New clsDataRecord("S2", #6/1/2020#, "TEMP", 22.0)})
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                Dim Listed As New List(Of String)
+                Dim Seen As List(Of String) = AnswerDialogs(AddressOf f.OutputMove,
+                                                            Function(d)
+                                                                Dim frm As frmOpen = TryCast(d, frmOpen)
+                                                                If frm Is Nothing Then Return False
+                                                                Listed.AddRange(frm.lstTables.Items.Cast(Of String).Select(Function(t) t.ToLower))
+                                                                frm.lstTables.SelectedItem = frm.lstTables.Items.Cast(Of String).FirstOrDefault(Function(t) t.ToLower = "calc035")
+                                                                frm.btnOpen.PerformClick()
+                                                                If frm.DialogResult <> DialogResult.OK Then frm.Close()
+                                                                Return True
+                                                            End Function)
+                Assert.Contains("master", Listed)
+                Dim Codes = Function(tn As String) New clsDataTable(modWRDB.Project, tn).SelectRecords("", "PCode, Station_ID").Select(Function(r) r.PCode & " " & r.StationID)
+                Assert.Equal({"DO S1", "DO S2"}, Codes("Calc035"))
+                Assert.Equal({"TEMP S1", "TEMP S2"}, Codes("CalcIn035"))
+                Assert.Contains(Seen, Function(s) s.Contains("have been moved"))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>File | Open Support Tables: a table description typed on the Tracking tab is written when the form closes (expert mode: without asking).</summary>
     <Fact>
     Public Sub WritesEditedTrackingRow()
