@@ -135,7 +135,8 @@ Partial Public Class frmMain
                 End If
                 WriteProgressOverall(i, Files.Length - 1, "Restoring " & TableName)
                 If Not Project.DB.TableExists(TableName) Then Project.CreateTable(TableType, TableName)
-                If Not Project.DB.ImportTable(TableName, Files(i), Project.GetTableTemplate(TableType), False, False) Then Exit For
+                Dim Append As Boolean = Action = frmArchiveRestore.enumResult.Append
+                If Not Project.DB.ImportTable(TableName, Files(i), Project.GetTableTemplate(TableType), Append, Append) Then Exit For
                 Project.UpdateTrackingRecord(TableName, Project.GetRecordCount(TableName, "", ""), True, Integer.MinValue)
                 frmJournal.AddJournalEntry(TableName, frmJournal.enumJournalEntry.Restore, Project.GetRecordCount(TableName, "", ""), "", ArchiveFile, "", Date.MinValue, True)
             Next
