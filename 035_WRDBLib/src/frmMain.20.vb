@@ -419,25 +419,35 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    ''' <summary>Copies the records selected in the active browser's grid (with headings) to the clipboard.</summary>
+    ''' <summary>
+    ''' Copies the records selected in the active browser's grid (all of them when none is) to the clipboard,
+    ''' tab-delimited under the names of the fields shown, as Paste reads them.
+    ''' </summary>
     Friend Sub EditCopy()
         If ActiveBrowser Is Nothing Then Return
         With ActiveBrowser.dgBrowser
-            If .GetCellCount(DataGridViewElementStates.Selected) = 0 Then .SelectAll()
-            .ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText
-            Dim content As DataObject = .GetClipboardContent
-            If content IsNot Nothing Then Clipboard.SetDataObject(content)
+            ' A row counts as selected when it or one of its cells is (Mono marks no cell of a selected row).
+            Dim IsSelected = Function(r As DataGridViewRow) r.Selected OrElse r.Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected)
+            Dim Rows As List(Of DataGridViewRow) = .Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+            If Rows.Any(IsSelected) Then Rows = Rows.Where(IsSelected).ToList
+            Dim Cols As List(Of DataGridViewColumn) = .Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList
+            Dim Lines As New List(Of String) From {String.Join(vbTab, Cols.Select(Function(c) c.DataPropertyName))}
+            Lines.AddRange(Rows.Select(Function(r) String.Join(vbTab, Cols.Select(Function(c) r.Cells(c.Index).FormattedValue))))
+            If Rows.Count > 0 Then Clipboard.SetText(String.Join(vbCrLf, Lines))
         End With
     End Sub
 
     ''' <summary>
-    ''' Imports the tab-delimited records on the clipboard (first line: field names) into the active table.
+    ''' Imports the tab-delimited records on the clipboard (first line: field names) into the active table;
+    ''' those without an owner become the user's, as the records that imports and calculations write are.
     ''' </summary>
     Friend Sub EditPaste()
         If ActiveBrowser Is Nothing OrElse Not Clipboard.ContainsText Then Return
         Dim FileName As String = Path.Combine(clsProject.TempPath, "Paste.txt")
         File.WriteAllText(FileName, Clipboard.GetText)
         EditImport(ActiveTableName, FileName)
+        Project.UpdateOwnerField(ActiveTableName)
+        ActiveBrowser.FillGrid()
     End Sub
 
     ''' <summary>Deletes all records of the active table (those of this user unless all owners are shown).</summary>

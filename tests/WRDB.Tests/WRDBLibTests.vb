@@ -648,6 +648,64 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>A shown browser of a new Working table, filled and made the active one.</summary>
+    Private Shared Function ShowNewWorkingTable(TableName As String) As frmBrowser
+        If modWRDB.Project.DB.TableExists(TableName) Then modWRDB.Project.DeleteTable(TableName)
+        Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, TableName))
+        Dim Browser As New frmBrowser(TableName, clsProject.enumTableTypes.Working, modWRDB.Project, TableName)
+        Browser.Show()
+        Browser.FillGrid()
+        ActiveBrowser = Browser
+        Return Browser
+    End Function
+
+    ''' <summary>Edit | Copy of two rows picked in a browser, then Edit | Paste into another Working table: exactly those rows land there.</summary>
+    <Fact>
+    Public Sub CopiesPickedRowsToAnotherTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                ShowNewWorkingTable("Copy035")
+                Dim dt As New clsDataTable(modWRDB.Project, "Copy035")
+                For Each r In {("S1", "DO", 8.0), ("S2", "DO", 7.0), ("S1", "TEMP", 20.0), ("S2", "TEMP", 22.0)}
+                    Assert.True(dt.InsertRecord(New clsDataRecord(r.Item1, #6/1/2020#, r.Item2, r.Item3)))
+                Next
+                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                With ActiveBrowser
+                    .FillGrid()
+                    .dgBrowser.ClearSelection()
+                    For Each i As Integer In {1, 2} : .dgBrowser.Rows(i).Selected = True : Next
+                End With
+                Dim Picked As List(Of String) = {1, 2}.Select(Function(i) ActiveBrowser.dgBrowser.Rows(i)).Select(Function(r) CStr(r.Cells("pcode").Value) & " " & CStr(r.Cells("station_id").Value)).ToList
+                f.EditCopy()
+                ShowNewWorkingTable("Paste035")
+                Assert.Empty(AnswerDialogs(AddressOf f.EditPaste, Function(d) False))
+                Assert.Equal(Picked, New clsDataTable(modWRDB.Project, "Paste035").SelectRecords("", "RecID").Select(Function(r) r.PCode & " " & r.StationID))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Records pasted without an owner are the user's: Edit | Delete All (this user's records) reaches them.</summary>
+    <Fact>
+    Public Sub DeletesAllPastedRecords()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                ShowNewWorkingTable("Paste035")
+                Clipboard.SetText(String.Join(vbCrLf, "Station_ID" & vbTab & "Date_Time" & vbTab & "PCode" & vbTab & "Result", "S1" & vbTab & "2020-06-01" & vbTab & "DO" & vbTab & "8", "S2" & vbTab & "2020-06-01" & vbTab & "DO" & vbTab & "7"))
+                Assert.Empty(AnswerDialogs(AddressOf f.EditPaste, Function(d) False))
+                Assert.Equal(2, modWRDB.Project.GetRecordCount("Paste035", clsApplicationSettings.UserName))
+                Dim Seen As List(Of String) = AnswerDialogs(AddressOf f.EditDelete, Function(d) False)
+                Assert.Contains(Seen, Function(s) s.StartsWith("All 2 records"))
+                Assert.Equal(0, modWRDB.Project.GetRecordCount("Paste035"))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>File | Open Support Tables: a table description typed on the Tracking tab is written when the form closes (expert mode: without asking).</summary>
     <Fact>
     Public Sub WritesEditedTrackingRow()
