@@ -247,8 +247,9 @@ Partial Public Class frmMain
             EnableMenus(False)
 
             ' The Finally block deletes whatever file path AppendedTable holds at exit, whether
-            ' the copy succeeded or failed (the database names the file it writes through AppendedTable).
-            If Not Project.DB.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
+            ' the copy succeeded or failed.
+            AppendedTable = IO.Path.Combine(clsProject.TempPath, "SaveToTable.txt")
+            If Not Project.ExportTable(clsProject.TempData, AppendedTable, String.Format("SELECT * FROM {0} WHERE Selected_By='{1}'", Project.FullTableName(enumTableTypes.Temporary), clsApplicationSettings.UserName.Replace("'", "''")), False) Then Return False
             If Not Project.ImportTable(LastTableName, AppendedTable, True, True) Then Return False
             ' The tracking record gets the table's new total row count after the append.
             Project.UpdateTrackingRecord(LastTableName, Project.DB.GetRecordCount(LastTableName), True, Integer.MinValue)
