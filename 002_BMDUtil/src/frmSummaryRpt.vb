@@ -315,7 +315,7 @@ Public Class frmSummaryRpt
                                 For t As Integer = 0 To Data(Loc).Count - 1
                                     ' The weight is read from the weighting variable chosen in
                                     ' cboFlow, for the same segment as the data.
-                                    Dim y As Double = .Conc(.VarIndex(cboFlow.Text), .SegmentIndex(Sta), t)
+                                    Dim y As Double = .Conc(.VarIndex(cboFlow.Text), .SegmentIndex(Sta), t + .TimeIndex(BMDUtilForm.dtStarting.Value))
                                     SumY += y
                                     SumXY += Data(Loc)(t) * y
 
@@ -333,7 +333,7 @@ Public Class frmSummaryRpt
                                 ' exception.
                                 Mean(Loc) = SumXY / SumY
                                 'geometric mean is the 10^(average of the sum of the log values)
-                                GeoMean(Loc) = 10.0 ^ (SumLogY / .NumTimes)
+                                GeoMean(Loc) = 10.0 ^ (SumLogY / Data(Loc).Count)
                                 ' The weighted geometric mean is 10^(sum(w*log10 x)/sum(w)). For x
                                 ' = 10 and 1000 with equal weights, the log average is 2, giving
                                 ' 100.

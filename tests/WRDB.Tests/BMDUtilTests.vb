@@ -126,19 +126,26 @@ Public Class BMDUtilTests
     End Sub
 
     <Fact>
-    Public Sub SummaryReportCountsTheSelectedTimesAndShowsTheirMedian()
-        ' Values 0 to 11, of which 00:00 to 10:00 are selected: 11 values, median 5.
-        Dim Report As String = Nothing
+    Public Sub SummaryReportCountsTheSelectedTimesAndShowsTheirMedianAndMeans()
+        ' Values 0 to 11, of which 02:00 to 10:00 are selected: 2 to 10, 9 values, median 6, geometric mean (10!)^(1/9) = 5.356;
+        ' weighted by themselves, sum(x*x)/sum(x) = 384/54 = 7.111.
+        Dim Report As String = Nothing, Weighted As String = Nothing
         WithFiles({WriteBmd2(0, 12)}, Nothing,
                   Sub(frm)
+                      CType(GISTests.Get_(frm, "dtStarting"), DateTimePicker).Value = #1/1/2020 2:00:00 AM#
                       CType(GISTests.Get_(frm, "dtEnding"), DateTimePicker).Value = #1/1/2020 10:00:00 AM#
                       CType(GISTests.Get_(frm, "mnuViewSummary"), ToolStripMenuItem).PerformClick()
                       Using rpt As frmSummaryRpt = Application.OpenForms.OfType(Of frmSummaryRpt).Single
+                          CType(GISTests.Get_(rpt, "chkGeoMeans"), CheckBox).Checked = True
                           Report = rpt.CreateReport("S1", "DO")
+                          CType(GISTests.Get_(rpt, "chkFlowWeighted"), CheckBox).Checked = True
+                          Weighted = rpt.CreateReport("S1", "DO")
                       End Using
                   End Sub)
-        Assert.Contains("<td align=""left"">Count:</td><td align=""left"">11</td>", Report)
-        Assert.Contains("<td align=""left"">Median:</td><td align=""left"">5.000</td>", Report)
+        Assert.Contains("<td align=""left"">Count:</td><td align=""left"">9</td>", Report)
+        Assert.Contains("<td align=""left"">Median:</td><td align=""left"">6.000</td>", Report)
+        Assert.Contains("<td align=""left"">GeoMean:</td><td align=""left"">5.356</td>", Report)
+        Assert.Contains("<td align=""left"">Wtd Mean:</td><td align=""left"">7.111</td>", Weighted)
     End Sub
 
 End Class
