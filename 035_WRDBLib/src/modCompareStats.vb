@@ -902,10 +902,11 @@ Module modCompareStats
                 Case enumConsolidate.StationID
                     sList = "'" & Replace(Station_ID, "'", "''") & "'"
                 Case enumConsolidate.BranchID
-                    Dim dr As DbDataReader = modWRDB.Project.DB.ExecuteReader(String.Format("SELECT DISTINCT Station_ID FROM {0} Stations WHERE Branch_ID='{1}'", modWRDB.Project.FullTableName(WRDB.Project.clsProject.enumTableTypes.Stations), 0), Station_ID)
+                    Dim dr As DbDataReader = modWRDB.Project.DB.ExecuteReader(String.Format("SELECT DISTINCT Station_ID FROM {0} Stations WHERE Branch_ID='{1}'", modWRDB.Project.FullTableName(WRDB.Project.clsProject.enumTableTypes.Stations), Replace(Station_ID, "'", "''")))
                     While dr IsNot Nothing AndAlso dr.Read
                         sList &= IIf(sList = "", "", ",") & "'" & Replace(TestNull(dr.GetValue(0), ""), "'", "''") & "'"
                     End While
+                    dr.Close()
 
                 Case Else
                     ' Every station is read and filtered here. HUC8 keeps stations whose HUC
@@ -920,6 +921,7 @@ Module modCompareStats
                             sList &= IIf(sList = "", "", ",") & "'" & Replace(TestNull(dr.GetValue(0), ""), "'", "''") & "'"
                         End If
                     End While
+                    dr.Close()
             End Select
             ' A CCode of "(All)" drops the CCode condition.
             Count = modWRDB.Project.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} Dta, {1} PCodes WHERE (Dta.PCode=PCodes.PCode OR Dta.PCode IS NULL) AND Station_ID IN ({2}) AND Dta.PCode='{3}' {4} AND Date_Time BETWEEN {5} AND {6}", modWRDB.Project.FullTableName(TableName), modWRDB.Project.FullTableName(WRDB.Project.clsProject.enumTableTypes.PCodes), sList, Replace(PCode, "'", "''"), IIf(CCode = "(All)", "", String.Format("AND CCode='{0}'", Replace(CCode, "'", "''"))), modWRDB.Project.DB.SQLDateTime(MinDate), modWRDB.Project.DB.SQLDateTime(MaxDate)))

@@ -153,6 +153,37 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Comparative Statistics consolidated by Branch ID and by 8-digit HUC: a branch's or a HUC's data are the records of all its stations.</summary>
+    <Fact>
+    Public Sub ComparesBranchesAndHUCsByTheRecordsOfTheirStations()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('CS1','CS2','CS3')")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID, HUC) VALUES ('CS1','UP','031300010101'), ('CS2','DOWN','031300020101'), ('CS3','UP','031300010202')")
+                If modWRDB.Project.DB.TableExists("CSB035") Then modWRDB.Project.DB.DropTable("CSB035")
+                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "CSB035"))
+                Dim dt As New clsDataTable(modWRDB.Project, "CSB035")
+                ' Branch UP (HUC 03130001): 3 records at CS1 and 3 at CS3; branch DOWN (HUC 03130002): 6 records at CS2.
+                Dim Up = {5.0, 7.0, 6.0, 8.0, 6.5, 7.5}, Down = {4.0, 4.5, 5.5, 3.5, 5.0, 4.2}
+                For i As Integer = 0 To 5
+                    Assert.True(dt.InsertRecord(New clsDataRecord(If(i < 3, "CS1", "CS3"), #6/1/2020#.AddDays(7 * i), "DO", Up(i))) AndAlso dt.InsertRecord(New clsDataRecord("CS2", #6/1/2020#.AddDays(7 * i), "DO", Down(i))))
+                Next
+                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                modCompareStats.app = New Microsoft.Office.Interop.Excel.Application With {.SheetsInNewWorkbook = 1}
+                Dim Cell = Function(r As Integer, c As Integer) modCompareStats.wkb.Worksheets("Summary Stats").Cells(r, c).Value
+                For Each k In {(modCompareStats.enumConsolidate.BranchID, "UP", "DOWN"), (modCompareStats.enumConsolidate.HUC8, "03130001", "03130002")}
+                    Assert.True(modCompareStats.PerformAnalysis("", True, k.Item1, "CSB035", k.Item2, "DO", "(All)", #6/1/2020#, #7/31/2020#, "CSB035", k.Item3, "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                    Assert.Equal({6.0, 6.0}, {Cell(11, 2), Cell(11, 3)})
+                    Assert.Equal(Up.Average(Function(x) Math.Log(x)), CDbl(Cell(14, 2)), 10)
+                    Assert.Equal(Down.Average(Function(x) Math.Log(x)), CDbl(Cell(14, 3)), 10)
+                Next
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>Output menu: the selected records exported to a tab-delimited file.</summary>
     <Fact>
     Public Sub ExportsSelectedRecordsToFile()
