@@ -120,63 +120,36 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Reports | Comparative Statistics: the statistics of two stations' DO records and the analysis of variance between them, written to the workbook's cells (records without an RCode, as the RCodes table is empty).</summary>
+    ''' <summary>
+    ''' Reports | Comparative Statistics: the statistics of two stations' DO records and the analysis of variance between them,
+    ''' written to the workbook's cells (records without an RCode, as the RCodes table is empty); consolidated by Branch ID
+    ''' and by 8-digit HUC, a branch's or a HUC's data are the records of all its stations.
+    ''' </summary>
     <Fact>
     Public Sub WritesComparativeStatistics()
         OnUIThread(Sub()
             OpenProject()
             Try
-                If modWRDB.Project.DB.TableExists("CS035") Then modWRDB.Project.DB.DropTable("CS035")
-                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "CS035"))
-                Dim dt As New clsDataTable(modWRDB.Project, "CS035")
-                Dim Up = {5.0, 7.0, 6.0, 8.0, 6.5, 7.5}, Down = {4.0, 4.5, 5.5, 3.5, 5.0, 4.2}
-                For i As Integer = 0 To 5
-                    Assert.True(dt.InsertRecord(New clsDataRecord("S1", #6/1/2020#.AddDays(7 * i), "DO", Up(i))) AndAlso dt.InsertRecord(New clsDataRecord("S2", #6/1/2020#.AddDays(7 * i), "DO", Down(i))))
-                Next
-                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
-                modCompareStats.app = New Microsoft.Office.Interop.Excel.Application With {.SheetsInNewWorkbook = 1}
-                Assert.True(modCompareStats.PerformAnalysis("", True, modCompareStats.enumConsolidate.StationID, "CS035", "S1", "DO", "(All)", #6/1/2020#, #7/31/2020#, "CS035", "S2", "DO", "(All)", #6/1/2020#, #7/31/2020#))
-                Dim Cell = Function(r As Integer, c As Integer) modCompareStats.wkb.Worksheets("Summary Stats").Cells(r, c).Value
-                Dim LogMean = Function(v As Double()) v.Average(Function(x) Math.Log(x))
-                ' Log-transformed statistics (table at A9): count, mean, the 25th percentile of the fitted normal, Student's t (4 degrees of freedom)
-                Assert.Equal({6.0, 6.0}, {Cell(11, 2), Cell(11, 3)})
-                Assert.Equal(LogMean(Up), CDbl(Cell(14, 2)), 10)
-                Assert.Equal(LogMean(Down), CDbl(Cell(14, 3)), 10)
-                Assert.Equal(LogMean(Up) - 0.67448975 * 0.16922945, CDbl(Cell(19, 2)), 6)
-                Assert.Equal(2.7764451, CDbl(Cell(23, 2)), 6)
-                ' Analysis of variance (table at F14): the probability that the means are the same
-                Assert.Equal(0.0017546, CDbl(Cell(19, 7)), 6)
-                Assert.Equal("PASS: MEANS ARE DIFFERENT", Cell(18, 8))
-            Finally
-                CloseWindows()
-            End Try
-        End Sub)
-    End Sub
-
-    ''' <summary>Comparative Statistics consolidated by Branch ID and by 8-digit HUC: a branch's or a HUC's data are the records of all its stations.</summary>
-    <Fact>
-    Public Sub ComparesBranchesAndHUCsByTheRecordsOfTheirStations()
-        OnUIThread(Sub()
-            OpenProject()
-            Try
                 modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('CS1','CS2','CS3')")
                 modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID, HUC) VALUES ('CS1','UP','031300010101'), ('CS2','DOWN','031300020101'), ('CS3','UP','031300010202')")
-                If modWRDB.Project.DB.TableExists("CSB035") Then modWRDB.Project.DB.DropTable("CSB035")
-                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "CSB035"))
-                Dim dt As New clsDataTable(modWRDB.Project, "CSB035")
-                ' Branch UP (HUC 03130001): 3 records at CS1 and 3 at CS3; branch DOWN (HUC 03130002): 6 records at CS2.
+                ' S1 and S2 hold the two series; so do branch UP (HUC 03130001: 3 records at CS1 and 3 at CS3) and branch DOWN (HUC 03130002: CS2).
                 Dim Up = {5.0, 7.0, 6.0, 8.0, 6.5, 7.5}, Down = {4.0, 4.5, 5.5, 3.5, 5.0, 4.2}
-                For i As Integer = 0 To 5
-                    Assert.True(dt.InsertRecord(New clsDataRecord(If(i < 3, "CS1", "CS3"), #6/1/2020#.AddDays(7 * i), "DO", Up(i))) AndAlso dt.InsertRecord(New clsDataRecord("CS2", #6/1/2020#.AddDays(7 * i), "DO", Down(i))))
-                Next
-                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                NewWorkingTable("CS035", Enumerable.Range(0, 6).SelectMany(Function(i) {New clsDataRecord("S1", #6/1/2020#.AddDays(7 * i), "DO", Up(i)), New clsDataRecord("S2", #6/1/2020#.AddDays(7 * i), "DO", Down(i)),
+                                                                                    New clsDataRecord(If(i < 3, "CS1", "CS3"), #6/1/2020#.AddDays(7 * i), "DO", Up(i)), New clsDataRecord("CS2", #6/1/2020#.AddDays(7 * i), "DO", Down(i))}))
                 modCompareStats.app = New Microsoft.Office.Interop.Excel.Application With {.SheetsInNewWorkbook = 1}
                 Dim Cell = Function(r As Integer, c As Integer) modCompareStats.wkb.Worksheets("Summary Stats").Cells(r, c).Value
-                For Each k In {(modCompareStats.enumConsolidate.BranchID, "UP", "DOWN"), (modCompareStats.enumConsolidate.HUC8, "03130001", "03130002")}
-                    Assert.True(modCompareStats.PerformAnalysis("", True, k.Item1, "CSB035", k.Item2, "DO", "(All)", #6/1/2020#, #7/31/2020#, "CSB035", k.Item3, "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                Dim LogMean = Function(v As Double()) v.Average(Function(x) Math.Log(x))
+                For Each k In {(modCompareStats.enumConsolidate.StationID, "S1", "S2"), (modCompareStats.enumConsolidate.BranchID, "UP", "DOWN"), (modCompareStats.enumConsolidate.HUC8, "03130001", "03130002")}
+                    Assert.True(modCompareStats.PerformAnalysis("", True, k.Item1, "CS035", k.Item2, "DO", "(All)", #6/1/2020#, #7/31/2020#, "CS035", k.Item3, "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                    ' Log-transformed statistics (table at A9): count, mean, the 25th percentile of the fitted normal, Student's t (4 degrees of freedom)
                     Assert.Equal({6.0, 6.0}, {Cell(11, 2), Cell(11, 3)})
-                    Assert.Equal(Up.Average(Function(x) Math.Log(x)), CDbl(Cell(14, 2)), 10)
-                    Assert.Equal(Down.Average(Function(x) Math.Log(x)), CDbl(Cell(14, 3)), 10)
+                    Assert.Equal(LogMean(Up), CDbl(Cell(14, 2)), 10)
+                    Assert.Equal(LogMean(Down), CDbl(Cell(14, 3)), 10)
+                    Assert.Equal(LogMean(Up) - 0.67448975 * 0.16922945, CDbl(Cell(19, 2)), 6)
+                    Assert.Equal(2.7764451, CDbl(Cell(23, 2)), 6)
+                    ' Analysis of variance (table at F14): the probability that the means are the same
+                    Assert.Equal(0.0017546, CDbl(Cell(19, 7)), 6)
+                    Assert.Equal("PASS: MEANS ARE DIFFERENT", Cell(18, 8))
                 Next
             Finally
                 CloseWindows()
@@ -200,26 +173,16 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Runs Job while a timer answers the windows it opens: a file dialog with FileName, any other window noted (its title) and closed.</summary>
-    Private Shared Function RunAnswering(Job As Action, Optional FileName As String = "") As List(Of String)
-        Dim Dialogs As New List(Of String)
-        Using Answer As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler Answer.Tick, Sub()
-                                        For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList
-                                            Dim dlg As FileDialog = w.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(x) x.GetValue(w)).OfType(Of FileDialog).FirstOrDefault
-                                            If dlg Is Nothing Then
-                                                Dialogs.Add(w.Text) : w.BeginInvoke(New Action(AddressOf w.Close))
-                                            Else
-                                                Dim Part = Function(Name As String) CType(GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg), Control)
-                                                Part("fileNameComboBox").Text = FileName
-                                                CType(Part("openSaveButton"), Button).PerformClick()
-                                            End If
-                                        Next
-                                    End Sub
-            Answer.Start()
-            Job()
-        End Using
-        Return Dialogs
+    ''' <summary>An answer for AnswerDialogs: a file dialog gets FileName and is accepted.</summary>
+    Private Shared Function AnswerFile(FileName As String) As Func(Of Form, Boolean)
+        Return Function(w)
+                   Dim dlg As FileDialog = w.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(x) x.GetValue(w)).OfType(Of FileDialog).FirstOrDefault
+                   If dlg Is Nothing Then Return False
+                   Dim Part = Function(Name As String) CType(GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dlg), Control)
+                   Part("fileNameComboBox").Text = FileName
+                   CType(Part("openSaveButton"), Button).PerformClick()
+                   Return True
+               End Function
     End Function
 
     ''' <summary>File | Save Data File of a Working table (no Selected_By column) as a BMD2 file, the format chosen in the save dialog: all its records.</summary>
@@ -228,17 +191,11 @@ Public Class WRDBLibTests
         OnUIThread(Sub()
             Dim f As frmMain = OpenProject()
             Try
-                If modWRDB.Project.DB.TableExists("Save035") Then modWRDB.Project.DB.DropTable("Save035")
-                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "Save035"))
-                Dim dt As New clsDataTable(modWRDB.Project, "Save035")
-                For Each r In {("S1", #6/1/2020#, 5.0), ("S2", #6/1/2020#, 6.0), ("S1", #6/2/2020#, 7.0)}
-                    Assert.True(dt.InsertRecord(New clsDataRecord(r.Item1, r.Item2, "DO", r.Item3)))
-                Next
-                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                NewWorkingTable("Save035", {New clsDataRecord("S1", #6/1/2020#, "DO", 5.0), New clsDataRecord("S2", #6/1/2020#, "DO", 6.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0)})
                 Dim FileName As String = Path.Combine(AppData, "Save035.bmd2")
                 ' The dialog's filter is the one chosen last; the menu passes the active table.
                 SaveSetting("WRDB6", "OutputExport", "FilterIndex", "7")
-                Assert.Empty(RunAnswering(Sub() f.OutputExport("Save035", True), FileName))
+                Assert.Empty(AnswerDialogs(Sub() f.OutputExport("Save035", True), AnswerFile(FileName)))
                 Dim Saved As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(FileName)
                 Assert.Equal({"S1", "S2"}, Saved.StationIDs.OrderBy(Function(s) s))
                 Assert.Equal({5.0, 7.0}, Saved.GetDataTable("S1", "DO").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
@@ -258,7 +215,7 @@ Public Class WRDBLibTests
                 Using frm As New frmImportSB19
                     frm.Show()
                     frm.txtProgram.Text = AppDomain.CurrentDomain.BaseDirectory
-                    Assert.Empty(RunAnswering(AddressOf frm.btnConfigure.PerformClick))
+                    Assert.Empty(AnswerDialogs(AddressOf frm.btnConfigure.PerformClick, Function(d) False))
                 End Using
             Finally
                 CloseWindows()
@@ -322,16 +279,20 @@ Public Class WRDBLibTests
         End With
     End Sub
 
+    ''' <summary>A new Working table (dropped first if it is there) holding Records.</summary>
+    Private Shared Sub NewWorkingTable(TableName As String, Records As IEnumerable(Of clsDataRecord))
+        If modWRDB.Project.DB.TableExists(TableName) Then modWRDB.Project.DB.DropTable(TableName)
+        Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, TableName))
+        Dim dt As New clsDataTable(modWRDB.Project, TableName)
+        For Each r As clsDataRecord In Records : Assert.True(dt.InsertRecord(r)) : Next
+        dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+    End Sub
+
     ''' <summary>A new Working table holding Records (the table Calc035 stays empty for the results), made the active table, with all its records selected.</summary>
     Private Shared Sub SelectFromWorkingTable(f As frmMain, Records As IEnumerable(Of clsDataRecord))
         AddCalcCodes()
-        For Each tn As String In {"CalcIn035", "Calc035"}
-            If modWRDB.Project.DB.TableExists(tn) Then modWRDB.Project.DB.DropTable(tn)
-            Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, tn))
-        Next
-        Dim dt As New clsDataTable(modWRDB.Project, "CalcIn035")
-        For Each r As clsDataRecord In Records : Assert.True(dt.InsertRecord(r)) : Next
-        dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+        NewWorkingTable("Calc035", {})
+        NewWorkingTable("CalcIn035", Records)
         ActiveBrowser = New frmBrowser("CalcIn035", clsProject.enumTableTypes.Working, modWRDB.Project, "CalcIn035")
         Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, ""), clsWRDB.enumSelectOption.SelectActiveCreate))
     End Sub
@@ -500,11 +461,7 @@ Public Class WRDBLibTests
             Dim f As frmMain = OpenProject()
             Try
                 Dim db As clsDB = modWRDB.Project.DB
-                If db.TableExists("Arc035") Then db.DropTable("Arc035")
-                Assert.True(modWRDB.Project.CreateTable(clsProject.enumTableTypes.Working, "Arc035"))
-                Dim dt As New clsDataTable(modWRDB.Project, "Arc035")
-                Assert.True(dt.InsertRecord(New clsDataRecord("S1", #7/1/2020#, "DO", 9.5)) AndAlso dt.InsertRecord(New clsDataRecord("S2", #7/2/2020#, "TEMP", 24.0)))
-                dt.Close(clsDataTable.enumEndTransaction.Commit, True)
+                NewWorkingTable("Arc035", {New clsDataRecord("S1", #7/1/2020#, "DO", 9.5), New clsDataRecord("S2", #7/2/2020#, "TEMP", 24.0)})
                 Dim Zip As String = Path.Combine(AppData, "Test035 Backup.zip")
                 Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Project, Zip))
                 db.DropTable("Arc035")
