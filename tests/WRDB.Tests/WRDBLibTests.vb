@@ -694,6 +694,33 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Select | Select From All Tables over two Working tables that both number their records from 1: every row of both is selected, by each of two users who see all records.</summary>
+    <Fact>
+    Public Sub SelectsOverlappingRecordsOfAllTablesForTwoUsers()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim User As String = clsApplicationSettings.UserName
+            Try
+                NewWorkingTable("All1035", {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S2", #6/1/2020#, "DO", 7.0)})
+                NewWorkingTable("All2035", {New clsDataRecord("S1", #6/2/2020#, "DO", 9.0), New clsDataRecord("S2", #6/2/2020#, "DO", 6.0), New clsDataRecord("S3", #6/2/2020#, "DO", 5.0)})
+                For Each tn As String In {"All1035", "All2035"}
+                    ActiveBrowser = New frmBrowser(tn, clsProject.enumTableTypes.Working, modWRDB.Project, tn) With {.ShowAllOwnerRecords = True}
+                    ActiveBrowser.Show()
+                Next
+                For Each u As String In {"AAA", "BBB"}
+                    clsApplicationSettings.UserName = u
+                    Assert.Empty(AnswerDialogs(AddressOf f.SelectAllTables, Function(d) False))
+                    Assert.Equal(5, SelectedCount())
+                Next
+                clsApplicationSettings.UserName = "AAA"
+                Assert.Equal(5, SelectedCount())
+            Finally
+                clsApplicationSettings.UserName = User
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>File | Open Support Tables: a table description typed on the Tracking tab is written when the form closes (expert mode: without asking).</summary>
     <Fact>
     Public Sub WritesEditedTrackingRow()
