@@ -518,7 +518,7 @@ Public Class clsExternalData
                                                 ' Wide layout. Every column in PCodes is a
                                                 ' parameter, apart from WRDB fields and
                                                 ' "Distance..." columns.
-                                                Case Not IsLongLayout AndAlso Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.OleDB, clsData.enumDataType.Text, clsData.enumDataType.Text)
+                                                Case Not IsLongLayout AndAlso Not IsTxtFile AndAlso ItemIn(DataType, clsData.enumDataType.Dat_Winter_2015, clsData.enumDataType.OleDB, clsData.enumDataType.Text, clsData.enumDataType.BMD, clsData.enumDataType.BMD2)
                                                     For Each wqPCode As String In ActiveDataSource.PCodes
                                                         ' Read for each parameter: the csv trim below must not change the station the next parameter is tested with.
                                                         Dim wqStation As String = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(0))
@@ -543,6 +543,9 @@ Public Class clsExternalData
                                                                 ' "DO (mg/L)" gives "DO".
                                                                 Dim ParamCode As String = Left(wqPCode.ToUpper.Split(CChar(IIf(ActiveDataSource.DataType = clsData.enumDataType.Dat_Winter_2015 Or ActiveDataSource.DataType = clsData.enumDataType.OleDB, "(", " ")))(0), 10).Trim.ToUpper
                                                                 Dim wqResult As Object = GetItem(ActiveDataSource, wqPCode)
+                                                                ' Save Data File fills a BMD2 slot it has no value for with -999: in a BMD or BMD2
+                                                                ' file such a missing value (below -900, as clsDataDSS.Read skips them) makes no record.
+                                                                If ItemIn(DataType, clsData.enumDataType.BMD, clsData.enumDataType.BMD2) AndAlso Val(wqResult) <= -900 Then Continue For
                                                                 If IsDate(wqDate) AndAlso wqDate >= TableMapping.MinDate AndAlso wqDate <= TableMapping.MaxDate Then
                                                                     NewTable.InsertRecordFast(New clsDataRecord(wqStation, wqDate, ParamCode, wqResult, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
                                                                 Else

@@ -106,6 +106,29 @@ Public Class ExternalTests
         Assert.Equal({"RIV01 DO 4.5", "RIV01 TEMP 20", "RIV02 DO 5", "RIV02 TEMP "}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, r.Result)))
     End Sub
 
+    ''' <summary>File | Open Data File on a BMD2 file as Save Data File writes it (a column per variable, -999 where a station has no value): each value under its station, date and PCode, and no record for the empty slot.</summary>
+    <Fact>
+    Public Sub GetDataReadsBmd2FileByVariable()
+        Dim p As clsProject = OpenProject()
+        Dim File As String = Path.Combine(Path.GetTempPath, "wrdb030.bmd2")
+        Dim b As New BMD2Net.clsBMD2(File, 2, 2, 2, #6/1/2020#, BMD2Net.clsBMD2.enumOptimization.OnClose)
+        b.SegmentName(0) = "S1" : b.SegmentName(1) = "S2"
+        b.VariableName(0) = "DO" : b.VariableName(1) = "TEMP"
+        b.BeginFrames()
+        ' Values by (variable, station).
+        b.SetNextFrame(#6/1/2020#, New Single(,) {{4.5, 6}, {20, -999}})
+        b.SetNextFrame(#6/2/2020#, New Single(,) {{5, 7}, {21, 22}})
+        b.EndFrames() : b.Close()
+        clsConnections.TableMappingInfo("DataFiles", "wrdb030.bmd2") = New clsTableMapping("wrdb030.bmd2", "wrdb030.bmd2", False, New ArrayList({"Station_ID", "(None)", "Date_Time"}),
+            New ArrayList({"S1", "S2"}), New ArrayList, New ArrayList({"DO", "TEMP"}), New ArrayList, Date.MinValue, Date.MaxValue)
+        Using Source As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(File)
+            Assert.True(New clsExternalData(p, Source, False) With {.TableConnectionName = "wrdb030.bmd2"}.GetData(Nothing, ""))
+        End Using
+        Dim Records As List(Of clsDataRecord) = New clsDataTable(p, clsProject.ExtData).SelectRecords("", "Station_ID, PCode, Date_Time")
+        Assert.Equal({"S1 DO 4.5 6/1", "S1 DO 5 6/2", "S1 TEMP 20 6/1", "S1 TEMP 21 6/2", "S2 DO 6 6/1", "S2 DO 7 6/2", "S2 TEMP 22 6/2"},
+                     Records.Select(Function(r) String.Format("{0} {1} {2} {3:M/d}", r.StationID, r.PCode, r.Result, r.DateTime)))
+    End Sub
+
     ''' <summary>File | Open Data File on a text file of one result a row (columns for station, date, PCode and result): the selected station's selected PCodes.</summary>
     <Fact>
     Public Sub GetDataReadsLongDataFileRowByRow()
