@@ -163,6 +163,8 @@ Partial Public Class frmMain
             ' recorded when QuerySuccessful is False.
             If QuerySuccessful Then
                 Dim intRecordCount As Integer = -1
+                ' The table the selection was made from: SelectDisplay below makes the selected records' browser the active one.
+                Dim intTotalRecords As Integer = ActiveTotalRecords()
                 Dim strTableName As String = "(Unknown)"
                 Dim SQLParser As New clsSQLParser(SelectString)
                 If SQLParser.ParseSelect(0) Then strTableName = Project.DB.DB_TableName(SQLParser.Table)
@@ -231,17 +233,17 @@ Partial Public Class frmMain
                 If MainWRDB.ExpertMode Or IsMWForm Or IsViewForm Or SuppressConfirmation Or InfoMsgShown Then
                     If intRecordCount = -1 Then
                         WriteStatus(String.Format("The query successfully completed in {0:N2} seconds.", Sw.ElapsedMilliseconds / 1000), MessageSnoozeMinutes)
-                    ElseIf (IsViewForm OrElse ActiveTotalRecords() = -1) Or intRecordCount > ActiveTotalRecords() Then
+                    ElseIf (IsViewForm OrElse intTotalRecords = -1) Or intRecordCount > intTotalRecords Then
                         WriteStatus(String.Format("The query selected {0:N0} records in {1:N2} seconds.", intRecordCount, Sw.ElapsedMilliseconds / 1000), MessageSnoozeMinutes)
                     Else
                         ' Max(..., 1) keeps a zero total from dividing by zero. Example: 2,500 of
                         ' 10,000 records shows "(25%)".
-                        WriteStatus(String.Format("The query selected {0:N0} of {1:N0} records ({2:0}%) in {3:N2} seconds.", intRecordCount, ActiveTotalRecords(), intRecordCount * 100.0 / Max(ActiveTotalRecords(), 1), Sw.ElapsedMilliseconds / 1000), MessageSnoozeMinutes)
+                        WriteStatus(String.Format("The query selected {0:N0} of {1:N0} records ({2:0}%) in {3:N2} seconds.", intRecordCount, intTotalRecords, intRecordCount * 100.0 / Max(intTotalRecords, 1), Sw.ElapsedMilliseconds / 1000), MessageSnoozeMinutes)
                     End If
                 Else
                     Dim strWarning As String
                     strWarning = "\n\nThe selected records are displayed in the 'Selected Records' form. Now you can perform additional actions on the selected records, like:\n\n" & "\t\b perform calculations\n" & "\t\b prepare summary and detail reports\n" & "\t\b display graphs in a variety of formats\n" & "\t\b show thematic GIS maps\n" & "\t\b export the selected data to a file\n\n" & "These data stay selected, allowing you to perform multiple actions, until you open a different Working or Master table or quit WRDB.\n\n" & "This message will not be repeated this session; hereafter, look on the status bar to see the number of records selected."
-                    If (ActiveTotalRecords() = -1) Or SelectString.ToUpper.Contains(" UNION ") Then
+                    If (intTotalRecords = -1) Or SelectString.ToUpper.Contains(" UNION ") Then
                         ' The count is written with its trailing space, or left out entirely when
                         ' it is -1, so the sentence reads either "the 1,234 records" or "the
                         ' records".
@@ -252,7 +254,7 @@ Partial Public Class frmMain
                         ' The count is passed already formatted as text; {1} is the total and {2}
                         ' the percentage, in that order among the arguments although the sentence
                         ' shows the percentage first.
-                        frmInfoMsg.ShowInfoMsg("WRDB Query", StringFormat("WRDB selected the {0:N0} records that matched your selection criteria, which is {2:0}% of the {1:N0} records in the currently selected table.{3}", intRecordCount.ToString("N0"), ActiveTotalRecords(), intRecordCount * 100.0 / ActiveTotalRecords(), strWarning))
+                        frmInfoMsg.ShowInfoMsg("WRDB Query", StringFormat("WRDB selected the {0:N0} records that matched your selection criteria, which is {2:0}% of the {1:N0} records in the currently selected table.{3}", intRecordCount.ToString("N0"), intTotalRecords, intRecordCount * 100.0 / intTotalRecords, strWarning))
                     End If
                     InfoMsgShown = True
                 End If

@@ -37,22 +37,23 @@ Partial Public Class frmMain
             ' These guards run only when IsViewForm is False and match on the name prefix.
             ' Renaming an item away from mnuEdit, mnuSelect or mnuOutput drops it from the check,
             ' and mnuExport, mnuRpt, mnuGraph and mnuCalc items are never checked here.
+            ' Without an MDI area (in the MapWindow host) these menus are hidden and the browsers carry them.
             If IsViewForm = False Then
 
                 If mnuName.StartsWith("mnuEdit") Then
-                    If Not (mnuEdit.Enabled And mnuEdit.Visible) Then
+                    If Not (mnuEdit.Enabled And (mnuEdit.Visible Or Not IsMdiContainer)) Then
                         'user somehow clicked on disabled edit menu
                         Exit Sub
                     End If
                 End If
                 If mnuName.StartsWith("mnuSelect") Then
-                    If Not (mnuSelect.Enabled And mnuSelect.Visible) Then
+                    If Not (mnuSelect.Enabled And (mnuSelect.Visible Or Not IsMdiContainer)) Then
                         'user somehow clicked on disabled select menu
                         Exit Sub
                     End If
                 End If
                 If mnuName.StartsWith("mnuOutput") Then
-                    If Not (mnuOutput.Enabled And mnuOutput.Visible) Then
+                    If Not (mnuOutput.Enabled And (mnuOutput.Visible Or Not IsMdiContainer)) Then
                         'user somehow clicked on disabled output menu
                         Exit Sub
                     End If

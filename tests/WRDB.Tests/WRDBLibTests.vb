@@ -744,4 +744,45 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>A selection of part of a table is reported against that table's count, not against the selected records' browser it opens.</summary>
+    <Fact>
+    Public Sub ReportsSelectionAgainstItsTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                ' WRDB.exe's main window, started (registered), holds the selected records' browser that the selection opens.
+                clsApplicationSettings.SetKey(modSettings.enumKey.RegSoftware, CStr(True))
+                f.Show()
+                Application.DoEvents()
+                MainWRDB.ExpertMode = False
+                ActiveBrowser.Show()
+                ActiveBrowser.FillGrid()
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                Assert.StartsWith("The query selected 2 of 5 records (40%)", f.StatusBarPanelText.Text)
+            Finally
+                f.Dispose()
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>In the MapWindow host the main window has no MDI area and hides its Edit, Select and Output menus: the browser's own Select | Use All Data selects its table.</summary>
+    <Fact>
+    Public Sub RunsBrowserMenuWithoutMdiArea()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                f.IsMdiContainer = False ' as clsWRDB.ShowMainFormMW leaves it
+                modWRDB.Project.DeleteRecordsSelectedByUser(clsProject.TempData)
+                ActiveBrowser.Show()
+                ActiveBrowser.FillGrid()
+                f.EnableBrowserMenus()
+                ActiveBrowser.mnuSelectAll.PerformClick()
+                Assert.Equal(5, SelectedCount())
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
 End Class
