@@ -179,15 +179,16 @@ Partial Public Class frmDownload
                 ' Walk backwards so that RemoveAt(i) only shifts indices already visited. Each
                 ' record is compared with every earlier one, and a later exact duplicate is
                 ' dropped in favour of the first. For example, if records 0 and 2 match on all
-                ' five fields, record 2 is removed and 0 and 1 stay. The cost is quadratic in the
-                ' record count.
+                ' five fields, record 2 is removed and 0 and 1 stay. Two empty (DBNull) results or
+                ' RCodes count as equal, so same-day non-detects are dropped too. The cost is
+                ' quadratic in the record count.
                 For i As Integer = .lstData.Count - 1 To 1 Step -1
                     For j As Integer = 0 To i - 1
                         If .lstData(i).StationID = .lstData(j).StationID AndAlso
                                 .lstData(i).PCode = .lstData(j).PCode AndAlso
                                 .lstData(i).DateTime = .lstData(j).DateTime AndAlso
-                                .lstData(i).RCode = .lstData(j).RCode AndAlso
-                                .lstData(i).Result = .lstData(j).Result Then
+                                Object.Equals(.lstData(i).RCode, .lstData(j).RCode) AndAlso
+                                Object.Equals(.lstData(i).Result, .lstData(j).Result) Then
                             .lstData.RemoveAt(i)
                             ' Index i now points past the removed record, so stop comparing it.
                             Exit For

@@ -31,7 +31,7 @@ Public Module modDownload
 
     ''' <summary>
     ''' Imports the files of the last download: the stations, agencies, PCodes and valid values the project lacks go to
-    ''' its support tables (those it has are kept as they are), then the data are added to the table.
+    ''' its support tables (those it has are kept as they are), then the data are added to the table as the user's records.
     ''' </summary>
     ''' <returns>The number of records added to the table.</returns>
     Public Function ImportDownloadFiles(ByVal Project As clsProject, ByVal TableName As String) As Integer
@@ -45,6 +45,7 @@ Public Module modDownload
         If Not Project.ImportTable(TableName, IO.Path.Combine(clsProject.TempPath, "Data.txt"), True, False) Then
             Throw New ApplicationException(String.Format("Unable to import the downloaded data into the {0} table.", TableName))
         End If
+        Project.UpdateOwnerField(TableName)
         Return Project.GetRecordCount(TableName) - Before
     End Function
 

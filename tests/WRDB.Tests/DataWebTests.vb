@@ -57,9 +57,9 @@ Public Class DataWebTests
         Dim p = Download(clsWebProvider.enumProviderType.NwisQW)
         Assert.Equal({"USGS-02336000", "USGS-02336300"}, p.dictStations.Keys)
         Assert.Equal("USGS Georgia Water Science Center", p.dictAgencies("USGS-GA").AgencyName)
-        'the second station has no results (the service answers 404)
+        'the second station has no results (the service answers 404); the non-detect has a same-day replicate
         Assert.Equal({"USGS-02336000|2020-06-01 00:00|Phosphorus;Total;mg/l as P|0.05|",
-                      "USGS-02336000|2020-06-01 00:00|Ammonia;Dissolved;||<",
+                      "USGS-02336000|2020-06-01 00:00|Ammonia;Dissolved;||<", "USGS-02336000|2020-06-01 00:00|Ammonia;Dissolved;||<",
                       "USGS-02336000|2020-07-01 00:00|Temperature, water;;deg C|24.5|"}, Rows(p))
     End Sub
 
@@ -112,7 +112,8 @@ Public Class DataWebTests
 
     ''' <summary>
     ''' The download form, opened by the import: NWIS water-quality stations of an area drawn on the map, first with no
-    ''' station checked (the program says no data were found), then all of them, mapped to project codes and imported.
+    ''' station checked (the program says no data were found), then all of them, mapped to project codes and imported
+    ''' (the same-day non-detect replicate once) as the user's records.
     ''' </summary>
     <Fact>
     Public Sub DownloadFormImportsIntoPostgreSQLProject()
@@ -175,6 +176,7 @@ Public Class DataWebTests
             End While
             Assert.Equal({"USGS-02336000|P1|0.05|", "USGS-02336000|P2||<", "USGS-02336000|P3|24.5|"}, l)
         End Using
+        Assert.Equal(3, p.GetRecordCount("Master", clsApplicationSettings.UserName))
         Assert.Equal("CHATTAHOOCHEE RIVER AT ATLANTA, GA", db.ExecuteScalar("SELECT Station_Name FROM Stations WHERE Station_ID='USGS-02336000'"))
         Assert.Equal("Phosphorus;Total;mg/l as P", db.ExecuteScalar("SELECT Anal_Name FROM PCodes WHERE PCode='P1'"))
         Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM Agencies WHERE Agency='USGS-GA'")))
