@@ -432,6 +432,7 @@ Partial Public Class frmMain
 
     'Clear the overall Progress messages written by WriteProgressOverall, but leave intermediate updates from calls to WriteProgress intact
     Friend Sub ProgressCompleteOverall()
+        If InvokeRequired Then Invoke(New Action(AddressOf ProgressCompleteOverall)) : Return
         If IsMWForm = False Then
             ProgressBarOverall.Visible = False
             ProgressBar.Visible = False
@@ -445,6 +446,7 @@ Partial Public Class frmMain
     End Sub
 
     Friend Sub WriteProgressOverall(ByVal Value As Long, ByVal MaxValue As Long, ByVal StatusText As String)
+        If InvokeRequired Then Invoke(New Action(Sub() WriteProgressOverall(Value, MaxValue, StatusText))) : Return
         If IsMWForm = False Then
             With ProgressBarOverall
                 .Maximum = CInt(MaxValue)

@@ -162,6 +162,8 @@ Partial Public Class frmMain
     ''' False once the user has asked to cancel.
     ''' </summary>
     Friend Function WriteProgress(ByVal Value As Long, ByVal MaxValue As Long, ByVal StatusText As String, Optional ByVal ProgressBarStyle As ProgressBarStyle = ProgressBarStyle.Blocks, Optional ByVal CanCancel As Boolean = False) As Boolean
+        ' Background loads (support tables, browsers) report from their worker thread; the status bar is set on this window's thread.
+        If InvokeRequired Then Return CBool(Invoke(New Func(Of Boolean)(Function() WriteProgress(Value, MaxValue, StatusText, ProgressBarStyle, CanCancel))))
         If MaxValue > 0 AndAlso Value >= MaxValue Then
             Application.UseWaitCursor = False
             ProgressBar.Visible = False

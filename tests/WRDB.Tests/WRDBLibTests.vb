@@ -785,4 +785,31 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>A browser's background fill (which makes control access from another thread throw) and File > Open Support Tables report their progress to the main window from their worker threads: both load with no warning.</summary>
+    <Fact>
+    Public Sub LoadsInBackgroundWithProgressOnMainWindow()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            AddHandler modWRDB.Project.Progress, AddressOf f.Project_Progress
+            Try
+                Dim Window As IntPtr = f.Handle ' the main window has its handle, as when shown
+                Dim Browser As New frmBrowser("Master", clsProject.enumTableTypes.Master, modWRDB.Project, "Master")
+                Assert.Empty(AnswerDialogs(Sub()
+                                               Browser.Show()
+                                               Browser.FillGridInBackground()
+                                               Dim Loading As Stopwatch = Stopwatch.StartNew
+                                               Do While Browser.dgBrowser.DataSource Is Nothing AndAlso Loading.ElapsedMilliseconds < 20000 : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+                                               Dim Support As New frmSupport
+                                               Support.Show()
+                                               Do While Support.UseWaitCursor AndAlso Loading.ElapsedMilliseconds < 40000 : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+                                           End Sub, Function(d) False))
+                Assert.Equal(5, CType(Browser.dgBrowser.DataSource, DataTable).Rows.Count)
+                Assert.Equal(Of Integer?)(modWRDB.Project.GetRecordCount("PCodes", "", ""), modWRDB.Project.DataSet.Tables(modWRDB.Project.TableName(clsProject.enumTableTypes.PCodes))?.Rows.Count)
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = False
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
 End Class
