@@ -361,9 +361,10 @@ Public Class frmRanges
 
         ' AndAlso the Dates
         If (dtStart.Value <> dtStart.MinDate) Or (dtEnd.Value <> dtEnd.MaxDate) Then
-            ' The end date is widened to the last minute of its day. Example: an end of 2020-03-05
-            ' 00:00 becomes 2020-03-05 23:59, which matches the "End at 23:59" label.
-            S &= IIf(S = "", "", " AND ") & String.Format("Dta.Date_Time BETWEEN {0} and {1}", ActiveProject.DB.SQLDateTime(dtStart.Value), ActiveProject.DB.SQLDateTime(dtEnd.Value.AddDays(1).AddMinutes(-1)))
+            ' The range runs from 0:00 of the start's day to the last minute of the end's day, whatever
+            ' time of day the pickers hold. Example: an end of 2020-03-05 17:02 becomes 2020-03-05
+            ' 23:59, which matches the "Start at 0:00" and "End at 23:59" labels.
+            S &= IIf(S = "", "", " AND ") & String.Format("Dta.Date_Time BETWEEN {0} and {1}", ActiveProject.DB.SQLDateTime(dtStart.Value.Date), ActiveProject.DB.SQLDateTime(dtEnd.Value.Date.AddDays(1).AddMinutes(-1)))
         End If
 
         ' insure that WHERE goes first

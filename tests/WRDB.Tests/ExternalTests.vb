@@ -15,6 +15,7 @@ Public Class ExternalTests
 
     Private Shared Function CreateExternalTable() As clsDB
         clsApplicationSettings.SetTempAppDataPath(Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString))
+        StoreInitials()
         Dim Host As String = If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1")
         Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, Host, "wrdb030", "postgres", "postgres")
         Try : db.CreateDatabase("wrdb030") : Catch ex As ApplicationException : End Try

@@ -46,9 +46,10 @@ Public Class WRDBLibTests
         Return True
     End Function
 
-    ''' <summary>The program as its start leaves it (expert mode: no confirmations), with the project opened by SetProject and the Master table's browser active.</summary>
+    ''' <summary>The program as its start leaves it (expert mode: no confirmations; the user's initials stored), with the project opened by SetProject and the Master table's browser active.</summary>
     Private Shared Function OpenProject() As frmMain
         clsApplicationSettings.SetTempAppDataPath(AppData)
+        StoreInitials()
         Assert.True(Created.Value)
         clsConnections.ResetProjectList()
         MainWRDB = CType(FormatterServices.GetUninitializedObject(GetType(clsWRDB)), clsWRDB)
@@ -102,6 +103,26 @@ Public Class WRDBLibTests
             Assert.Equal(1, SelectedCount())
             Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveAppend, "WHERE Dta.Station_ID='S1' AND Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveAppend))
             Assert.Equal(3, SelectedCount())
+        End Sub)
+    End Sub
+
+    ''' <summary>Select | Select Data Ranges: the date range is the whole of the pickers' days, whatever time of day they hold.</summary>
+    <Fact>
+    Public Sub SelectsDataRangesByWholeDays()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Using Ranges As New frmRanges With {.FullTableName = ActiveBrowser.FullTableName}
+                    Ranges.Show()
+                    Application.DoEvents()
+                    Ranges.dtStart.Value = #6/1/2020 5:02:00 PM#
+                    Ranges.dtEnd.Value = #6/1/2020 5:02:00 PM#
+                    Assert.True(f.SelectData(Ranges.BuildSQL(), clsWRDB.enumSelectOption.SelectActiveCreate))
+                End Using
+                Assert.Equal(4, SelectedCount())
+            Finally
+                CloseWindows()
+            End Try
         End Sub)
     End Sub
 
