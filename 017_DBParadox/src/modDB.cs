@@ -118,7 +118,7 @@ namespace DBParadox
             // Every companion file sharing the table's base name (index, memo and other
             // extensions) is renamed with it, so the table stays together as a set.
             foreach (string sFile in DBParadox.My.MyProject.Computer.FileSystem.GetFiles(DataSource, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, RemoveBrackets(OldName) + ".*"))
-                DBParadox.My.MyProject.Computer.FileSystem.RenameFile(sFile, System.IO.Path.GetFileName(sFile.Replace(RemoveBrackets(OldName), RemoveBrackets(NewName))));
+                DBParadox.My.MyProject.Computer.FileSystem.RenameFile(sFile, RemoveBrackets(NewName) + System.IO.Path.GetFileName(sFile).Substring(RemoveBrackets(OldName).Length));
 
 			return true;
 		}
