@@ -128,9 +128,10 @@ namespace VBD4EM
          {
              string m = wE.Message;
              // Only a "Server Unavailable" error is turned into a message. Any other WebException
-             // is swallowed, and the method then returns null.
+             // is rethrown.
              if (m.Contains("Server Unavailable"))
                  throw new Exception("The NCDC server is unavailable. Please wait at least 30 seconds between download attempts.");
+             throw;
          }
             return stationList;
         }

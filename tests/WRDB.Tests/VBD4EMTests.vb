@@ -16,6 +16,8 @@ Public Class VBD4EMTests
             Assert.Equal(-84.0, stations(0).Longitude)
             Assert.StartsWith("/rest/services/sites/coop/stateAbbrev/GA/", srv.Requests.Single)
         End Using
+        ' With the server gone, the network fault reaches the caller.
+        Assert.Throws(Of Net.WebException)(Function() New D4EMData(-84.5, 33.0, -83.5, 34.0, "tk").NCDCStations())
     End Sub
 
 End Class
