@@ -279,10 +279,11 @@ namespace HydroAnalyzer
 
 
 
-            // "2000s" keeps the whole table, and filterTable then shares the same instance as dt.
+            // "2000s", or no checked time node, keeps the whole table, and filterTable then shares
+            // the same instance as dt.
             // Any other value is treated as a YearID number: Clone copies only the schema, and
             // ImportRow copies the matching rows into it.
-            if (queryTime == "2000s")
+            if (queryTime == "2000s" || string.IsNullOrEmpty(queryTime))
             {
                 filterTable = dt;
             }
@@ -395,6 +396,7 @@ namespace HydroAnalyzer
                         tongtu = tongtu + a;
                     }
                     Coordinate coo = GetCentroid(resultDt.Columns[i].ColumnName.ToString());
+                    if (coo == null) continue;
                     // The area of a pie grows with the area's total. The product and the division
                     // are int arithmetic done before the square root. With a map 519 pixels high
                     // and a total of 10000, that gives 519 * 10000 / 5000 = 1038, whose square
@@ -631,7 +633,7 @@ namespace HydroAnalyzer
                     sweepdegree = 360 - startdegree;
                 else
                 {
-                    sweepdegree = 360 * alWeight[i] / total;
+                    sweepdegree = total == 0 ? 0 : 360 * alWeight[i] / total;
                 }
                 e.Graphics.FillPie(solidBrush, center.X - btp[i], center.Y - btp[i], 2 * radius, 2 * radius, startdegree, sweepdegree);
                 e.Graphics.DrawPie(pen, center.X - btp[i], center.Y - btp[i], 2 * radius, 2 * radius, startdegree, sweepdegree);
