@@ -390,10 +390,10 @@ namespace HydroAnalyzer
                         Convert.ToInt32(Convert.ToDouble(resultDt.Rows[3][i].ToString())),
                         Convert.ToInt32(Convert.ToDouble(resultDt.Rows[4][i].ToString())) };
 
-                    int tongtu = 0;
+                    int total = 0;
                     foreach (int a in alWeight)
                     {
-                        tongtu = tongtu + a;
+                        total = total + a;
                     }
                     Coordinate coo = GetCentroid(resultDt.Columns[i].ColumnName.ToString());
                     if (coo == null) continue;
@@ -402,7 +402,7 @@ namespace HydroAnalyzer
                     // and a total of 10000, that gives 519 * 10000 / 5000 = 1038, whose square
                     // root is about 32.2, so the radius is 32. Any product under 5000 gives a
                     // radius of 0.
-                    int radius = Convert.ToInt32(Math.Sqrt(Convert.ToDouble(map1.Height * tongtu / 5000)));
+                    int radius = Convert.ToInt32(Math.Sqrt(Convert.ToDouble(map1.Height * total / 5000)));
                     DrawSliceChart(e, alWeight, coo, radius);
                 }
                 DrawLengend(e.Graphics);
@@ -450,13 +450,12 @@ namespace HydroAnalyzer
             DirectoryInfo parent =
                 System.IO.Directory.GetParent(currentPath);
             string directoryName = parent.FullName;
-            string aa = (directoryName + System.IO.Path.DirectorySeparatorChar + "Source\\Plugins\\HydroAnalyzer\\HydroAnalyzer");
-            string bb = System.IO.Path.Combine(currentPath, "Source\\Plugins\\HydroAnalyzer\\HydroAnalyzer");
+            string dataFolder = (directoryName + System.IO.Path.DirectorySeparatorChar + "Source\\Plugins\\HydroAnalyzer\\HydroAnalyzer");
 
             // The database is expected under the parent of the base directory, and opening it
             // needs the ACE OLEDB 12.0 provider. Fill opens the closed connection and closes it
             // again itself.
-            string path = aa + "\\HydroDB.accdb";
+            string path = dataFolder + "\\HydroDB.accdb";
 
             string strFile = "Provider=Microsoft.Ace.OLEDB.12.0;Data source=" + path;
 
@@ -651,10 +650,10 @@ namespace HydroAnalyzer
 
             // Quotes are doubled for the attribute filter, and the centroid comes from the first
             // matching feature. With no feature layer or no match, the result is null.
-            List<IFeature> aa = state.DataSet.SelectByAttribute("[STATE_NAME] = '" + stateName.Replace("'", "''") + "'");
+            List<IFeature> features = state.DataSet.SelectByAttribute("[STATE_NAME] = '" + stateName.Replace("'", "''") + "'");
 
-            if (aa == null || aa.Count <= 0) return null;
-            newcenter = FeatureEM.Centroid(aa[0]).Coordinates[0];
+            if (features == null || features.Count <= 0) return null;
+            newcenter = FeatureEM.Centroid(features[0]).Coordinates[0];
             return newcenter;
         }
 
