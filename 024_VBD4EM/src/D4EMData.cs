@@ -225,7 +225,7 @@ namespace VBD4EM
 
             fs.Open(fPath);
             int count = fs.Features.Count;
-            List<CountyInfo> stateInformation = new List<CountyInfo>();
+            List<CountyInfo> countyInformation = new List<CountyInfo>();
             CountyInfo cInfo = null;
             string countyFIPS = "";
             string countyAbrv = "";
@@ -248,11 +248,11 @@ namespace VBD4EM
                     // The arguments are passed in this order to the constructor, which stores them
                     // by its own parameter names.
                     cInfo = new CountyInfo(countyFIPS, countyAbrv, countyName, countyStateFIPS);
-                    stateInformation.Add(cInfo);
+                    countyInformation.Add(cInfo);
                 }
             }
             fs.Close();
-            return stateInformation;
+            return countyInformation;
         }
 
        
