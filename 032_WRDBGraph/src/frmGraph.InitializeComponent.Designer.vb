@@ -17,7 +17,7 @@ Partial Class frmGraph
     Friend WithEvents tbDrawWidth As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tbAnimSpeed As System.Windows.Forms.ToolStripDropDownButton
 
-    'Required by the Windows Form Designer; frmGraph.9.vb holds the components field and Dispose.
+    'Required by the Windows Form Designer; frmGraph.Annotation.vb holds the components field and Dispose.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
