@@ -474,6 +474,7 @@ Public Class clsBMD2
     Private errcode As UInteger = 0
     Private isOpen As Boolean = False
     Private isCancelled As Boolean = False
+    Private isOpenedOptimized As Boolean = False
     ''' <summary>
     ''' Nothing until moments are first read. GetMoments fills it once, and it is not refreshed
     ''' afterwards.
@@ -491,8 +492,7 @@ Public Class clsBMD2
     ''' Cancels a long-running operation, like optimization of the file.
     ''' </summary>
     Public Sub Cancel()
-        ' Only EndFrames checks this flag. It is never cleared, so once it is set, every later
-        ' EndFrames on this object cancels on its first pass.
+        ' Only EndFrames checks this flag, and it clears the flag when it sends the cancel request.
         isCancelled = True
     End Sub
 
@@ -644,6 +644,7 @@ Public Class clsBMD2
         If errcode Then Throw New BMD2Exception()
 
         isOpen = True
+        isOpenedOptimized = Optimized
         Me.Filename = Filename
         ' IndexBase is a shared, library-wide setting. Resetting it to Zero makes every index in
         ' this class zero-based, including the literal 0 used for segment 0 and variable 0. It
@@ -673,6 +674,7 @@ Public Class clsBMD2
         If errcode Then Throw New BMD2Exception()
 
         isOpen = True
+        isOpenedOptimized = False
         Me.Filename = Filename
         IndexBase = enumIndexBase.Zero
 
@@ -712,12 +714,12 @@ Public Class clsBMD2
     Public Function Reopen() As Boolean
         Dim optimized As Boolean = False
         If isOpen Then
-            optimized = optimized
+            optimized = isOpenedOptimized
             Me.Close()
         End If
 
-        ' optimized is False on every path, so the file always reopens without OnRead
-        ' optimization.
+        ' optimized keeps the mode the file was last opened with, and is False when no file is
+        ' open.
         Return Open(Filename, optimized)
 
     End Function
@@ -933,7 +935,7 @@ Public Class clsBMD2
 
             Dim num As UInteger = 0
 
-            lstMoments = New List(Of DateTime)
+            Dim lst As New List(Of DateTime)
 
             bmd2getnummoments(handle, num, errcode)
             If errcode Then Throw New BMD2Exception()
@@ -948,9 +950,11 @@ Public Class clsBMD2
                 If errcode Then Throw New BMD2Exception()
 
                 ' SeedMoment is fetched from the engine again on every pass.
-                lstMoments.Add(SeedMoment.AddDays(ed))
+                lst.Add(SeedMoment.AddDays(ed))
 
             Next
+
+            lstMoments = lst
 
         End If
     End Sub
@@ -1412,9 +1416,9 @@ Public Class clsBMD2
 
     ''' <summary>
     ''' Blocks while the engine optimizes the file, polling progress every 100 ms and raising
-    ''' Progress on each pass. The loop ends only when the engine reports exactly 100 or when Cancel
-    ''' has been called. Progress is raised on this thread, so a handler can call Cancel and the
-    ''' request is seen on the next pass.
+    ''' Progress on each pass. The loop ends only when the engine reports exactly 100, when Cancel
+    ''' has been called, or when the engine reports an error, which throws. Progress is raised on
+    ''' this thread, so a handler can call Cancel and the request is seen on the next pass.
     ''' </summary>
     Public Sub EndFrames()
         Dim i As Integer
@@ -1434,11 +1438,13 @@ Public Class clsBMD2
             If isCancelled Then
                 ' The cancel request is sent once, and the loop exits without waiting for further
                 ' progress.
+                isCancelled = False
                 bmd2canceloptimization(handle, errcode)
                 If errcode Then Throw New BMD2Exception()
                 Exit Do
             Else
                 bmd2getprogress(handle, progressPercent, errcode)
+                If errcode Then Throw New BMD2Exception()
                 If progressPercent <> i Then
                     i = progressPercent
                 End If
