@@ -170,7 +170,7 @@ Partial Public Class clsBMD
       If _BR IsNot Nothing Then _BR.Close()
       If _BW IsNot Nothing Then _BW.Close()
       Me.IsFileOpen = False
-      _File.Close()
+      If _File IsNot Nothing Then _File.Close()
 
    End Sub
    Public Function SeedDate() As Date
@@ -183,7 +183,7 @@ Partial Public Class clsBMD
 
    Private Function NullString(ByVal s As String, ByVal length As Integer) As Char()
       Dim chars() As Char
-      chars = s.ToCharArray()
+      chars = If(s, "").ToCharArray()
       ReDim Preserve chars(length - 1)
       chars(length - 1) = ChrW(0)
       NullString = chars
@@ -209,9 +209,9 @@ Partial Public Class clsBMD
       _Header.SourceType = ChrW(15)
       _Header.Producer = ChrW(9)
       _Header.Version = 2.0!
-      If _Times IsNot Nothing Then
+      If _Times IsNot Nothing AndAlso _Header.NumTimes > 0 Then
          _Header.StartTime = _Times(0)
-         _Header.EndTime = _Times(_Times.Length - 1)
+         _Header.EndTime = _Times(_Header.NumTimes - 1)
       End If
 
       _BW.Seek(0, SeekOrigin.Begin)
@@ -231,7 +231,7 @@ Partial Public Class clsBMD
       _BW.Write(_Header.EndTime)
 
       For i As Integer = 0 To _Header.NumVars - 1
-         _BW.Write((TestNull(_VarNames(i), "").Trim.PadRight(VarNameSize, ChrW(0)) & TestNull(_VarUnits(i), "").Trim.PadRight(VarUnitSize, ChrW(0))).ToCharArray())
+         _BW.Write((TestNull(_VarNames(i), "").Trim.PadRight(VarNameSize, ChrW(0)).Substring(0, VarNameSize) & TestNull(_VarUnits(i), "").Trim.PadRight(VarUnitSize, ChrW(0)).Substring(0, VarUnitSize)).ToCharArray())
       Next
 
    End Sub
@@ -297,10 +297,10 @@ Partial Public Class clsBMD
       Catch ex As OutOfMemoryException
          'Could not fit all concentrations into memory;
          'Close file and read it from disk
+         _InRam = False
          Me.Close()
          Me.Reopen()
          RaiseEvent RevertingToDiskBased()
-         _InRam = False
          Return False
       End Try
 
@@ -331,7 +331,9 @@ Partial Public Class clsBMD
          Parallel.For(0, _Header.NumTimes, Sub(TimeIndex As Integer)
                                               For SegIndex As Integer = 0 To _Header.NumSegments - 1
                                                  For VarIndex As Integer = 0 To _Header.NumVars - 1
-                                                    RecalcMinMax(VarIndex, SegIndex, _Conc(TimeIndex, SegIndex, VarIndex))
+                                                    SyncLock _MinOverVars
+                                                       RecalcMinMax(VarIndex, SegIndex, _Conc(TimeIndex, SegIndex, VarIndex))
+                                                    End SyncLock
                                                  Next
                                               Next
                                            End Sub)

@@ -344,7 +344,7 @@ Public Class clsBMD
         End If
 
         Me.IsFileOpen = False
-        _File.Close()
+        If _File IsNot Nothing Then _File.Close()
     End Sub
 
     Public Property KeepFileOpen() As Boolean
