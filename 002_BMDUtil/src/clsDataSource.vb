@@ -72,8 +72,10 @@ Public Class clsDataSource
                     ' the thread.
                     Application.DoEvents()
                     BMD2 = New BMD2Net.clsBMD2(FileName, True)
+                    AddHandler BMD2.Progress, AddressOf ProgressHandler
                     BMD2.Close()
                     BMD2 = New BMD2Net.clsBMD2(FileName, False)
+                    AddHandler BMD2.Progress, AddressOf ProgressHandler
                     Debug.Print("Elapsed optimize: " & sw.Elapsed.TotalSeconds)
                 End If
 
