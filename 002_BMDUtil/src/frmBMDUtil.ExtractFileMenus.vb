@@ -51,7 +51,7 @@ Partial Public Class frmBMDUtil
             f.Filter = "Binary Modeling Data|*.bmd|Binary Modeling Data Version 2|*.bmd2"
             If f.ShowDialog(Me) = DialogResult.OK Then
                 Dim DestinationFile As String = IO.Path.ChangeExtension(f.FileName, Choose(f.FilterIndex, "bmd", "bmd2"))
-                ExtractDifferences(f.FileName)
+                ExtractDifferences(DestinationFile)
             End If
             f.Dispose()
             f = Nothing
@@ -98,8 +98,8 @@ Partial Public Class frmBMDUtil
                     Cursor = Cursors.WaitCursor
                 End With
                 ' Orders the files by their first time step. lstFileIndexes maps each sorted
-                ' position to its index in lstDta. If two files share a start time, both positions
-                ' map to the first of them.
+                ' position to its index in lstDta. If two files share a start time, they take the
+                ' positions in lstDta order.
                 Dim lstStarting As New List(Of Date)
                 For K As Integer = 0 To lstDta.Count - 1
                     lstStarting.Add(lstDta(K).Time(0))
@@ -109,7 +109,7 @@ Partial Public Class frmBMDUtil
                 Dim lstFileIndexes As New List(Of Integer)
                 For T As Integer = 0 To lstStarting.Count - 1
                     For K As Integer = 0 To lstDta.Count - 1
-                        If lstDta(K).Time(0) = lstStarting(T) Then
+                        If lstDta(K).Time(0) = lstStarting(T) AndAlso Not lstFileIndexes.Contains(K) Then
                             lstFileIndexes.Add(K)
                             Exit For
                         End If
@@ -180,7 +180,9 @@ Partial Public Class frmBMDUtil
                         Dim iCnt As Integer = 0
                         Dim iSeg As List(Of Integer) = Nothing
                         Dim iVar As List(Of Integer) = Nothing
+                        IsCancelled = False
                         For K As Integer = 0 To lstFileIndexes.Count - 1
+                            If IsCancelled Then Exit For
                             Dim iFile As Integer = lstFileIndexes(K)
                             UpdateStatus("Merging selected data from " & lstDta(iFile).FileName & "...")
                             ' The segment and variable maps and the names come from the first file
@@ -224,9 +226,8 @@ Partial Public Class frmBMDUtil
                             Dim iFirst As Integer = lstDta(iFile).TimeIndex(lstStarting(K))
                             Dim iLast2 As Integer = lstDta(iFile).NumTimes - 1
                             If K < lstFileIndexes.Count - 1 AndAlso lstStarting(K + 1) <= lstDta(iFile).Time(iLast2) Then iLast2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
-                            ' The flag is reset for each file, so a cancel stops only the file in
-                            ' progress. The merged output then holds fewer steps than Cntr.
-                            IsCancelled = False
+                            ' The flag is reset once before the first file, so a cancel stops the
+                            ' whole merge and the partial output is removed.
 
                             For J As Integer = iFirst To iLast2
                                 If IsCancelled Then Exit For
@@ -265,10 +266,10 @@ Partial Public Class frmBMDUtil
                         .Times = MergedTimes.ToArray
                         .Close()
                     End With
+                    If IsCancelled Then IO.File.Delete(DestinationFile) Else OpenDta(DestinationFile)
                 End If
                 frm.Dispose()
                 frm = Nothing
-                OpenDta(f.FileName)
             End If
             f.Dispose()
             f = Nothing
@@ -426,8 +427,10 @@ Partial Public Class frmBMDUtil
                         If frmSel.ShowDialog(Me) = DialogResult.OK Then
                             Setting = frmSel.lstItems.Text
                         Else
+                            frmSel.Dispose()
                             Exit Sub
                         End If
+                        frmSel.Dispose()
                         frmSel = Nothing
 
                     Case frmSelectOption.enumResult.Cancel

@@ -123,6 +123,8 @@ Public Class BMDUtilTests
         Dim a As String = WriteBmd2(0, 6)
         Assert.Equal("0=0 1=1 2=2 3=3 4=4 5=5 6=6 7=7 8=8 9=9 10=10 11=11", Merge(a, WriteBmd2(6, 6)))
         Assert.Equal("0=0 1=1 2=2 3=1003 4=1004 5=1005 6=1006 7=1007 8=1008", Merge(a, WriteBmd2(3, 6, 1000)))
+        ' Files that start together each keep a row, so the second one replaces the first rather than the first being merged twice.
+        Assert.Equal("0=1000 1=1001 2=1002", Merge(WriteBmd2(0, 3), WriteBmd2(0, 3, 1000)))
     End Sub
 
     <Fact>
