@@ -21,7 +21,7 @@ Public Class frmError
         _ErrorText = ErrorText
         _Ex = Ex
 
-        ' The log sits beside the executable, so that folder must be writable.
+        ' The log sits beside the executable. Where that folder cannot be written, no log is kept.
         _LogFile = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location) & "\Error.log"
 
     End Sub
@@ -49,10 +49,14 @@ Public Class frmError
         End If
 
         ' Append mode keeps earlier entries; each load of this form adds one.
-        Dim LogFileTextWriter As StreamWriter = New StreamWriter(_LogFile, True)
-        LogFileTextWriter.WriteLine(_FullMsg)
-        LogFileTextWriter.Close()
-        LogFileTextWriter.Dispose()
+        Try
+            Dim LogFileTextWriter As StreamWriter = New StreamWriter(_LogFile, True)
+            LogFileTextWriter.WriteLine(_FullMsg)
+            LogFileTextWriter.Close()
+            LogFileTextWriter.Dispose()
+        Catch ex As Exception
+            ' The log cannot be written here; the error is still shown on the form.
+        End Try
 
         btnClose.Select()
 
