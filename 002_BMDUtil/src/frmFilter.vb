@@ -72,14 +72,17 @@ Public Class frmFilter
                         ColumnName, cboFilter.Text,
                         IIf(IsNumeric(cboFilter.Text), "=", ""))
                 Else
-                    ' The value is wrapped in single quotes. This is why quotes are stripped from
-                    ' cboFilter on Validated.
+                    ' The value is wrapped in single quotes, so any quote still in it is doubled.
+                    ' Quotes are also stripped from cboFilter on Validated.
                     FilterString =
                         FilterString & String.Format(
-                        "{0} LIKE '{1}'", ColumnName, cboFilter.Text)
+                        "{0} LIKE '{1}'", ColumnName, cboFilter.Text.Replace("'", "''"))
                 End If
             ElseIf (dgFilter.Columns(ColumnName).ValueType Is GetType(Double)) _
-            Or (dgFilter.Columns(ColumnName).ValueType Is GetType(Decimal)) Then
+            Or (dgFilter.Columns(ColumnName).ValueType Is GetType(Decimal)) _
+            Or (dgFilter.Columns(ColumnName).ValueType Is GetType(Integer)) _
+            Or (dgFilter.Columns(ColumnName).ValueType Is GetType(Long)) _
+            Or (dgFilter.Columns(ColumnName).ValueType Is GetType(Short)) Then
                 FilterString =
                     FilterString & String.Format(
                     "{0} {2} {1}", ColumnName, cboFilter.Text,
@@ -89,7 +92,11 @@ Public Class frmFilter
                 ' begin with an operator.
                 FilterString =
                     FilterString & String.Format(
-                    "{0} {2} {1}", ColumnName, cboFilter.Text,
+                    "{0} {2} {1}", ColumnName,
+                    If(IsDate(cboFilter.Text),
+                       "#" & CDate(cboFilter.Text).ToString("MM/dd/yyyy HH:mm:ss",
+                           System.Globalization.CultureInfo.InvariantCulture) & "#",
+                       cboFilter.Text),
                     IIf(IsDate(cboFilter.Text), "=", ""))
             Else
                 FilterString =
@@ -199,7 +206,8 @@ Public Class frmFilter
     End Sub
 
     Private Sub ResetFilter()
-        Dim BS As New BindingSource(dgFilter.DataSource, dgFilter.DataMember)
+        Dim BS As New BindingSource(dtFilter, dgFilter.DataMember)
+        Dim OldSource As Object = dgFilter.DataSource
         Dim OldFilterString As String = FilterString
         Try
             ' Apply the new filter
@@ -219,12 +227,14 @@ Public Class frmFilter
             End If
             ' Data grid to the filtered values
             dgFilter.DataSource = BS
+            If TypeOf OldSource Is BindingSource Then DirectCast(OldSource, BindingSource).Dispose()
             ' Save the current filter string
             FilterString = tStr
         Catch ex As Exception
             ' Invalid filter condition (from the user). Restore the old filter.
             FilterString = OldFilterString
             BS.Filter = FilterString
+            BS.Dispose()
         End Try
     End Sub
 

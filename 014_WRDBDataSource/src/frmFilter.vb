@@ -32,7 +32,7 @@ Public Class frmFilter
                 sFilter &= String.Format("CONVERT({0},'System.Double') {2} {1}", sColumnName, cboFilter.Text, IIf(IsNumeric(cboFilter.Text), "=", ""))
             Else
                 ' Wildcards typed by the user pass straight into LIKE.
-                sFilter &= String.Format("{0} LIKE '{1}'", sColumnName, cboFilter.Text)
+                sFilter &= String.Format("{0} LIKE '{1}'", sColumnName, cboFilter.Text.Replace("'", "''"))
             End If
         ElseIf dgFilter.Columns(sColumnName).ValueType Is GetType(Double) Or _
             dgFilter.Columns(sColumnName).ValueType Is GetType(Decimal) Then
@@ -165,7 +165,8 @@ Public Class frmFilter
     End Sub
 
     Private Sub ResetFilter()
-        Dim bindingSource1 As New BindingSource(dgFilter.DataSource, dgFilter.DataMember)
+        Dim bindingSource1 As New BindingSource(dtFilter, dgFilter.DataMember)
+        Dim oldSource As Object = dgFilter.DataSource
 
         Dim sOldFilter As String = Me.FilterString
         Try
@@ -182,10 +183,12 @@ Public Class frmFilter
                 cboCondition.SelectedIndex = 0
             End If
             dgFilter.DataSource = bindingSource1
+            If TypeOf oldSource Is BindingSource Then DirectCast(oldSource, BindingSource).Dispose()
             FilterString = sNewFilter
         Catch ex As Exception
             Me.FilterString = sOldFilter
             bindingSource1.Filter = Me.FilterString
+            bindingSource1.Dispose()
         End Try
     End Sub
 

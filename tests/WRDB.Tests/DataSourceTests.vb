@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Imports System.Windows.Forms
 Imports WRDB.DataSource
 Imports Xunit
 
@@ -79,6 +80,26 @@ Public Class DataSourceTests
         Assert.Equal(2, ReadAll(d).Count)
         Assert.Equal(4.5F, CSng(d(2)))
         Assert.Equal(#1/2/2000#, d.MaxDate)
+    End Sub
+
+    ''' <summary>The Filter Items dialog (BMDUtil's segment and variable filters): double-clicking a name keeps only its row, also one with an apostrophe.</summary>
+    <Fact>
+    Public Sub FilterDialogKeepsTheDoubleClickedName()
+        Dim dt As New DataTable
+        dt.Columns.Add("Name", GetType(String))
+        dt.Rows.Add("O'Brien Creek") : dt.Rows.Add("Peachtree Creek")
+        Dim Picked As List(Of String) = Nothing
+        OnUIThread(Sub()
+                       Using frm As New frmFilter(dt)
+                           frm.Show()
+                           Dim dg As DataGridView = GISTests.Get_(frm, "dgFilter")
+                           dg.CurrentCell = dg(0, 0)
+                           GISTests.Call_(frm, "dgFilter_DoubleClick", Nothing, EventArgs.Empty)
+                           CType(GISTests.Get_(frm, "btnOK"), Button).PerformClick()
+                           Picked = frm.SelectedItems
+                       End Using
+                   End Sub)
+        Assert.Equal({"O'Brien Creek"}, Picked)
     End Sub
 
     <Fact>
