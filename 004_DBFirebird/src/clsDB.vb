@@ -135,9 +135,8 @@ Public Class clsDB
                 Return True
             End With
         Catch ex As Exception
-            ' Every failure, including the refusal for client databases, comes back only as False
-            ' and the exception is dropped.
-            Return False
+            ' Every failure, including the refusal for client databases, is raised with its cause.
+            Throw New DBBase.DbSqlException("Unable to create database " & DataSource & ": " & ex.Message, ex)
         End Try
     End Function
     Private Sub FirebirdBackupDone(ByVal sender As Object, ByVal e As FirebirdSql.Data.Services.ServiceOutputEventArgs)

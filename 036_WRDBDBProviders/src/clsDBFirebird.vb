@@ -130,8 +130,6 @@ Public Class clsDBFirebird
         Try
             Dim ConnectionString As FbConnectionStringBuilder = New FbConnectionStringBuilder()
 
-            ' This throw falls into the Catch below, so remote callers get False and never see the
-            ' message.
             If Me.DatabaseType = clsDB.enumDBType.Firebird Then
                 Throw New DbSqlException("Firebird does not include a means to perform database creation on a remote server. This function is provided by the database administrator using separate tools such as IBExpert.")
             End If
@@ -143,7 +141,8 @@ Public Class clsDBFirebird
             FbConnection.CreateDatabase(ConnectionString.ConnectionString)
             Return True
         Catch ex As Exception
-            Return False
+            ' Every failure, including the refusal for client databases, is raised with its cause.
+            Throw New DbSqlException("Unable to create database " & DataSource & ": " & ex.Message, ex)
         End Try
     End Function
 
