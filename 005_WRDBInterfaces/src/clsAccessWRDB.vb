@@ -50,7 +50,7 @@ Public Class clsAccessWRDB
 
         ' The failure message is dropped here, so callers only see False.
         If WRDBIsInstalled(ErrorMsg) Then
-            Shell(DLLPath() & "\WRDB.exe", AppWinStyle.NormalFocus)
+            Shell("""" & DLLPath() & "\WRDB.exe""", AppWinStyle.NormalFocus)
             Return True
         Else
 
@@ -77,7 +77,7 @@ Public Class clsAccessWRDB
             If GraphFile <> "" Then
                 GraphFile = " " & GraphFile
             End If
-            Shell(DLLPath() & "\WRDBGraph.exe" & GraphFile, AppWinStyle.NormalFocus)
+            Shell("""" & DLLPath() & "\WRDBGraph.exe""" & GraphFile, AppWinStyle.NormalFocus)
             Return True
         Else
             Return False
@@ -100,7 +100,7 @@ Public Class clsAccessWRDB
                 GISFile = " " & GISFile
             End If
 
-            Shell(DLLPath() & "\WRDBGIS.exe" & GISFile, AppWinStyle.NormalFocus)
+            Shell("""" & DLLPath() & "\WRDBGIS.exe""" & GISFile, AppWinStyle.NormalFocus)
             Return True
         Else
             Return False
