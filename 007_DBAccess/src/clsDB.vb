@@ -30,6 +30,7 @@ Public Class clsDB
             Dim cat As Catalog = New Catalog
             ' Any failure, including an existing file, yields False rather than an exception.
             cat.Create(ADOXConnectionString)
+            CType(cat.ActiveConnection, ADODB.Connection).Close()
             Return True
         Catch ex As Exception
             Return False
@@ -65,29 +66,34 @@ Public Class clsDB
         ' Lowercasing first lets the replace match any case of the extension, e.g.
         ' "C:\Data\Sales.MDB" becomes "c:\data\sales-backup.mdb".
         Dim tempDbName As String = Me.DataSource.ToLower.Replace(".mdb", "-backup.mdb")
+        If String.Equals(tempDbName, Me.DataSource, StringComparison.OrdinalIgnoreCase) Then tempDbName = Me.DataSource & "-backup"
         If My.Computer.FileSystem.FileExists(tempDbName) Then
             My.Computer.FileSystem.DeleteFile(tempDbName)
         End If
         ' The original file is moved aside so that the compacted copy can be written back under
         ' the original path.
         My.Computer.FileSystem.RenameFile(Me.DataSource, IO.Path.GetFileName(tempDbName))
+        Dim compacted As Boolean = False
         Try
             ' The source is the same connection string pointed at the backup (case-insensitive
             ' replace); the destination keeps the original path.
-            engine.CompactDatabase(Replace(Connection.ConnectionString, ".mdb", "-backup.mdb", , , CompareMethod.Text), _
+            engine.CompactDatabase(Replace(Connection.ConnectionString, Me.DataSource, tempDbName, , , CompareMethod.Text), _
                     Connection.ConnectionString & ";Jet OLEDB:Engine Type=5")
+            compacted = True
         Catch ex As Exception
             Try
                 ' A failed restore is swallowed so that the compaction error is what gets
                 ' rethrown.
+                If My.Computer.FileSystem.FileExists(Me.DataSource) Then
+                    My.Computer.FileSystem.DeleteFile(Me.DataSource)
+                End If
                 My.Computer.FileSystem.RenameFile(tempDbName, IO.Path.GetFileName(Me.DataSource))
             Catch ex2 As Exception
             End Try
             Throw
         Finally
-            ' On success this removes the backup; after a successful restore the backup name no
-            ' longer exists, so nothing is deleted.
-            If My.Computer.FileSystem.FileExists(tempDbName) Then
+            ' On success this removes the backup; after a failed compaction the backup is kept.
+            If compacted AndAlso My.Computer.FileSystem.FileExists(tempDbName) Then
                 My.Computer.FileSystem.DeleteFile(tempDbName)
             End If
         End Try

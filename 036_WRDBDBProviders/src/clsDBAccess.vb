@@ -31,7 +31,7 @@ Public Class clsDBAccess
 
 		Try
 			Dim ADOXDB As New ADOX.Catalog
-			ADOXDB.Create(ADOXConnectionString)
+			ADOXDB.Create(ADOXConnectionString).Close()
 
 			' No errors so we've done it
 			Return True
@@ -76,21 +76,26 @@ Public Class clsDBAccess
 
 		' Rename current db
 		Dim BackupFilename As String = DataSource.ToLower.Replace(".mdb", "-backup.mdb")
+		If String.Equals(BackupFilename, DataSource, StringComparison.OrdinalIgnoreCase) Then BackupFilename = DataSource & "-backup"
 
 		' RenameFile fails if the target exists, so a stale backup is removed first. For example,
 		' C:\Data\Flow.mdb gives c:\data\flow-backup.mdb.
 		If FSO.FileExists(BackupFilename) Then FSO.DeleteFile(BackupFilename)
 		FSO.RenameFile(DataSource, IO.Path.GetFileName(BackupFilename))
+		Dim Compacted As Boolean = False
 
 		Try
 			' Compact the renamed backup into a new file at the original path. Engine Type 5
 			' writes the Jet 4.0 format.
-			JRO.CompactDatabase(Connection.ConnectionString.Replace(".mdb", "-backup.mdb"), Connection.ConnectionString & ";Jet OLEDB:Engine Type=5")
+			JRO.CompactDatabase(Replace(Connection.ConnectionString, DataSource, BackupFilename, , , CompareMethod.Text), Connection.ConnectionString & ";Jet OLEDB:Engine Type=5")
+			Compacted = True
 		Catch ex As Exception
-			' Put the untouched backup back under the original name, then rethrow. The backup is
-			' gone after this rename, so the Finally step keeps the restored file.
+			' Put the untouched backup back under the original name, then rethrow. A partial file
+			' left at the original path is removed first; if the rename still fails, the backup is
+			' kept.
 			Try
 				' Try to cope with failure
+				If FSO.FileExists(DataSource) Then FSO.DeleteFile(DataSource)
 				FSO.RenameFile(BackupFilename, IO.Path.GetFileName(DataSource))
 			Catch
 
@@ -98,8 +103,8 @@ Public Class clsDBAccess
 			Throw
 
 		Finally
-			' Remove the backup
-			If My.Computer.FileSystem.FileExists(BackupFilename) Then My.Computer.FileSystem.DeleteFile(BackupFilename)
+			' Remove the backup once the compaction has succeeded
+			If Compacted AndAlso My.Computer.FileSystem.FileExists(BackupFilename) Then My.Computer.FileSystem.DeleteFile(BackupFilename)
 
 		End Try
 
