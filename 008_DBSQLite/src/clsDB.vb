@@ -87,6 +87,7 @@ Public Class clsDB : Inherits DBBase.clsDB
         End Try
     End Function
     Private WithEvents bwExecuteNonQuery As System.ComponentModel.BackgroundWorker
+    Private RepairError As Exception
     Private Sub bwExecuteNonQuery_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwExecuteNonQuery.DoWork
 
         Dim SQL As String = CType(e.Argument, String)
@@ -100,6 +101,7 @@ Public Class clsDB : Inherits DBBase.clsDB
 
     Private Sub bwExecuteNonQuery_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwExecuteNonQuery.RunWorkerCompleted
 
+        RepairError = e.Error
         IsQueryBusy = False
         With bwExecuteNonQuery
             .Dispose()
@@ -111,10 +113,12 @@ Public Class clsDB : Inherits DBBase.clsDB
 
         bwExecuteNonQuery = New ComponentModel.BackgroundWorker
         Cancelled = False
+        RepairError = Nothing
 
         With bwExecuteNonQuery
             .WorkerReportsProgress = False
             .WorkerSupportsCancellation = True
+            IsQueryBusy = True
             .RunWorkerAsync("VACUUM")
 
             ' Polls every 500 ms and pumps messages so the form stays responsive; the completed
@@ -126,6 +130,7 @@ Public Class clsDB : Inherits DBBase.clsDB
 
                 If Cancelled Then .CancelAsync()
             Loop While IsQueryBusy
+            If RepairError IsNot Nothing Then Throw RepairError
 
         End With
 
@@ -170,11 +175,13 @@ Public Class clsDB : Inherits DBBase.clsDB
 
     Private WithEvents bwGetRecordCount As System.ComponentModel.BackgroundWorker
     Private RecordCount As Integer
+    Private RecordCountCommand As DbCommand
     Public Overrides Function GetRecordCount(ByVal TableName As String, Optional ByVal CommandTimeout As Integer = 10) As Integer
 
         bwGetRecordCount = New ComponentModel.BackgroundWorker
         With bwGetRecordCount
             .WorkerSupportsCancellation = True
+            IsQueryBusy = True
             .RunWorkerAsync(TableName)
 
             Dim StartTime As Date = Now()
@@ -185,7 +192,10 @@ Public Class clsDB : Inherits DBBase.clsDB
                 Sleep(500)
                 Application.DoEvents()
 
-                If Cancelled Or Now().Subtract(StartTime).TotalSeconds > CommandTimeout Then .CancelAsync()
+                If Cancelled Or Now().Subtract(StartTime).TotalSeconds > CommandTimeout Then
+                    .CancelAsync()
+                    If RecordCountCommand IsNot Nothing Then RecordCountCommand.Cancel()
+                End If
             Loop While IsQueryBusy
 
         End With
@@ -204,33 +214,43 @@ Public Class clsDB : Inherits DBBase.clsDB
             Exit Sub
         End If
 
-        With Connection.CreateCommand
+        RecordCountCommand = Connection.CreateCommand
+        With RecordCountCommand
             .CommandText = String.Format("SELECT COUNT(*) FROM {0}", FullTableName(CStr(e.Argument)))
             IsQueryBusy = True
-            e.Result = .ExecuteScalar()
+            Try
+                e.Result = .ExecuteScalar()
+            Catch ex As Exception When CType(sender, System.ComponentModel.BackgroundWorker).CancellationPending
+                e.Cancel = True
+            End Try
         End With
     End Sub
     Private Sub bwGetRecordCount_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwGetRecordCount.RunWorkerCompleted
 
-        If e.Error IsNot Nothing Then
-            ' Rethrows the worker's exception here, on the thread that handles the completed
-            ' event.
-            Throw e.Error
-        ElseIf e.Cancelled Then
-            ' A value of -1 marks a cancelled or timed-out count, distinct from an empty table's
-            ' 0.
-            RecordCount = -1
-        Else
-            ' A missing connection leaves Result as Nothing, which CInt turns into 0.
-            RecordCount = CInt(e.Result)
-        End If
-        IsQueryBusy = False
-        With bwGetRecordCount
-            .Dispose()
-        End With
-        bwGetRecordCount = Nothing
-        ' The count opens the connection itself, so it closes it once the result is taken.
-        Connection.Close()
+        Try
+            If e.Error IsNot Nothing Then
+                ' Rethrows the worker's exception here, on the thread that handles the completed
+                ' event.
+                Throw e.Error
+            ElseIf e.Cancelled Then
+                ' A value of -1 marks a cancelled or timed-out count, distinct from an empty table's
+                ' 0.
+                RecordCount = -1
+            Else
+                ' A missing connection leaves Result as Nothing, which CInt turns into 0.
+                RecordCount = CInt(e.Result)
+            End If
+        Finally
+            IsQueryBusy = False
+            With bwGetRecordCount
+                .Dispose()
+            End With
+            bwGetRecordCount = Nothing
+            If RecordCountCommand IsNot Nothing Then RecordCountCommand.Dispose()
+            RecordCountCommand = Nothing
+            ' The count opens the connection itself, so it closes it once the result is taken.
+            If Connection IsNot Nothing Then Connection.Close()
+        End Try
 
 
     End Sub

@@ -120,6 +120,7 @@ Public Class clsDBSQLite
 
 #Region "Repair Database"
     Private WithEvents bwExecuteNonQuery As BackgroundWorker
+    Private RepairError As Exception
     Private Sub bwExecuteNonQuery_DoWork(sender As Object, e As DoWorkEventArgs) Handles bwExecuteNonQuery.DoWork
         Dim SqlString As String = CType(e.Argument, String)
         ' The repair loop keeps polling for as long as this flag stays set.
@@ -127,6 +128,7 @@ Public Class clsDBSQLite
         e.Result = ExecuteNonQuery(SqlString)
     End Sub
     Private Sub bwExecuteNonQuery_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bwExecuteNonQuery.RunWorkerCompleted
+        RepairError = e.Error
         IsQueryBusy = False
         ' The worker is discarded after each run, so every repair starts a fresh one.
         bwExecuteNonQuery.Dispose()
@@ -141,17 +143,21 @@ Public Class clsDBSQLite
         ' Repairing a SQLite database
         bwExecuteNonQuery = New BackgroundWorker
         Cancelled = False
+        RepairError = Nothing
         With bwExecuteNonQuery
             .WorkerReportsProgress = False
             .WorkerSupportsCancellation = True
+            IsQueryBusy = True
             .RunWorkerAsync("VACUUM")
             Dim Progress As Integer = 0
             Do
                 System.Threading.Thread.Sleep(500)
+                Application.DoEvents()
                 If Cancelled Then .CancelAsync()
                 RaiseProgress(Progress Mod 100, 100L, "Repairing...")
                 Progress += 1
             Loop While IsQueryBusy
+            If RepairError IsNot Nothing Then Throw RepairError
         End With
     End Sub
 #End Region
