@@ -394,7 +394,12 @@ Public MustInherit Class clsDB
 
         If sql.Contains("WHERE ") Then
             Dim i As Integer = sql.LastIndexOf("WHERE ")
-            sql = sql.Insert(i + 6, "'A'='B' AND ")
+            Dim iEnd As Integer = sql.TrimEnd(" "c, ";"c).Length
+            For Each kw As String In New String() {"GROUP BY ", "ORDER BY ", "LIMIT "}
+                Dim k As Integer = sql.IndexOf(kw, i)
+                If k <> -1 AndAlso k < iEnd Then iEnd = k
+            Next
+            sql = sql.Insert(iEnd, ") ").Insert(i + 6, "'A'='B' AND (")
         ElseIf sql.Contains("GROUP BY ") Then
             sql = sql.Replace("GROUP BY ", " WHERE 'A'='B' GROUP BY ")
         ElseIf sql.Contains("ORDER BY ") Then
@@ -834,10 +839,12 @@ Public MustInherit Class clsDB
             args.Add(SqlString)
 
             bwAddTableDataAdapter = Nothing
+            Me.IsQueryBusy = True
             .RunWorkerAsync(args)
 
             Do
                 Threading.Thread.Sleep(500)
+                Application.DoEvents()
                 If Me.Cancelled Then
                     .CancelAsync()
                     .Dispose()
@@ -1398,15 +1405,15 @@ Public MustInherit Class clsDB
         Else
             Select Case dbType
                 Case enumDBType.Paradox, enumDBType.Access, enumDBType.DBase, enumDBType.Excel, enumDBType.Text, enumDBType.CSV
-                    Return String.Format("#{0:MM/dd/yyyy HH:mm}#", CDate(DateTimeValue))
+                    Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "#{0:MM/dd/yyyy HH:mm}#", CDate(DateTimeValue))
                 Case enumDBType.SQLite
-                    Return String.Format("'{0:yyyy-MM-dd HH:mm:ss.fffffff}'", CDate(DateTimeValue))
+                    Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "'{0:yyyy-MM-dd HH:mm:ss.fffffff}'", CDate(DateTimeValue))
                 Case enumDBType.Oracle
-                    Return String.Format("TIMESTAMP '{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
+                    Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "TIMESTAMP '{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
                 Case enumDBType.MySQL
-                    Return String.Format("'{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
+                    Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "'{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
                 Case Else
-                    Return String.Format("'{0:MM/dd/yyyy HH:mm}'", CDate(DateTimeValue))
+                    Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "'{0:MM/dd/yyyy HH:mm}'", CDate(DateTimeValue))
             End Select
         End If
     End Function
@@ -1425,7 +1432,7 @@ Public MustInherit Class clsDB
         If Text Is Nothing OrElse IsDBNull(Text) Then
             Return "NULL"
         Else
-            Return String.Format("'{0}'", CStr(Text).Replace("'", ""))
+            Return String.Format("'{0}'", CStr(Text).Replace("'", "''"))
         End If
     End Function
 
@@ -1439,7 +1446,7 @@ Public MustInherit Class clsDB
         If Value Is Nothing OrElse IsDBNull(Value) OrElse CSng(Value) <= Single.MinValue Then
             Return "NULL"
         Else
-            Return String.Format("{0}", Value.ToString)
+            Return String.Format("{0}", Convert.ToString(Value, System.Globalization.CultureInfo.InvariantCulture))
         End If
     End Function
 
@@ -1499,7 +1506,7 @@ Public MustInherit Class clsDB
             Case enumDBType.Paradox, enumDBType.Access, enumDBType.DBase, enumDBType.Excel, enumDBType.Text, enumDBType.CSV
                 Return String.Format("FORMAT({0},'#.{1}')", NumericFieldName, "0".PadRight(NumDecimals, "0"c))
             Case enumDBType.SQLite
-                Return String.Format("ROUND({0},2)", NumericFieldName)
+                Return String.Format("ROUND({0},{1})", NumericFieldName, NumDecimals)
             Case enumDBType.Firebird, enumDBType.Firebird_Embedded
                 Return String.Format("CAST(CAST({0} AS DECIMAL(20,{1})) AS VARCHAR(20))", NumericFieldName, NumDecimals)
             Case enumDBType.Oracle
@@ -1541,7 +1548,6 @@ Public MustInherit Class clsDB
         Dim delimitedValues As Object()
         Dim sw As StreamWriter
         Dim byBits() As Byte
-        Dim flBits() As Single
 
         'Make sure connection is open
         If Not OpenConnection() Then Return False
@@ -1564,6 +1570,7 @@ Public MustInherit Class clsDB
             ExportFileName = My.Computer.FileSystem.GetTempFileName
         End If
         sw = New StreamWriter(ExportFileName, False)
+        Try
 
         'Write headers
         recNum = 0
@@ -1610,14 +1617,7 @@ Public MustInherit Class clsDB
                 ElseIf TypeOf (delimitedValues(i)) Is String Then
                     sw.Write(CStr(TestNull(delimitedValues(i), "")).Replace(vbTab, "").Replace(vbCr, "").Replace(vbLf, ""))
                 ElseIf TypeOf (delimitedValues(i)) Is Byte() Then
-                    ReDim flBits(9)
-                    For j As Integer = 0 To flBits.Length - 1
-                        flBits(j) = j * 100
-                    Next
-
-                    byBits = SinglesToBytes(flBits)
-                    delimitedValues(i) = flBits
-
+                    byBits = CType(delimitedValues(i), Byte())
                     sw.Write(BytesToString(byBits))
                 Else
                     If IsDBNull(delimitedValues(i)) Then
@@ -1630,9 +1630,11 @@ Public MustInherit Class clsDB
             sw.WriteLine()
             If Cancelled Then Return False
         Loop
+        Finally
+            sw.Close()
+            drCommand.Close()
+        End Try
 
-        sw.Close()
-        drCommand.Close()
         drCommand.Dispose()
         RaiseEvent Progress(100, 100, "")
 
@@ -1677,7 +1679,7 @@ Public MustInherit Class clsDB
                 Dim cName As String = CStr(tRow.Item("Column_Name"))
                 Dim Ordinal As Integer = CInt(tRow.Item("Ordinal_Position"))
 
-                If tName.Equals(RemoveBrackets(TableName), StringComparison.OrdinalIgnoreCase) Then
+                If tName.Equals(RemoveBrackets(TableName), StringComparison.OrdinalIgnoreCase) AndAlso Not SortCol.ContainsKey(Ordinal) Then
                     SortCol.Add(Ordinal, cName.ToUpper)
                 End If
 
@@ -1688,8 +1690,8 @@ Public MustInherit Class clsDB
                 ColNames.Add(cName.Value)
             Next
             Return ColNames
-        Catch
-            Return New List(Of String)
+        Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -2068,6 +2070,8 @@ Public MustInherit Class clsDB
         End If
         tr.Close()
         tr = New StreamReader(ImportFileName)
+        Dim tw As StreamWriter = Nothing
+        Try
 
         'Read the header line
         Dim strLine As String = tr.ReadLine()
@@ -2085,7 +2089,7 @@ Public MustInherit Class clsDB
         End If
 
         Dim strErrorFilename As String = String.Format("{0}\{1}_Errors.txt", TempPath, TableName)
-        Dim tw As New StreamWriter(strErrorFilename, False)
+        tw = New StreamWriter(strErrorFilename, False)
         tw.WriteLine("Line Number" & vbTab & strLine & vbTab & "Error Message")
 
         TableName = Me.GetValidTableName(TableName)
@@ -2304,7 +2308,9 @@ Public MustInherit Class clsDB
                             cmdUpdate.Parameters(DTPKColumnPath(k)).Value = cmdInsertInto.Parameters(DTPKColumnPath(k)).Value
                             If blnKeyField(k) Then
                                 Parms.Add(cmdUpdate.Parameters(DTPKColumnPath(k)))
-                                OldParms.Add(cmdUpdate.Parameters(DTPKColumnPath(k)))
+                                Dim pSelect As DbParameter = Parameter(cmdSelect, cmdUpdate.Parameters(DTPKColumnPath(k)).ParameterName, DTPKSeqType(k), CShort(dtTemplate.Columns(datInsertColNames(k)).MaxLength))
+                                pSelect.Value = cmdUpdate.Parameters(DTPKColumnPath(k)).Value
+                                OldParms.Add(pSelect)
                                 Ok1 = True
                             End If
                         End If
@@ -2394,6 +2400,10 @@ Public MustInherit Class clsDB
         Dim elapsedTimeSeconds As Double = (My.Computer.Clock.TickCount - lngTickTime) / 1000
 
         Return True
+        Finally
+            tr.Close()
+            If tw IsNot Nothing Then tw.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -2516,13 +2526,15 @@ Public MustInherit Class clsDB
     ''' <returns>True if successful.</returns>
     ''' <remarks></remarks>
     Public Function SaveTable(ByVal TableName As String, ByVal dt As DataTable) As Boolean
+        Dim t As DbTransaction = Nothing
+        Dim c As DbCommand = Nothing
         Try
             Cancelled = False
             DropTable(TableName)
             If Not CreateTable(TableName, dt, True) Then Return False
             Connection.Open()
-            Dim t As DbTransaction = Connection.BeginTransaction
-            Dim c As DbCommand = Connection.CreateCommand
+            t = Connection.BeginTransaction
+            c = Connection.CreateCommand
             With c
                 .Transaction = t
                 .Connection = Connection
@@ -2555,7 +2567,7 @@ Public MustInherit Class clsDB
                                 If dt.Rows(i).IsNull(thisColumn) Then
                                     SqlString.Append("NULL")
                                 Else
-                                    SqlString.Append(String.Format("{0}", dt.Rows(i)(thisColumn)))
+                                    SqlString.Append(String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}", dt.Rows(i)(thisColumn)))
                                 End If
                             End If
                         End If
@@ -2585,6 +2597,10 @@ Public MustInherit Class clsDB
             Return True
         Catch e As Exception
             Throw
+        Finally
+            If t IsNot Nothing Then t.Dispose()
+            If c IsNot Nothing Then c.Dispose()
+            If Connection.State <> ConnectionState.Closed Then Connection.Close()
         End Try
     End Function
 
@@ -3034,6 +3050,10 @@ Public MustInherit Class clsDB
                         SelectedItem = selText
                     End If
                 Next
+            End If
+            If Not PDoxSupportDir = "" AndAlso DataSource <> thisPDoxSupportDir Then
+                DataSource = thisPDoxSupportDir
+                CreateConnection()
             End If
         End With
         If TypeOf (List_ComboBox) Is List(Of String) Then

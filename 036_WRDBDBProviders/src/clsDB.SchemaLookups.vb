@@ -362,7 +362,7 @@ Partial Public MustInherit Class clsDB
   ''' Returns the existing columns in a given table
   ''' </summary>
   ''' <param name="TableName">Table to be evaluated</param>
-  ''' <returns>Column names in order or an empty list on error</returns>
+  ''' <returns>Column names in order</returns>
   ''' <remarks></remarks>
   Public Overridable Function GetColumnList(ByVal TableName As String) As List(Of String)
 
@@ -389,8 +389,7 @@ Partial Public MustInherit Class clsDB
           If Schema_Columns Is Nothing Then Schema_Columns = dbConnection.GetSchema("Columns", New String() {dbDatabaseName})
         End If
       Catch exSchema As Exception
-        ' The outer Catch also handles this exception, so callers get an empty list with this
-        ' message in LastException.
+        ' The outer Catch records this exception in LastException and passes it on.
         Throw New ApplicationException("A severe error has occurred while accessing the database schema, indicating that the database has become corrupted. It is recommended that you either restore the database from a recent computer backup or create a new database and restore backup data from your most recent archive.")
       End Try
 
@@ -414,7 +413,7 @@ Partial Public MustInherit Class clsDB
       Return oColumnList
     Catch ex As Exception
       LastException = ex
-      Return New List(Of String)
+      Throw
     End Try
 
   End Function

@@ -277,15 +277,15 @@ Partial Public MustInherit Class clsDB
         Else
             Select Case dbType
                 Case enumDBType.Paradox, enumDBType.Access, enumDBType.DBase, enumDBType.Excel, enumDBType.Text, enumDBType.CSV
-                    Return String.Format("#{0:MM/dd/yyyy HH:mm}#", CDate(DateTimeValue))
+                    Return String.Format(CultureInfo.InvariantCulture, "#{0:MM/dd/yyyy HH:mm}#", CDate(DateTimeValue))
                 Case enumDBType.SQLite
-                    Return String.Format("'{0:yyyy-MM-dd HH:mm:ss.fffffff}'", CDate(DateTimeValue))
+                    Return String.Format(CultureInfo.InvariantCulture, "'{0:yyyy-MM-dd HH:mm:ss.fffffff}'", CDate(DateTimeValue))
                 Case enumDBType.Oracle
-                    Return String.Format("TIMESTAMP '{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
+                    Return String.Format(CultureInfo.InvariantCulture, "TIMESTAMP '{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
                 Case enumDBType.MySQL, enumDBType.PostgreSQL
-                    Return String.Format("'{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
+                    Return String.Format(CultureInfo.InvariantCulture, "'{0:yyyy-MM-dd HH:mm:00}'", CDate(DateTimeValue))
                 Case Else
-                    Return String.Format("'{0:MM/dd/yyyy HH:mm}'", CDate(DateTimeValue))
+                    Return String.Format(CultureInfo.InvariantCulture, "'{0:MM/dd/yyyy HH:mm}'", CDate(DateTimeValue))
             End Select
         End If
     End Function
@@ -494,7 +494,12 @@ Partial Public MustInherit Class clsDB
 
         If sql.Contains("WHERE ") Then
             Dim i As Integer = sql.LastIndexOf("WHERE ")
-            sql = sql.Insert(i + 6, "'A'='B' AND ")
+            Dim iEnd As Integer = sql.TrimEnd(" "c, ";"c).Length
+            For Each kw As String In New String() {"GROUP BY ", "ORDER BY ", "LIMIT "}
+                Dim k As Integer = sql.IndexOf(kw, i)
+                If k <> -1 AndAlso k < iEnd Then iEnd = k
+            Next
+            sql = sql.Insert(iEnd, ") ").Insert(i + 6, "'A'='B' AND (")
         ElseIf sql.Contains("GROUP BY ") Then
             sql = sql.Replace("GROUP BY ", " WHERE 'A'='B' GROUP BY ")
         ElseIf sql.Contains("ORDER BY ") Then

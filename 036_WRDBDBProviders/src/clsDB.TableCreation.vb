@@ -452,10 +452,12 @@ Partial Public MustInherit Class clsDB
             d.Add(SqlString)
 
             bwAddTableDataAdapter = Nothing
+            IsQueryBusy = True
             .RunWorkerAsync(d)
 
             Do
                 Thread.Sleep(500)
+                Application.DoEvents()
 
                 If Cancelled Then
                     .CancelAsync()

@@ -31,6 +31,8 @@ Partial Public MustInherit Class clsDB
 
   '------------------------------------------------------------------------------------------------
   Public Function SaveTable(ByVal TableName As String, ByVal dt As DataTable) As Boolean
+    Dim tr As DbTransaction = Nothing
+    Dim cmd As DbCommand = Nothing
     Try
       Cancelled = False
       ' The table is always dropped and recreated, so any rows it held before are lost.
@@ -40,8 +42,8 @@ Partial Public MustInherit Class clsDB
       End If
       Connection.Open()
       ' All rows go in one transaction, so a cancel can roll back every row inserted so far.
-      Dim tr As DbTransaction = Connection.BeginTransaction()
-      Dim cmd As DbCommand = Connection.CreateCommand()
+      tr = Connection.BeginTransaction()
+      cmd = Connection.CreateCommand()
       cmd.Transaction = tr
       cmd.Connection = Connection
 
@@ -110,6 +112,10 @@ Partial Public MustInherit Class clsDB
       LastException = ex
       ' Rethrows with the original stack after recording the exception.
       Throw
+    Finally
+      If tr IsNot Nothing Then tr.Dispose()
+      If cmd IsNot Nothing Then cmd.Dispose()
+      CloseConnection()
     End Try
   End Function
 

@@ -68,12 +68,32 @@ Public Class DBProvidersTests
             Assert.Null(tr)
             Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
 
+            ' A statement is checked with a condition that is never true, so even one whose WHERE has
+            ' an OR deletes nothing.
+            Assert.True(db.IsSqlValid("DELETE FROM {0} WHERE Result = 1.5 OR Result IS NULL", db.FullTableName(tn)))
+            Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
+
             ' Tab-delimited round trip into a new table.
             Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".txt")
             Assert.True(db.ExportTable(tn, fn))
             Assert.True(db.ImportTable(tnCopy, fn, Template))
             Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tnCopy))))
             Assert.Equal(1.5, CDbl(db.ExecuteScalar("SELECT Result FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("ST1"))))
+
+            ' A save that fails part way (a ratio that came out infinite) leaves no transaction open
+            ' behind it: the next statement runs and stays.
+            Dim dtSave As DataTable = Template()
+            dtSave.Rows.Add("ST5", #1/5/2020#, 5.0, True)
+            dtSave.Rows.Add("ST6", #1/6/2020#, Double.PositiveInfinity, True)
+            Assert.ThrowsAny(Of Exception)(Function() db.SaveTable(tnCopy, dtSave))
+            Insert(db, tn, "ST4", #1/4/2020#, 4, True)
+            Assert.Equal(3L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
+
+            ' Dates go into the SQL alike whatever the regional settings (Finnish writes 06.07 for the time).
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fi-FI")
+            Try : Insert(db, tn, "ST5", #1/5/2020 6:07:00 AM#, 5, True) : Finally : Threading.Thread.CurrentThread.CurrentCulture = culture : End Try
+            Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Date_Time = {1}", db.FullTableName(tn), db.SQLDateTime(#1/5/2020 6:07:00 AM#))))
 
             Assert.Throws(Of DbSqlException)(Sub() db.ExecuteNonQuery("INSERT INTO {0} VALUES (1)", "Test036_Missing"))
             db.DropTable(tn) : db.DropTable(tnCopy)
