@@ -42,7 +42,7 @@ Public Class clsDBCsv
             End If
             Return Columns
         Catch ex As Exception
-            Return New List(Of String)
+            Throw
         Finally
             sr.Close()
             sr.Dispose()

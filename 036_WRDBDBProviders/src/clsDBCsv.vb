@@ -22,8 +22,7 @@ Public Class clsDBCsv
         ' No extension is appended here, so TableName must carry it: "[sites#csv]" becomes
         ' "sites.csv".
         Dim parsedTableName As String = TableName.Replace("#", ".").Replace("[", "").Replace("]", "")
-        ' A missing file throws here, outside the Try; failures inside the Try return an empty
-        ' list.
+        ' A missing file throws here, outside the Try; failures inside the Try are passed on too.
         Dim r As New StreamReader(DataSource & "\" & parsedTableName)
         Try
             Connection.Close()
@@ -46,7 +45,7 @@ Public Class clsDBCsv
             End If
             Return fields
         Catch ex As Exception
-            Return New List(Of String)
+            Throw
         Finally
             r.Close() : r.Dispose()
         End Try
