@@ -7,7 +7,7 @@ Public Class clsDBOleDB
     Inherits clsDB
 
     Public Overrides Function Clone() As clsDB
-        Dim db As clsDB = New clsDBOleDB
+        Dim db As clsDB = DirectCast(System.Activator.CreateInstance(Me.GetType()), clsDB)
         Me.CloneSelf(db)
         Return db
     End Function

@@ -15,7 +15,7 @@ Public Class clsDBOleDB
     End Sub
 
     Overrides Function Clone() As clsDB
-        Dim NewDB As clsDB = New clsDBOleDB
+        Dim NewDB As clsDB = DirectCast(System.Activator.CreateInstance(Me.GetType()), clsDB)
         MyBase.CloneSelf(NewDB)
         Return NewDB
     End Function
