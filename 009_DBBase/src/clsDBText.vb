@@ -41,8 +41,8 @@ Public Class clsDBText
             End If
             Return Columns
         Catch ex As Exception
-            ' Any read or write failure returns an empty list, the same as an empty file.
-            Return New List(Of String)
+            ' Any read or write failure is passed on to the caller.
+            Throw
         Finally
             sr.Close()
             sr.Dispose()

@@ -44,7 +44,7 @@ Public Class clsDBText
             End If
             Return fields
         Catch ex As Exception
-            Return New List(Of String)
+            Throw
         Finally
             r.Close() : r.Dispose()
         End Try
