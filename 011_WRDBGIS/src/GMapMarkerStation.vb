@@ -31,7 +31,7 @@ Public Class GMapMarkerStation
 
         'Draw the image
         '
-        Dim img As Image = My.Resources.blue_MarkerA
+        Using img As Image = My.Resources.blue_MarkerA
         With MyBase.LocalPosition
             ' Drawn at the same scaled size as the constructor set, so the offset keeps matching
             ' the image.
@@ -40,6 +40,7 @@ Public Class GMapMarkerStation
                         img.Width * _ScaleFactor, _
                         img.Height * _ScaleFactor)
         End With
+        End Using
 
     End Sub
 

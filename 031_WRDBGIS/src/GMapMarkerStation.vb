@@ -18,9 +18,10 @@ Public Class GMapMarkerStation
         ToolTipMode = MarkerTooltipMode.OnMouseOver
     End Sub
     Public Overrides Sub OnRender(ByVal g As System.Drawing.Graphics)
-        Dim img As Image = My.Resources.blue_MarkerA
-        Dim pos As Point = LocalPosition
-        ' Scale here must match Size in the constructor.
-        g.DrawImage(img, CSng(pos.X), CSng(pos.Y), img.Width * _ScaleFactor, img.Height * _ScaleFactor)
+        Using img As Image = My.Resources.blue_MarkerA
+            Dim pos As Point = LocalPosition
+            ' Scale here must match Size in the constructor.
+            g.DrawImage(img, CSng(pos.X), CSng(pos.Y), img.Width * _ScaleFactor, img.Height * _ScaleFactor)
+        End Using
     End Sub
 End Class
