@@ -80,7 +80,9 @@ Public Class MouseWheelMap
             Select Case m.Msg
                 Case WM_MBUTTONDOWN
                     MyBase.FunctionMode = DotSpatial.Controls.FunctionMode.Select
+                    MyBase.OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, intl, inth, int))
                 Case WM_MBUTTONUP
+                    MyBase.OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, intl, inth, int))
                     MyBase.FunctionMode = DotSpatial.Controls.FunctionMode.Pan
             End Select
         Else

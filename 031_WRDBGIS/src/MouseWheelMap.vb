@@ -73,7 +73,9 @@ Public Class MouseWheelMap
             Select Case m.Msg
                 Case WM_MBUTTONDOWN
                     Me.FunctionMode = FunctionMode.Pan
+                    MyBase.OnMouseDown(New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, x, y, zDelta))
                 Case WM_MBUTTONUP
+                    MyBase.OnMouseUp(New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, x, y, zDelta))
                     ' Release always leaves the info tool active, whatever tool was in use before
                     ' the press.
                     Me.FunctionMode = FunctionMode.Info
