@@ -14,6 +14,8 @@ Public MustInherit Class clsLayer
     Public Layer As FeatureLayer
     Friend Map As Map
     Private MyFieldListConverter As New FieldListConverter
+    Private LabelFontCache As Font
+    Private LabelFontCacheKey As String
 
     Friend Sub New(GisMap As Map, Layer As FeatureLayer)
         Map = GisMap
@@ -301,16 +303,23 @@ Public MustInherit Class clsLayer
     <Description("Name of font to use for labels.")> Public Property LabelFont() As System.Drawing.Font
         Get
             ' Tahoma 8 is reported when the layer has no label symbolizer.
-            Dim LabelFontValue As New Font("Tahoma", 8)
+            Dim LabelFontName As String = "Tahoma"
+            Dim LabelFontSize As Single = 8
             If Not Layer.LabelLayer Is Nothing AndAlso Not Layer.LabelLayer.Symbolizer Is Nothing AndAlso TypeOf Layer.LabelLayer.Symbolizer Is LabelSymbolizer Then
                 Dim LabelSymbolizer As LabelSymbolizer = CType(Layer.LabelLayer.Symbolizer, LabelSymbolizer)
                 ' This expects the family as text such as "[FontFamily: Name=Tahoma]". The
                 ' part after the first "=" with "]" removed gives "Tahoma". Text with no "="
                 ' throws here.
-                Dim LabelFontName As String = LabelSymbolizer.FontFamily.Split("=")(1).Replace("]", "")
-                LabelFontValue = New Font(LabelFontName, LabelSymbolizer.FontSize)
+                LabelFontName = LabelSymbolizer.FontFamily.Split("=")(1).Replace("]", "")
+                LabelFontSize = LabelSymbolizer.FontSize
             End If
-            Return LabelFontValue
+            ' The font is created again only when the name or size changes.
+            Dim Key As String = LabelFontName & "|" & LabelFontSize.ToString
+            If LabelFontCache Is Nothing OrElse LabelFontCacheKey <> Key Then
+                LabelFontCache = New Font(LabelFontName, LabelFontSize)
+                LabelFontCacheKey = Key
+            End If
+            Return LabelFontCache
         End Get
         Set(value As System.Drawing.Font)
             AddLabels(LabelField, value.Name, value.Size, LabelColor, PreventCollisions, OffsetX, OffsetY, Orientation, Angle)
