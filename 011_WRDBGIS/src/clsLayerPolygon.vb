@@ -112,7 +112,7 @@ Public Class clsLayerPolygon : Inherits clsLayerPolyline
       End If
 
       ' The colour is remembered even without a symbolizer, so a later Filled = True applies it.
-      PreviousColor = value
+      If value <> Color.Transparent Then PreviousColor = value
     End Set
   End Property
 
