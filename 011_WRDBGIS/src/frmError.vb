@@ -20,7 +20,7 @@ Public Class frmError
 
         'Set version text
         lblHeading.Text = StringFormat("An error has occurred in WRDB at {0}", Now.ToString(MyDateTimeFormat))
-        lblVersion.Text = StringFormat("Assembly: {4}; Version: {0}.{1}.{2}.{3}.", CurrVersion.Major, CurrVersion.Minor, CurrVersion.Revision, CurrVersion.Build, Reflection.Assembly.GetExecutingAssembly.GetName.Name)
+        lblVersion.Text = StringFormat("Assembly: {4}; Version: {0}.{1}.{2}.{3}.", CurrVersion.Major, CurrVersion.Minor, CurrVersion.Build, CurrVersion.Revision, Reflection.Assembly.GetExecutingAssembly.GetName.Name)
         CurrVersion = Nothing
         _ErrorText = ErrorText
         _Ex = Ex
