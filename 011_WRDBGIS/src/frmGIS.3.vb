@@ -53,7 +53,7 @@ Partial Public Class frmGIS
 
                 ' The envelope spans the current view from (X, Y) to (X + Width, Y + Height). Only
                 ' selections inside that extent are cleared.
-                Dim selExtent As New Envelope(.ViewExtents.X, .ViewExtents.Y, .ViewExtents.X + .ViewExtents.Width, .ViewExtents.Y + .ViewExtents.Height)
+                Dim selExtent As New Envelope(.ViewExtents.X, .ViewExtents.X + .ViewExtents.Width, .ViewExtents.Y, .ViewExtents.Y + .ViewExtents.Height)
                 .ClearSelection(selExtent)
 
                 For Each layer As IMapLayer In .Layers
