@@ -251,7 +251,7 @@ Partial Public Class frmGIS
                                     mnuDataDisplay.DropDownItems.Add(drData.GetString(0))
                                 End If
                             Loop
-                            drData.Close()
+                            If drData IsNot Nothing Then drData.Close()
                         End If
 
                         ' The cached list includes the "All Stations" entry, which is replayed at
@@ -467,7 +467,7 @@ Partial Public Class frmGIS
         Try
             With WRDBLayer
                 ' Pixel positions are computed only when the cache is empty, and later calls reuse
-                ' them. Only features whose envelope intersects the current view are added.
+                ' them. Every feature is added so that cache positions match feature indices.
                 If lstCoords.Count = 0 Then
                     IsCancelled = False
 
@@ -475,9 +475,7 @@ Partial Public Class frmGIS
                         ' Returns whatever has been found so far if the search is cancelled or a
                         ' feature is missing.
                         If IsCancelled Or .DataSet.Features(i) Is Nothing Then Return Index
-                        If GISMap.ViewExtents.Intersects(.DataSet.Features(i).Envelope) Then
-                            lstCoords.Add(GISMap.ProjToPixel(.DataSet.Features(i).Coordinates(0)))
-                        End If
+                        lstCoords.Add(GISMap.ProjToPixel(.DataSet.Features(i).Coordinates(0)))
                         ' Yields to the message loop every 1000 features so the window stays
                         ' responsive and IsCancelled can be set.
                         If i Mod 1000 = 0 Then Application.DoEvents()

@@ -223,7 +223,7 @@ Partial Public Class frmGIS
                                 mnuDataVariable.DropDownItems.Add(strPCode)
                             End If
                         End While
-                        dr.Close()
+                        If dr IsNot Nothing Then dr.Close()
                         cboVariable.ResumeLayout()
                         lblLayer.Enabled = False : cboLayer.Enabled = False
                     End If
@@ -299,7 +299,7 @@ Partial Public Class frmGIS
                         While dr IsNot Nothing AndAlso dr.Read
                             If Not dr.IsDBNull(0) Then cboStationType.Items.Add(dr.GetString(0))
                         End While
-                        dr.Close()
+                        If dr IsNot Nothing Then dr.Close()
 FixCboStationsWidth:
                         With WRDBStationTypes
                             .Clear()
