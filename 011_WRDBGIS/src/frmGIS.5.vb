@@ -16,9 +16,8 @@ Partial Public Class frmGIS
 
     Private Sub AddLayer()
 
+        Dim ofdOpen As New OpenFileDialog
         Try
-
-            Dim ofdOpen As New OpenFileDialog
 
             ofdOpen.InitialDirectory = GetSetting("WRDBGIS", Name, "AddLayer", Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WRDB"))
             ofdOpen.Filter = "ArcView Shape Files (*.shp)|*.shp"
@@ -36,7 +35,7 @@ Partial Public Class frmGIS
                     Dim strWRDBFile As String = ""
 
                     ' The stations shapefile is closed while the new layer is added and is
-                    ' reopened from its saved file name after a successful add.
+                    ' reopened from its saved file name once the add has been tried.
                     If WRDBShapefile IsNot Nothing AndAlso Not String.IsNullOrEmpty(WRDBShapefile.Filename) Then
                         strWRDBFile = WRDBShapefile.Filename
                         WRDBShapefile.Close()
@@ -46,10 +45,10 @@ Partial Public Class frmGIS
                     If ActiveLayer IsNot Nothing Then
                         strLayer = ActiveLayer.Name
                         ActiveLayer.MoveBelowPolylineLayers()
-                        If strWRDBFile <> "" Then WRDBShapefile.Open(strWRDBFile)
                         ' The folder is remembered so the next Add Layer dialog opens there.
                         SaveSetting("WRDBGIS", Name, "AddLayer", Path.GetDirectoryName(strShapeFile))
                     End If
+                    If strWRDBFile <> "" Then WRDBShapefile.Open(strWRDBFile)
                 Next
                 RefreshLayerList()
                 lstLayers.Text = strLayer
@@ -60,9 +59,12 @@ Partial Public Class frmGIS
 
             End If
 
+            ofdOpen.Dispose()
             ofdOpen = Nothing
         Catch ex As Exception
             ErrorMsg("", ex)
+        Finally
+            If ofdOpen IsNot Nothing Then ofdOpen.Dispose()
         End Try
 
     End Sub
@@ -71,8 +73,8 @@ Partial Public Class frmGIS
 
         ' The timer is stopped while stepping so a slow redraw cannot queue further ticks.
         AnimTimer.Enabled = False ' Prevent event stacking
-        ' IsCancelled is cleared and re-checked after the step, so only an Escape handled during
-        ' the step stops the timer from restarting.
+        ' IsCancelled is cleared and re-checked after the step, so an Escape handled during the
+        ' step stops the timer from restarting; between ticks the Escape handler stops the timer.
         IsCancelled = False
         With trkAnim
             If .Value = .Maximum Then
@@ -164,9 +166,10 @@ Partial Public Class frmGIS
 
         Try
 
-            Dim bmpMap As New Bitmap(Map.ClientRectangle.Width, Map.ClientRectangle.Height)
-            Map.DrawToBitmap(bmpMap, New Rectangle(0, 0, Map.ClientRectangle.Width, Map.ClientRectangle.Height))
-            My.Computer.Clipboard.SetImage(bmpMap)
+            Using bmpMap As New Bitmap(Map.ClientRectangle.Width, Map.ClientRectangle.Height)
+                Map.DrawToBitmap(bmpMap, New Rectangle(0, 0, Map.ClientRectangle.Width, Map.ClientRectangle.Height))
+                My.Computer.Clipboard.SetImage(bmpMap)
+            End Using
 
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -446,8 +449,9 @@ Partial Public Class frmGIS
             ' Escape flags the animation to stop and clears any selection within the visible
             ' extent.
             IsCancelled = True
+            AnimTimer.Enabled = False
             With GISMap
-                .ClearSelection(New DotSpatial.Topology.Envelope(.ViewExtents.X, .ViewExtents.Y, .ViewExtents.X + .ViewExtents.Width, .ViewExtents.Y + .ViewExtents.Height))
+                .ClearSelection(New DotSpatial.Topology.Envelope(.ViewExtents.X, .ViewExtents.X + .ViewExtents.Width, .ViewExtents.Y, .ViewExtents.Y + .ViewExtents.Height))
             End With
         End If
 
