@@ -397,6 +397,7 @@ Partial Public Class frmGIS
                 ' text.
                 .SetShapeFile(GetLayer(GISMap, lstLayers.Text).DataSet)
                 .ShowDialog(Me)
+                .Dispose()
             End With
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -411,6 +412,7 @@ Partial Public Class frmGIS
                 With New frmTable
                     .SetDataSource(AnimationInfo.dsData)
                     .ShowDialog(Me)
+                    .Dispose()
                 End With
             End If
         Catch ex As Exception
