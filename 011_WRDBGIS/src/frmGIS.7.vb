@@ -20,8 +20,10 @@ Partial Public Class frmGIS
 
     Private Sub RefreshStationsDisplay()
 
+        Dim WasHidden As Boolean = False
         Try
 
+            WasHidden = (WRDBLayer IsNot Nothing) AndAlso Not WRDBLayer.IsVisible
             If IsCancelled OrElse SuspendMapUpdate Then Exit Sub
             If WRDBLayer IsNot Nothing Then
                 If (Mode <> enumMode.Animate) Then
@@ -116,7 +118,7 @@ Partial Public Class frmGIS
 
                         If WRDBLayer.DataSet.DataTable Is Nothing Then WRDBLayer.DataSet.FillAttributes()
 
-                        dtResults.DefaultView.RowFilter = String.Format("MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
+                        dtResults.DefaultView.RowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "MinDate>=#{0:MM/dd/yyyy HH:mm:ss}# AND MinDate<#{1:MM/dd/yyyy HH:mm:ss}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
                         ' DefaultView.Find searches on the sort key, so this sort must be set
                         ' before the Find calls below.
                         dtResults.DefaultView.Sort = "Station_ID"
@@ -202,7 +204,7 @@ Partial Public Class frmGIS
                             Dim dr As DataRow = AnimationInfo.DataLayer.DataSet.DataTable.Rows(i)
                             Dim strMatch As String = CStr(TestNull(dr(WRDBCol), ""))
                             Dim NewResult As Double = -1
-                            AnimationInfo.CurrentResults.TryGetValue(strMatch, NewResult)
+                            If Not AnimationInfo.CurrentResults.TryGetValue(strMatch, NewResult) Then NewResult = -1
 
                             dr.Item("Result") = IIf(NewResult = -1, DBNull.Value, CType(NewResult, Object))
 
@@ -247,7 +249,7 @@ Partial Public Class frmGIS
             ' This also runs after an early Exit Sub. The progress bar is left alone while the
             ' animation toolbar is open.
             If Not tbAnim.Visible Then ProgressComplete()
-            If (Mode <> enumMode.Animate) AndAlso (WRDBLayer IsNot Nothing) Then
+            If (Mode <> enumMode.Animate) AndAlso (WRDBLayer IsNot Nothing) AndAlso Not WasHidden Then
                 ' The layer is shown again only if it has rows to draw.
                 If WRDBLayer.DataSet.NumRows > 0 Then WRDBLayer.IsVisible = True
             End If

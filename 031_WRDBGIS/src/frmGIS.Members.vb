@@ -422,7 +422,7 @@ Partial Public Class frmGIS
                         If Col = -1 Then Exit Sub
                         For Each dr As DataRow In tbl.Rows
                             Dim NewResult As Single = -1
-                            .CurrentResults.TryGetValue(CStr(TestNull(dr(Col), "")), NewResult)
+                            If Not .CurrentResults.TryGetValue(CStr(TestNull(dr(Col), "")), NewResult) Then NewResult = -1
                             dr("Result") = If(NewResult = -1, DBNull.Value, CObj(NewResult))
                         Next
                         RefreshPolygons()
