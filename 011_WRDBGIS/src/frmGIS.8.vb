@@ -109,6 +109,7 @@ Partial Public Class frmGIS
                     .DataSource = Path.GetDirectoryName(DestinationFile)
                     DestinationFileName = Path.GetFileNameWithoutExtension(DestinationFile)
                     Call .CreateConnection()
+                    Try
 
                     'Get the desired columns of data
                     Fields = New List(Of String)
@@ -135,7 +136,7 @@ Partial Public Class frmGIS
                                         ' the current period, from ThisDate inclusive up to
                                         ' NextDate exclusive, so one value per station is exported
                                         ' for the time step on screen.
-                                        dtResults.DefaultView.RowFilter = String.Format("MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
+                                        dtResults.DefaultView.RowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
                                         ' DefaultView.Find searches on the sort column, so this
                                         ' sort on Station_ID must be set before Find is called
                                         ' below.
@@ -195,7 +196,9 @@ Partial Public Class frmGIS
                             da.Dispose()
                         End If
                     End If
-                    Call .Dispose()
+                    Finally
+                        Call .Dispose()
+                    End Try
                 End With
             End If
 
@@ -214,7 +217,7 @@ Partial Public Class frmGIS
         Try
             With picLegend
                 .Font = New System.Drawing.Font("Arial", 8)
-                Dim lGraphics As Graphics = .CreateGraphics
+                Using lGraphics As Graphics = .CreateGraphics
                 Dim LineHeight As Short = lGraphics.MeasureString("0.00", .Font).Height * 1.5
                 ' This is the number of legend bands that fit in the panel. For example, a height
                 ' of 300 with a text height of 14 gives a LineHeight of 21 and 14 bands. The exit
@@ -232,6 +235,7 @@ Partial Public Class frmGIS
                     SegColor = GradientColor(SegCount * 1.0 / (NumSegs - 1))
                     SegBrush = New SolidBrush(SegColor)
                     lGraphics.FillRectangle(SegBrush, New Rectangle(0, LineHeight * SegCount, .Width, LineHeight))
+                    SegBrush.Dispose()
                     Dim sf As New StringFormat
                     sf.Alignment = StringAlignment.Center
                     sf.LineAlignment = StringAlignment.Center
@@ -265,6 +269,7 @@ Partial Public Class frmGIS
                 ' in the error handler and no scheme is applied.
                 CType(AnimationInfo.DataLayer, PolygonLayer).Symbology = PolyScheme
 
+                End Using
             End With
         Catch ex As Exception
             Call ErrorMsg("", ex)
@@ -396,6 +401,8 @@ Partial Public Class frmGIS
                 Loop
                 .Value = .Minimum
             End With
+            mgrFile.Close()
+            mgrFile = Nothing
             Process.Start(DestinationFile)
 
         Catch ex As Exception
@@ -431,6 +438,9 @@ Partial Public Class frmGIS
             lNewBitmapGraphic.ReleaseHdc(lSourceDeviceContext)
 
             MapSnapshot = Crop(lNewBitmap)
+            lNewBitmapGraphic.Dispose()
+            g.Dispose()
+            lNewBitmap.Dispose()
         Catch ex As Exception
             Call ErrorMsg("", ex)
             MapSnapshot = Nothing
