@@ -194,7 +194,7 @@ Partial Public Class frmGIS
                 If MessageBox.Show(String.Format("This file's projection is: {0}; do you want to reproject the file to a different projection? This will change the coordinates so that they match the new projection that will be assigned, and you can save the new file under a different name.", fsMain.Projection.ToString), "Reproject Shape File", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
                     Dim frmProjection As New DotSpatial.Projections.Forms.ProjectionSelectDialog()
                     If frmProjection.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                        fsMain.Projection = frmProjection.SelectedCoordinateSystem
+                        fsMain.Reproject(frmProjection.SelectedCoordinateSystem)
                         Dim sfdOut As New SaveFileDialog
                         ' The suggested name is the original base name plus a suffix, so
                         ' rivers.shp becomes rivers-Reprojected.
