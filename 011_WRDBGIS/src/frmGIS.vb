@@ -83,7 +83,7 @@ Public Module modGIS
             ShpFileName = CType(.Filename, String)
             ' For example, "rivers.shp" becomes "rivers-reproject.shp". This is the output name
             ' used when the original is not replaced.
-            ShpFileName = CType(ShpFileName.Replace(".shp", "-reproject.shp"), String)
+            ShpFileName = CType(Replace(ShpFileName, ".shp", "-reproject.shp", , , CompareMethod.Text), String)
             If My.Computer.FileSystem.FileExists(ShpFileName) Then
                 ' An old output is removed first, so sidecar files from an earlier run are not
                 ' left next to the new one.
@@ -215,9 +215,8 @@ Public Module modGIS
 
         Dim ExactFilePath As String
         ' Static, so the value is kept across calls for the life of the process. While it is True,
-        ' which is its starting value, the first non-blank candidate is returned and no dialog is
-        ' shown.
-        Static DontDisplay As Boolean = True
+        ' the first non-blank candidate is returned and no dialog is shown.
+        Static DontDisplay As Boolean = False
 
         Dim ExactFile As String = ""
         Dim LocalFile As String = ""
@@ -257,13 +256,13 @@ Public Module modGIS
             End If
 
             ' If both local and relative are the same, don't use
-            If RelativeFile = LocalFile Then
+            If RelativeFile = LocalFile AndAlso Not LocalFile = "" Then
                 RelativeFile = ""
                 FileCount -= 1
             End If
 
             ' If both local and exact are the same, don't use
-            If ExactFile = LocalFile Then
+            If ExactFile = LocalFile AndAlso Not LocalFile = "" Then
                 ExactFile = ""
                 FileCount -= 1
             End If
@@ -311,10 +310,12 @@ Public Module modGIS
                     For i As Integer = 0 To 2
                         If ptrForm(i).Checked Then
                             DontDisplay = InputForm.chkDontDisplay.Checked
+                            InputForm.Dispose()
                             Return ptr(i)
                         End If
                     Next
                 Else
+                    InputForm.Dispose()
                     Return ""
                 End If
                 InputForm.Dispose()
@@ -335,13 +336,17 @@ Public Module modGIS
             frmFile.Multiselect = False
             frmFile.Title = "File not found; please browse to select"
 
-            If frmFile.ShowDialog() = DialogResult.OK Then
-                If Not frmFile.FileName = "" And My.Computer.FileSystem.FileExists(frmFile.FileName) Then
-                    Return frmFile.FileName
+            Try
+                If frmFile.ShowDialog() = DialogResult.OK Then
+                    If Not frmFile.FileName = "" And My.Computer.FileSystem.FileExists(frmFile.FileName) Then
+                        Return frmFile.FileName
+                    End If
+                Else
+                    Return ""
                 End If
-            Else
-                Return ""
-            End If
+            Finally
+                frmFile.Dispose()
+            End Try
 
         End If
 

@@ -39,7 +39,7 @@ Public Module modGIS
          If .NumShapes > 0 And Not Map.IsSameProjection(.Projection, NewProj) Then
             MapWinGeoProc.Error.ClearErrorLog()
             ' Example: C:\data\roads.shp becomes C:\data\roads-reproject.shp.
-            Dim NewFile As String = .Filename.Replace(".shp", "-reproject.shp")
+            Dim NewFile As String = Replace(.Filename, ".shp", "-reproject.shp", , , CompareMethod.Text)
             If My.Computer.FileSystem.FileExists(NewFile) Then
 
                ' Removes any output left by an earlier run before writing a new one.
