@@ -39,7 +39,9 @@ Public Class frmGISOptions
         ' fractions 0 to 128/129 and never reaches 1.
         For i As Integer = 0 To picColor.Height - 1
             Dim d As Color = frmGIS.GradientColor(i / picColor.Height, c, chkInvert.Checked, cboThreshold.SelectedIndex, 0.2)
-            e.Graphics.DrawLine(New Pen(d, 1), 0, i, picColor.Width - 1, i)
+            Using p As New Pen(d, 1)
+                e.Graphics.DrawLine(p, 0, i, picColor.Width - 1, i)
+            End Using
         Next
     End Sub
 
