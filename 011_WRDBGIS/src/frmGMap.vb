@@ -110,6 +110,7 @@ Public Class frmGMap
 
                     rdr.Close()
                 Else
+                    If rdr IsNot Nothing Then rdr.Close()
                     ' With no matching station row, the text is tried as a place name; any nonzero
                     ' status counts as found.
                     If .SetCurrentPositionByKeywords(txtLocation.Text) <> 0 Then
@@ -154,14 +155,14 @@ Public Class frmGMap
             ' return.
             Dim st As String = item.ToolTipText.Split(Chr(13))(0)
             Dim rdr As DbDataReader = WRDBProject.DB.ExecuteReader("SELECT * FROM STATIONS WHERE STATION_ID='{0}'", st.Replace("'", "''"))
-            If Not rdr Is Nothing And rdr.Read Then
+            If Not rdr Is Nothing AndAlso rdr.Read Then
                 Dim s = ""
                 For i As Integer = 0 To rdr.FieldCount - 1
                     s &= (rdr.GetName(i) & ":").PadRight(15) & vbTab & TestNull(rdr.GetValue(i), "") & vbCr
                 Next
                 MessageBox.Show(s, "Station Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            rdr.Close()
+            If rdr IsNot Nothing Then rdr.Close()
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try
