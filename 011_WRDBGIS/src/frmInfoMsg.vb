@@ -61,12 +61,14 @@ Public Class frmInfoMsg
         Else
             'Adjust height of label
             Dim intTextHeight As Integer = TextRenderer.MeasureText(lblInfo.Text, lblInfo.Font, New System.Drawing.Size(lblInfo.Width, Integer.MaxValue), TextFormatFlags.WordBreak Or TextFormatFlags.WordEllipsis).Height
-            intTextHeight = CInt(lblInfo.CreateGraphics().MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+            Using g As System.Drawing.Graphics = lblInfo.CreateGraphics()
+                intTextHeight = CInt(g.MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+            End Using
             lblInfo.Height = intTextHeight
             ' Three button heights leave room below the text; with 23px buttons that adds 69.
             Me.ClientSize = New System.Drawing.Size(Me.Width, intTextHeight + (btnClose.Height * 3))
             ' Shifts up by half the growth to stay centred; 40px taller moves up 20.
-            Me.Location = New Point(Me.Location.X, Me.Location.Y - ((intTextHeight - intHeight) / 2))
+            Me.Location = New Point(Me.Location.X, Me.Location.Y - ((Me.Size.Height - intHeight) / 2))
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
             Me.Opacity = 100.0
         End If

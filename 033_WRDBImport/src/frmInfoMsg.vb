@@ -78,7 +78,9 @@ Partial Public Class frmInfoMsg
         'Use Graphics MeasureString to measure actual text height required. Seems pretty similar in accuracy to measuretext but might have a slight edge
         'See http://msdn.microsoft.com/en-us/library/647s37y3(v=vs.71).aspx
         'for details as to what MeasureString does and does not measure
-        iHeight = CInt(lblInfo.CreateGraphics().MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+        Using g As Graphics = lblInfo.CreateGraphics()
+            iHeight = CInt(g.MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+        End Using
         ' For example, text measuring 60 px gives a 65 px label and a client height of 65 + 3 × 27
         ' = 146.
         lblInfo.Height = iHeight
@@ -86,7 +88,7 @@ Partial Public Class frmInfoMsg
         'Set Height To Text Height + space for bottom buttons and padding 
         Me.ClientSize = New Size(Me.Width, iHeight + (btnClose.Height * 3))
         'Move vertically up by half the amount that we resized
-        Me.Location = New Point(Me.Location.X, CInt(Me.Location.Y - ((iHeight - iOrigHeight) / 2)))
+        Me.Location = New Point(Me.Location.X, CInt(Me.Location.Y - ((Me.Size.Height - iOrigHeight) / 2)))
         ' Fixed only after sizing, so the user cannot resize away from the measured height.
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
         ' Opacity runs from 0 to 1; larger values are clamped to fully opaque.
