@@ -76,7 +76,7 @@ Public Class frmToolbar
         For Each tsItem As ToolStripItem In _ToolStrip.Items
             ' The first item's DisplayStyle stands for the whole strip when "ShowText" is saved
             ' above.
-            SaveSetting("WRDBGIS", SettingKey, tsItem.Tag, tsItem.Visible)
+            SaveSetting("WRDBGIS", SettingKey, tsItem.Tag, tsItem.Available)
         Next
 
     End Sub
@@ -114,7 +114,7 @@ Public Class frmToolbar
 
         For Each tsItem As ToolStripItem In Me._ToolStrip.Items
             ' Tag doubles as the row caption, keeping rows in ToolStrip order.
-            Me.lstToolbarButtons.Items.Add(tsItem.Tag, tsItem.Visible)
+            Me.lstToolbarButtons.Items.Add(tsItem.Tag, tsItem.Available)
         Next
 
         Me.chkTextVisible.Checked = (Me._ToolStrip.Items(0).DisplayStyle = ToolStripItemDisplayStyle.ImageAndText)

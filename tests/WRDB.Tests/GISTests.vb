@@ -218,6 +218,32 @@ Public Class GISTests
     End Sub
 
     <Fact>
+    Public Sub CustomizedToolbarKeepsButtonsInTheOverflow()
+        OnUIThread(AddressOf CustomizedToolbar)
+    End Sub
+
+    Private Sub CustomizedToolbar()
+        Using frm As New frmGIS()
+            ShowAndWait(frm)
+            frm.Width = 500
+            Application.DoEvents()
+            Dim tb As ToolStrip = Get_(frm, "tbMain")
+            Dim Help As ToolStripItem = tb.Items(tb.Items.Count - 1)
+            Assert.Equal(ToolStripItemPlacement.Overflow, Help.Placement)
+            ' Customize Main Toolbar..., closed at once: the button in the overflow stays shown there
+            ' and at the next start.
+            Using dlg As New frmToolbar(tb)
+                dlg.Show()
+                Assert.True(CType(Get_(dlg, "lstToolbarButtons"), CheckedListBox).GetItemChecked(tb.Items.Count - 1))
+                Call_(dlg, "btnClose_Click", Nothing, EventArgs.Empty)
+            End Using
+            frmToolbar.GetToolbarSettings(tb)
+            Assert.True(Help.Available)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UTMProjectionMovesTheLayersIntoTheZone()
         Using frm As New frmGIS()
             Dim Map As Map = Get_(frm, "GISMap")
