@@ -51,7 +51,7 @@ Namespace CuahsiNwisDaily
             MyBase.New()
             ' This goes through the shadowed Url setter. MyBase.Url is still unset at this point,
             ' so the credential check in the setter never fires here.
-            Me.Url = My.MySettings.Default.WRDBDownload_CuahsiNcdcDaily_WaterOneFlow
+            Me.Url = My.MySettings.Default.WRDBDownload_CuahsiNwisDaily_WaterOneFlow
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 ' This goes through the shadowed setter, which sets the flag to True. The next
                 ' line must follow it to mark the value as automatic rather than chosen by the
