@@ -107,12 +107,12 @@ Partial Public Class frmDownload
                 _dictFIPS.Add(strFIPS, TestNull(dtFIPS.GetValue(2), ""))
             End If
         End While
-        dtFIPS.Close()
+        If dtFIPS IsNot Nothing Then dtFIPS.Close()
 
         _dictPCodeLookup = New Dictionary(Of String, String)
         ' The same reader variable is reused, so the FIPS reader must be closed first.
         dtFIPS = Project.DB.ExecuteReader("SELECT PCodes.PCode,PCodes.WQX_CharacteristicName,PCodes.WQX_ResultSampFraction,PCodes.WQX_ResultMeasureUnit FROM PCodes", CommandBehavior.Default)
-        While Not dtFIPS Is Nothing And dtFIPS.Read
+        While Not dtFIPS Is Nothing AndAlso dtFIPS.Read
             ' Rows with a null PCode or characteristic name are skipped, because GetString on
             ' either would throw on DBNull.
             If Not (dtFIPS.IsDBNull(0) Or dtFIPS.IsDBNull(1)) Then
@@ -130,7 +130,7 @@ Partial Public Class frmDownload
         End While
         ' The reader is closed before the proxy is set. This leaves no open reader on the project
         ' database while the form is in use.
-        dtFIPS.Close()
+        If dtFIPS IsNot Nothing Then dtFIPS.Close()
         Dim proxy As IWebProxy = WebRequest.GetSystemWebProxy()
         proxy.Credentials = CredentialCache.DefaultCredentials
         ' Setting the default proxy is process-wide, so every later WebRequest in the application,
