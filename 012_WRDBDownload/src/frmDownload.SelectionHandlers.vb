@@ -227,11 +227,11 @@ Partial Public Class frmDownload
 
             'me.WebProvider is a HIS Central webservice, one of the NWIS web services, etc.
             WebProvider = clsWebProvider.GetWebProvider(Me.lstDataSource.SelectedIndex)
-            WebProvider.AreaOfInterest = Me.AreaOfInterest
 
             If WebProvider Is Nothing AndAlso Not Debugger.IsAttached Then
                 WarningMsg("This data source is not yet implemented.", "", Nothing, False, "WRDB Warning") : Me.lstDataSource.SelectedIndex = 0 : Exit Sub
             End If
+            WebProvider.AreaOfInterest = Me.AreaOfInterest
 
             'show/hide appropriate tabs
             Select Case WebProvider.ProviderType
