@@ -376,7 +376,7 @@ Partial Public Class frmDownload
             If MaxValue > 0 Then ProgressBar1.Maximum = (MaxValue + 1)
             ' A show request made more than a second after the last direct update waits for the
             ' one-second timer, so short operations finish without the panel flashing up.
-            If ShowIt And Now.Subtract(LastTime).Seconds > 1 Then
+            If ShowIt And Now.Subtract(LastTime).TotalSeconds > 1 Then
                 ProgressTimer.Interval = 1000
                 ProgressTimer.Enabled = True
             Else
