@@ -77,6 +77,7 @@ Public Class GMapMarkerStation
     If Not img Is Nothing Then
       Dim p As Point = Me.LocalPosition
       g.DrawImage(img, p.X, p.Y, img.Width * _ScaleFactor, img.Height * _ScaleFactor)
+      img.Dispose()
     End If
   End Sub
 End Class
