@@ -302,7 +302,7 @@ Public Class frmMapping
                         End If
                         ' Writing the Import cell re-enters this handler with column 0, which
                         ' refreshes the label counts.
-                        .Item(0, e.RowIndex).Value = Not String.IsNullOrEmpty(.Item(2, e.RowIndex).Value)
+                        .Item(0, e.RowIndex).Value = Not String.IsNullOrEmpty(TestNull(.Item(4, e.RowIndex).Value, ""))
                     End If
                 End If
             End With
