@@ -205,6 +205,8 @@ Public Module modHelp
       ' file association. This learns which reader is the default.
       If PDFReaderFileName = "" OrElse Not My.Computer.FileSystem.FileExists(PDFReaderFileName) OrElse TopicName = "" Then
         Dim p As Process = Process.Start(HelpFile)
+        ' A reader that reuses its running instance returns no process; the file is already shown.
+        If p Is Nothing Then Exit Sub
         ' Waits until the reader has started so that MainModule can be read.
         p.WaitForInputIdle()
         Try
@@ -289,6 +291,7 @@ Public Module modHelp
         Command = RegKeyApp.GetValue(Nothing).ToString
         RegKeyApp.Close()
       Catch
+        If RegKeyApp IsNot Nothing Then RegKeyApp.Close()
         Return False
       End Try
 

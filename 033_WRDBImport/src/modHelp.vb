@@ -163,7 +163,10 @@ Module modHelp
 
             Else
                 '--- run acrobat reader
-                With System.Diagnostics.Process.Start(PDFFile)
+                Dim p As Process = System.Diagnostics.Process.Start(PDFFile)
+                ' A reader that reuses its running instance returns no process; the file is already shown.
+                If p Is Nothing Then Exit Sub
+                With p
                     ' Waits for the reader to reach an idle message loop before its main module is
                     ' read.
                     Call .WaitForInputIdle()
@@ -232,6 +235,7 @@ Module modHelp
                 KeyApp = RegKey.GetValue(Nothing).ToString()
                 RegKey.Close()
             Catch
+                If RegKey IsNot Nothing Then RegKey.Close()
                 Return False
             End Try
             Dim TEMPKEY As String
