@@ -31,11 +31,11 @@ Public Class clsDBMySQL
         ElseIf DataType Is GetType(DateTime) Then
             mDBT = MySqlDbType.DateTime
         ElseIf DataType Is GetType(Double) Then
-            mDBT = MySqlDbType.Float
+            mDBT = MySqlDbType.Double
         ElseIf DataType Is GetType(Integer) Then
             mDBT = MySqlDbType.Int32
         ElseIf DataType Is GetType(Boolean) Then
-            ' Boolean is sent as a single byte and Double as Float. Any other type throws.
+            ' Boolean is sent as a single byte and Double as Double. Any other type throws.
             mDBT = MySqlDbType.Byte
         ElseIf DataType Is GetType(Short) Then
             mDBT = MySqlDbType.Int16
@@ -79,7 +79,7 @@ Public Class clsDBMySQL
             .UserID = UserName
             .Password = Password
             Dim cn As New MySqlConnection(csb.ConnectionString)
-            Dim cm As New MySqlCommand("CREATE DATABASE " & DatabaseName, cn)
+            Dim cm As New MySqlCommand("CREATE DATABASE `" & DatabaseName.Replace("`", "``") & "`", cn)
             Try
                 cn.Open()
                 cm.ExecuteNonQuery()
@@ -116,17 +116,17 @@ Public Class clsDBMySQL
                 tbName = TableName.Split(CChar("."))(1)
             End If
             ' Because the match uses LIKE, a % or _ in the name still acts as a wildcard.
-            Dim rdr As DbDataReader = Me.ExecuteReader(String.Format("SELECT column_name FROM information_schema.columns " & _
+            Using rdr As DbDataReader = Me.ExecuteReader(String.Format("SELECT column_name FROM information_schema.columns " & _
                                                                       "WHERE table_name LIKE '{0}' AND table_schema LIKE '{1}'", _
                                                                       SqlLiteral(tbName), SqlLiteral(dbName)), CommandBehavior.Default)
             While Not rdr Is Nothing AndAlso rdr.HasRows AndAlso rdr.Read
                 ' Names are upper-cased, so callers should compare them in upper case.
                 tc.Add(rdr.GetString(0).ToUpper)
             End While
-            rdr.Close()
+            End Using
             Return tc
         Catch ex As Exception
-            Return New List(Of String)
+            Throw
         Finally
         End Try
     End Function
@@ -141,13 +141,13 @@ Public Class clsDBMySQL
                 dbName = TableName.Split(CChar("."))(0)
                 tbName = TableName.Split(CChar("."))(1)
             End If
-            Dim rdr As DbDataReader = Me.ExecuteReader(String.Format("SELECT column_name FROM information_schema.statistics " & _
+            Using rdr As DbDataReader = Me.ExecuteReader(String.Format("SELECT column_name FROM information_schema.statistics " & _
                                                                       "WHERE table_name LIKE '{0}' AND table_schema LIKE '{1}'", _
                                                        SqlLiteral(tbName), SqlLiteral(dbName)), CommandBehavior.Default)
             While Not rdr Is Nothing AndAlso rdr.HasRows AndAlso rdr.Read
                 ti.Add(rdr.GetString(0).ToUpper)
             End While
-            rdr.Close()
+            End Using
             Return ti
         Catch ex As Exception
             Throw
@@ -173,7 +173,7 @@ Public Class clsDBMySQL
             ' Choose picks DatabaseName on pass 1 and TempDBName on pass 2, so both schemas feed
             ' one combined list.
             For dbIndex As Integer = 1 To 2
-                Dim rdr As DbDataReader = Me.ExecuteReader("SELECT table_name,table_type FROM information_schema.tables " & _
+                Using rdr As DbDataReader = Me.ExecuteReader("SELECT table_name,table_type FROM information_schema.tables " & _
                                                            "WHERE table_schema LIKE '{0}'", _
                                                            Choose(dbIndex, DatabaseName, TempDBName))
                 Dim tbName, tbType As String
@@ -188,7 +188,7 @@ Public Class clsDBMySQL
                         Views.Add(tbName)
                     End If
                 End While
-                rdr.Close()
+                End Using
             Next
             TableListLastTime = Now
             Return IIf(IsTable, Tables, Views)
