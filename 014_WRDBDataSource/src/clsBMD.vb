@@ -184,6 +184,7 @@ Public Class clsBMD
                     If .NumVars > 0 And .NumSegments > 0 Then
                         ReDim _MinOverVarSegs(.NumVars - 1, .NumSegments - 1)
                         ReDim _MaxOverVarSegs(.NumVars - 1, .NumSegments - 1)
+                        ResetMinMax()
                     End If
                     If .NumTimes > 0 Then
                         ReDim _Times(.NumTimes - 1)
@@ -200,6 +201,7 @@ Public Class clsBMD
                 _File = New FileStream(_FileName, FileMode.CreateNew, FileAccess.ReadWrite, FileShare.ReadWrite, BufferSize_Small, FileOptions.RandomAccess)
                 _BR = New BinaryReader(_File, System.Text.ASCIIEncoding.ASCII)
                 _BW = New BinaryWriter(_File, System.Text.ASCIIEncoding.ASCII)
+                Me.IsFileOpen = True
             Else
                 _InRam = InRam
                 ' If NumTimes, NumSegments, or NumVars is non-zero, throw an exception
@@ -391,7 +393,7 @@ Public Class clsBMD
     ''' <returns>The required string</returns>
     ''' <remarks></remarks>
     Private Function NullString(s As String, length As Integer) As Char()
-        Dim ns() As Char = s.ToCharArray
+        Dim ns() As Char = If(s, "").ToCharArray
         ReDim Preserve ns(length - 1)
         ns(length - 1) = vbNullChar
         Return ns
@@ -577,9 +579,9 @@ Public Class clsBMD
             .Producer = Chr(9)
             .Version = 2.0
 
-            If _Times IsNot Nothing Then
+            If _Times IsNot Nothing AndAlso .NumTimes > 0 Then
                 .StartTime = _Times(0)
-                .EndTime = _Times(_Times.Length - 1)
+                .EndTime = _Times(.NumTimes - 1)
             End If
 
             _BW.Seek(0, SeekOrigin.Begin)
@@ -602,7 +604,7 @@ Public Class clsBMD
 
             ' Write Vars
             For i As Integer = 0 To .NumVars - 1
-                _BW.Write((TestNull(_VarNames(i), "").Trim.PadRight(VarNameSize, vbNullChar) & TestNull(_VarUnits(i), "").Trim.PadRight(VarUnitSize, vbNullChar)).ToCharArray())
+                _BW.Write((TestNull(_VarNames(i), "").Trim.PadRight(VarNameSize, vbNullChar).Substring(0, VarNameSize) & TestNull(_VarUnits(i), "").Trim.PadRight(VarUnitSize, vbNullChar).Substring(0, VarUnitSize)).ToCharArray())
             Next
         End With
     End Sub

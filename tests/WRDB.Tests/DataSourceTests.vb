@@ -80,6 +80,15 @@ Public Class DataSourceTests
         Assert.Equal(2, ReadAll(d).Count)
         Assert.Equal(4.5F, CSng(d(2)))
         Assert.Equal(#1/2/2000#, d.MaxDate)
+
+        ' Sizes given up front (as BMDUtil writes), one segment left unnamed: the file closes and its stored minimum is the value written.
+        Dim fn2 As String = NewFile("b.bmd")
+        Dim b2 As New clsBMD(fn2, True, 2000, False, 1, 2, 1)
+        b2.SegmentName(0) = "S1" : b2.VarName(0) = "DO" : b2.Time(0) = #1/1/2000#
+        b2.Conc("DO", "S1", 0) = 2.5
+        b2.Close()
+        Dim d2 As clsData = clsData.Instantiate(fn2)
+        Assert.Equal(2.5F, d2.GetResults({"S1"}.ToList, clsData.enumLinkageType.StationID, "DO", d2.MinDate, d2.MaxDate, clsData.enumAggregateFunction.Min)("S1"))
     End Sub
 
     ''' <summary>The Filter Items dialog (BMDUtil's segment and variable filters): double-clicking a name keeps only its row, also one with an apostrophe.</summary>
