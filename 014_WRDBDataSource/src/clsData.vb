@@ -90,7 +90,7 @@ Public MustInherit Class clsData
 
                 ' A .OUT file whose first line starts with "TT" is treated as LSPC output, and any
                 ' other .OUT file is read as EFDC.
-                If sLine.StartsWith("TT") Then 'LSPC output file
+                If sLine IsNot Nothing AndAlso sLine.StartsWith("TT") Then 'LSPC output file
                     f = New clsDataLspcOut
                     f.Initialize(FileName)
                 Else
@@ -110,6 +110,17 @@ Public MustInherit Class clsData
                 End If
 		End Select
 		Return f
+	End Function
+
+	Private Function OpenReader() As clsData
+		' EFDC readers take the base year from this instance instead of prompting again.
+		If TypeOf Me Is clsDataEFDC Then
+			Dim e As New clsDataEFDC
+			e.Initialize(mFilename)
+			e.CalendarYear = DirectCast(Me, clsDataEFDC).CalendarYear
+			Return e
+		End If
+		Return clsData.Instantiate(mFilename)
 	End Function
 
 	Protected mFilename As String
@@ -408,17 +419,19 @@ Public MustInherit Class clsData
 		End If
 
         ' Static locals here belong to this instance and keep the station tables between calls.
-        ' They are rebuilt only when PCode changes, so a later call with the same PCode but other
-        ' stations, another linkage or other dates reuses the tables built earlier, and any
-        ' station not in them reports -1.
+        ' They are rebuilt when PCode, the station list or the linkage changes. The tables hold
+        ' every date, so a later call with other dates reuses them, and any station not in them
+        ' reports -1.
         Static MruPCode As String = ""
+        Static MruKey As String = ""
         Static MruTable As ConcurrentDictionary(Of String, DataTable) = Nothing
-		If PCode <> MruPCode Then
+        Dim ThisKey As String = LinkageType.ToString & "|" & String.Join(vbTab, StationIDList)
+		If PCode <> MruPCode OrElse ThisKey <> MruKey Then
             MruTable = New ConcurrentDictionary(Of String, DataTable)
             Dim datPurge = Now
 			' A second reader is opened on the same file so that reading station tables does not
 			' move this instance's record position or active station.
-			Dim d As clsData = clsData.Instantiate(mFilename)
+			Dim d As clsData = OpenReader()
 			For i = 0 To StationIDList.Count - 1
 				Dim sStationID As String = StationIDList(i)
 				If LinkageType = enumLinkageType.ParseIJK Then
@@ -438,9 +451,10 @@ Public MustInherit Class clsData
                     dt.PrimaryKey = {dt.Columns(0)} 'set the key column of the datatable
                     MruTable(sStationID) = dt
                 End If
-                RaiseProgress(i, mStationIDs.Count - 1, "Compiling data: " & sStationID)
+                RaiseProgress(i, StationIDList.Count - 1, "Compiling data: " & sStationID)
             Next
             MruPCode = PCode
+            MruKey = ThisKey
         End If
 
         Dim Results As New Dictionary(Of String, Single)
@@ -458,9 +472,15 @@ Public MustInherit Class clsData
             If MinDate = MaxDate Then
                 Select Case AggregateFunction
                     Case enumAggregateFunction.Num 'count aggregate function for only a single date returns 1 for stations with a value for the given day
-                        Results.Add(StationID, 1)
+                        Dim drNum As DataRow = dt.Rows.Find(MinDate)
+                        Results.Add(StationID, If(drNum Is Nothing OrElse IsDBNull(drNum(1)), 0, 1))
                     Case Else
-                        Results.Add(StationID, TestNull(dt.Rows.Find(MinDate)(1), -1))
+                        Dim drOne As DataRow = dt.Rows.Find(MinDate)
+                        If drOne Is Nothing Then
+                            Results.Add(StationID, -1)
+                        Else
+                            Results.Add(StationID, TestNull(drOne(1), -1))
+                        End If
                 End Select
             Else
                 'handle the case where min and max are different dates (aggregate function occurs during the range)
@@ -482,7 +502,7 @@ Public MustInherit Class clsData
                 End Select
                 ' MinDate is inclusive and MaxDate is exclusive, so a range of one whole day runs
                 ' from midnight to the next midnight.
-                Dim datfilter = String.Format("Date_Time>=#{0}# AND Date_Time<#{1}#", MinDate, MaxDate)
+                Dim datfilter = String.Format(Globalization.CultureInfo.InvariantCulture, "Date_Time>=#{0}# AND Date_Time<#{1}#", MinDate, MaxDate)
                 Dim FinalResult As Double = -1.0
 
                 If dbFunc <> "" Then
@@ -551,9 +571,12 @@ Public MustInherit Class clsData
 
         Static MruPCodeX As String = ""
         Static MruPCodeY As String = ""
+        Static MruKey As String = ""
         Static MruTable As ConcurrentDictionary(Of String, DataTable) = Nothing
-		' The cache is keyed on both PCodes. Swapping X and Y counts as a change and rebuilds it.
-		If PCodeX <> MruPCodeX Or PCodeY <> MruPCodeY Then
+        Dim ThisKey As String = String.Join(vbTab, StationIDList)
+		' The cache is keyed on both PCodes and the station list. Swapping X and Y counts as a change
+		' and rebuilds it.
+		If PCodeX <> MruPCodeX Or PCodeY <> MruPCodeY Or ThisKey <> MruKey Then
             MruTable = New ConcurrentDictionary(Of String, DataTable)
             Dim datPurge = Now
             Parallel.For(0, StationIDList.Count, Sub(i)
@@ -562,7 +585,7 @@ Public MustInherit Class clsData
                                                           ' Each parallel iteration opens its own reader,
                                                           ' because a reader keeps its position and active
                                                           ' station and cannot be shared across threads.
-                                                          Dim d As clsData = clsData.Instantiate(mFilename)
+                                                          Dim d As clsData = OpenReader()
                                                           Dim dtX As DataTable = d.GetDataTable(StationID, PCodeX)
                                                           Dim dtY As DataTable = d.GetDataTable(StationID, PCodeY)
                                                           dtX.PrimaryKey = {dtX.Columns(0)} 'set the key column of the datatable
@@ -582,6 +605,7 @@ Public MustInherit Class clsData
                                                   End Sub)
             MruPCodeX = PCodeX
             MruPCodeY = PCodeY
+            MruKey = ThisKey
         End If
 
         'handle simple case where a station is being asked for on a specific date
