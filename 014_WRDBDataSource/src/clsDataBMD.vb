@@ -67,7 +67,7 @@ Public Class clsDataBMD
                     s &= f
                 Loop
                 mPCodes.Add(s)
-                mFieldNames.Add(s & IIf(.VarUnits(j).Trim = "", "", " (" & .VarUnits(j).Replace(Chr(0), "").Trim & ")"))
+                mFieldNames.Add(s & IIf(.VarUnits(j).Replace(Chr(0), "").Trim = "", "", " (" & .VarUnits(j).Replace(Chr(0), "").Trim & ")"))
                 mMinValue(mFieldNames.Count - 1) = .VarMin(j)
                 mMaxValue(mFieldNames.Count - 1) = .VarMax(j)
             Next
@@ -86,8 +86,8 @@ Public Class clsDataBMD
         Set(ByVal value As String)
             MyBase.ActiveStationID = value
 
-            ' IndexOf gives -1 for an ID that is not in the list.
-            _SegmentNum = StationIDs.IndexOf(value)
+            ' SegmentIndex gives -1 for an ID that matches no segment.
+            _SegmentNum = _BMD.SegmentIndex(value)
         End Set
     End Property
 
@@ -182,7 +182,7 @@ Public Class clsDataBMD
     Public Overloads Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
         Dim s As Integer = -1
         If mStationIDs.Contains(StationID) Then
-            s = mStationIDs.IndexOf(StationID)
+            s = _BMD.SegmentIndex(StationID)
         Else
             Throw New ApplicationException("BMD file does not contain the station: " & StationID)
         End If
@@ -213,7 +213,7 @@ Public Class clsDataBMD
         Dim SegNums(StationIDs.Length - 1) As Integer
         For j As Integer = 0 To StationIDs.Length - 1
             If mStationIDs.Contains(StationIDs(j)) Then
-                SegNums(j) = mStationIDs.IndexOf(StationIDs(j))
+                SegNums(j) = _BMD.SegmentIndex(StationIDs(j))
             Else
                 Throw New ApplicationException("BMD file does not contain the station: " & StationIDs(j))
             End If
@@ -335,7 +335,7 @@ Public Class clsDataBMD
                     For Each s As String In StationIDList
                         ' The count is the step span alone and is the same for every station,
                         ' known or not.
-                        ReturnValues.Add(s, Tmax - Tmin)
+                        ReturnValues.Add(s, Tmax - Tmin + 1)
                     Next
                 Else
                     Dim Vals2d As New Dictionary(Of String, List(Of Double))
@@ -366,7 +366,7 @@ Public Class clsDataBMD
                     Next
 
                     For Each s As String In Vals2d.Keys
-                        If LinkageType = enumLinkageType.SegmentNum AndAlso s = -1 Then
+                        If LinkageType = enumLinkageType.SegmentNum AndAlso (CInt(s - 1) < 0 OrElse CInt(s - 1) > .NumSegments - 1) Then
                             ReturnValues(s) = -1
                         ElseIf LinkageType = enumLinkageType.ParseIJK AndAlso Not dictIJK_StationID.ContainsKey(s) Then
                             ReturnValues(s) = -1
@@ -476,7 +476,7 @@ Public Class clsDataBMD
             Dim Tmax As Integer = Math.Max(Tmin, .TimeIndex(MaxDate) - 1)
             Dim Sval As Integer
             Dim ValValX As Single, ValValY As Single
-            If MinDate <= mMinDate And MaxDate >= mMaxDate And AggregateFunction <> enumAggregateFunction.Mean Then
+            If MinDate <= mMinDate And MaxDate >= mMaxDate And AggregateFunction <> enumAggregateFunction.Mean And AggregateFunction <> enumAggregateFunction.Max And AggregateFunction <> enumAggregateFunction.Min Then
                 For Each s As String In StationIDList
                     If stationIDsAreSegNums Then
                         Sval = Val(s) - 1
@@ -511,7 +511,7 @@ Public Class clsDataBMD
             Else
                 If AggregateFunction = enumAggregateFunction.Num Then 'number of records
                     For Each s As String In StationIDList
-                        ReturnValues.Add(s, New Tuple(Of Single, Single)(Tmax - Tmin, 0))
+                        ReturnValues.Add(s, New Tuple(Of Single, Single)(Tmax - Tmin + 1, 0))
                     Next
                 Else
                     For t = Tmin To Tmax
@@ -568,7 +568,7 @@ Public Class clsDataBMD
                         If ReturnValues.ContainsKey(s) Then
                             ' Stations that resolved to no segment are reported as (-1, -1),
                             ' overwriting their seed.
-                            If stationIDsAreSegNums AndAlso s = -1 Then
+                            If stationIDsAreSegNums AndAlso (CInt(s - 1) < 0 OrElse CInt(s - 1) > .NumSegments - 1) Then
                                 ReturnValues(s) = New Tuple(Of Single, Single)(-1, -1)
                             ElseIf Not stationIDsAreSegNums AndAlso .SegmentIndex(s) = -1 Then
                                 ReturnValues(s) = New Tuple(Of Single, Single)(-1, -1)
