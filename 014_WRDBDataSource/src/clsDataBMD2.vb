@@ -59,7 +59,7 @@ Public Class clsDataBMD2
                 mPCodes.Add(s)
                 ' Field names carry the units in parentheses, but mPCodes keeps the bare name.
                 ' PCode lookups must therefore use the name without units.
-                mFieldNames.Add(s & IIf(.VariableUnits(I).Trim = "", "", " (" & .VariableUnits(I).Replace(Chr(0), "").Trim & ")"))
+                mFieldNames.Add(s & IIf(.VariableUnits(I).Replace(Chr(0), "").Trim = "", "", " (" & .VariableUnits(I).Replace(Chr(0), "").Trim & ")"))
                 ' mFieldNames.Count - 1 is the slot of the field just added, so min and max line
                 ' up with that column.
                 .MinMaxForVariable(I, mMinValue(mFieldNames.Count - 1), mMaxValue(mFieldNames.Count - 1))
@@ -408,8 +408,8 @@ Public Class clsDataBMD2
                             Dim result As Double = -1
                             'Datasets
                             Dim sum As Double = 0
-                            ' Seeds that the first value replaces. An empty list returns
-                            ' Double.MaxValue for Min and Double.MinValue for Max.
+                            ' Seeds that the first value replaces. An empty list leaves -1
+                            ' for Min and Max.
                             Dim minv As Double = Double.MaxValue
                             Dim maxv As Double = Double.MinValue
                             Dim geomean As Double = 0
@@ -441,8 +441,8 @@ Public Class clsDataBMD2
                             End Select
                             Select Case AggregateFunction
                                 Case enumAggregateFunction.Num : result = myLists(StationID).Count
-                                Case enumAggregateFunction.Min : result = minv
-                                Case enumAggregateFunction.Max : result = maxv
+                                Case enumAggregateFunction.Min : If myLists(StationID).Count > 0 Then result = minv
+                                Case enumAggregateFunction.Max : If myLists(StationID).Count > 0 Then result = maxv
                                 ' An empty list leaves -1 instead of dividing by zero.
                                 Case enumAggregateFunction.Mean : If myLists(StationID).Count > 0 Then result = sum / myLists(StationID).Count
                                 ' Stays -1 when no value was positive.
@@ -587,7 +587,7 @@ Public Class clsDataBMD2
                         If myResults.ContainsKey(StationID) Then
                             ' Numeric comparison of the string ID. A non-numeric ID cannot reach
                             ' here because stationIDisnumber would be False.
-                            If stationIDisnumber And StationID = -1 Then
+                            If stationIDisnumber AndAlso StationID = -1 Then
                                 myResults(StationID) = New System.Tuple(Of Single, Single)(-1, -1)
                             ElseIf Not stationIDisnumber AndAlso .SegmentIndex(StationID) = -1 Then
                                 myResults(StationID) = New System.Tuple(Of Single, Single)(-1, -1)
