@@ -186,6 +186,7 @@ Public Class clsDataExcelOld
 
     Public Overrides Function PercentComplete() As Double
         ' Rounded to a whole number: record 50 of 200 gives 25.
+        If mNumRecords = 0 Then Return 0
         Return CInt((mRecordNum * 100.0) / mNumRecords)
     End Function
 
