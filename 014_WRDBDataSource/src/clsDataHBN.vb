@@ -72,6 +72,16 @@ Public Class clsDataHBN
         MyBase.Rewind()
         mDatasetNum = 0
         mRecordNumDS = -1
+        mNumRecords = 0
+        If mActiveStationIDSet Then
+            If mHBNRead Is Nothing Then Initialize2()
+            For dsn As Integer = 0 To CType(mHBNRead.DataSets, ArrayList).Count - 1
+                If StationID_DS(dsn) = mActiveStationID OrElse StationID_DSAll(dsn) = mActiveStationID Then
+                    mDatasetNum = dsn
+                    Exit For
+                End If
+            Next
+        End If
     End Sub
 
     Overloads Overrides Function PCodes() As List(Of String)
@@ -129,7 +139,7 @@ Public Class clsDataHBN
             ' An empty dataset makes this call return True with no items. The next call moves past
             ' it because its record number is already beyond the end.
             If thisDS.numValues > 0 Then
-                mNumRecords += thisDS.numValues
+                If mRecordNumDS = 0 Then mNumRecords += thisDS.numValues
                 mItems.Add(StationID(mDatasetNum))
                 mItems.Add(PCode_DS(mDatasetNum))
                 mItems.Add(RoundDateTime(Date.FromOADate(thisDS.Dates.Value(mRecordNumDS))).ToString(MyDateTimeFormat()))
@@ -249,8 +259,9 @@ Public Class clsDataHBN
     End Function
 
     Public Overrides Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As Data.DataTable
-        ' The station and parameter lists are filled only by Initialize2. One of the lazy
-        ' accessors must run first, otherwise any request throws here.
+        ' The station and parameter lists are filled only by Initialize2, so the file is loaded
+        ' here first if needed.
+        If mHBNRead Is Nothing Then Initialize2()
         If Not mStationIDs.Contains(StationID) Then Throw New ApplicationException("WDM file does not contain the station: " & StationID)
         If Not mPCodes.Contains(PCode) Then Throw New ApplicationException("WDM file does not contain the column: " & PCode)
 
