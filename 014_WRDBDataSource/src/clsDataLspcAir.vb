@@ -33,6 +33,7 @@ Public Class clsDataLspcAir : Inherits WRDB.DataSource.clsDataLspcOut
 			mFileLength = CInt(sr.BaseStream.Length)
 
 			mFieldNames.Clear()
+			mPCodes.Clear()
 			mLastLineRead = ""
 
 			Do
@@ -64,7 +65,7 @@ Public Class clsDataLspcAir : Inherits WRDB.DataSource.clsDataLspcOut
 			Do Until mLastLineRead = ""
 				' Each constituent name is the first 24 characters after the prefix. A blank line
 				' ends the list.
-				Dim sTemp As String = mLastLineRead.Substring(0, 24).Trim
+				Dim sTemp As String = mLastLineRead.Substring(0, Math.Min(24, mLastLineRead.Length)).Trim
 				mFieldNames.Add(sTemp)
 				mPCodes.Add(sTemp)
 
