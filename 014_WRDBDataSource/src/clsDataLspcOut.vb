@@ -176,7 +176,8 @@ Public Class clsDataLspcOut
                         Return False
                     End If
                 Catch e As Exception
-                    ' Parse errors end the read with False and are not passed to ErrorMsg.
+                    ' Parse errors end the read with False and are passed to ErrorMsg.
+                    ErrorMsg("", e)
                     Return False
                 End Try
             End With
@@ -272,9 +273,9 @@ Public Class clsDataLspcOut
         Dim lResult As Single = 0
         Dim lEndDate As Date = Date.MinValue
         ' The first record gives the minimum date and the last one read gives the maximum. With a
-        ' single record, mMaxDate is left unchanged. When no station was chosen, the loop
+        ' single record, mMaxDate is that record's date. When no station was chosen, the loop
         ' continues into later station files.
-        ReadItem(0, mMinDate, lResult)
+        If ReadItem(0, mMinDate, lResult) Then mMaxDate = mMinDate
         While ReadItem(0, lEndDate, lResult)
             mMaxDate = lEndDate
         End While
