@@ -110,12 +110,13 @@ Public Class clsDataParadox : Inherits WRDB.DataSource.clsDataText
             ExportTable = False
             Throw New ApplicationException(String.Format("Unable to export from Paradox file ({0}); the file may be corrupted.", PDoxFileName), e)
         Finally
-            ' The writer is opened after the reader and stream, so its presence means all three
-            ' were opened.
+            ' The writer, reader and stream are each closed if they were opened.
             If TextWriter IsNot Nothing Then
                 TextWriter.Close()
                 TextWriter.Dispose()
-                DataBinReader.Close()
+            End If
+            If DataBinReader IsNot Nothing Then DataBinReader.Close()
+            If BinaryStream IsNot Nothing Then
                 BinaryStream.Close()
                 BinaryStream.Dispose()
             End If
