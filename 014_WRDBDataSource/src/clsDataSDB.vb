@@ -112,9 +112,9 @@ Public Class clsDataSDB
     End Function
     Public Overrides Sub Rewind()
         MyBase.Rewind()
-        ' Reassigning reruns the setter, which only requeries when the value differs from
-        ' mActiveTable.
-        ActiveTable = MyBase.ActiveTable
+        ' Reassigning the unbracketed name reruns the setter, which requeries because it differs
+        ' from the bracketed mActiveTable.
+        ActiveTable = RemoveBrackets(MyBase.ActiveTable)
     End Sub
     Private Function CommandBuilder(ByVal da As System.Data.Common.DbDataAdapter) As System.Data.Common.DbCommandBuilder
         Return CreateInstance("SQLiteCommandBuilder", da)
@@ -214,13 +214,15 @@ Public Class clsDataSDB
                 mMaxDate = CDate(TestNull(dr.GetValue(1), New Date(1901, 1, 1)))
             End If
             dr.Close()
-            cmd.CommandText = String.Format("SELECT DISTINCT PCODE FROM {0} WHERE Station_ID=@StationID", mActiveTable)
-            dr = cmd.ExecuteReader
             mPCodes.Clear()
-            While dr IsNot Nothing And dr.Read
-                mPCodes.Add(dr.GetValue(0))
-            End While
-            dr.Close()
+            If ContainsFieldName("PCODE") Then
+                cmd.CommandText = String.Format("SELECT DISTINCT PCODE FROM {0} WHERE Station_ID=@StationID", mActiveTable)
+                dr = cmd.ExecuteReader
+                While dr IsNot Nothing And dr.Read
+                    If Not dr.IsDBNull(0) Then mPCodes.Add(dr.GetValue(0))
+                End While
+                dr.Close()
+            End If
             ' The command is disposed here, so the new reader needs its own command and parameter.
             cmd.Dispose()
 
@@ -254,6 +256,7 @@ Public Class clsDataSDB
                 Throw New ApplicationException("SQLite table does not contain the column: DATE_TIME")
             End If
             Dim dt As DataTable = SetupDataTable(enumDataTableColumns.Station_Result)
+            If mConnection.State = ConnectionState.Closed Then mConnection.Open()
             Dim cmd As DbCommand = mConnection.CreateCommand
             AddParameter(cmd, "@StationID", StationID)
             If ContainsFieldName("PCODE") And ContainsFieldName("RESULT") Then
