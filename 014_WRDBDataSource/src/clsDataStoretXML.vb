@@ -90,7 +90,7 @@ Public Class clsDataStoretXML
                                     ' reduced to "<" or one letter carries into later measures.
                                     RCode = TestNull(rMeasure("ResultMeasureQualifierCode"), RCode)
                                     Dim _ResultSampleFractionText As String = ""
-                                    If rMeasure.Table.Columns.IndexOf("ResultSampleFractionText") <> -1 Then
+                                    If Characteristic.Table.Columns.IndexOf("ResultSampleFractionText") <> -1 Then
                                         _ResultSampleFractionText = TestNull(Characteristic("ResultSampleFractionText"), "")
                                     End If
                                     Dim _resultMeasureUnitCode As String = TestNull(rMeasure("MeasureUnitCode"), "")

@@ -225,9 +225,13 @@ Public Class DataSourceTests
             "<MonitoringLocation><MonitoringLocationIdentifier>S1</MonitoringLocationIdentifier></MonitoringLocation>" &
             "<Result><ResultDescription><CharacteristicName>DO</CharacteristicName><ResultMeasure><ResultMeasureValue>5.5</ResultMeasureValue>" &
             "<ResultMeasureQualifierCode>Estimated</ResultMeasureQualifierCode><MeasureUnitCode>mg/l</MeasureUnitCode></ResultMeasure></ResultDescription></Result>" &
+            "<Result><ResultDescription><CharacteristicName>Nitrogen</CharacteristicName><ResultSampleFractionText>Total</ResultSampleFractionText>" &
+            "<ResultMeasure><ResultMeasureValue>1.2</ResultMeasureValue><MeasureUnitCode>mg/l</MeasureUnitCode></ResultMeasure></ResultDescription></Result>" &
             "</Activity></Organization></WQX>"))
         d.Read()
         Assert.Equal({"ORG", "2000-01-02 10:00", "ORG:S1", "", "DO;;mg/l", "E", "5.5", "mg/l", "3.048"}, Enumerable.Range(0, d.NumItems).Select(Function(i) d(i)).ToArray)
+        d.Read()
+        Assert.Equal("Nitrogen;Total;mg/l", d("PCode"))
 
         Dim stations As String = NewFile("s.xml", "<WQX><Organization><OrganizationDescription><OrganizationIdentifier>org</OrganizationIdentifier>" &
             "<OrganizationFormalName>An Agency</OrganizationFormalName></OrganizationDescription>" &
