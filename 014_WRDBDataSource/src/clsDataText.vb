@@ -54,6 +54,7 @@ Public Class clsDataText
             mDelimiters = _Delimiters
             mHasHeaders = _HasHeaders
             mIsTabular = _IsTabular
+            mIsCSV = False
 
             If Not sr Is Nothing Then
                 sr.Close()
@@ -131,6 +132,12 @@ Public Class clsDataText
                     ' keep returning text from after the first record.
                     sr.DiscardBufferedData()
                     sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
+                    tfp = New Microsoft.VisualBasic.FileIO.TextFieldParser(sr)
+                    tfp.TextFieldType = FileIO.FieldType.Delimited
+                    tfp.Delimiters = New String() {New String(_Delimiters.ToCharArray)}
+                    tfp.CommentTokens = New String() {"#", ";"}
+                    tfp.TrimWhiteSpace = True
+                    tfp.HasFieldsEnclosedInQuotes = True
                 End If
 
                 For icol As Integer = 0 To longestrow - 1
@@ -248,8 +255,9 @@ Public Class clsDataText
                         Return False
                     End If
                 Catch ex As Exception
-                    ' Errors inside CSV reading end the read silently, unlike the outer handler,
-                    ' which reports them.
+                    ' Errors inside CSV reading are reported, like the outer handler, and end the
+                    ' read.
+                    ErrorMsg("", ex)
                     Return False
                 End Try
             Else 'must be data is tab-delimited (or some other special character)
@@ -282,10 +290,9 @@ Public Class clsDataText
         Get
             Rewind()
             If Read() Then 'Assume data is sorted
-                Dim myCsv As CsvReader = csv
-                Dim lastDate As Date
-                While myCsv.ReadNextRecord
-                    lastDate = CDate(myCsv("Date_Time"))
+                Dim lastDate As Date = CDate(Me("Date_Time"))
+                While Read()
+                    lastDate = CDate(Me("Date_Time"))
                 End While
                 Return lastDate
             End If
@@ -346,6 +353,7 @@ Public Class clsDataText
     Public Overrides Function PercentComplete() As Double
         ' The percentage comes from the byte position, e.g. 2,500 of 10,000 bytes gives 25. Reader
         ' buffering can put the position ahead of the rows actually returned.
+        If mFileLength = 0 Then Return 100
         Return CInt(sr.BaseStream.Position * 100.0 / mFileLength)
     End Function
 

@@ -59,6 +59,9 @@ Public Class DataSourceTests
         d.Close()
         Dim w As clsData = clsData.Instantiate(NewFile("wide.csv", "Station_ID,Date_Time,00300" & vbCrLf & "S1,6/1/2020,7.5" & vbCrLf & "S2,6/1/2020,6" & vbCrLf))
         Assert.Equal({6.0}, w.GetDataTable("S2", "00300").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
+        Dim n As New clsDataText
+        n.Initialize(NewFile("n.txt", "A, 1" & vbCrLf & "B, 2" & vbCrLf), ", ", False, True)
+        Assert.Equal({"A;1", "B;2"}, ReadAll(n).ToArray)
         w.Close()
     End Sub
 
