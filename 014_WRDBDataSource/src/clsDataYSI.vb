@@ -107,7 +107,7 @@ Public Class clsDataYSI : Inherits WRDB.DataSource.clsData
             mFieldNames.AddRange(New String() {"Temp", "Cond", "SpCond", "DO", "pH", "Site", "Salinity", "TDS", "DOPctSat"})
         Catch e As Exception
             ' Failures are reported, not rethrown; the reader is closed.
-            _br.Close()
+            If _br IsNot Nothing Then _br.Close()
             ErrorMsg(YSIErrorText, e)
         End Try
 
@@ -144,9 +144,9 @@ Public Class clsDataYSI : Inherits WRDB.DataSource.clsData
                 Next
 
                 'Get Values needed for later calcs
-                Dim current_Temp_C As Single = RawValues(RawDataFields.IndexOf(clsDataYSI.enumFieldType.Temp_C))
-                Dim current_Do_pct_sat As Single = RawValues(RawDataFields.IndexOf(clsDataYSI.enumFieldType.DOSat_pct))
-                Dim current_Cond_ms_cm As Single = RawValues(RawDataFields.IndexOf(clsDataYSI.enumFieldType.Cond_ms_cm))
+                Dim current_Temp_C As Single = RawValue(RawValues, clsDataYSI.enumFieldType.Temp_C)
+                Dim current_Do_pct_sat As Single = RawValue(RawValues, clsDataYSI.enumFieldType.DOSat_pct)
+                Dim current_Cond_ms_cm As Single = RawValue(RawValues, clsDataYSI.enumFieldType.Cond_ms_cm)
 
                 'Expose desired values (accounting for calculated fields)
                 mItems.Add(current_Temp_C)
@@ -155,8 +155,8 @@ Public Class clsDataYSI : Inherits WRDB.DataSource.clsData
                 ' DO concentration comes from percent saturation at the salinity derived from this
                 ' record's conductivity and temperature.
                 mItems.Add(DoConc(current_Do_pct_sat, current_Temp_C, Salinity(current_Cond_ms_cm, current_Temp_C)))
-                mItems.Add(RawValues(RawDataFields.IndexOf(clsDataYSI.enumFieldType.pH_su)))
-                mItems.Add(RawValues(RawDataFields.IndexOf(clsDataYSI.enumFieldType.Site)))
+                mItems.Add(RawValue(RawValues, clsDataYSI.enumFieldType.pH_su))
+                mItems.Add(RawValue(RawValues, clsDataYSI.enumFieldType.Site))
                 mItems.Add(Salinity(current_Cond_ms_cm, current_Temp_C))
                 mItems.Add(TDS(SpCond(current_Cond_ms_cm, current_Temp_C)))
                 mItems.Add(current_Do_pct_sat)
@@ -249,6 +249,12 @@ Public Class clsDataYSI : Inherits WRDB.DataSource.clsData
         Salinity = (ap(0) + ap(1) * RT ^ 0.5 + ap(2) * RT + ap(3) * RT ^ 1.5 + ap(4) * RT ^ 2 + ap(5) * RT ^ 2.5) + DeltaS
 
         Return Salinity
+    End Function
+
+    Private Function RawValue(ByVal RawValues As List(Of Single), ByVal Field As enumFieldType) As Single
+        Dim Idx As Integer = RawDataFields.IndexOf(Field)
+        If Idx = -1 Then Return Single.NaN
+        Return RawValues(Idx)
     End Function
 
     Private Function TDS(ByVal SpCond_mS_cm As Single) As Single
