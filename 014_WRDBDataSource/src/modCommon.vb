@@ -33,7 +33,7 @@ Module modCommon
     Dim Arr() As String
     Dim i As Integer
 
-    Arr = StringToSplit.Replace(SeparatorString, "`").Split(New Char() {"`"c}, IIf(RemoveEmptyEntries, StringSplitOptions.RemoveEmptyEntries, StringSplitOptions.None))
+    Arr = StringToSplit.Split(New String() {SeparatorString}, IIf(RemoveEmptyEntries, StringSplitOptions.RemoveEmptyEntries, StringSplitOptions.None))
     For i = 0 To Arr.Length - 1
       Arr(i) = Arr(i).Trim
     Next
@@ -282,7 +282,7 @@ Module modCommon
     End If
   End Sub
   Public Sub GetControlValues(ByVal RegAppName As String, ByRef Container As Control)
-    For i As Integer = 0 To Container.Controls.Count - 1
+    For i As Integer = 0 To MaxTabIndex(Container)
       For Each c As Control In Container.Controls
         If c.TabIndex = i Then
           GetControlValue(RegAppName, c, "")
@@ -315,7 +315,7 @@ Module modCommon
     SaveSetting(RegAppName, Cntl.FindForm.Name, Cntl.Name, ValueToSave)
   End Sub
   Public Sub SaveControlValues(ByVal RegAppName As String, ByRef Container As Control)
-    For i As Integer = 0 To Container.Controls.Count - 1
+    For i As Integer = 0 To MaxTabIndex(Container)
       For Each c As Control In Container.Controls
         If c.TabIndex = i Then
           SaveControlValue(RegAppName, c)
@@ -324,6 +324,13 @@ Module modCommon
       Next
     Next
   End Sub
+  Private Function MaxTabIndex(ByVal Container As Control) As Integer
+    Dim m As Integer = -1
+    For Each c As Control In Container.Controls
+      m = Math.Max(m, c.TabIndex)
+    Next
+    Return m
+  End Function
   ''' <summary>Test if Value is DbNull or blank string</summary>
   ''' <param name="Value"></param>
   ''' <param name="DefaultValue"></param>

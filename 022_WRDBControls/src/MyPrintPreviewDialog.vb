@@ -48,6 +48,8 @@ Partial Public Class MyPrintPreviewDialog
 
     End Sub
     Private Sub SavePosition(sender As Object, e As EventArgs)
+        ' A minimized window's bounds are its icon's (off screen and tiny); save the normal ones.
+        If WindowState = FormWindowState.Minimized Then WindowState = FormWindowState.Normal
         SaveWindowPos(REGAPP, "", Left, Top, Width, Height, WindowState)
         SaveSetting(REGAPP, "PrintPreview", "Zoom", PrintPreviewControl.Zoom)
         SaveSetting(REGAPP, "PrintPreview", "AutoZoom", PrintPreviewControl.AutoZoom)

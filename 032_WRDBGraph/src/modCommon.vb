@@ -97,7 +97,7 @@ ByVal lpWindowName As String) As IntPtr
 
     Friend Function StringSplit(StringToSplit As String, SeparatorString As String, _
         Optional RemoveEmptyEntries As Boolean = False, Optional TrimEntries As Boolean = True) As String()
-        StringSplit = StringToSplit.Replace(SeparatorString, "`").Split(New Char() {"`"c}, IIf(RemoveEmptyEntries, StringSplitOptions.RemoveEmptyEntries, StringSplitOptions.None))
+        StringSplit = StringToSplit.Split(New String() {SeparatorString}, IIf(RemoveEmptyEntries, StringSplitOptions.RemoveEmptyEntries, StringSplitOptions.None))
         If TrimEntries Then
             For i As Integer = 0 To StringSplit.Length - 1
                 StringSplit.SetValue(CStr(StringSplit.GetValue(i)).Trim, i)
