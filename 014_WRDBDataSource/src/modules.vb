@@ -62,7 +62,12 @@ Public Class clsDataDSS
             Case -10 : msg = "No DSS file name was provided"
             Case Is > 0 : msg = "Error executing FORTRAN open statement"
         End Select
-        If success <> 0 Then Throw New IOException(msg & ": " & Trim(filename) & "; operation aborted.")
+        If success <> 0 Then
+            FORTRANCLOSEFILE(10)
+            Throw New IOException(msg & ": " & Trim(filename) & "; operation aborted.")
+        End If
+
+        Try
 
         Dim dataType As New FixedLengthString(20)
         mUnits = ""
@@ -115,10 +120,10 @@ Public Class clsDataDSS
             startDateJulian = DateTime.FromOADate(MyCDate(Left(tableA.Value, 2) & " " & Mid(tableA.Value, 3, 3) & " " & Mid(tableA.Value, 6)).ToOADate + intoff / 60 / 24)
             Dim tableEU As String = DataPath1.Split("/")(5)
             Dim tInterval As Single
+            Dim tMonths As Integer = 0
 
             ' The E part sets the step in days: "15MIN" gives 15/60/24 ≈ 0.0104 and "6HOUR" gives
-            ' 0.25. Months count as 30 days and years as 365, so twelve monthly steps advance 360
-            ' days rather than a calendar year.
+            ' 0.25. Months and years are stepped as calendar months through tMonths.
             If Right(tableEU, 3) = "MIN" Then
                 tInterval = Val(Left(tableEU, Len(tableEU) - 3)) / 60 / 24
             ElseIf Right(tableEU, 4) = "HOUR" Then
@@ -128,9 +133,9 @@ Public Class clsDataDSS
             ElseIf Right(tableEU, 4) = "WEEK" Then
                 tInterval = Val(Left(tableEU, Len(tableEU) - 4)) * 7
             ElseIf Right(tableEU, 3) = "MON" Then
-                tInterval = Val(Left(tableEU, Len(tableEU) - 3)) * 30
+                tMonths = CInt(Val(Left(tableEU, Len(tableEU) - 3)))
             ElseIf Right(tableEU, 4) = "YEAR" Then
-                tInterval = Val(Left(tableEU, Len(tableEU) - 4)) * 365
+                tMonths = CInt(Val(Left(tableEU, Len(tableEU) - 4))) * 12
             Else
                 Throw New InvalidDataException("Invalid time interval: " & tableEU)
             End If
@@ -138,7 +143,11 @@ Public Class clsDataDSS
             For i As Integer = 0 To numValues - 1
                 ' tInterval is a Single, so i * tInterval carries a rounding error that grows with
                 ' i.
-                mDate_Time(i) = clsData.RoundDateTime(DateTime.FromOADate(startDateJulian.ToOADate + DateTime.FromOADate(i * tInterval).ToOADate))
+                If tMonths > 0 Then
+                    mDate_Time(i) = clsData.RoundDateTime(startDateJulian.AddMonths(i * tMonths))
+                Else
+                    mDate_Time(i) = clsData.RoundDateTime(DateTime.FromOADate(startDateJulian.ToOADate + DateTime.FromOADate(i * tInterval).ToOADate))
+                End If
             Next
 
             mUnits = tableC.Value
@@ -148,8 +157,10 @@ Public Class clsDataDSS
             Throw New InvalidDataException("The selected data path does not contain Regular Time Series data.")
         End If
 
-        ZCLOSE(vfin(1))
-        FORTRANCLOSEFILE(10)
+        Finally
+            ZCLOSE(vfin(1))
+            FORTRANCLOSEFILE(10)
+        End Try
     End Sub
 
     Private Function getCatalog() As Boolean
@@ -182,7 +193,11 @@ Public Class clsDataDSS
         ndtype = 0
 
         ZOPNCA(Aname.Value, aol, iunit, icattp, jcode, nrecs, iunitt, ndtype, ntables, nerror, istat)
-        If jcode <> -1 Then Throw New FileLoadException("Unable to open catalog: " & filename & "; operation aborted.")
+        If jcode <> -1 Then
+            ZCLOSE(vfin(1))
+            FORTRANCLOSEFILE(10)
+            Throw New FileLoadException("Unable to open catalog: " & filename & "; operation aborted.")
+        End If
 
         Dim newtabledate As New FixedLengthString(120)
         Dim nummat As Integer = 0
@@ -223,11 +238,11 @@ Public Class clsDataDSS
             Loop Until lin.StartsWith(" Number")
 
             ' Skips the line after the " Number" line. Each remaining line holds a pathname from
-            ' column 18 on, and a line shorter than 18 characters throws.
+            ' column 18 on, and a line without characters past column 18 is skipped.
             sr.ReadLine()
             Do Until sr.EndOfStream
                 lin = sr.ReadLine
-                mTableNames.Add(lin.Substring(18))
+                If lin.Length > 18 Then mTableNames.Add(lin.Substring(18))
             Loop
 
             mFieldNames.Clear()
@@ -434,7 +449,7 @@ Public Class clsDataOleDB
                         Else
                             ' Line breaks and tabs are stripped so each value stays within one
                             ' field on one line.
-                            mItems.Add(.GetValue(i).ToString.Replace(ControlChars.CrLf, "").Replace(ControlChars.Cr, "").Replace(vbTab, ""))
+                            mItems.Add(.GetValue(i).ToString.Replace(ControlChars.CrLf, "").Replace(ControlChars.Cr, "").Replace(ControlChars.Lf, "").Replace(vbTab, ""))
                         End If
                     Next i
                     Return True
@@ -454,7 +469,7 @@ Public Class clsDataOleDB
 
     Public Overrides Sub Rewind()
         MyBase.Rewind()
-        Me.ActiveTable = MyBase.ActiveTable
+        Me.ActiveTable = RemoveBrackets(MyBase.ActiveTable)
     End Sub
 
     Public Overrides Property ActiveTable() As String
@@ -519,7 +534,7 @@ Public Class clsDataOleDB
                         Dim cmdPcodes As New OleDb.OleDbCommand(String.Format("SELECT DISTINCT PCODE FROM {0}", Value), Me.mConnection)
                         dr = cmdPcodes.ExecuteReader()
                         While Not dr Is Nothing AndAlso dr.Read()
-                            If Not dr.IsDBNull(0) Then Me.mPCodes.Add(dr.GetString(0))
+                            If Not dr.IsDBNull(0) Then Me.mPCodes.Add(CStr(dr.GetValue(0)))
                         End While
                         dr.Close()
                         Me.mPCodes.Sort()
@@ -566,7 +581,7 @@ Public Class clsDataOleDB
             dr = cmd.ExecuteReader()
             mPCodes.Clear()
             While Not dr Is Nothing And dr.Read()
-                mPCodes.Add(CStr(dr.GetValue(0)))
+                If Not dr.IsDBNull(0) Then mPCodes.Add(CStr(dr.GetValue(0)))
             End While
             dr.Close()
             cmd.Dispose()
@@ -577,7 +592,7 @@ Public Class clsDataOleDB
         End Set
     End Property
 
-    Public Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
+    Public Overrides Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
         If Not Me.mStationIDs.Contains(StationID) Then
             Throw New ApplicationException("OleDB table does not contain the station: " & StationID)
         End If
@@ -607,7 +622,7 @@ Public Class clsDataOleDB
         Else
             ' PCode is always a field name here, since the checks above throw otherwise. A column
             ' name cannot be a ? parameter, so it goes into the SQL text.
-            cmd.CommandText = String.Format("SELECT DATE_TIME,{0} AS RESULT FROM {1} WHERE STATION_ID=? ORDER BY DATE_TIME", PCode, Me.ActiveTable)
+            cmd.CommandText = String.Format("SELECT DATE_TIME,[{0}] AS RESULT FROM {1} WHERE STATION_ID=? ORDER BY DATE_TIME", PCode, Me.ActiveTable)
             cmd.Parameters.AddWithValue("@STATION_ID", If(StationID, ""))
         End If
         Dim adoDR As OleDb.OleDbDataReader = cmd.ExecuteReader
@@ -640,7 +655,7 @@ Public Class clsDataOleDB
 
     Public Overrides Sub Close()
         MyBase.Close()
-        Me.mDataReader.Close()
+        If Not Me.mDataReader Is Nothing Then Me.mDataReader.Close()
         Me.mConnection.Close()
     End Sub
 
