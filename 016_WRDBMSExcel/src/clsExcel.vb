@@ -69,7 +69,9 @@ Public Class clsExcel
         Try
             mFileName = FileName
             ' Worksheets are indexed from 1 throughout this class.
-            App.Load(New IO.FileStream(FileName, IO.FileMode.Open))
+            Using fs As New IO.FileStream(FileName, IO.FileMode.Open)
+                App.Load(fs)
+            End Using
             Book = App.Workbook
             Sheet = Book.Worksheets(1)
         Catch ex As Exception
@@ -163,7 +165,7 @@ Public Class clsExcel
 
             Else
 
-                App.Save()
+                App.SaveAs(New IO.FileInfo(mFileName))
 
             End If
 
@@ -177,8 +179,8 @@ Public Class clsExcel
 
         Try
             ' delete file if it already exists
-            If My.Computer.FileSystem.FileExists(mFileName) Then
-                My.Computer.FileSystem.DeleteFile(mFileName)
+            If My.Computer.FileSystem.FileExists(Filename) Then
+                My.Computer.FileSystem.DeleteFile(Filename)
             End If
 
             With Book.Properties
@@ -751,7 +753,7 @@ Public Class clsExcel
                         If dgv.Rows(R).Visible Then
                             I += 1
                             Data(I, J - 1) = dgv.Item(C, R).Value
-                            RaiseEvent ProgressChanged(Me, CInt((J * NCols + I) * 100 / (NRows * NCols)))
+                            RaiseEvent ProgressChanged(Me, CInt(((J - 1) * NRows + I) * 100 / (NRows * NCols)))
                         End If
                     Next
                 End If
@@ -807,10 +809,10 @@ Public Class clsExcel
                             If dgv.Item(C, R).HasStyle Then
                                 SetCellFormat(dgv, Sheet.Cells(I + 1, J), dgv.Item(C, R).InheritedStyle)
                             End If
-                            RaiseEvent ProgressChanged(Me, CInt((J * NCols + I) * 100 / (NRows * NCols)))
+                            RaiseEvent ProgressChanged(Me, CInt(((J - 1) * NRows + I) * 100 / (NRows * NCols)))
                         End If
                     Next
-                    Sheet.Column(C + 1).AutoFit()
+                    Sheet.Column(J).AutoFit()
                     If Cancel Then Return False
                 End If
             Next
@@ -1012,7 +1014,7 @@ Public Class clsExcel
     End Sub
 
     ''' <summary>
-    ''' Writes clipboard text starting at A1. Each CR-separated line becomes a row, each
+    ''' Writes clipboard text starting at A1. Each line becomes a row, each
     ''' tab-separated item becomes a column, and every value is stored as a string.
     ''' </summary>
     Sub PasteToSheet(IsText As Boolean)
@@ -1026,7 +1028,7 @@ Public Class clsExcel
 
             ' write it to sheet
             Dim LineNumber = 1
-            For Each line In ClipData.Split(ControlChars.Cr)
+            For Each line In ClipData.TrimEnd(ControlChars.Cr, ControlChars.Lf).Split(New String() {ControlChars.CrLf, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.None)
                 Dim itemnumber = 1
                 For Each item In line.Split(ControlChars.Tab)
                     Sheet.Cells(LineNumber, itemnumber).Value = item
@@ -1114,7 +1116,7 @@ Public Class clsExcel
 
             Cancel = False
             ' create and display form
-            Dim frm As New frmSelect(False)
+            Using frm As New frmSelect(False)
             frm.lstItems.Items.Clear()
             For Each w As Object In Book.Worksheets
                 frm.lstItems.Items.Add(w.Name)
@@ -1129,6 +1131,7 @@ Public Class clsExcel
                     Return sheetname
                 End If
             End If
+            End Using
             Return ""
 
         Catch ex As Exception
@@ -1151,7 +1154,7 @@ Public Class clsExcel
 
             Cancel = False
             ' create and display form
-            Dim frm As New frmSelect(False)
+            Using frm As New frmSelect(False)
             frm.lstItems.Items.Clear()
             For Each w In Book.Worksheets(sheet).Tables
                 frm.lstItems.Items.Add(w.Name)
@@ -1164,6 +1167,7 @@ Public Class clsExcel
                     Return CStr(frm.lstItems.SelectedItem)
                 End If
             End If
+            End Using
             Return ""
 
         Catch ex As Exception
@@ -1190,7 +1194,7 @@ Public Class clsExcel
     ''' </summary>
     Sub SaveAsText(SheetName As String, TableName As String, TextFileName As String)
 
-        Dim sw As IO.StreamWriter
+        Dim sw As IO.StreamWriter = Nothing
 
         Try
             sw = New IO.StreamWriter(TextFileName, False)
@@ -1232,6 +1236,8 @@ Public Class clsExcel
 
         Catch ex As Exception
             ErrorMsg("", ex)
+        Finally
+            If sw IsNot Nothing Then sw.Dispose()
         End Try
 
     End Sub

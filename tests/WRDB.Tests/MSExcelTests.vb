@@ -26,6 +26,15 @@ Public Class MSExcelTests
                              'The hidden row stays out
                              Assert.Equal(2, ws.Dimension.End.Row)
                          End Using
+                         'Reopened, exported again and saved in place, the workbook holds the new value
+                         f.Grid(1, 0).Value = 9.5
+                         Dim xl2 As New clsExcel
+                         xl2.Open(fn)
+                         Assert.True(xl2.ExportDataGridView(f.Grid))
+                         xl2.Save()
+                         Using pkg As New OfficeOpenXml.ExcelPackage(New FileInfo(fn))
+                             Assert.Equal(9.5, CDbl(pkg.Workbook.Worksheets(1).Cells(2, 2).Value))
+                         End Using
                          File.Delete(fn)
                      End Sub)
     End Sub
