@@ -249,7 +249,11 @@ Public Class mwWRDB
 
     'called when a plugin is removed from the list, this is a good place to clean up
     Public Sub Terminate() Implements MapWindow.Interfaces.IPlugin.Terminate
-        If WRDBActive() Then WRDB.CloseMainFormMW()
+        If WRDBActive() Then
+            WRDB.CloseMainFormMW()
+            pMapWin.UIPanel.DeletePanel("Water Resources Database")
+        End If
+        pMapWin.Toolbar.RemoveButton("Water Resources Database")
         ' Menus are removed only when empty, so items added by other plug-ins are kept.
         RemoveMenuIfEmpty("BasinsAnalysis_WRDB")
         atcData.atcDataManager.RemoveMenuIfEmpty("BasinsAnalysis")

@@ -147,6 +147,14 @@ Namespace MapWindow.Interfaces
             Buttons.TryGetValue(Name, button)
             Return button
         End Function
+
+        Public Sub RemoveButton(Name As String)
+            Dim button As ToolbarButton = Nothing
+            If Buttons.TryGetValue(Name, button) Then
+                Strip.Items.Remove(button.Item)
+                Buttons.Remove(Name)
+            End If
+        End Sub
     End Class
 
     Public Class MenuItem

@@ -24,6 +24,12 @@ Public Class MapWinTests
             plugin.ItemClicked("BasinsAnalysis_WRDB", handled)
             Assert.False(host.Toolbar.ButtonItem("Water Resources Database").Pressed)
             Assert.Null(frm.Controls("Water Resources Database"))
+
+            'Unloaded while open, the plug-in takes its panel and its button away
+            plugin.ItemClicked("Water Resources Database", handled)
+            plugin.Terminate()
+            Assert.Null(frm.Controls("Water Resources Database"))
+            Assert.Null(host.Toolbar.ButtonItem("Water Resources Database"))
         End Using
     End Sub
 
