@@ -82,8 +82,11 @@ Public Class clsWord
                 Me.Doc = App.Documents.Add
                 ' Alerts are turned off so SaveAs does not prompt, then restored afterwards.
                 App.DisplayAlerts = Word.WdAlertLevel.wdAlertsNone
-                Doc.SaveAs(mFileName)
-                App.DisplayAlerts = Word.WdAlertLevel.wdAlertsAll
+                Try
+                    Doc.SaveAs(mFileName)
+                Finally
+                    App.DisplayAlerts = Word.WdAlertLevel.wdAlertsAll
+                End Try
             End If
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -117,14 +120,17 @@ Public Class clsWord
                 sg = Nothing
                 ' The dialog has already confirmed any overwrite, so the old file is deleted to
                 ' stop Word from raising its own prompt.
-                If My.Computer.FileSystem.FileExists(mFileName) Then
+                If Me.Doc IsNot Nothing AndAlso My.Computer.FileSystem.FileExists(mFileName) Then
                     My.Computer.FileSystem.DeleteFile(mFileName)
                 End If
                 Me.Doc.SaveAs(mFileName)
             Else
                 App.DisplayAlerts = Word.WdAlertLevel.wdAlertsNone
-                Doc.Save()
-                App.DisplayAlerts = Word.WdAlertLevel.wdAlertsAll
+                Try
+                    Doc.Save()
+                Finally
+                    App.DisplayAlerts = Word.WdAlertLevel.wdAlertsAll
+                End Try
             End If
         Catch ex As Exception
             ErrorMsg("", ex)
