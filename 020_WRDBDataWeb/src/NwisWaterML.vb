@@ -365,6 +365,7 @@ Public Class clsNwisDv
                         sQualCode = Left(GetValue(R2, "qualifiers", ""), 1)
                         dtDate = GetValue(R2, "datetime", Date.MinValue)
                         Dim sValue As String = GetValue(R2, "value_text", "")
+                        sSampFrac = ""
 
                         ' A non-numeric value is taken to carry a one-character prefix. censorCode
                         ' is mapped to a symbol and the prefix dropped, so "<0.5" becomes "0.5".
@@ -538,6 +539,7 @@ Public Class clsNwisIV
                                     sQualCode = GetValue(R2, "qualifiers", "")
                                     dtDate = GetValue(R2, "datetime", Date.MinValue)
                                     Dim sValue As String = GetValue(R2, "value_text", "")
+                                    sSampFrac = ""
 
                                     If sValue.Length > 0 AndAlso Not IsNumeric(sValue) Then
                                         sSampFrac = GetValue(R2, "censorCode", "")

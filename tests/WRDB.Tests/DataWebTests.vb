@@ -69,7 +69,8 @@ Public Class DataWebTests
         Assert.Equal({"NWIS:02336000", "NWIS:02336300"}, dv.dictStations.Keys)
         Assert.Equal({"NWIS:00010", "NWIS:00060"}, dv.dictParameters.Keys)
         Assert.Equal({"NWIS:02336000|2020-06-01 00:00|NWIS:00060|2450|", "NWIS:02336000|2020-06-02 00:00|NWIS:00060|2380|",
-                      "NWIS:02336000|2020-06-03 00:00|NWIS:00060|-999999|"}, Rows(dv))
+                      "NWIS:02336000|2020-06-03 00:00|NWIS:00060|-999999|", "NWIS:02336000|2020-06-04 00:00|NWIS:00060|1|<",
+                      "NWIS:02336000|2020-06-05 00:00|NWIS:00060|2300|"}, Rows(dv)) 'the value after a censored one is not censored; an empty one is no record
         Assert.Equal("ft3/s", dv.dictParameters("NWIS:00060").Units)
         Assert.Equal("3", dv.lstData(0).SCode)
 
