@@ -172,7 +172,7 @@ Public Class clsCuahsi
 
                 ' ReadXml infers tables from the element names, which is why sitecode,
                 ' variablecode, variable, units and value are looked up by name below.
-                vals.ReadXml(New MemoryStream(New ASCIIEncoding().GetBytes(xmldoc)))
+                vals.ReadXml(New StringReader(xmldoc))
 
                 ' A response without site or variable codes ends the whole run with False, not
                 ' just this series.
@@ -264,10 +264,10 @@ Public Class clsCuahsi
             ' find parameters
             Dim serBox As New HISCentral.Box
             With serBox
-                .xmin = AreaOfInterest.Left
-                .xmax = AreaOfInterest.Right
-                .ymin = AreaOfInterest.Top
-                .ymax = AreaOfInterest.Bottom
+                .xmin = Min(AreaOfInterest.Left, AreaOfInterest.Right)
+                .xmax = Max(AreaOfInterest.Left, AreaOfInterest.Right)
+                .ymin = Min(AreaOfInterest.Top, AreaOfInterest.Bottom)
+                .ymax = Max(AreaOfInterest.Top, AreaOfInterest.Bottom)
             End With
 
             ' have to convert the list of networks to an array of integers instead of an array of strings; if you pass a string to the web service function, it seems to get converted to a serialized xml string and generates an error.
