@@ -107,6 +107,7 @@ Public Class clsIcis
 
             If Locations <> "" Then
                 Dim rs As DbDataReader = IcisProject.DB.ExecuteReader("SELECT Dta.PCode, Anal_Name, Units, Count(Dta.Result) AS Count, MIN(Dta.Date_Time) AS Mindate, MAX(Dta.Date_Time) AS MaxDate FROM (SELECT * FROM Master WHERE Station_ID IN ({0})) Dta,PCodes WHERE Dta.PCode=PCodes.PCode GROUP BY Dta.PCode", Locations)
+                Try
                 Do While (Not (rs) Is Nothing) And rs.Read
                     Dim PCode As String = TestNull(rs.GetValue(0), "")
                     Dim AnalName As String = TestNull(rs.GetValue(1), "")
@@ -125,7 +126,9 @@ Public Class clsIcis
 
                     If Cancelled Then Return False
                 Loop
-                rs.Close()
+                Finally
+                    If (Not (rs) Is Nothing) Then rs.Close()
+                End Try
             End If
             Return True
         Catch ex As Exception
