@@ -59,8 +59,8 @@ Public Class clsNwisQw
             Try
                 NwisStationList = NwisQWSta.getStations(getStationsArg)
             Catch ex As Exception
-                ' A service failure returns False with LastException left as Nothing, so callers
-                ' cannot tell it apart from a failure that records no exception.
+                ' A service failure records the exception in LastException and returns False.
+                LastException = ex
                 Return False
             End Try
 
@@ -79,7 +79,7 @@ Public Class clsNwisQw
                     Dim HUC As String = TestNull(nwisStation.MonitoringLocationIdentity.HUCTwelveDigitCode, "")
 
                     ' add to stations dictionary if not already included
-                    If Not dictStations.ContainsKey(stationCode) Then
+                    If Not dictStations.ContainsKey(stationCode.Trim) Then
                         ' add to dictionary if it passes name filter
                         If NameFilter.Trim = "" OrElse stationName.ToUpper.Contains(NameFilter.Trim.ToUpper) Then
                             dictStations.Add(stationCode.Trim, _
@@ -392,6 +392,7 @@ Public Class clsNwisQw
             LastException = Nothing
             Cancelled = False
 
+            DataCount = 0
             lstData.Clear()
 
             For i As Integer = 0 To SelectedStations.Count - 1
@@ -479,6 +480,7 @@ Public Class clsNwisQw
                 Return True
             End If
 
+            DataCount = 0
             Dim strStations As String = ""
             For Each strStation As String In SelectedStations
                 ' All stations go into one request as a semicolon-joined list, for example
@@ -495,8 +497,7 @@ Public Class clsNwisQw
                 ' partial total.
                 If Not SetProgress(1) Then Exit For
                 For Each act As NwisQwResult.ActivityDataType In r.Activity
-                    ' DataCount is not reset here, so each result count is added to its current
-                    ' value.
+                    ' Each result count is added to the running total in DataCount.
                     DataCount += act.Result.Length
                 Next
             Next
