@@ -123,7 +123,7 @@ Public Class clsStoret
                         ' every station. Agencies are recorded only for stations that pass the
                         ' filter.
                         If NameFilter = "" OrElse MonitoringLocationName.ToUpper.Contains(NameFilter.ToUpper) Then
-                            If Not dictStations.ContainsKey(MonitoringLocationIdentifier.Trim) Then dictStations.Add(ID, New clsStation(MonitoringLocationIdentifier, ID, MonitoringLocationName, MonitoringLocationTypeName, AgencyCode, AgencyName, LatitudeMeasure, LongitudeMeasure, CountyFIPS, VerticalMeasurementUnitCode, Elevation, MonitoringLocationDescription, DrainageArea))
+                            If Not dictStations.ContainsKey(ID) Then dictStations.Add(ID, New clsStation(MonitoringLocationIdentifier, ID, MonitoringLocationName, MonitoringLocationTypeName, AgencyCode, AgencyName, LatitudeMeasure, LongitudeMeasure, CountyFIPS, VerticalMeasurementUnitCode, Elevation, MonitoringLocationDescription, DrainageArea))
                             If Not dictAgencies.ContainsKey(AgencyCode) Then dictAgencies.Add(AgencyCode, New clsAgency(AgencyCode, AgencyName, ""))
                         End If
 
@@ -185,7 +185,7 @@ Public Class clsStoret
                 StationCount += 1
                 ' A False from SetProgress ends the call before dictParameters is cleared, so
                 ' the previous parameter list stays in place.
-                If Not SetProgress(StationCount, dictStations.Count - 1, "Getting summary info...") Then Return False
+                If Not SetProgress(StationCount, SelectedStations.Count, "Getting summary info...") Then Return False
 
             Next
 
@@ -208,8 +208,8 @@ Public Class clsStoret
                                 Dim StartDate As Date = TestNull(RowStation.Item("ActivityStartDate"), #12:00:00 AM#)
                                 Dim EndDate As Date = TestNull(RowStation.Item("ActivityStopDate"), #12:00:00 AM#)
                                 ' A characteristic is kept when the requested start precedes
-                                ' its end date or the requested end follows its start date.
-                                If Me.StartDate < EndDate Or Me.EndDate > StartDate Then
+                                ' its end date and the requested end follows its start date.
+                                If Me.StartDate < EndDate And Me.EndDate > StartDate Then
                                     'Get summary info
                                     If Not dictParameters.ContainsKey(CharacteristicName) Then
                                         ' The first station seen supplies the parameter's
@@ -334,7 +334,7 @@ Public Class clsStoret
                         'Result Detection Quantitation Limit Measure
                         For Each RowResultLabInfo As DataRow In RowResult.GetChildRows("Result_ResultLabInformation")
                             For Each RowResultDetectionQuantitationLimit As DataRow In RowResultLabInfo.GetChildRows("ResultLabInformation_ResultDetectionQuantitationLimit")
-                                For Each RowResultDetectionQuantitationLimitMeasure As DataRow In RowResultDetectionQuantitationLimit.GetChildRows("ResultDetectionQuantationLimit_DetectionQuantitationLimitMeasure")
+                                For Each RowResultDetectionQuantitationLimitMeasure As DataRow In RowResultDetectionQuantitationLimit.GetChildRows("ResultDetectionQuantitationLimit_DetectionQuantitationLimitMeasure")
                                     'Activity, Measure
                                     ResultDetectionQuantitationLimitMeasureValue = GetValue(RowResultDetectionQuantitationLimitMeasure, "MeasureValue", Single.MinValue)
                                 Next

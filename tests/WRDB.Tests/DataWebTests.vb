@@ -93,6 +93,7 @@ Public Class DataWebTests
     Public Sub StoretAndWaterQualityPortalReadWqxResults()
         Dim st = Download(clsWebProvider.enumProviderType.Storet)
         Assert.Equal({"21GAEPD:21GAEPD-1201|2020-06-02 10:30|Dissolved oxygen (DO); mg/l|7.8|", "21GAEPD:21GAEPD-1201|2020-06-02 10:30|Temperature, water; deg C|25.1|"}, Rows(st))
+        Assert.Equal(0.1, CDbl(st.lstData(0).LEWPct)) 'the detection limit
 
         Dim wqp = Download(clsWebProvider.enumProviderType.WQP)
         Assert.Equal({"NWIS", "STORET"}, wqp.lstProviders)
