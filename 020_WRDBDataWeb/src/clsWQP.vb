@@ -271,7 +271,7 @@ Public Class clsWQP
             ' individually selected characteristics instead of a whole characteristic type.
             If Me.SelectedParameterGroup Is Nothing OrElse Me.SelectedParameterGroup.StartsWith("(") Then
                 For Each Parameter As String In Me.SelectedParameters
-                    ParameterList = ParameterList & "&characteristicName=" & Parameter
+                    ParameterList = ParameterList & "&characteristicName=" & Uri.EscapeDataString(Parameter)
                 Next
                 ' Above 100 selected characteristics no characteristicName filter is sent, so the
                 ' request returns every characteristic for the chosen stations and dates.
