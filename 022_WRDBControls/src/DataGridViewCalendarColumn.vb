@@ -15,9 +15,9 @@ Public Class DataGridViewCalendarColumn
 		End Get
 
 		Set(Value As DataGridViewCell)
-			' Null is accepted, as is the calendar cell or any type it derives from. A
-			' subclass of the calendar cell is rejected.
-			If (Value IsNot Nothing) AndAlso Not Value.[GetType]().IsAssignableFrom(GetType(DataGridViewCalendarCell)) Then
+			' Null is accepted, as is the calendar cell or any subclass of it. Other cell
+			' types are rejected.
+			If (Value IsNot Nothing) AndAlso Not GetType(DataGridViewCalendarCell).IsAssignableFrom(Value.[GetType]()) Then
 				Throw New InvalidCastException("Must be a CalendarCell")
 			End If
 			MyBase.CellTemplate = Value
@@ -42,15 +42,15 @@ Class CalendarEditingControl
 	End Sub
 
 	''' <summary>
-	''' Every key except Keys.None is kept by the picker, so arrow and navigation keys change
-	''' the date instead of moving the grid's current cell.
+	''' Arrow and navigation keys are kept by the picker, so they change the date instead of
+	''' moving the grid's current cell. Other keys go to the grid when it wants them.
 	''' </summary>
 	Public Function EditingControlWantsInputKey(ByVal key As Keys, ByVal dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
-		Select Case key <> Keys.None
-			Case True
+		Select Case key And Keys.KeyCode
+			Case Keys.Left, Keys.Up, Keys.Down, Keys.Right, Keys.Home, Keys.End, Keys.PageDown, Keys.PageUp
 				Return True
 			Case Else
-				Return False
+				Return Not dataGridViewWantsInputKey
 		End Select
 	End Function
 
