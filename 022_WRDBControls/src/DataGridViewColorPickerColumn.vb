@@ -171,12 +171,13 @@ Public Class DataGridViewColorPickerEditor
 	Friend Shared Sub DrawColorItem(ByVal g As Graphics, ByVal Rect As Rectangle, ByVal ItemColor As Color, ByVal ItemFont As Font)
 		Try
 			Dim fonColor As Brush
-			Dim sFormat As New StringFormat
-			sFormat = New StringFormat
+			Using sFormat As New StringFormat
 			sFormat.LineAlignment = StringAlignment.Center
 			sFormat.Alignment = StringAlignment.Center
 			' Transparent is filled white so its black label stays readable.
-			g.FillRectangle(New SolidBrush(CType(IIf(ItemColor = Color.Transparent, Color.White, ItemColor), Color)), Rect)
+			Using swatchBrush As New SolidBrush(CType(IIf(ItemColor = Color.Transparent, Color.White, ItemColor), Color))
+				g.FillRectangle(swatchBrush, Rect)
+			End Using
 			g.DrawRectangle(Pens.Black, Rect)
 			fonColor = Brushes.Black
 
@@ -191,7 +192,7 @@ Public Class DataGridViewColorPickerEditor
 				End If
 			Next
 			g.DrawString(ItemColor.Name, ItemFont, fonColor, Rect, sFormat)
-			sFormat.Dispose()
+			End Using
 		Catch ex As Exception
 			ErrorMsg("", ex)
 		End Try
