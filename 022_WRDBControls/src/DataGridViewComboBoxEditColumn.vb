@@ -16,7 +16,7 @@ Public Class DataGridViewComboBoxEditColumn
 	' This method handles the Validating event of the combo box control. 
 	' If the user enters a value that is not in the list, add it.
 	Private Sub cbo_Validating(ByVal sender As Object, _
-	 ByVal e As DataGridViewRowCancelEventArgs)
+	 ByVal e As System.ComponentModel.CancelEventArgs)
 
 		Dim cbo As DataGridViewComboBoxEditingControl = DirectCast(sender, _
 		 DataGridViewComboBoxEditingControl)
@@ -46,6 +46,7 @@ Public Class DataGridViewComboBoxEditColumn
 		Dim cbo As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
 		' DropDown style allows free text instead of selection from the list only.
 		cbo.DropDownStyle = ComboBoxStyle.DropDown
+		RemoveHandler cbo.Validating, AddressOf cbo_Validating
 		AddHandler cbo.Validating, AddressOf cbo_Validating
 	End Sub
 
