@@ -150,9 +150,9 @@ Public Class DataGridViewMaskedTextboxCell
 		Try
 			MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 			Dim ctl As MaskedTextboxEditingControl = CType(MyBase.DataGridView.EditingControl, MaskedTextboxEditingControl)
-			' CStr turns a null value into an empty string. An empty Mask lets the box accept
-			' any text.
-			ctl.Text = CStr(Me.Value)
+			' A null or database null value becomes an empty string. An empty Mask lets the box
+			' accept any text.
+			ctl.Text = If(IsDBNull(Me.Value), "", CStr(Me.Value))
 			ctl.Mask = Me.Mask
 		Catch ex As Exception
 			ErrorMsg("", ex)
