@@ -38,9 +38,9 @@ Public Class DataGridViewMaskedTextboxColumn
 		End Get
 
 		Set(Value As DataGridViewCell)
-			' Null is accepted, as is the masked cell or any type it derives from. A subclass
-			' of the masked cell is rejected.
-			If (Value IsNot Nothing) AndAlso Not Value.[GetType]().IsAssignableFrom(GetType(DataGridViewMaskedTextboxCell)) Then
+			' Null is accepted, as is the masked cell or any subclass of it. Other cell
+			' types are rejected.
+			If (Value IsNot Nothing) AndAlso Not GetType(DataGridViewMaskedTextboxCell).IsAssignableFrom(Value.[GetType]()) Then
 				Throw New InvalidCastException("Must be a MaskedTextboxCell")
 			End If
 			MyBase.CellTemplate = Value
