@@ -9,7 +9,7 @@ Partial Public Class MyPrintPreviewDialog
         Else
             printDoc = _PrintDoc
         End If
-        Document = _PrintDoc
+        Document = printDoc
 
 
         Dim cmd As EventHandler = AddressOf mnuPreview_Click
