@@ -108,6 +108,8 @@ Partial Public Class clsReport
         If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' PDF units are points, 72 to the inch, so multiplying hundredths of an inch by 0.72
             ' converts them. Margins holds integers, so 60 becomes 43 and 40 becomes 29.
+            Dim savedMargins As Margins = m_PrintMargins
+            m_PrintMargins = CType(m_PrintMargins.Clone(), Margins)
             With m_PrintMargins
                 .Left *= 0.72
                 .Right *= 0.72
@@ -123,6 +125,7 @@ Partial Public Class clsReport
                 ' interpret escapes.
                 Select Case MessageBox.Show(String.Format("The file '{0}' already exists. Do you want to overwrite it?\n\nSelect 'Yes' to overwrite, 'No' to append to the existing file.".Replace("\n", vbCr), dialog.FileName), "Warning", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case DialogResult.Cancel
+                        m_PrintMargins = savedMargins
                         Exit Sub
                     Case DialogResult.Yes
                         My.Computer.FileSystem.DeleteFile(dialog.FileName)
@@ -131,8 +134,6 @@ Partial Public Class clsReport
                         appendToPDF = True
                 End Select
             End If
-
-            My.Computer.FileSystem.GetTempFileName()
 
             Dim pdf As PdfSharp.Pdf.PdfDocument
             If appendToPDF Then
@@ -161,10 +162,12 @@ Partial Public Class clsReport
                 xgr = PdfSharp.Drawing.XGraphics.FromPdfPage(pdfPage)
                 PrintPage(xgr, MorePages)
             Loop
+            sendToPDF = False
+            m_PrintMargins = savedMargins
 
             Try
                 If appendToPDF Then
-                    pdf.Save(dialog.FileName.Replace(".pdf", "new.pdf"))
+                    pdf.Save(dialog.FileName)
                     pdf.Close()
                 Else
                     pdf.Close()
@@ -182,7 +185,6 @@ Partial Public Class clsReport
                 Process.Start(dialog.FileName)
             End If
         End If
-        If dialog.FileName <> "" Then Process.Start(dialog.FileName)
         dialog.Dispose()
         dialog = Nothing
     End Sub
@@ -290,7 +292,7 @@ Partial Public Class clsReport
         ElseIf alignment.ToString().Contains("Left") Then
             fmt.Alignment = StringAlignment.Near
         End If
-        If wordwrap Then
+        If wordwrap = False AndAlso Not sendToPDF Then
             fmt.FormatFlags = StringFormatFlags.NoWrap
         End If
         Return fmt
@@ -389,9 +391,8 @@ Partial Public Class clsReport
             Next
         End If
 
-        ' Starting the total header height above the top margin means y is back at the top margin
-        ' once the header rows have been added.
-        y = m_PrintMargins.Top - TopHeaderRowCount
+        ' Header rows start at the top margin, and the body follows below them.
+        y = m_PrintMargins.Top
         For cnt = 0 To sectionList.Count - 1
             Section = sectionList(cnt)
             If Section.RepeatAllPages = enumRepeatAllPages.Header Then
@@ -445,10 +446,11 @@ Partial Public Class clsReport
             End If
 
         Loop
+        If CurrentPage >= toPage Then HasMorePages = False
 
         'Print repeating footers
-        y = pageHeight - m_PrintMargins.Bottom
-        ' Footer rows start at the bottom margin line, and each row moves y down by its height.
+        y = pageHeight - m_PrintMargins.Bottom - BottomFooterRowCount
+        ' Footer rows start above the bottom margin by their total height, and each row moves y down by its height.
         For cnt = 0 To sectionList.Count - 1
             Section = sectionList(cnt)
             If Section.RepeatAllPages = enumRepeatAllPages.Footer Then

@@ -357,7 +357,7 @@ Partial Public Class clsReport
                 Dim col As DataGridViewColumn = DirectCast(ColsToPrint(cnt), DataGridViewColumn)
                 Dim rect2 As New RectangleF(x, pos, colWidths(cnt), rowHeights(LastRowPrinted))
                 Dim cell As DataGridViewCell = row.Cells(col.Index)
-                Dim fmt As Object = rpt.ManageStringFormat(cell.InheritedStyle.Alignment, False)
+                Dim fmt As Object = rpt.ManageStringFormat(cell.InheritedStyle.Alignment, m_AllowWordWrap)
                 Dim rect3 As New RectangleF(x, pos, colWidths(cnt), rowHeights(LastRowPrinted))
                 Dim fontBody As Font = cell.InheritedStyle.Font
                 fontBody = ScaledFont(fontBody)    'Scale the font for this row based on the AutoReduce property
