@@ -148,6 +148,7 @@ Partial Public Class clsReport
             Do 'This loop will repeat until we don't need to decrease the font size for AutoReduce
                 rowHeights = New List(Of Single)(RowsToPrint.Count) 'After we re-match the column widths to the font size, we must clear the row heights
                 colWidths = New List(Of Single)(ColsToPrint.Count)  'After we re-match the column widths to the font size, we must clear the column widths
+                RowHeaderWidth = 0 : colheaderheight = 0
                 Dim fnt As Font = dgv.ColumnHeadersDefaultCellStyle.Font  'We will use the Column Header font to measure this datatable's column widths
                 If fnt Is Nothing Then fnt = dgv.DefaultCellStyle.Font  'If the Column Header font does not have a font set, then use the Default Cell font
                 'Column Names
@@ -195,10 +196,11 @@ Partial Public Class clsReport
                 'Now we must apply any necessary overrides.
 
                 'First, apply the user's settings for column width overrides.
-                For cntColWidthOverrides As Integer = 0 To colWidthOverrides.Count - 1
+                Dim fixedWidth As Single = 0
+                For cntColWidthOverrides As Integer = 0 To Math.Min(colWidthOverrides.Count, colWidths.Count) - 1
                     ' Overrides replace the measured width after all cells have been measured, so
                     ' text is not measured again against them.
-                    If colWidthOverrides(cntColWidthOverrides) <> 0 Then colWidths(cntColWidthOverrides) = colWidthOverrides(cntColWidthOverrides)
+                    If colWidthOverrides(cntColWidthOverrides) <> 0 Then colWidths(cntColWidthOverrides) = colWidthOverrides(cntColWidthOverrides) : fixedWidth += colWidthOverrides(cntColWidthOverrides)
                 Next
                 ' Includes the row-header width, which stays 0 when row headers are hidden.
                 coltotalwidth = RowHeaderWidth
@@ -212,7 +214,7 @@ Partial Public Class clsReport
                     ' and every column is multiplied by 0.8. A ratio above 1 widens a narrow table
                     ' to fill the page.
                     Dim RatioNeeded As Single = rpt.printWidth / coltotalwidth  'Ratio = how much bigger/smaller each column needs to be to fit the page.
-                    If m_AutoReduceFont And RatioNeeded < 1 Then m_FontSizeMult *= 0.9 : Continue Do      'If we need to rescale the columns (i.e. the column widths won't fit on the page), then we will shrink the font.  Therefore, repeat this whole function with the new font.
+                    If m_AutoReduceFont And RatioNeeded < 1 And fixedWidth < rpt.printWidth Then m_FontSizeMult *= 0.9 : Continue Do      'If we need to rescale the columns (i.e. the column widths won't fit on the page), then we will shrink the font.  Therefore, repeat this whole function with the new font.
                     RowHeaderWidth *= RatioNeeded
                     For cntCols As Integer = 0 To colWidths.Count - 1
                         colWidths(cntCols) *= RatioNeeded
@@ -229,8 +231,9 @@ Partial Public Class clsReport
                 For cntRows As Integer = 0 To RowsToPrint.Count - 1
                     For cntCols As Integer = 0 To ColsToPrint.Count - 1
                         Dim dgvr As DataGridViewRow = DirectCast(RowsToPrint(cntRows), DataGridViewRow)
-                        Dim fntBody As Font = dgvr.Cells(cntCols).InheritedStyle.Font
-                        rowHeights(cntRows) = modCommon.Max(rowHeights(cntRows), rpt.MeasureStringHeight(g, dgvr.Cells(cntCols).EditedFormattedValue.ToString, fntBody, colWidths(cntCols)))
+                        Dim dgvc As DataGridViewColumn = DirectCast(ColsToPrint(cntCols), DataGridViewColumn)
+                        Dim fntBody As Font = ScaledFont(dgvr.Cells(dgvc.Index).InheritedStyle.Font)
+                        rowHeights(cntRows) = modCommon.Max(rowHeights(cntRows), rpt.MeasureStringHeight(g, dgvr.Cells(dgvc.Index).EditedFormattedValue.ToString, fntBody, colWidths(cntCols)))
                     Next
                 Next
             End If
@@ -287,6 +290,7 @@ Partial Public Class clsReport
                 End If
                 x += colWidths(cnt)
             Next
+            brushFore.Dispose() : brushBack.Dispose() : gridPen.Dispose()
             pos += colheaderheight
         End Sub
 
@@ -343,7 +347,7 @@ Partial Public Class clsReport
             ' Borders are drawn in their own pass before any text, so the text sits on top of
             ' them.
             For cnt = 0 To ColsToPrint.Count - 1
-                If dgv.CellBorderStyle <> DataGridViewCellBorderStyle.None And Not Me.IsOverflowCell(0, row.Index) Then
+                If dgv.CellBorderStyle <> DataGridViewCellBorderStyle.None And Not Me.IsOverflowCell(DirectCast(ColsToPrint(cnt), DataGridViewColumn).Index, row.Index) Then
                     If rpt.sendToPDF Then
                         DirectCast(g, PdfSharp.Drawing.XGraphics).DrawRectangle(gridPen, origX, pos, colWidths(cnt), rowHeights(LastRowPrinted))
                     Else
@@ -396,6 +400,9 @@ Partial Public Class clsReport
                 'Finally, shift the column to the right and loop to the next one
                 x += colWidths(cnt)
             Next
+            If TypeOf brushFore Is IDisposable Then DirectCast(brushFore, IDisposable).Dispose()
+            If TypeOf brushBack Is IDisposable Then DirectCast(brushBack, IDisposable).Dispose()
+            gridPen.Dispose()
             ' Moves down by exactly the height the page loop checked when it decided the row would
             ' fit.
             pos += rowHeights(LastRowPrinted)

@@ -7,7 +7,9 @@ Partial Public Class clsReport
         Friend Overrides Sub PrintRow(ByVal g As Object, ByRef pos As Single)
             LastRowPrinted += 1
             Dim rect As New RectangleF(rpt.m_PrintMargins.Left, pos, rpt.printWidth, rowHeights(LastRowPrinted))
-            DrawString(g, rows(LastRowPrinted), rpt.GetFont(txt.Font), New SolidBrush(txt.ForeColor), rect, rpt.ManageStringFormat(txt.TextAlign, False))
+            Using br As New SolidBrush(txt.ForeColor)
+                DrawString(g, rows(LastRowPrinted), rpt.GetFont(txt.Font), br, rect, rpt.ManageStringFormat(txt.TextAlign, False))
+            End Using
             pos += rowHeights(LastRowPrinted)
         End Sub
     End Class
