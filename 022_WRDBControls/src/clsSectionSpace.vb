@@ -8,7 +8,9 @@ Partial Public Class clsReport
 
         Public Sub New(ByRef _rpt As clsReport, ByVal _space As Single)
             MyBase.New(_rpt)
-            space = _space
+            ' VerticalSpace is in inches, like the column width overrides; the page is laid out
+            ' in hundredths of an inch.
+            space = _space * 100
         End Sub
 
         Friend Overrides Sub MeasurePrintArea(ByVal g As Object)
@@ -20,7 +22,7 @@ Partial Public Class clsReport
 
 
         Friend Overrides Sub PrintRow(ByVal g As Object, ByRef pos As Single)
-            LastRowPrinted += 1 : pos += space * 100
+            LastRowPrinted += 1 : pos += space
         End Sub
 
         Friend Overrides Sub SetupPrint()
