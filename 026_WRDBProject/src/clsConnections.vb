@@ -214,7 +214,6 @@ Public Class clsConnections
         ' The list is cached per INI path. A change of AppDataPath forces a rebuild.
         Static sPrevIniFile As String = ""
 
-        ProjectsMissingPassword.Clear()
 
 
         ' The cached list is returned while the INI path is unchanged. Edits made through
@@ -226,6 +225,7 @@ Public Class clsConnections
             sPrevIniFile = GetIniFileName()
         End If
 
+        ProjectsMissingPassword.Clear()
         dictProjectList = New Dictionary(Of String, String)
         Dim objIni As New clsIniFile(GetIniFileName, True)
         SharedProjectName = objIni.GetKeyText(SectionName(enumSection._General), enumKey.SharedProjectName.ToString)
