@@ -27,12 +27,14 @@ Public Class clsProjectSettings
         ' its default.
         If Not Project.DB.TestConnectionQuick(10) Then Exit Sub
 
+        Dim rst As DbDataReader = Nothing
+        Try
         CheckTable()
 
         With _Project
             ' Rows in any other section are never read, so they can't be changed through this
             ' class.
-            Dim rst As DbDataReader = .DB.ExecuteReader("SELECT SECTIONNAME, KEYNAME, SETTING FROM {0} WHERE SECTIONNAME IN ('Project','Security')",
+            rst = .DB.ExecuteReader("SELECT SECTIONNAME, KEYNAME, SETTING FROM {0} WHERE SECTIONNAME IN ('Project','Security')",
                                                 .DB.FullTableName(.TableName(clsProject.enumTableTypes.Settings)))
             Dim sSection As String
             Dim sKey As String
@@ -52,11 +54,12 @@ Public Class clsProjectSettings
                 ' If the same section and key appear twice, the last row read wins.
                 SetKey(sSection, sKey, sSetting)
             End While
-
-            rst.Close()
-
-            .DB.CloseConnection()
         End With
+        Finally
+            If rst IsNot Nothing Then rst.Close()
+
+            _Project.DB.CloseConnection()
+        End Try
 
     End Sub
 
@@ -437,7 +440,7 @@ Public Class clsProjectSettings
     ''' <summary>
     ''' The whole Security section is deleted and rewritten, so users removed from UserRoles
     ''' disappear. Project keys are replaced one at a time. Any error rolls back the whole
-    ''' transaction and is not reported to the caller.
+    ''' transaction and is passed on to the caller.
     ''' </summary>
     Public Sub Save()
         If SettingsIsView Then Exit Sub
@@ -469,6 +472,7 @@ Public Class clsProjectSettings
                 .DB.EndTransaction(trans)
             Catch ex As Exception
                 .DB.EndTransaction(trans, clsDB.enumEndTransaction.RollBack)
+                Throw
             End Try
         End With
 
