@@ -556,9 +556,7 @@ Public Class clsConnections
                 'in case we've added more options since initial setup
                 .TableName = values(0) '.TableName field
 
-                If values.Length >= 2 Then '.alFieldNames field
-                    ' Unlike the later list fields, this is not guarded against an empty value. An
-                    ' empty field list yields one empty field name.
+                If values.Length >= 2 AndAlso values(1) <> "" Then '.alFieldNames field
                     .alFieldNames.AddRange(values(1).Split(CChar(vbTab)))
                 End If
 
@@ -578,15 +576,17 @@ Public Class clsConnections
                     .alSelectedParameters.AddRange(values(5).Split(CChar(vbTab)))
                 End If
 
-                ' A missing or unparseable date means the range is open on that side.
-                If values.Length >= 7 AndAlso IsDate(values(6)) Then '.MinDate field
-                    .MinDate = CDate(values(6))
+                ' A missing or unparseable date means the range is open on that side. Dates are
+                ' read back in the MM/dd/yyyy form the setter writes.
+                Dim dt As Date
+                If values.Length >= 7 AndAlso Date.TryParseExact(values(6), "MM/dd/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, dt) Then '.MinDate field
+                    .MinDate = dt
                 Else
                     .MinDate = Date.MinValue
                 End If
 
-                If values.Length >= 8 AndAlso IsDate(values(7)) Then '.MaxDate field
-                    .MaxDate = CDate(values(7))
+                If values.Length >= 8 AndAlso Date.TryParseExact(values(7), "MM/dd/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, dt) Then '.MaxDate field
+                    .MaxDate = dt
                 Else
                     .MaxDate = Date.MaxValue
                 End If

@@ -586,7 +586,7 @@ Public Class clsWRDBIniFile
             Dim tm As New clsTableMapping(TableConnectionName)
             With tm
                 .TableName = tms(0)
-                If tms.Length >= 2 Then
+                If tms.Length >= 2 AndAlso tms(1) <> "" Then
                     .alFieldNames.AddRange(tms(1).Split(vbTab))
                 End If
                 If tms.Length >= 3 AndAlso tms(2) <> "" Then
@@ -601,13 +601,14 @@ Public Class clsWRDBIniFile
                 If tms.Length >= 6 AndAlso tms(5) <> "" Then
                     .alSelectedParameters.AddRange(tms(5).Split(vbTab))
                 End If
-                If tms.Length >= 7 AndAlso IsDate(tms(6)) Then
-                    .MinDate = CDate(tms(6))
+                Dim dt As Date
+                If tms.Length >= 7 AndAlso Date.TryParseExact(tms(6), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, dt) Then
+                    .MinDate = dt
                 Else
                     .MinDate = Date.MinValue
                 End If
-                If tms.Length >= 8 AndAlso IsDate(tms(7)) Then
-                    .MaxDate = CDate(tms(7))
+                If tms.Length >= 8 AndAlso Date.TryParseExact(tms(7), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, dt) Then
+                    .MaxDate = dt
                 Else
                     .MaxDate = Date.MaxValue
                 End If

@@ -156,6 +156,16 @@ Public Class ExternalTests
         Assert.DoesNotContain("BETWEEN", Sql)
         StoreMapping(MinDate:=#1/1/2021#, MaxDate:=#12/31/2021#)
         Assert.Contains("Dta.Date_Time BETWEEN", New clsExternalData(p, Conn, "Samples").BuildSQL(p.DB, "X"))
+        'Stored and read back where the day comes before the month, the dates stay the same
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            StoreMapping(MinDate:=#1/2/2021#, MaxDate:=#12/31/2021#)
+            Assert.Equal(#1/2/2021#, clsConnections.TableMappingInfo(Conn, "Samples").MinDate)
+            Assert.Equal(#12/31/2021#, clsConnections.TableMappingInfo(Conn, "Samples").MaxDate)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
     End Sub
 
 End Class
