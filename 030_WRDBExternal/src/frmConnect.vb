@@ -109,13 +109,13 @@ Public Class frmConnect
                 DB = WRDB.DBProviders.clsDB.GetDataProvider(DbType, DBServer, DBName, _
                                                  txtUserName.Text, txtPswd.Text, 60)
 
-                ' A null provider, or any exception other than DbSqlException, returns False
-                ' without any message.
+                ' A null provider returns False without any message.
                 If DB Is Nothing Then Return False
             Catch ex As WRDB.DBProviders.DbSqlException
                 modCommon.ErrorMsg("Unable to connect to database.", ex)
                 Return False
             Catch ex As Exception
+                modCommon.ErrorMsg("Unable to connect to database.", ex)
                 Return False
             End Try
 
@@ -185,6 +185,7 @@ Public Class frmConnect
                         If DBExists = False Then
                             Call modCommon.WarningMsg("The selected database was not found. Please contact your database administrator " & _
                                 "for assistance.")
+                            DB.Connection.Close()
                             Return False
                         End If
 
