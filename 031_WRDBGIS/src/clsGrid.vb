@@ -237,9 +237,10 @@ Partial Public Class clsGrid
 
             'Center all cells inside the clipping layer.
             For Each pFeature In lyrGrid.DataSet.Features
-                Dim CellSize As Double = lyrGrid.Extent.Width / NumColumns
-                Dim iC As Integer = (pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize
-                Dim iR As Integer = (pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellSize
+                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
+                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
+                Dim iC As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize))
+                Dim iR As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellHeight))
                 gridtype(iC, iR) = enumCellType.Inside
             Next
 
@@ -247,7 +248,8 @@ Partial Public Class clsGrid
             Dim AvgValue As Double = 0, NumberOfPoints As Integer = 0
             For Each pFeature In lyrSource.DataSet.Features
                 'Get actual point coordinate
-                Dim CellSize As Double = lyrGrid.Extent.Width / NumColumns
+                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
+                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
                 Dim pX, pY As Double
                 If LayerType(lyrSource) = enumLayerType.PointLayer Then
                     pX = pFeature.Coordinates(0).X
@@ -258,8 +260,8 @@ Partial Public Class clsGrid
                 End If
 
                 'Get associated column and row
-                Dim ipCol As Integer = (pX - lyrClip.Extent.MinX) / CellSize
-                Dim ipRow As Integer = (pY - lyrClip.Extent.MinY) / CellSize
+                Dim ipCol As Integer = CInt(Math.Floor((pX - lyrClip.Extent.MinX) / CellSize))
+                Dim ipRow As Integer = CInt(Math.Floor((pY - lyrClip.Extent.MinY) / CellHeight))
 
                 'Update the associated grid cell
                 If ipCol >= 0 AndAlso ipCol <= NumColumns - 1 AndAlso ipRow >= 0 AndAlso ipRow <= NumRows - 1 Then
@@ -308,7 +310,7 @@ Partial Public Class clsGrid
 
                             'Average all four.
                             Dim NewAverage As Double = NewVal / 4
-                            MaxDelta = Math.Max(MaxDelta, NewAverage - vdblVals(iC, iR))
+                            MaxDelta = Math.Max(MaxDelta, Math.Abs(NewAverage - vdblVals(iC, iR)))
 
                             'Track the progress so far.
                             vdblVals(iC, iR) = NewAverage
@@ -318,16 +320,17 @@ Partial Public Class clsGrid
 
                 'Stop if MaxDelta is small enough.
                 If GISForm.IsCancelled Then Exit Sub
-            Loop Until MaxDelta < 0.0001 Or NumIterations > 10000
+            Loop Until MaxDelta < Tolerance Or NumIterations > MaxIterations
 
             'Update the grid file.
 
             For i = 0 To lyrGrid.DataSet.Features.Count - 1
                 Dim pFeature As IFeature = lyrGrid.DataSet.Features(i)
 
-                Dim CellSize As Double = lyrGrid.Extent.Width / NumColumns
-                Dim iC As Integer = (pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize
-                Dim iR As Integer = (pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellSize
+                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
+                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
+                Dim iC As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize))
+                Dim iR As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellHeight))
                 Dim obj As New Object
 
                 SyncLock obj
@@ -365,7 +368,7 @@ Partial Public Class clsGrid
                     SourceCentroids.Add(CurFeature.Centroid.Coordinates(0))
 
                     'Get the maximum dimension of the polygons
-                    MaxValue = Math.Max(MaxDistance, Math.Max(CurFeature.Envelope.Height, CurFeature.Envelope.Width))
+                    MaxValue = Math.Max(MaxValue, Math.Max(MaxDistance, Math.Max(CurFeature.Envelope.Height, CurFeature.Envelope.Width)))
                 End If
             Next
 
@@ -722,7 +725,7 @@ Partial Public Class clsGrid
                     ' Added after the value categories. It catches nulls and any result outside
                     ' MinValue to MaxValue.
                     Dim pCatNull As PolygonCategory = New PolygonCategory(GISForm.AnimationInfo.Colors(0), GISForm.AnimationInfo.Colors(0), 0)
-                    pCatNull.FilterExpression = String.Format("[Result] IS NULL OR [Result]<{0} OR [Result]>={1}", MinValue.ToString("N5", Globalization.CultureInfo.InvariantCulture),
+                    pCatNull.FilterExpression = String.Format("[Result] IS NULL OR [Result]<{0} OR [Result]>{1}", MinValue.ToString("N5", Globalization.CultureInfo.InvariantCulture),
                                                                 MaxValue.ToString("N5", Globalization.CultureInfo.InvariantCulture))
                     pCatNull.LegendText = "<Null>"
                     pCatNull.LegendItemVisible = ShowLegend

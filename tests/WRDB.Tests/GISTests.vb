@@ -208,6 +208,21 @@ Public Class GISTests
                 Assert.Equal(Expected, CDbl(f.DataRow("Result")))
             Next
 
+            ' Iterative smoothing between stations of 10 along the bottom and 30 along the top
+            ' rises from row to row in every column, with 20 in the middle row.
+            Assert.True(Call_(frm, "AddLayer", WritePoints("smoothpts", {"A", 0.0, 0.0, 10.0}, {"B", 10.0, 0.0, 10.0}, {"C", 10.0, 10.0, 30.0}, {"D", 0.0, 10.0, 30.0}), Nothing, True))
+            Dim Smooth As New clsGrid(Map.Layers.Cast(Of ILayer).First(Function(l) l.LegendText = "smoothpts"), "Value", Path.Combine(Dir, "smooth.shp"), clsGrid.enumCellSizeOption.NumCells, 4,
+                                      clsGrid.enumInterpMethod.Spatial, 1, 0, 1, False, 0.00001, 10000, 5, Nothing, False)
+            Dim lyrSmooth As FeatureLayer = Smooth.CreateGrid()
+            Smooth.InterpolateGrid()
+            Dim Cells = lyrSmooth.DataSet.Features.Select(Function(f) (Col:=CInt(Math.Floor(f.Centroid.X / 2.5)), Row:=CInt(Math.Floor(f.Centroid.Y / 2.5)), Value:=CDbl(f.DataRow("Result")))).ToList
+            For Col As Integer = 0 To 4
+                Dim Column = Cells.Where(Function(c) c.Col = Col).OrderBy(Function(c) c.Row).Select(Function(c) c.Value).ToList
+                Assert.Equal(5, Column.Count)
+                Assert.All(Enumerable.Range(1, 4), Sub(r) Assert.True(Column(r) > Column(r - 1), String.Join(" ", Column)))
+                Assert.Equal(20.0, Column(2), 2)
+            Next
+
             ' Clipping by a polygon over the lower half keeps only the cells wholly inside it.
             Assert.True(Call_(frm, "AddLayer", Rectangle("clip", -1, -1, 13, 5.5), Nothing, True))
             Dim lyrClip As PolygonLayer = Map.Layers.Cast(Of ILayer).First(Function(l) l.LegendText = "clip")
