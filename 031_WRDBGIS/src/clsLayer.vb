@@ -43,6 +43,11 @@ Public MustInherit Class clsLayer
 
     Private MyFieldListConverter As New FieldListConverter
 
+    ' Font last returned by LabelFont, with the name and size it was built from.
+    Private MyLabelFont As Font
+    Private MyLabelFontName As String
+    Private MyLabelFontSize As Single
+
 #End Region
 
 #Region "Layer Settings Common to All Layers"
@@ -130,17 +135,24 @@ Public MustInherit Class clsLayer
             ' Used when no label symbolizer exists yet. Together with the other getters' fallbacks
             ' (black, no collision prevention, zero offsets, MiddleCenter, angle 0), these are the
             ' values the first AddLabels call receives.
-            Dim MyFont As New Font("Tahoma", 8)
+            Dim MyFontName As String = "Tahoma"
+            Dim MyFontSize As Single = 8
             If Me.Layer.LabelLayer IsNot Nothing AndAlso Me.Layer.LabelLayer.Symbolizer IsNot Nothing AndAlso _
                (TypeOf Me.Layer.LabelLayer.Symbolizer Is LabelSymbolizer) Then
                 Dim MyLabelSymbolizer As LabelSymbolizer = CType(Me.Layer.LabelLayer.Symbolizer, LabelSymbolizer)
                 ' The FontFamily text must contain "=" followed by the font name and a closing
                 ' bracket, so "[FontFamily: Name=Arial]" gives "Arial". Text without "=" leaves no
                 ' element at index 1 and throws.
-                Dim MyFontName As String = Split(MyLabelSymbolizer.FontFamily, "=")(1).Replace("]", "")
-                MyFont = New Font(MyFontName, MyLabelSymbolizer.FontSize)
+                MyFontName = Split(MyLabelSymbolizer.FontFamily, "=")(1).Replace("]", "")
+                MyFontSize = MyLabelSymbolizer.FontSize
             End If
-            Return MyFont
+            If MyLabelFont Is Nothing OrElse MyLabelFontName <> MyFontName OrElse MyLabelFontSize <> MyFontSize Then
+                If MyLabelFont IsNot Nothing Then MyLabelFont.Dispose()
+                MyLabelFont = New Font(MyFontName, MyFontSize)
+                MyLabelFontName = MyFontName
+                MyLabelFontSize = MyFontSize
+            End If
+            Return MyLabelFont
         End Get
         Set(ByVal value As Font)
             ' Only the name and size pass on, so the style of the chosen font, such as bold or
