@@ -38,9 +38,9 @@ Public Class clsLayerPoint
             SetPointStyle(PointEnum, _
                           CInt(.GetKeyText("Layer_" & LayerNum.ToString, _
                                            enumKey.PointSize.ToString, "12")), _
-                          Drawing.Color.FromName(.GetKeyText("Layer_" & LayerNum.ToString, _
+                          ColorFromName(.GetKeyText("Layer_" & LayerNum.ToString, _
                                                  enumKey.PointColor.ToString, "Red")), _
-                          Drawing.Color.FromName(.GetKeyText("Layer_" & LayerNum.ToString, _
+                          ColorFromName(.GetKeyText("Layer_" & LayerNum.ToString, _
                                                  enumKey.OutlineColor.ToString, "White")), _
                           CDbl(.GetKeyText("Layer_" & LayerNum.ToString, _
                                            enumKey.PointAngle.ToString, "90")))
@@ -51,7 +51,7 @@ Public Class clsLayerPoint
                        ByVal LayerNum As Integer)
         MyBase.Save(IniFile, LayerNum)
         With IniFile
-            ' Colors are stored by name so Load can read them back with Color.FromName.
+            ' Colors are stored by name (hex ARGB when unnamed) so Load can read them back.
             .SetKeyText("Layer_" & LayerNum.ToString, enumKey.PointColor.ToString, Me.FillColor.Name, "alwayscreate")
             .SetKeyText("Layer_" & LayerNum.ToString, enumKey.OutlineColor.ToString, Me.OutlineColor.Name, "alwayscreate")
             ' The size is saved as a Double but loaded with CInt, so "12.5" comes back as 12.
@@ -60,6 +60,16 @@ Public Class clsLayerPoint
             .SetKeyText("Layer_" & LayerNum.ToString, enumKey.PointType.ToString, Me.PointShape.ToString, "alwayscreate")
         End With
     End Sub
+
+    Private Shared Function ColorFromName(ByVal Name As String) As Drawing.Color
+        Dim c As Drawing.Color = Drawing.Color.FromName(Name)
+        Dim Argb As Integer
+        If Not c.IsKnownColor AndAlso Integer.TryParse(Name, System.Globalization.NumberStyles.HexNumber, _
+                                                       System.Globalization.CultureInfo.InvariantCulture, Argb) Then
+            Return Drawing.Color.FromArgb(Argb)
+        End If
+        Return c
+    End Function
 
     Friend Sub SetPointStyle(ByVal _PointShape As PointShape, ByVal _PointSize As Integer, _
                              ByVal _FillColor As Color, ByVal _OutlineColor As Color, ByVal _Angle As Double)
