@@ -176,10 +176,16 @@ Public Class clsLayerPolygon
         MyBase.Load(IniFile, LayerNum)
         With IniFile
             ' FillColor must come before Filled. Its setter stores the color in PreviousColor,
-            ' so Filled = True re-applies this loaded color, while False replaces it with
-            ' Transparent.
-            Me.FillColor = Color.FromName(.GetKeyText("Layer_" & LayerNum, enumKey.FillColor.ToString, _
-              "White"))
+            ' so Filled = True re-applies this loaded color, while False shows Transparent and
+            ' keeps this color for later.
+            Dim FillName As String = .GetKeyText("Layer_" & LayerNum, enumKey.FillColor.ToString, _
+              "White")
+            Dim FillArgb As Integer
+            If Not Color.FromName(FillName).IsKnownColor AndAlso Integer.TryParse(FillName, System.Globalization.NumberStyles.HexNumber, Nothing, FillArgb) Then
+                Me.FillColor = Color.FromArgb(FillArgb)
+            Else
+                Me.FillColor = Color.FromName(FillName)
+            End If
             Me.Filled = CBool(.GetKeyText("Layer_" & LayerNum, enumKey.Filled.ToString, "True"))
             ' The FillTransparency key holds the opacity, where 1 means opaque.
             Me.FillOpacity = CSng(.GetKeyText("Layer_" & LayerNum, enumKey.FillTransparency.ToString, "1"))
@@ -233,7 +239,7 @@ Public Class clsLayerPolygon
                 If Map.Enabled Then Map.Refresh()
             End If
             ' PreviousColor is updated even when there is no symbolizer to apply the color to.
-            PreviousColor = Value
+            If Value <> Color.Transparent Then PreviousColor = Value
         End Set
     End Property
     <Category("Polygon Fill Settings"), DisplayName("Opacity")>

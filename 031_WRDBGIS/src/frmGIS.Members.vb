@@ -246,13 +246,20 @@ Partial Public Class frmGIS
             lyr.LegendText = .GetKeyText(Section, enumKey.LegendText.ToString, lyr.LegendText)
             lyr.IsVisible = CBool(.GetKeyText(Section, enumKey.Visible.ToString, "True"))
             Dim Fill As String = .GetKeyText(Section, enumKey.FillColor.ToString, "")
-            If Fill <> "" AndAlso TypeOf lyr Is PolygonLayer Then CType(CType(lyr, PolygonLayer).Symbolizer, PolygonSymbolizer).SetFillColor(Color.FromName(Fill))
+            If Fill <> "" AndAlso TypeOf lyr Is PolygonLayer Then CType(CType(lyr, PolygonLayer).Symbolizer, PolygonSymbolizer).SetFillColor(ColorFromName(Fill))
             Dim Pt As String = .GetKeyText(Section, enumKey.PointColor.ToString, "")
             If Pt <> "" AndAlso TypeOf lyr Is PointLayer Then
-                CType(lyr, PointLayer).Symbolizer = New PointSymbolizer(Color.FromName(Pt), PointShape.Ellipse, Val(.GetKeyText(Section, enumKey.PointSize.ToString, "8")))
+                CType(lyr, PointLayer).Symbolizer = New PointSymbolizer(ColorFromName(Pt), PointShape.Ellipse, Val(.GetKeyText(Section, enumKey.PointSize.ToString, "8")))
             End If
         End With
     End Sub
+
+    ''' <summary>A colour saved by its Name: a known name, or the hex ARGB that an unnamed colour gives.</summary>
+    Private Shared Function ColorFromName(Name As String) As Color
+        Dim Argb As Integer
+        If Not Color.FromName(Name).IsKnownColor AndAlso Integer.TryParse(Name, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, Argb) Then Return Color.FromArgb(Argb)
+        Return Color.FromName(Name)
+    End Function
 
     ''' <summary>Centres the map on the station named in txtLocation.</summary>
     Private Sub LocatePlace()

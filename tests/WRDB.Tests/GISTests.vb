@@ -233,6 +233,28 @@ Public Class GISTests
     End Sub
 
     <Fact>
+    Public Sub SavedMapReopensWithItsLayersAndColours()
+        OnUIThread(AddressOf SavedMap)
+    End Sub
+
+    Private Sub SavedMap()
+        Using frm As New frmGIS()
+            ShowAndWait(frm)
+            Dim Map As Map = Get_(frm, "GISMap")
+            Assert.True(Call_(frm, "AddLayer", Rectangle("area", 0, 0, 1, 1), Nothing, True))
+            Dim Custom As Color = Color.FromArgb(255, 10, 120, 200)
+            CType(CType(Map.Layers(0), PolygonLayer).Symbolizer, PolygonSymbolizer).SetFillColor(Custom)
+            Dim FileName As String = Path.Combine(Dir, "map.gis")
+            Assert.True(Call_(frm, "SaveSettings", FileName, False))
+            Call_(frm, "mnuLayerRemove_Click", Nothing, EventArgs.Empty)
+            Call_(frm, "LoadSettings", FileName, False)
+            Dim lyr As PolygonLayer = Map.Layers(0)
+            Assert.Equal("area", lyr.LegendText)
+            Assert.Equal(Custom.ToArgb, CType(lyr.Symbolizer, PolygonSymbolizer).GetFillColor.ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CustomizedToolbarKeepsButtonsInTheOverflow()
         OnUIThread(AddressOf CustomizedToolbar)
     End Sub
