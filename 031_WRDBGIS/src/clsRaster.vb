@@ -74,9 +74,9 @@ Public Class clsRaster
         Dim lstPolyLine As List(Of wContour.PolyLine), newFeatSet As FeatureSet, yAxisAxis As Double
         Dim i, j As Integer, lst() As Double
 
-        ReDim mtx(raster.NumRows, raster.NumColumns)
-        ReDim xAxisVal(raster.NumColumns)
-        ReDim yAxisVal(raster.NumRows)
+        ReDim mtx(raster.NumRows - 1, raster.NumColumns - 1)
+        ReDim xAxisVal(raster.NumColumns - 1)
+        ReDim yAxisVal(raster.NumRows - 1)
 
         'Setting X and Y Coordinate Axis Values
         For i = 0 To raster.NumRows - 1
@@ -111,7 +111,7 @@ Public Class clsRaster
 
         newFeatSet.DataTable.Columns.Add("Value", GetType(Double))
 
-        yAxisAxis = raster.Yllcenter + raster.NumRows * raster.CellHeight / 2
+        yAxisAxis = raster.Yllcenter + (raster.NumRows - 1) * raster.CellHeight / 2
 
         For Each wline As wContour.PolyLine In lstPolyLine
             Dim linePoints As New List(Of DotSpatial.Topology.Point)
@@ -156,9 +156,8 @@ Public Class clsRaster
                 ptLst.Add(Feat.Coordinates(0))
             Else
                 ptLst.Add(Feat.Centroid.Coordinates(0))
-                ' Each polygon overwrites MaxDist, so the value kept comes from the last
-                ' feature's envelope and is never below MaxDistance.
-                MaxDist = Math.Max(MaxDistance, Math.Max(Feat.Envelope.Height, Feat.Envelope.Width))
+                ' The largest polygon envelope counts, and MaxDist is never below MaxDistance.
+                MaxDist = Math.Max(MaxDist, Math.Max(MaxDistance, Math.Max(Feat.Envelope.Height, Feat.Envelope.Width)))
             End If
 
             Feat = Nothing
@@ -182,7 +181,7 @@ Public Class clsRaster
                                                           Dim y As Double = outputRaster.Yllcenter + ((outputRaster.NumRows - 1 - r) * outputRaster.CellHeight)
                                                           Dim coord As New Coordinate(x, y)
 
-                                                          Dim dct As New SortedDictionary(Of Double, Integer)
+                                                          Dim dct As New SortedDictionary(Of Double, Integer)(New DistanceComparer())
 
                                                           For i = 0 To ptLst.Count - 1
                                                               ' The first NumClosestPoints points are always taken
@@ -211,6 +210,12 @@ Public Class clsRaster
                                                                   ' distances 100 and 200 with exponent 1 give 0.01
                                                                   ' and 0.005, total 0.015, so the final weights are
                                                                   ' 0.667 and 0.333.
+                                                                  If pair.Key = 0 Then
+                                                                      lst.Clear()
+                                                                      lst.Add(Tuple.Create(pair.Value, 1.0))
+                                                                      totalweight = 1
+                                                                      Exit For
+                                                                  End If
                                                                   Dim wt As Double = 1 / pair.Key ^ IDWExponent
                                                                   totalweight += wt
                                                                   lst.Add(Tuple.Create(pair.Value, wt))
@@ -313,9 +318,9 @@ Public Class clsRaster
 
     Friend Sub ClipWithPolygon(Poly As Polygon)
 
-        Parallel.For(0, outputRaster.NumBands, Sub(b As Integer)
+        Parallel.For(0, outputRaster.NumRows, Sub(b As Integer)
                                                    For i = 0 To outputRaster.NumColumns - 1
-                                                       Dim pt As Point = New Point(outputRaster.Xllcenter + (i * outputRaster.CellWidth), outputRaster.Yllcenter + (b * outputRaster.CellHeight))
+                                                       Dim pt As Point = New Point(outputRaster.Xllcenter + (i * outputRaster.CellWidth), outputRaster.Yllcenter + ((outputRaster.NumRows - 1 - b) * outputRaster.CellHeight))
                                                        If outputRaster.Value(b, i) <> outputRaster.NoDataValue AndAlso Not Poly.Contains(pt) Then outputRaster.Value(b, i) = outputRaster.NoDataValue
                                                    Next
                                                End Sub)
@@ -349,5 +354,14 @@ Public Class clsRaster
             WriteProgress(GISForm)
         End Try
     End Sub
+
+    Private Class DistanceComparer
+        Implements IComparer(Of Double)
+
+        Public Function Compare(x As Double, y As Double) As Integer Implements IComparer(Of Double).Compare
+            If x < y Then Return -1
+            Return 1
+        End Function
+    End Class
 
 End Class
