@@ -31,7 +31,7 @@ Public Class frmColorScheme
             Dim colors As List(Of Color) = DirectCast(dgCategories.Columns(1), Controls.DataGridViewColorPickerColumn).SortedColors
             ' New categories take their index as the minimum value and a random colour from the
             ' picker's list, because they are only placeholders.
-            GISForm.AnimationInfo.CustomScheme.Add(Tuple.Create(CDbl(ctr), colors(rand.Next(colors.Count - 1))))
+            GISForm.AnimationInfo.CustomScheme.Add(Tuple.Create(CDbl(ctr), colors(rand.Next(colors.Count))))
         Next
         FillGrid()
     End Sub
@@ -45,6 +45,7 @@ Public Class frmColorScheme
         End With
         ' Assigning the current count does not raise ValueChanged again when udNumCat already
         ' shows it, so this does not loop back through udNumCat_ValueChanged.
+        If udNumCat.Maximum < GISForm.AnimationInfo.CustomScheme.Count Then udNumCat.Maximum = GISForm.AnimationInfo.CustomScheme.Count
         udNumCat.Value = GISForm.AnimationInfo.CustomScheme.Count
     End Sub
 
@@ -77,7 +78,7 @@ Public Class frmColorScheme
             .CustomScheme.Clear()
             For ctr As Integer = 0 To numCat - 1
                 'Add the color value based on the gradient color scheme
-                Dim categoryColor As Color = ClosestKnownColor(GISForm.GradientColor(CSng(ctr * 1 / (numCat - 1))))
+                Dim categoryColor As Color = ClosestKnownColor(GISForm.GradientColor(CSng(If(numCat > 1, ctr * 1 / (numCat - 1), 0))))
                 Dim itemMin As Double
                 ' Each category spans an equal share of the data range. For example, min 0, max
                 ' 100 and 4 categories give minimums 0, 25, 50 and 75. A NaN or infinite range
@@ -112,7 +113,7 @@ Public Class frmColorScheme
         Dim colors As List(Of Color) = DirectCast(dgCategories.Columns(1), Controls.DataGridViewColorPickerColumn).SortedColors
         For row As Integer = 0 To dgCategories.RowCount - 1
             ' Only the grid cells change here; the scheme itself is updated on Apply.
-            dgCategories.Item(1, row).Value = colors(rand.Next(colors.Count - 1)).Name
+            dgCategories.Item(1, row).Value = colors(rand.Next(colors.Count)).Name
         Next
     End Sub
 
@@ -126,14 +127,16 @@ Public Class frmColorScheme
             odlg.Filter = "GIS Layer Colors|*.GISLyr"
             odlg.Multiselect = False
             If odlg.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-                GISForm.AnimationInfo.CustomScheme.Clear()
+                Dim newScheme As New List(Of Tuple(Of Double, Color))
                 Dim ini As New IniFile.clsIniFile(odlg.FileName, False)
                 Dim FileVersion As Integer = CInt(Val(ini.GetKeyText(SectionName, "Version", CStr(1))))
                 For Each kname In ini.GetKeyNames(SectionName)
                     ' Every key except Version is read as a category minimum, in the order the
                     ' file returns the keys.
-                    If kname <> "Version" Then GISForm.AnimationInfo.CustomScheme.Add(Tuple.Create(Double.Parse(CStr(kname), System.Globalization.CultureInfo.InvariantCulture), Color.FromName(ini.GetKeyText(SectionName, CStr(kname)))))
+                    If kname <> "Version" Then newScheme.Add(Tuple.Create(Double.Parse(CStr(kname), System.Globalization.CultureInfo.InvariantCulture), Color.FromName(ini.GetKeyText(SectionName, CStr(kname)))))
                 Next
+                GISForm.AnimationInfo.CustomScheme.Clear()
+                GISForm.AnimationInfo.CustomScheme.AddRange(newScheme)
                 ini = Nothing
                 FillGrid()
             End If
