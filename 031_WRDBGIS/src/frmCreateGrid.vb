@@ -85,10 +85,13 @@ Public Class frmCreateGrid
         ' If WRDB project is present then update its clipping layer preference
         If Not WRDBProject Is Nothing Then
             If Me.chkResetProjectClippingLayer.Visible AndAlso Me.chkResetProjectClippingLayer.Checked Then
-                ' Assumes the clipping layer is a polygon layer, because its dataset's file name
+                ' Only a polygon clipping layer is stored, because its dataset's file name
                 ' is what gets stored in the project preferences.
-                WRDBProject.GisClippingLayerFilename = CType(CType(GISForm.GetLayer(cboLayerClip.Text), PolygonLayer).DataSet, IFeatureSet).Filename
-                WRDBProject.SavePreferences()
+                Dim ClipLayer As PolygonLayer = TryCast(GISForm.GetLayer(cboLayerClip.Text), PolygonLayer)
+                If ClipLayer IsNot Nothing Then
+                    WRDBProject.GisClippingLayerFilename = CType(ClipLayer.DataSet, IFeatureSet).Filename
+                    WRDBProject.SavePreferences()
+                End If
             End If
 
         End If
