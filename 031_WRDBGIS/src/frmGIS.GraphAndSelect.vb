@@ -240,6 +240,7 @@ Partial Public Class frmGIS
                                 moConversion = Val(frmProfile.txtConversion.Text)
                                 moOffset = Val(frmProfile.txtOffset.Text)
                             Else
+                                frmProfile.Dispose()
                                 Exit Sub
                             End If
                             frmProfile.Dispose()
@@ -313,6 +314,7 @@ Partial Public Class frmGIS
                             ' Keys are cumulative distances. If two consecutive centroids
                             ' coincide, they give the same key and Add throws.
                             Dim ProfileList As New Dictionary(Of Double, String)
+                            Dim blnSeriesAdded As Boolean = False
                             For i As Integer = 0 To Selection.Count - 1
 
                                 strLabel = ""
@@ -361,6 +363,7 @@ Partial Public Class frmGIS
                                                 If frmDepthVar.ShowDialog(Me) = DialogResult.OK Then
                                                     strGraphParameter = frmDepthVar.cboDepthVar.Text
                                                 Else
+                                                    frmDepthVar.Dispose()
                                                     Exit Sub
                                                 End If
 
@@ -392,6 +395,7 @@ Partial Public Class frmGIS
                                             ' feature.
                                             If i = Selection.Count - 1 Then
                                                 Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
+                                                blnSeriesAdded = True
                                             Else
                                                 Continue For
                                             End If
@@ -409,6 +413,7 @@ Partial Public Class frmGIS
 
                                             If i = Selection.Count - 1 Then
                                                 Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
+                                                blnSeriesAdded = True
                                             Else
                                                 Continue For
                                             End If
@@ -420,6 +425,7 @@ Partial Public Class frmGIS
 
                                 End If
                             Next
+                            If Not blnSeriesAdded AndAlso ProfileList.Count > 0 Then Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
 
                         Next
 
