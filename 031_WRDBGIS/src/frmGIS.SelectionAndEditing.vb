@@ -79,9 +79,10 @@ Partial Public Class frmGIS
     Private Sub SaveShapes()
         Try
             Dim newFS As FeatureLayer 'MapPolygonLayer, MapLineLayer, or MapPointLayer
-            ' Fewer than three vertices saves nothing for any shape type. Exit Try still runs the
+            ' Too few vertices for the shape type (three for a polygon, two for a polyline, one for
+            ' points) saves nothing. Exit Try still runs the
             ' Finally block, which returns the map to Select mode.
-            If lstPolygon.Count < 3 Then Exit Try
+            If lstPolygon.Count < If(MapMode = enumMapMode.PolygonCreate, 3, If(MapMode = enumMapMode.PolylineCreate, 2, 1)) Then Exit Try
             Dim dlg As New SaveFileDialog
             dlg.FileName = GetSetting("WRDBGIS", Me.Name, "SaveShapes", "")
             dlg.InitialDirectory = GetSetting("WRDBGIS", Me.Name, "AddLayer", LayerDirectory)
@@ -144,7 +145,7 @@ Partial Public Class frmGIS
                 ' when reading fails.
                 IsSelectingByFile = True
                 Application.DoEvents()
-                Dim tp As New TextFieldParser(dlg.FileName)
+                Using tp As New TextFieldParser(dlg.FileName)
                 ' Lines starting with any of these tokens are skipped, including any line starting
                 ' with a capital C.
                 tp.CommentTokens = {"C", "#", ";"}
@@ -152,10 +153,11 @@ Partial Public Class frmGIS
                 tp.TextFieldType = FieldType.Delimited
                 tp.TrimWhiteSpace = True
                 ' Files written by the save-selection command always start with either a "First
-                ' Coord: " line or a "#" header line, so consuming the first line here loses no
-                ' cell from those files.
-                Dim line = tp.ReadLine  'Read the first line, to check whether it contains the first coordinate
+                ' Coord: " line or a "#" header line. Only a "First Coord: " line is consumed
+                ' here, so a headerless file loses no cell.
+                Dim line = tp.PeekChars(13)  'Peek at the first line, to check whether it contains the first coordinate
                 If line.StartsWith("First Coord: ") Then
+                    line = tp.ReadLine
                     ' 13 is the length of "First Coord: ". For example, "First Coord: 512.5,300"
                     ' gives s = {"512.5", "300"}.
                     Dim s = line.Substring(13).Split(",")
@@ -177,6 +179,7 @@ Partial Public Class frmGIS
                     ' Every row must have one to three fields. The first invalid row stops the
                     ' import, and rows already read stay selected.
                     If fields.Length < 1 Or fields.Length > 3 Then
+                        ActiveFeatureLayer.ResumeChangeEvent()
                         WarningMsg("The text file should contain one to three columns containing (ID), (I,J) or (I,J,K) indices.")
                         Exit Sub
                     End If
@@ -194,7 +197,8 @@ Partial Public Class frmGIS
                 ActiveFeatureLayer.ResumeChangeEvent()
                 ActiveFeatureLayer.SelectByAttribute("[ID]=-999", ModifySelectionMode.Append)
 
-                tp.Close() : tp = Nothing
+                tp.Close()
+                End Using
             End If
             dlg.Dispose() : dlg = Nothing
         Catch ex As Exception
@@ -233,7 +237,7 @@ Partial Public Class frmGIS
                     lyrSelect.DataSet.SaveAs(dlg.FileName, True)
                     If WarningMsg("Do you want to add this file as a new layer?") = Windows.Forms.DialogResult.OK Then AddLayer(dlg.FileName)
                 Else
-                    Dim sw As New StreamWriter(dlg.FileName)
+                    Using sw As New StreamWriter(dlg.FileName)
                     Dim lstFeatures As New List(Of Feature)
                     If lstPolygon.Count > 0 Then
                         ' With a fence start point, cells are written in nearest-next order from
@@ -261,6 +265,7 @@ Partial Public Class frmGIS
                         Next
                     End If
                     sw.Close() : sw.Dispose()
+                    End Using
                 End If
             End If
             dlg.Dispose() : dlg = Nothing
@@ -433,6 +438,7 @@ Partial Public Class frmGIS
     Private Sub mnuLayerEditClipRaster_Click(sender As Object, e As EventArgs) Handles mnuLayerEditClipRaster.Click, mnuLayerEditClipGrid.Click
         Dim frm As New frmClip
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDataDateTime_Click(sender As Object, e As EventArgs) Handles mnuDataDateTime.Click
