@@ -163,6 +163,7 @@ Partial Public Class frmGIS
 
 #Region "Form Event Methods..."
     Private Sub frmGIS_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler Application.ThreadException, AddressOf ExceptionHandler
         Try
             SaveSetting("WRDBGIS", "WebMap", "Opacity", CInt(WebMap.Opacity))
             mru.SaveToRegistry()
@@ -208,8 +209,6 @@ Partial Public Class frmGIS
             End If
             ' A cancelled close must skip storing the layout below, since the window stays open.
             If e.Cancel Then
-                IsCancelled = True
-                Application.DoEvents()
                 Exit Sub
             End If
             ' These setting names must match the ones Load reads back, or restored layout silently
