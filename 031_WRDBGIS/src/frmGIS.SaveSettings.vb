@@ -26,9 +26,9 @@ Partial Public Class frmGIS
                     'computing all the screen coordinates a little faster
                     IsCancelled = False
                     For i = 0 To .DataSet.Features.Count - 1
-                        ' A cancel or a missing feature leaves a partial list; later calls then
-                        ' search only the entries filled so far.
-                        If IsCancelled Or .DataSet.Features(i) Is Nothing Then Return lstSites
+                        ' A cancel or a missing feature empties the list, so later calls compute it
+                        ' again from the start.
+                        If IsCancelled Or .DataSet.Features(i) Is Nothing Then lstCoords.Clear() : Return lstSites
                         If GISMap.ViewExtents.Intersects(.DataSet.Features(i).Envelope) Then
                             lstCoords.Add(GISMap.ProjToPixel(.DataSet.Features(i).Coordinates(0)))
                         Else
@@ -83,6 +83,7 @@ Partial Public Class frmGIS
     ''' </summary>
     Private Function SaveSettings(ByRef _FileName As String, Optional ByVal SaveAs As Boolean = False) As Boolean
 
+        Dim strBackup As String = ""
         Try
             If SaveAs Or _FileName = "" Then
                 Dim SaveDialog As New SaveFileDialog()
@@ -108,7 +109,12 @@ Partial Public Class frmGIS
                 End With
             End If
             ' The old file is removed first so the new save starts from an empty file.
-            If My.Computer.FileSystem.FileExists(_FileName) Then My.Computer.FileSystem.DeleteFile(_FileName)
+            If My.Computer.FileSystem.FileExists(_FileName) Then
+                Dim strTemp As String = Path.GetTempFileName()
+                System.IO.File.Copy(_FileName, strTemp, True)
+                strBackup = strTemp
+                My.Computer.FileSystem.DeleteFile(_FileName)
+            End If
             ' The extension alone picks the format, ignoring case; any other extension, including
             ' none, is written as an INI-style .gis file.
             If String.Equals(System.IO.Path.GetExtension(_FileName), ".dspx", StringComparison.InvariantCultureIgnoreCase) Then
@@ -222,11 +228,13 @@ Partial Public Class frmGIS
                 End With
             End If
             ' Cleared only after either format has been written without an exception.
+            If strBackup <> "" Then System.IO.File.Delete(strBackup)
             IsModified = False
             Return True
 
         Catch ex As Exception
             ErrorMsg("", ex)
+            If strBackup <> "" Then System.IO.File.Copy(strBackup, _FileName, True) : System.IO.File.Delete(strBackup)
             Return False
         End Try
 
