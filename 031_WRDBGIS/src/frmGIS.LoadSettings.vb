@@ -23,6 +23,7 @@ Partial Public Class frmGIS
     ''' the current layers, basemap, animation data and results are discarded first.
     ''' </summary>
     Private Sub LoadSettings(ByRef _FileName As String, ByVal IsAppend As Boolean)
+        Dim LayerEventsSuspended As Boolean = False
         Try
             'Confirm input file exists
             If My.Computer.FileSystem.FileExists(_FileName) = False Then Exit Sub
@@ -54,6 +55,7 @@ Partial Public Class frmGIS
             GISMap.Enabled = False
             GISMap.SuspendLayout()
             CType(GISMap.Layers, ISuspendEvents).SuspendEvents()
+            LayerEventsSuspended = True
 
             ' Captured before any layer is added and applied only at the end, after layers, legend
             ' and web map are refreshed, so the restored view is the last extent set.
@@ -284,6 +286,7 @@ Partial Public Class frmGIS
             moveLayerTop(GetLayer(WRDBStationsLayerName))
 
             CType(GISMap.Layers, ISuspendEvents).ResumeEvents()
+            LayerEventsSuspended = False
             SuspendMapUpdate = False
             GISMap.Invalidate()
 
@@ -312,6 +315,8 @@ Partial Public Class frmGIS
         Finally
             ' Runs on every exit, including the missing-file return, an early exit and an error,
             ' so IsModified is always cleared and the progress display always closed.
+            If LayerEventsSuspended Then CType(GISMap.Layers, ISuspendEvents).ResumeEvents()
+            SuspendMapUpdate = False
             GISMap.Enabled = True
             GISMap.ResumeLayout()
             IsModified = False
