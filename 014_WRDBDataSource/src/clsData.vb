@@ -645,7 +645,7 @@ Public MustInherit Class clsData
                                                 End Select
                                             Else
                                                 'handle the case where min and max are different dates (aggregate function occurs during the range)
-                                                Dim datfilter = String.Format("Date_Time>=#{0}# AND Date_Time<#{1}#", MinDate, MaxDate)
+                                                Dim datfilter = String.Format(Globalization.CultureInfo.InvariantCulture, "Date_Time>=#{0}# AND Date_Time<#{1}#", MinDate, MaxDate)
                                                 Dim iCount As Integer = 0
                                                 Dim rSum As Single = 0
                                                 Dim XSum As Single = 0

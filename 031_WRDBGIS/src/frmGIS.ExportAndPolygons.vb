@@ -249,6 +249,7 @@ Partial Public Class frmGIS
                     dbf.DataSource = Path.GetDirectoryName(FNDefault)
                     Dim FN As String = Path.GetFileNameWithoutExtension(FNDefault)
                     dbf.CreateConnection()
+                    Try
 
                     Dim ColumnNames As New List(Of String)
                     Dim ColumnTypes As New List(Of clsDB.enumColType)
@@ -281,7 +282,7 @@ Partial Public Class frmGIS
                                         ' Only results whose MinDate falls in the current step are
                                         ' kept. The upper bound is exclusive, so a result dated
                                         ' exactly NextDate belongs to the following step.
-                                        dtResults.DefaultView.RowFilter = String.Format("MinDate >= #{0}# AND MinDate < #{1}#", Me.AnimationInfo.ThisDate.ToShortDateString, Me.AnimationInfo.NextDate.ToShortDateString)
+                                        dtResults.DefaultView.RowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "MinDate >= #{0:MM/dd/yyyy}# AND MinDate < #{1:MM/dd/yyyy}#", Me.AnimationInfo.ThisDate, Me.AnimationInfo.NextDate)
                                         ' DefaultView.Find searches on the sort key, so Station_ID
                                         ' must be the sort column before the Find calls below.
                                         ' Find returns -1 when no row matches.
@@ -364,7 +365,10 @@ Partial Public Class frmGIS
                             da.Dispose()
                         End If
                     End If
-                    .Dispose()
+                    Finally
+                        If da IsNot Nothing Then da.Dispose()
+                        .Dispose()
+                    End Try
                 End With
             End If
         Catch ex As Exception
@@ -531,17 +535,20 @@ Partial Public Class frmGIS
 
                         'Calculate the value
                         ind = mn + i * scl
+                        Dim upr As Double = ind + scl
 
-                        If Me.AnimationInfo.ScalingOption = enumScalingOption.DataLog Then _
-                            ind = 10 ^ (Math.Log10(IIf(mn <= 0, 0.001, mn) + (i * scl)))
+                        If Me.AnimationInfo.ScalingOption = enumScalingOption.DataLog Then
+                            ind = 10 ^ (Math.Log10(IIf(mn <= 0, 0.001, mn)) + (i * scl))
+                            upr = 10 ^ (Math.Log10(IIf(mn <= 0, 0.001, mn)) + ((i + 1) * scl))
+                        End If
 
                         'Create a new category
                         pc = New PolygonCategory(tmp, Color.Gray, 0.0#)
 
                         ' Bands are closed below and open above, so a value on a boundary belongs
                         ' to the upper band. Bounds are written with three decimals.
-                        pc.FilterExpression = String.Format("[{0}]>={1:0.000} and [{0}]<{2:0.000}", "Result", ind, ind + scl)
-                        pc.LegendText = String.Format(IIf(Me.Statistic = enumStatistic.Num, "{0:0}-{1:0}", "{0:0.00}-{1:0.00}"), ind, ind + scl)
+                        pc.FilterExpression = String.Format("[{0}]>={1:0.000} and [{0}]<{2:0.000}", "Result", ind, upr)
+                        pc.LegendText = String.Format(IIf(Me.Statistic = enumStatistic.Num, "{0:0}-{1:0}", "{0:0.00}-{1:0.00}"), ind, upr)
                         ps.AddCategory(pc)
 
                         ' After the last band, one more category in Colors(0) catches values below

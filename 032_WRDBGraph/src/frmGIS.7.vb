@@ -67,7 +67,7 @@ Partial Public Class frmGIS
                         If Not dtResults Is Nothing Then
                             ' The step window is half-open: rows from ThisDate up to but not
                             ' including NextDate.
-                            dtResults.DefaultView.RowFilter = String.Format("MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
+                            dtResults.DefaultView.RowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
                             ' Find searches on the sort key, so the sort must be Station_ID before
                             ' the lookup below.
                             dtResults.DefaultView.Sort = "Station_ID"

@@ -186,7 +186,7 @@ Partial Public Class frmGIS
                         Select Case Mode
                             Case enumMode.EASE
                                 If dtResults Is Nothing = False Then
-                                    dtResults.DefaultView.RowFilter = String.Format("MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
+                                    dtResults.DefaultView.RowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "MinDate>=#{0}# AND MinDate<#{1}#", AnimationInfo.ThisDate, AnimationInfo.NextDate)
                                     ' DefaultView.Find searches on the sort key, so sorting by
                                     ' Station_ID is required before the Find below; the filter
                                     ' keeps only rows whose MinDate falls in the current step,
