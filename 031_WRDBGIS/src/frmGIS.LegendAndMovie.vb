@@ -186,7 +186,9 @@ Partial Public Class frmGIS
                     End If
                     ' Width is measured on the same substituted text that is drawn, so the widest
                     ' label fits.
-                    TXTSZ = Math.Max(TXTSZ, picLegend.CreateGraphics.MeasureString(STR, FNT).Width)
+                    Using MGRPH As Graphics = picLegend.CreateGraphics
+                        TXTSZ = Math.Max(TXTSZ, MGRPH.MeasureString(STR, FNT).Width)
+                    End Using
                 Next
                 .Width = CInt(TXTSZ * 1.1) ''10% for margin
 
@@ -219,6 +221,7 @@ Partial Public Class frmGIS
                     CLR = CType(LYR, PolygonLayer).Symbology.Categories(I).GetColor
                     SLD = New SolidBrush(CLR)
                     BGRPH.FillRectangle(SLD, New Rectangle(0, ITMSZ * (I / ITMCNT), .Width, ITMSZ))
+                    SLD.Dispose()
                     Dim DFMT As New StringFormat
                     DFMT.Alignment = StringAlignment.Center : DFMT.LineAlignment = StringAlignment.Center
                     ' Black text one pixel down-right under white text gives a shadow that reads
@@ -227,16 +230,23 @@ Partial Public Class frmGIS
                     BGRPH.DrawString(STR, FNT, Brushes.Black, DPNT, DFMT)
                     DPNT = New PointF(CSng(picLegend.Width / 2), CSng((I / ITMCNT + 0.5) * ITMSZ))
                     BGRPH.DrawString(STR, FNT, Brushes.White, DPNT, DFMT)
+                    DFMT.Dispose()
                 Next
+                BGRPH.Dispose()
                 ''Draw the image to the legend picturebox
-                .CreateGraphics.DrawImage(BTMP, 0, 0)
+                Using PGRPH As Graphics = .CreateGraphics
+                    PGRPH.DrawImage(BTMP, 0, 0)
+                End Using
                 ' Drawing made through CreateGraphics is lost on the next repaint; the bitmap is
                 ' kept in Tag.
+                If TypeOf .Tag Is Bitmap Then CType(.Tag, Bitmap).Dispose()
                 .Tag = BTMP
             End With
 
         Catch ex As Exception
             ErrorMsg("", ex)
+        Finally
+            FNT.Dispose()
         End Try
 
     End Sub
@@ -252,7 +262,7 @@ Partial Public Class frmGIS
 
     Private Sub mnuDataOptions_Click(sender As Object, e As EventArgs) _
             Handles mnuDataOptions.Click, tbDataOptions.Click, mnuLegendOptions.Click
-        Dim OTMP As frmGISOptions
+        Dim OTMP As frmGISOptions = Nothing
 
         Try
             ''Setup the form
@@ -319,6 +329,7 @@ Partial Public Class frmGIS
         Catch ex As Exception
             ErrorMsg("", ex)
         Finally
+            If OTMP IsNot Nothing Then OTMP.Dispose()
             ''Reset progress indicator
             ProgressComplete()
         End Try
@@ -447,7 +458,9 @@ Partial Public Class frmGIS
 
                         FirstTime = False
                     Else
-                        CMPR.AddFrame(MapSnapshot(EntireScreen_Session))
+                        Using FrameBmp As Bitmap = MapSnapshot(EntireScreen_Session)
+                            CMPR.AddFrame(FrameBmp)
+                        End Using
                     End If
 
                     ''Break it up
@@ -499,7 +512,9 @@ Partial Public Class frmGIS
             OGRPH.CopyFromScreen(X, Y, 0, 0, OBMP.Size)
             OGRPH.Dispose()
             If EntireScreen Then Return OBMP
-            Return Crop(OBMP)
+            Using OBMP
+                Return Crop(OBMP)
+            End Using
 
         Catch ex As Exception
             ErrorMsg("", ex)
