@@ -322,7 +322,7 @@ Partial Public Class frmGIS
                                     Select_DateTimeCommaString = ", STRFTIME('%Y',Date_Time)"
                                     Where_Season = " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%D',Date_Time) >= " & 315 & " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%D',Date_Time) <= " & 1115
                                 Case Else
-                                    Select_DateTimeCommaString = ", EXTRACT(YEAR from Date_Time) as Year"
+                                    Select_DateTimeCommaString = ", EXTRACT(YEAR from Date_Time)"
                                     Where_Season = " AND EXTRACT(MONTH FROM Date_Time) * 100 + EXTRACT(DAY FROM Date_Time) >= " & 315 & " AND EXTRACT(MONTH FROM Date_Time) * 100 + EXTRACT(DAY FROM Date_Time) <= " & 1115
                             End Select
                             AnimationInfo.TimeUnits = enumTimeUnits.Year
@@ -412,10 +412,12 @@ Partial Public Class frmGIS
                         WRDBStationsLayer.DataSet.Save()
                     End If
 
-                    ' ValueStat is set only for Mean, Min and Max and stays empty for any other
-                    ' statistic.
+                    ' ValueStat is set only for Count, Mean, Min and Max and stays empty for any
+                    ' other statistic.
                     Dim ValueStat As String = ""
                     Select Case Statistic()
+                        Case enumStatistic.Count
+                            ValueStat = "NumResult"
                         Case enumStatistic.Mean
                             ValueStat = "AvgResult"
                         Case enumStatistic.Min
@@ -505,9 +507,9 @@ Partial Public Class frmGIS
                             Case enumTimeUnits.Day
                                 trkAnim.Maximum = CInt(.MaxDate.Subtract(.MinDate).TotalDays)
                             Case enumTimeUnits.Month
-                                ' Months are approximated as 30 days and rounded. For example, 1
-                                ' Jan to 1 Jul 2001 is 181 days, and 181 / 30 = 6.03 gives 6.
-                                trkAnim.Maximum = CInt((New Date(.MaxDate.Year, .MaxDate.Month, 1) - New Date(.MinDate.Year, .MinDate.Month, 1)).TotalDays / 30)
+                                ' Counts whole calendar months between the two dates. For example,
+                                ' 1 Jan to 1 Jul 2001 gives 6.
+                                trkAnim.Maximum = (.MaxDate.Year - .MinDate.Year) * 12 + (.MaxDate.Month - .MinDate.Month)
                             Case enumTimeUnits.Year
                                 ' MaxDate is 1 January after the last year, so subtracting 1 makes
                                 ' the maximum the index of the last year.

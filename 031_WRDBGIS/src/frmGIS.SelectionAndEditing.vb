@@ -484,9 +484,8 @@ Partial Public Class frmGIS
                 Case enumTimeUnits.Day
                     trkAnim.Value = Math.Max(trkAnim.Minimum, Math.Min(trkAnim.Maximum, dt.Subtract(.MinDate).TotalDays))
                 Case enumTimeUnits.Month
-                    ' A month is taken as 30 days. A date 75 days after MinDate gives 2.5, which
-                    ' becomes 2 under banker's rounding.
-                    trkAnim.Value = Math.Max(trkAnim.Minimum, Math.Min(trkAnim.Maximum, dt.Subtract(.MinDate).TotalDays / 30))
+                    ' Whole calendar months since MinDate, the steps the trackbar counts.
+                    trkAnim.Value = Math.Max(trkAnim.Minimum, Math.Min(trkAnim.Maximum, (dt.Year - .MinDate.Year) * 12 + dt.Month - .MinDate.Month))
                 Case enumTimeUnits.Year
                     ' Only calendar years are compared, so a date one day into the year after
                     ' MinDate's year already gives 1.
