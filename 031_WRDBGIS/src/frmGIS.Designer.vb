@@ -1856,7 +1856,7 @@ Partial Class frmGIS
         Me.mnuZoomOut.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.mnuZoomOut.ImageTransparentColor = System.Drawing.Color.Silver
         Me.mnuZoomOut.Name = "mnuZoomOut"
-        Me.mnuZoomOut.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.mnuZoomOut.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.mnuZoomOut.Size = New System.Drawing.Size(213, 22)
         Me.mnuZoomOut.Text = "Zoom &Out"
         Me.mnuZoomOut.ToolTipText = "Zoom out around the current cursor position"
@@ -1893,7 +1893,7 @@ Partial Class frmGIS
         Me.mnuPan.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.mnuPan.ImageTransparentColor = System.Drawing.Color.Silver
         Me.mnuPan.Name = "mnuPan"
-        Me.mnuPan.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
+        Me.mnuPan.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
         Me.mnuPan.Size = New System.Drawing.Size(213, 22)
         Me.mnuPan.Text = "Pa&n"
         Me.mnuPan.ToolTipText = "Put in pan mode; click and drag on map to pan"
