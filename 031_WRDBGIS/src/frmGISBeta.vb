@@ -35,8 +35,8 @@ Partial Public Class frmGIS
             Dim MapHeight As Integer = GISMap.Height
             ' These offsets are relative to the form's Location, so bmForm must start at the
             ' form's outer top-left corner.
-            Dim MapLeft As Integer = GISMap.PointToScreen(GISMap.Location).X - Location.X
-            Dim MapTop As Integer = GISMap.PointToScreen(GISMap.Location).Y - Location.Y
+            Dim MapLeft As Integer = GISMap.PointToScreen(New Point(0, 0)).X - Location.X
+            Dim MapTop As Integer = GISMap.PointToScreen(New Point(0, 0)).Y - Location.Y
 
             Dim bmMap As New Bitmap(MapWidth, MapHeight)
             Dim grMap As Graphics = Graphics.FromImage(bmMap)
@@ -68,7 +68,9 @@ Partial Public Class frmGIS
 
             ' The box is one pixel larger than the text so it also covers the shadow, which is
             ' drawn one pixel down and right.
-            grMap.FillRectangle(New SolidBrush(GISMap.BackColor), 0, 0, sizf.Width + 1, sizf.Height + 1)
+            Using brBack As New SolidBrush(GISMap.BackColor)
+                grMap.FillRectangle(brBack, 0, 0, sizf.Width + 1, sizf.Height + 1)
+            End Using
             ' The text is drawn twice, offset by one pixel, in contrasting colours so it stays
             ' readable on any map. White text is used only when the background is exactly "Black".
             If BackgroundColor = System.Drawing.Color.Black.Name Then
@@ -79,6 +81,9 @@ Partial Public Class frmGIS
                 grMap.DrawString(strText, fnt, System.Drawing.Brushes.Black, New Point(0, 0), strFmt)
             End If
 
+            strFmt.Dispose()
+            fnt.Dispose()
+            grMap.Dispose()
             Return bmMap
         Catch ex As Exception
             ErrorMsg("", ex)
