@@ -115,18 +115,22 @@ Public Class frmGISOptions
 
         For I As Integer = 0 To cboColor0.Height - 1
             Dim Fill As Color = Colors(0)
-            e.Graphics.DrawLine(Pen:=New System.Drawing.Pen(Fill, Width:=1), _
-                                x1:=0, y1:=I, _
-                                x2:=picColor.Width - 1, y2:=I)
+            Using P As New System.Drawing.Pen(Fill, Width:=1)
+                e.Graphics.DrawLine(Pen:=P, _
+                                    x1:=0, y1:=I, _
+                                    x2:=picColor.Width - 1, y2:=I)
+            End Using
         Next
         For I As Integer = cboColor0.Height To picColor.Height - 1
             ' Rows below the non-threshold band map to a fraction from 0 up to just under 1.
             ' For example, heights 137 and 24 give row 24 → 0 and row 136 → 112/113. If the
             ' strip is no taller than the band, nothing is drawn here.
             Dim Fill As Color = frmGIS.GradientColor(CSng(I - cboColor0.Height) / CSng(picColor.Height - cboColor0.Height), Colors, False, Double.MinValue, Double.MaxValue)
-            e.Graphics.DrawLine(Pen:=New System.Drawing.Pen(Fill, Width:=1), _
-                                x1:=0, y1:=I, _
-                                x2:=picColor.Width - 1, y2:=I)
+            Using P As New System.Drawing.Pen(Fill, Width:=1)
+                e.Graphics.DrawLine(Pen:=P, _
+                                    x1:=0, y1:=I, _
+                                    x2:=picColor.Width - 1, y2:=I)
+            End Using
         Next
     End Sub
 
