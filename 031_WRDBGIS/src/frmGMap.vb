@@ -105,7 +105,7 @@ Public Class frmGMap
             lyrStations.Markers.Clear()
             Dim rdr As Common.DbDataReader = WRDBProject.DB.ExecuteReader("SELECT Station_ID,Station_Name,Latitude,Longitude FROM Stations" & _
                                                                           IIf(cboDisplay.SelectedIndex = 0, "", " WHERE Station_Type='" & cboDisplay.Text.Replace("'", "''") & "'"))
-            Do While Not (rdr Is Nothing) And rdr.Read
+            Do While Not (rdr Is Nothing) AndAlso rdr.Read
                 Dim StationID As String = TestNull(rdr.GetValue(0), "")
                 Dim Name As String = TestNull(rdr.GetValue(1), "")
                 Dim Lat As Single = TestNull(rdr.GetValue(2), 0)
@@ -125,11 +125,11 @@ Public Class frmGMap
                 End If
             Loop
 
-            rdr.Close()
+            If rdr IsNot Nothing Then rdr.Close()
 
             ' The center is the plain mean of the plotted points: stations at (33, -84) and (35,
             ' -86) give (34, -85).
-            CenterPt = New GMap.NET.PointLatLng(LatSum / NumP, LonSum / NumP)
+            If NumP > 0 Then CenterPt = New GMap.NET.PointLatLng(LatSum / NumP, LonSum / NumP)
 
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -164,6 +164,7 @@ Public Class frmGMap
                             rdr.Close()
                             Exit Sub
                         End If
+                        rdr.Close()
                     End If
                 End If
                 If .SetCurrentPositionByKeywords(txtLocation.Text) Then
@@ -204,7 +205,7 @@ Public Class frmGMap
         Try
             Dim StationID As String = item.ToolTipText.Split(vbCr)(0)
             Dim rdr As Common.DbDataReader = WRDBProject.DB.ExecuteReader("SELECT * FROM STATIONS WHERE STATION_ID='{0}'", StationID.Replace("'", "''"))
-            If Not rdr Is Nothing And rdr.Read Then
+            If Not rdr Is Nothing AndAlso rdr.Read Then
                 Dim Text As String = ""
                 For i As Integer = 0 To rdr.FieldCount - 1
                     ' Field names are padded to 15 characters so the values line up after the tab.
@@ -212,7 +213,7 @@ Public Class frmGMap
                 Next
                 MessageBox.Show(Text, "Station Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            rdr.Close()
+            If rdr IsNot Nothing Then rdr.Close()
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try
