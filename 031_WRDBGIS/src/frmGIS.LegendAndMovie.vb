@@ -43,10 +43,10 @@ Partial Public Class frmGIS
                 Dim NewFeature As IFeature
 
                 If .DataVectorLayer Is Nothing Then
-                    ' Every ".shp" in the path is replaced, e.g. Stations.shp becomes
+                    ' Every ".shp" in the path, in any letter case, is replaced, e.g. Stations.SHP becomes
                     ' Stations_Vectors.shp. An existing line layer with that file name is reused
                     ' so refreshes don't stack duplicate layers.
-                    VectorFileName = CType(.DataLayer, FeatureLayer).DataSet.Filename.Replace(".shp", "_Vectors.shp")
+                    VectorFileName = Replace(CType(.DataLayer, FeatureLayer).DataSet.Filename, ".shp", "_Vectors.shp", , , CompareMethod.Text)
                     For Each VectorLayer In GISMap.GetAllLayers
                         If TypeOf VectorLayer Is MapLineLayer _
                                 AndAlso CType(VectorLayer, FeatureLayer).DataSet.Filename = VectorFileName Then _

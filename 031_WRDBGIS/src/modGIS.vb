@@ -155,7 +155,7 @@ Module modGIS
                 If Not OldProj = NewProj.ToProj4String AndAlso NewProj.IsValid = True Then
                     ' Output sits beside the source with a suffix, e.g. roads.shp becomes
                     ' roads-reproject.shp.
-                    Dim NewFileName As String = .Filename.Replace(".shp", "-reproject.shp")
+                    Dim NewFileName As String = IO.Path.Combine(IO.Path.GetDirectoryName(.Filename), IO.Path.GetFileNameWithoutExtension(.Filename) & "-reproject.shp")
                     If My.Computer.FileSystem.FileExists(NewFileName) Then
                         'must delete files or the reproject doesn't work
                         DeleteShapeFiles(NewFileName)
@@ -264,7 +264,7 @@ Module modGIS
     Friend Function FindFile(ByVal FullFilePath As String, Optional ByVal BaseDirectory As String = "", Optional ByVal RelativeFilePath As String = "") As String
         ' Static, so the setting persists across calls. While True, a location is picked without
         ' asking the user.
-        Static blnDontDisplay As Boolean = True
+        Static blnDontDisplay As Boolean = False
 
         Dim OkFilename As String
         Dim FullPathFilename As String
@@ -327,7 +327,8 @@ Module modGIS
             ' Several candidates, so the user chooses one.
             If count > 1 Then
                 'give the user an option of which file to use to update the case file
-                With New frmFindFile
+                Using frm As New frmFindFile
+                With frm
                     Dim optFile() As RadioButton = {.optOrig, .optRel, .optLocal}
                     Dim txtFile() As TextBox = {.txtOrig, .txtRel, .txtLocal}
                     Dim I As Integer
@@ -358,9 +359,11 @@ Module modGIS
                     End If
                     .Dispose()
                 End With
+                End Using
             End If
             'if still not found, provide the user an option to find the filename through the file dialog
-            With New OpenFileDialog
+            Using dlg As New OpenFileDialog
+            With dlg
                 .FileName = IO.Path.GetFileName(FullFilePath)
                 .InitialDirectory = IO.Path.GetDirectoryName(FullFilePath)
                 Dim Extension As String = IO.Path.GetExtension(FullFilePath)
@@ -382,6 +385,7 @@ Module modGIS
                     OkFilename = ""
                 End If
             End With
+            End Using
         End If
 
         Return OkFilename

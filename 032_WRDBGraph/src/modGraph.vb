@@ -99,7 +99,7 @@ Public Module modGraph
 
         ' Static, so the value lasts across all calls for the life of the process. While it is
         ' True, the first candidate found is returned without asking.
-        Static DontDisplayDialog As Boolean = True
+        Static DontDisplayDialog As Boolean = False
         Dim ff As String = ""
         Dim rf As String = ""
         Dim lf As String = ""
@@ -147,8 +147,7 @@ Public Module modGraph
 
         Dim c() As String = {ff, rf, lf}
 
-        ' The order of preference is original, then relative, then local. With DontDisplayDialog
-        ' True, an empty string is returned when nothing was found, and no browse dialog appears.
+        ' The order of preference is original, then relative, then local.
         If Cnt = 1 Or DontDisplayDialog Then
             If ff <> "" Then
                 Return ff
@@ -160,7 +159,7 @@ Public Module modGraph
         ElseIf Cnt > 1 Then
             ' Each found candidate gets an enabled option. The last found one ends up checked, so
             ' local is the default when it exists.
-            Dim ffd As New frmFindFile
+            Using ffd As New frmFindFile
             Dim o() As System.Windows.Forms.RadioButton = {ffd.optOrig, ffd.optRel, ffd.optLocal}
             Dim t() As System.Windows.Forms.TextBox = {ffd.txtOrig, ffd.txtRel, ffd.txtLocal}
             For i As Integer = 0 To 2
@@ -187,10 +186,9 @@ Public Module modGraph
                 ' Cancel returns an empty string and skips browsing.
                 Return ""
             End If
-            ffd.Dispose()
-            ffd = Nothing
+            End Using
         End If
-        Dim ofd As New OpenFileDialog
+        Using ofd As New OpenFileDialog
         ofd.FileName = Path.GetFileName(FullFilePath)
         ofd.InitialDirectory = Path.GetDirectoryName(FullFilePath)
         Dim ext As String = Path.GetExtension(FullFilePath)
@@ -206,6 +204,7 @@ Public Module modGraph
         Else
             Return ""
         End If
+        End Using
 
     End Function
 
