@@ -39,6 +39,7 @@ Public Class FieldListConverter
          Next
 
          FieldList.Sort()
+         .Close()
          Return New ComponentModel.TypeConverter.StandardValuesCollection(FieldList)
       End With
 
