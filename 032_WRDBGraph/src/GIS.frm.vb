@@ -207,7 +207,7 @@ Partial Public Class frmGIS
                     CheckDropDownItem(mnuDataAggregate, Aggregate)
                     ' The animation toolbar is shown only when the aggregate is not POR.
                     tbAnim.Visible = (Aggregate <> enumAggregate.POR)
-                    cboAggregate.SelectedIndex = 0
+                    cboAggregate.SelectedIndex = Aggregate
 
                     ' set animation speed
                     Call CheckDropDownItem(mnuViewAnimateSpeed, AnimationInfo.Speed - 1)
@@ -283,8 +283,10 @@ Partial Public Class frmGIS
                     Else
                         ' use quick list of station types
                         For Each StationTypeItem In WRDBStationTypes
-                            cboDisplay.Items.Add(StationTypeItem)
-                            mnuDataDisplay.DropDownItems.Add(StationTypeItem)
+                            If Not cboDisplay.Items.Contains(StationTypeItem) Then
+                                cboDisplay.Items.Add(StationTypeItem)
+                                mnuDataDisplay.DropDownItems.Add(StationTypeItem)
+                            End If
                         Next
                     End If
                     cboDisplay.SelectedIndex = 0
@@ -344,7 +346,7 @@ Partial Public Class frmGIS
 
                     Call LoadSettings(LoadFile)
                 Else
-                    cboAggregate.SelectedIndex = 0
+                    cboAggregate.SelectedIndex = Aggregate
                 End If
                 ResetAnimation()
                 ResetTrackbar()
