@@ -24,9 +24,10 @@ Public Class GMapMarkerStation : Inherits GMapMarker
     End Sub
 
     Public Overrides Sub OnRender(ByVal g As System.Drawing.Graphics)
-        Dim bmp As Image = My.Resources.blue_MarkerA
+        Using bmp As Image = My.Resources.blue_MarkerA
 
-        ' Draw at the same scaled size as Size so the image fills the marker.
-        g.DrawImage(bmp, LocalPosition.X, LocalPosition.Y, (bmp.Width * _ScaleFactor), (bmp.Height * _ScaleFactor))
+            ' Draw at the same scaled size as Size so the image fills the marker.
+            g.DrawImage(bmp, LocalPosition.X, LocalPosition.Y, (bmp.Width * _ScaleFactor), (bmp.Height * _ScaleFactor))
+        End Using
     End Sub
 End Class
