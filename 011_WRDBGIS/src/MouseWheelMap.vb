@@ -44,7 +44,7 @@ Public Class MouseWheelMap
             ' The low 16 bits of lParam hold x and the upper bits hold y; for example, 13107300
             ' (0x00C80064) gives x = 100 and y = 200.
             Dim intl As Integer = m.LParam.ToInt32 And 65535
-            Dim inth As Integer = m.LParam.ToInt32 / 65536
+            Dim inth As Integer = m.LParam.ToInt32 >> 16
             ' The low word of wParam holds the key-state flags. Select Case matches exact values
             ' only, so middle plus Shift (16 + 4 = 20) falls through to None.
             Dim intk As Integer = m.WParam.ToInt32 And 65535
@@ -66,7 +66,7 @@ Public Class MouseWheelMap
             End If
         ElseIf m.Msg = WM_MBUTTONUP Or m.Msg = WM_MBUTTONDOWN Then
             Dim intl As Integer = m.LParam.ToInt32 And 65535
-            Dim inth As Integer = m.LParam.ToInt32 / 65536
+            Dim inth As Integer = m.LParam.ToInt32 >> 16
             Dim intk As Integer = m.WParam.ToInt32 And 65535
             Dim intq As Integer = m.WParam.ToInt32 / 65536
             Dim int As Integer = intq / 120

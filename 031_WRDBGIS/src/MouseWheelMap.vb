@@ -31,7 +31,7 @@ Public Class MouseWheelMap
             Dim eButtons As System.Windows.Forms.MouseButtons
             lparam = m.LParam
             x = lparam.ToInt32 And &HFFFF             'low order word
-            y = CInt(lparam.ToInt32 / &H10000)        'high order word
+            y = lparam.ToInt32 >> 16                  'high order word
             wparam = m.WParam
             fwKeys = wparam.ToInt32 And &HFFFF        'low order word
             delta = CInt(wparam.ToInt32 / &H10000)    'high order word
@@ -58,7 +58,7 @@ Public Class MouseWheelMap
             Dim eButtons As System.Windows.Forms.MouseButtons
             lparam = m.LParam
             x = lparam.ToInt32 And &HFFFF             'low order word
-            y = CInt(lparam.ToInt32 / &H10000)        'high order word
+            y = lparam.ToInt32 >> 16                  'high order word
             wparam = m.WParam
             fwKeys = wparam.ToInt32 And &HFFFF        'low order word
             delta = CInt(wparam.ToInt32 / &H10000)    'high order word

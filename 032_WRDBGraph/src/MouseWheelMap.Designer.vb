@@ -18,7 +18,7 @@ Public Class MouseWheelMap
         If m.Msg = WM_MOUSEWHEEL OrElse m.Msg = WM_MBUTTONUP OrElse m.Msg = WM_MBUTTONDOWN Then
 
             Dim x As Integer = m.LParam.ToInt32() And &HFFFF
-            Dim y As Integer = CInt(m.LParam.ToInt32() / 65536)
+            Dim y As Integer = m.LParam.ToInt32() >> 16
 
             Dim k As Integer = m.WParam.ToInt32() And &HFFFF
             Dim delta As Integer = CInt(m.WParam.ToInt32() / 65536)
