@@ -37,6 +37,7 @@ Public Class clsGraph
       ' is modeless and owned.
       If OwnerForm Is Nothing Then
          oForm.ShowDialog()
+         oForm.Dispose()
       Else
          oForm.Show(OwnerForm)
       End If
