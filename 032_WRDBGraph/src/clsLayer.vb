@@ -59,6 +59,7 @@ Public MustInherit Class clsLayer
                                       "We recommend that you use a full-featured GIS program to assign or convert projections to all shapefiles " + _
                                       "you intend to view with WRDB.", _
                                       System.IO.Path.GetFileName(FileName)) = Windows.Forms.DialogResult.Cancel Then
+                            moShp.Close()
                             Return Nothing
 
                         End If
@@ -164,8 +165,8 @@ Public MustInherit Class clsLayer
                                 ' Compared by ARGB because Color equality also compares names, so
                                 ' Red and FromArgb(255, 0, 0) would differ.
                                 If DefaultLayerColor(j).ToArgb = c.ToArgb Then
-                                    ' If the last entry is already in use, index + 1 runs past the
-                                    ' end and the add fails through the catch.
+                                    ' If the last entry is already in use, the new layer wraps
+                                    ' back to the first entry.
                                     DefaultColorIndex = Math.Max(DefaultColorIndex, j)
                                     Exit For
                                 End If
@@ -174,6 +175,8 @@ Public MustInherit Class clsLayer
                         End If
 
                     Next
+
+                    If DefaultColorIndex >= DefaultLayerColor.Length - 1 Then DefaultColorIndex = -1
 
                     'Assume input default parameters
                     If TypeOf a Is clsLayerPoint Then
