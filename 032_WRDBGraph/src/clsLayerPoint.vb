@@ -12,9 +12,16 @@ Public Class clsLayerPoint : Inherits clsLayer
     Friend Overrides Sub Load(ByVal IniFile As Project.clsWRDBIniFile, ByVal LayerNum As Integer)
         MyBase.Load(IniFile, LayerNum)
         With IniFile
-            ' The key holds a colour name; a name Color does not recognise, such as the "Unknown"
-            ' default, gives ARGB 0.
-            Me.PointColor = Color.FromName(.GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPointColor, "Unknown"))
+            ' The key holds a colour name, or hex ARGB text for a colour with no known name; anything
+            ' else, such as the "Unknown" default, leaves the layer's current colour.
+            Dim ColorName As String = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPointColor, "Unknown")
+            Dim PtColor As Color = Color.FromName(ColorName)
+            Dim Argb As Integer
+            If PtColor.IsKnownColor Then
+                Me.PointColor = PtColor
+            ElseIf Integer.TryParse(ColorName, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, Argb) Then
+                Me.PointColor = Color.FromArgb(Argb)
+            End If
             ' Size text converts implicitly with the current culture; a missing key gives 10.
             Me.PointSize = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPointSize, "10")
             ' The key holds a member name such as "ptSquare"; Enum.Parse here is case-sensitive

@@ -15,8 +15,15 @@ Public Class clsLayerPolygon : Inherits clsLayerPolyline
         With IniFile
             ' "True" or "False" converts implicitly; a missing key leaves the fill on.
             Filled = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFilled, "True")
-            ' A missing colour name gives White; an unrecognised name gives ARGB 0.
-            FillColor = Color.FromName(.GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillColor, "White"))
+            ' A missing colour name gives White; hex ARGB text, saved for a colour with no known
+            ' name, is read back as that colour.
+            Dim FillName As String = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillColor, "White")
+            Dim FillArgb As Integer
+            If Not Color.FromName(FillName).IsKnownColor AndAlso Integer.TryParse(FillName, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, FillArgb) Then
+                FillColor = Color.FromArgb(FillArgb)
+            Else
+                FillColor = Color.FromName(FillName)
+            End If
             FillStipple = [Enum].Parse(GetType(MapWinGIS.tkFillStipple), _
                           .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillStipple, MapWinGIS.tkFillStipple.fsNone.ToString))
             ' A missing key gives 1. Single values are written and read with the current culture,
