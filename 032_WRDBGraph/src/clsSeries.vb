@@ -102,8 +102,8 @@ Friend MustInherit Class clsSeries
                 AutoLabel = True
             Else
                 AutoLabel = False
+                ZedCurve.Label.Text = value
             End If
-            ZedCurve.Label.Text = value
         End Set
     End Property
 
@@ -402,6 +402,7 @@ Friend MustInherit Class clsSeries
                             ' The data set is reopened to read its moments and closed again before
                             ' returning.
                             .Reopen()
+                            Try
                             Select Case .MomentIndex(_DateTime)
                                 Case 0
                                     Dim BMDPeriod As Double = .NthMoment(1).Subtract(.NthMoment(0)).TotalMinutes / 2
@@ -418,7 +419,9 @@ Friend MustInherit Class clsSeries
                                     MinDate = _DateTime.AddMinutes(-BMDPeriod1)
                                     MaxDate = _DateTime.AddMinutes(BMDPeriod2)
                             End Select
-                            .Close()
+                            Finally
+                                .Close()
+                            End Try
                         End With
                         Return
                 End Select
@@ -930,6 +933,7 @@ Friend MustInherit Class clsSeries
                     ' Box-and-whisker is only supported on the graph types listed above; elsewhere
                     ' it falls back to squares.
                     If BW Then _SymbolType = enumSymbolType.Square
+                    BW = IsBoxWhisker
             End Select
 
             With ZedCurve
