@@ -80,6 +80,7 @@ Friend Class clsSeriesDepthProfile
                     Case clsTable.enumTableType.BMD
                         Dim ds As WRDB.DataSource.clsBMD = Me.Table.dsBMD
 
+                        Try
                         With ds
                             ' Without KeepFileOpen, every load reopens the file and must close
                             ' it again after reading.
@@ -119,9 +120,9 @@ Friend Class clsSeriesDepthProfile
                                     Next
 
                                     'Sort list of segments in descending order
-                                    SegList.Sort()
-                                    ' The order comes from comparing the names as strings, not
-                                    ' as numeric K values, and it decides which layer is
+                                    SegList.Sort(Function(a, b) Val(a.Substring(a.IndexOf("K=") + 2)).CompareTo(Val(b.Substring(b.IndexOf("K=") + 2))))
+                                    ' The order comes from comparing the numeric K values in
+                                    ' the names, and it decides which layer is
                                     ' stacked first from depth zero.
                                     SegList.Reverse()
 
@@ -136,10 +137,10 @@ Friend Class clsSeriesDepthProfile
                                         ' half the thickness added before and half after. For
                                         ' thicknesses 2 and 4 the points land at depths 1 and
                                         ' 4, and the running total ends at 6. A zero thickness
-                                        ' repeats the previous key, and SortedList.Add throws
-                                        ' on a repeated key.
+                                        ' can repeat a key already in the list, and such a
+                                        ' layer is not added.
                                         TempY += StationY / 2
-                                        prof.Add(TempY, Conc(index))
+                                        If Not prof.ContainsKey(TempY) Then prof.Add(TempY, Conc(index))
                                         TempY += StationY / 2
                                     Next
                                 End If
@@ -147,12 +148,15 @@ Friend Class clsSeriesDepthProfile
 
                         End With
 
+                        Finally
                         If Me.Table.KeepFileOpen = False Then ds.Close()
+                        End Try
                         ds = Nothing
 
                     Case clsTable.enumTableType.BMD2
                         With Me.Table.dsBMD2
                             If Me.Table.KeepFileOpen = False Then .Reopen()
+                            Try
 
                             'Skip request if DateTime is not within range
                             Dim Dates() As Date = .Moments.ToArray
@@ -179,7 +183,7 @@ Friend Class clsSeriesDepthProfile
                                     Next
 
                                     'Sort list of segments in descending order
-                                    SegList.Sort()
+                                    SegList.Sort(Function(a, b) Val(a.Substring(a.IndexOf("K=") + 2)).CompareTo(Val(b.Substring(b.IndexOf("K=") + 2))))
                                     SegList.Reverse()
 
                                     'Build profiles
@@ -190,6 +194,7 @@ Friend Class clsSeriesDepthProfile
                                     If ActiveGraphTab.AnimationInfo.DepthVariable <> "" Then DepthIndex = .VariableIndex(ActiveGraphTab.AnimationInfo.DepthVariable)
                                     If DepthIndex = -1 Then DepthIndex = .VariableIndex("Depth")
                                     If DepthIndex = -1 Then DepthIndex = .VariableIndex("Layer Depth")
+                                    If DepthIndex = -1 Then SegList.Clear()
                                     For Each SegName In SegList
 
                                         Dim index As String = .SegmentIndex(SegName)
@@ -199,7 +204,7 @@ Friend Class clsSeriesDepthProfile
                                         ' Data is indexed by variable and then segment. The
                                         ' whole time step was read once above, so each layer
                                         ' is a lookup rather than a file read.
-                                        prof.Add(TempY, Data(.VariableIndex(_PCode), index))
+                                        If Not prof.ContainsKey(TempY) Then prof.Add(TempY, Data(.VariableIndex(_PCode), index))
                                         TempY += StationY / 2
                                     Next
                                 ElseIf .SegmentMetaData(.SegmentIndex(_StationID)).ContainsKey("I") And _
@@ -212,7 +217,9 @@ Friend Class clsSeriesDepthProfile
                                 End If
                             End If
 
+                            Finally
                             If Me.Table.KeepFileOpen = False Then .Close()
+                            End Try
                         End With
 
                     Case Else

@@ -169,6 +169,26 @@ Public Class GraphTests
     End Sub
 
     ''' <summary>
+    ''' A depth profile stacks the layers of an I-J column by K, highest K at the top, each point at
+    ''' the middle of its layer: ten layers of thickness 1 whose DO is their K.
+    ''' </summary>
+    <Fact>
+    Public Sub DepthProfileStacksLayersByTheirK()
+        Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".bmd2")
+        Dim f As New clsBMD2(fn, 10, 2, 2, #1/1/2000#, clsBMD2.enumOptimization.OnClose)
+        Dim Frame(1, 9) As Single
+        For k As Integer = 0 To 9
+            f.SegmentName(k) = "I=1J=1K=" & (k + 1)
+            Frame(0, k) = k + 1 : Frame(1, k) = 1
+        Next
+        f.VariableName(0) = "DO" : f.VariableName(1) = "Depth"
+        f.BeginFrames() : f.SetNextFrame(#1/1/2000#, Frame) : f.SetNextFrame(#1/1/2000 1:00:00 AM#, Frame) : f.EndFrames() : f.Close()
+        OnGraphThread(Sub() Assert.Equal(String.Join(" ", Enumerable.Range(0, 10).Select(Function(i) (10 - i) & "," & (i + 0.5))),
+                                         Points(ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Depth, "I=1J=1K=1", "DO"))))
+        File.Delete(fn)
+    End Sub
+
+    ''' <summary>
     ''' A histogram spreads the values over equal intervals (bars of four points) with the share of
     ''' values in each; a scatter series pairs the Y station's values with the X station's at the same times.
     ''' </summary>
