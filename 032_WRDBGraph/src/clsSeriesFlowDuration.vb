@@ -27,7 +27,7 @@ Friend Class clsSeriesFlowDuration
          With Me.ZedCurve
             .Clear()
             Dim alValues As New List(Of Double)
-            Dim sngMean, sngMin, sngMax As Single
+            Dim sngMean As Double, sngMin, sngMax As Single
             Select Case Me.Table.TableType
                Case clsTable.enumTableType.BMD
                   With Me.Table.dsBMD
@@ -73,7 +73,7 @@ Friend Class clsSeriesFlowDuration
             For i As Integer = 0 To alValues.Count - 1
                ' Values are sorted ascending, so x is the percent of values at or above this one.
                ' Five values give 100, 75, 50, 25 and 0.
-               Dim x As Double = Math.Round(100 - i / (alValues.Count - 1) * 100, 3)
+               Dim x As Double = Math.Round(100 - i / Math.Max(alValues.Count - 1, 1) * 100, 3)
                Dim y As Double = alValues(i)
 
                .AddPoint(x, y)
