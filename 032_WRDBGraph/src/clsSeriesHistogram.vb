@@ -65,7 +65,7 @@ Friend Class clsSeriesHistogram
         Set(ByVal Value As Integer)
             ' Must be at least 1. Zero divides by zero in the increment and leaves no bins to
             ' fill.
-            _NumIntervals = Value
+            _NumIntervals = Math.Max(1, Value)
             _NeedsReload = True
             ' Reloads and re-zooms at once rather than waiting for the next refresh.
             GetData()
@@ -165,7 +165,7 @@ Friend Class clsSeriesHistogram
                 End Select
 
                 ' declare local variables
-                Dim Mean As Single = 0
+                Dim Mean As Double = 0
                 Dim Min As Double = Double.MaxValue
                 Dim Max As Double = Double.MinValue
                 Dim ValueCount As Integer = 0
@@ -190,7 +190,7 @@ Friend Class clsSeriesHistogram
                     'Set up the histogram values
                     For Each ObsConc As Double In ValueList
                         Dim Interval As Integer = CInt(Int((ObsConc - Min) / IncrementVal))
-                        HistValues(Interval) += 1
+                        HistValues(Math.Min(Interval, NumIntervals - 1)) += 1
                     Next
                 End If
 
@@ -210,9 +210,9 @@ Friend Class clsSeriesHistogram
                         .AddPoint(CurrVal + IncrementVal, 0)
                     Next
                     If .NPts = 0 Then Min = 0 : Max = 0
-                    ' Here .NPts counts four points per bin, not the number of values.
+                    ' Statistics use the number of values, not .NPts, which counts four points per bin.
                     StatsText = String.Format("Station: {0}\nPCode: {1}\nCount: {2}\nNon-Calc: {3}\nNon-Det: {4}\nExceed: {5} ({10:N1}%)\nMin Value: {6:N3}\nMax Value: {7:N3}\nMean Value: {8:N3}\nNum Bins: {9}", _
-                        _StationID, _PCode, .NPts, Table.NumNonCalc, Table.NumNonDetect, Table.NumExceed, Min, Max, Mean / Math.Max(.NPts, 1), NumIntervals, Table.NumExceed * 100 / Math.Max(.NPts, 1))
+                        _StationID, _PCode, ValueCount, Table.NumNonCalc, Table.NumNonDetect, Table.NumExceed, Min, Max, Mean / Math.Max(ValueCount, 1), NumIntervals, Table.NumExceed * 100 / Math.Max(ValueCount, 1))
                 End With
 
             End If

@@ -190,7 +190,8 @@ Public Class GraphTests
 
     ''' <summary>
     ''' A histogram spreads the values over equal intervals (bars of four points) with the share of
-    ''' values in each; a scatter series pairs the Y station's values with the X station's at the same times.
+    ''' values in each, and its stats count the values; a scatter series pairs the Y station's values
+    ''' with the X station's at the same times.
     ''' </summary>
     <Fact>
     Public Sub HistogramAndScatterSeriesComputeTheirPoints()
@@ -200,6 +201,7 @@ Public Class GraphTests
                 Dim h As ZedGraph.CurveItem = Curve(ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Histogram, "B", "DO"))
                 Assert.Equal({1 / 3, 0, 0, 1 / 3, 0, 0, 0, 1 / 3}, Enumerable.Range(0, h.NPts \ 4).Select(Function(i) h.Points(4 * i + 1).Y))
                 Assert.Equal({10.0, 12.0}, {h.Points(0).X, Math.Round(h.Points(h.NPts - 1).X, 4)})
+                Assert.Contains("Count: 3\nNon-Calc: 0\nNon-Det: 0\nExceed: 0 (0.0%)\nMin Value: 10.000\nMax Value: 12.000\nMean Value: 11.000", modGraph.ActiveGraphTab(0).Series(0).StatsText.Replace(vbCrLf, "\n"))
                 Dim f As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.Scatter, "B", "T")
                 Dim s As clsSeriesScatter = CType(f.ActiveGraphTab(0).Series(0), clsSeriesScatter)
                 Assert.Equal({"B", "T"}, {s.StationIDX, s.PCodeX}) ' a new scatter series starts one-to-one
