@@ -234,7 +234,7 @@ Friend Class clsSeriesProbability
 
         zc.Clear()
 
-        Dim total As Single = 0
+        Dim total As Double = 0
         min = Single.MaxValue
         max = Single.MinValue
 
@@ -259,7 +259,7 @@ Friend Class clsSeriesProbability
         If zc.NPts = 0 Then
             min = 0 : max = 0 : avg = 0
         Else
-            avg = CSng(total / zc.NPts)
+            avg = total / zc.NPts
         End If
 
     End Sub
