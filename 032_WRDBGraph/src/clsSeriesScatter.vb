@@ -121,10 +121,10 @@ Friend Class clsSeriesScatter
             If (_StationIDX <> "") And (_PCodeX <> "") And (_StationID <> "") And (_PCode <> "") Then
                 ' min, max and avg accumulate X values, while minx, maxx and avgx accumulate
                 ' Y, matching the X and Y labels in StatsText.
-                Dim avg As Single = 0
+                Dim avg As Double = 0
                 Dim min As Double = Double.MaxValue
                 Dim max As Double = Double.MinValue
-                Dim avgx As Single = 0
+                Dim avgx As Double = 0
                 Dim minx As Double = Double.MaxValue
                 Dim maxx As Double = Double.MinValue
 
