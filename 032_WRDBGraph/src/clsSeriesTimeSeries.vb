@@ -223,7 +223,7 @@ Friend Class clsSeriesTimeSeries
                             If ScaleType = clsAxis.enumScaleType.Date_Julian Then
                                 ' On a Julian scale every date is moved into 1900 so different
                                 ' years overlay on one annual axis.
-                                dt = New Date(1900, dt.Month, dt.Day, dt.Hour, dt.Minute, dt.Second)
+                                dt = New Date(1900, dt.Month, 1, dt.Hour, dt.Minute, dt.Second).AddDays(dt.Day - 1)
                             End If
                             ZedCurve.AddPoint(dt.ToOADate, CDbl(dr.Item(1)))
                         Next
@@ -245,7 +245,7 @@ Friend Class clsSeriesTimeSeries
 
                             'Convert dates to Julian if selected
                             If ScaleType = clsAxis.enumScaleType.Date_Julian Then
-                                Dt0 = New Date(1900, Dt0.Month, Dt0.Day, Dt0.Hour, Dt0.Minute, Dt0.Second)
+                                Dt0 = New Date(1900, Dt0.Month, 1, Dt0.Hour, Dt0.Minute, Dt0.Second).AddDays(Dt0.Day - 1)
                             End If
 
                             'Add the point to the curve for a Measured value
@@ -314,7 +314,7 @@ Friend Class clsSeriesTimeSeries
                     If dTable Is Nothing OrElse dTable.Rows.Count = 0 Then Exit Sub
 
                     ' These start at the extremes so the first value replaces them.
-                    Dim sum As Single = 0
+                    Dim sum As Double = 0
                     Dim min As Single = Single.MaxValue
                     Dim max As Single = Single.MinValue
                     ' The sorted dictionary keeps period dates ascending, which CheckMissing
@@ -388,7 +388,7 @@ Friend Class clsSeriesTimeSeries
 
                                 'Convert dates to Julian if selected
                                 If ScaleType = clsAxis.enumScaleType.Date_Julian Then
-                                    key = New DateTime(firstYear, key.Month, key.Day, key.Hour, key.Minute, key.Second)
+                                    key = New DateTime(firstYear, key.Month, 1, key.Hour, key.Minute, key.Second).AddDays(key.Day - 1)
                                 End If
 
                                 'Check to see if we need to insert X=MAXDOUBLE point(s) to break the line between non-adjacent data.
@@ -408,16 +408,16 @@ Friend Class clsSeriesTimeSeries
                         ElseIf LineType = clsSeries.enumLineType.Bars And ScaleType <> clsAxis.enumScaleType.Date_Julian Then
                             Dim begindate As Date
                             ' A bar spans from its begin date to key. The first bar reuses the
-                            ' gap to the second row of the table's default view, mirrored
-                            ' backwards. Later bars begin at row i-1 of that view.
+                            ' gap to the second key, mirrored backwards. Later bars begin at
+                            ' the previous key.
                             If key = Values.Keys.First Then
                                 Dim begininterval As TimeSpan = TimeSpan.Zero
-                                If dTable.Rows.Count > 1 Then
-                                    begininterval = dTable.DefaultView.Item(1).Item(0).Subtract(key)
+                                If keys.Length > 1 Then
+                                    begininterval = keys(1).Subtract(key)
                                 End If
                                 begindate = key.Add(-begininterval)
                             Else
-                                begindate = dTable.DefaultView.Item(i - 1).Item(0)
+                                begindate = keys(i - 1)
                             End If
 
                             ' These four points trace the bar outline: up at the begin date,
@@ -430,7 +430,7 @@ Friend Class clsSeriesTimeSeries
 
                             'Convert dates to Julian if selected
                             If ScaleType = clsAxis.enumScaleType.Date_Julian Then
-                                key = New DateTime(firstYear, key.Month, key.Day, key.Hour, key.Minute, key.Second)
+                                key = New DateTime(firstYear, key.Month, 1, key.Hour, key.Minute, key.Second).AddDays(key.Day - 1)
                             End If
 
                             'Check to see if we need to insert X=MAXDOUBLE point(s) to break the line between non-adjacent data.
