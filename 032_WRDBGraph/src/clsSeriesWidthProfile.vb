@@ -81,9 +81,9 @@ Friend Class clsSeriesWidthProfile
     Friend Overrides Sub GetData()
         If Not IsCalc AndAlso Not SuspendGetData Then
             Select Case Table.TableType
-                ' These table types return before the base load, so the curve, stats and
-                ' _NeedsReload stay unchanged.
-                Case clsTable.enumTableType.BMD2, clsTable.enumTableType.WRDBData
+                ' A data file table has no database to query, so it returns before the base
+                ' load and the curve, stats and _NeedsReload stay unchanged.
+                Case clsTable.enumTableType.WRDBData
                     Exit Sub
                 Case Else
                     MyBase.GetData()
@@ -133,11 +133,10 @@ Friend Class clsSeriesWidthProfile
                                                     Dim X As Double = .RiverMile
                                                     Dim Y As Double = Conc(segIndex)
 
-                                                    ' The NaN checks apply only when a single branch is
-                                                    ' selected. "All Branches" takes every supported
-                                                    ' segment.
-                                                    If _StationID = "All Branches" OrElse (_StationID = .BranchID AndAlso _
-                                                        Not Double.IsNaN(X) AndAlso Not Double.IsNaN(Y)) Then
+                                                    ' The NaN checks apply to every selection. "All
+                                                    ' Branches" takes every supported segment.
+                                                    If (_StationID = "All Branches" OrElse _StationID = .BranchID) AndAlso _
+                                                        Not Double.IsNaN(X) AndAlso Not Double.IsNaN(Y) Then
                                                         ' When two segments share a river mile, the later
                                                         ' segment's value replaces the earlier one.
                                                         If Not prof.ContainsKey(X) Then
@@ -174,15 +173,12 @@ Friend Class clsSeriesWidthProfile
                                                 With Me.Table.StationSupport(SName)
                                                     Dim X As Double = .RiverMile
 
-                                                    If _StationID = "All Branches" OrElse (_StationID = .BranchID AndAlso _
-                                                        Not Double.IsNaN(X)) Then
-                                                        ' Only the value is tested for NaN here. The river
-                                                        ' mile is tested only when a single branch is
-                                                        ' selected.
+                                                    If (_StationID = "All Branches" OrElse _StationID = .BranchID) AndAlso _
+                                                        Not Double.IsNaN(X) Then
                                                         If Not Single.IsNaN(Data(PCodeIndex, segIndex)) Then
-                                                            ' A repeated river mile makes Add throw here, unlike
-                                                            ' the overwrite used for BMD.
-                                                            prof.Add(X, Data(PCodeIndex, segIndex))
+                                                            ' A repeated river mile replaces the earlier value,
+                                                            ' as for BMD.
+                                                            prof(X) = Data(PCodeIndex, segIndex)
                                                         End If
                                                     End If
                                                 End With

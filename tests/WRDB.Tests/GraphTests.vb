@@ -155,11 +155,13 @@ Public Class GraphTests
     End Sub
 
     ''' <summary>
-    ''' Each series type computes its points from the table: a profile along the branch at the first
-    ''' time, plotting positions i/(n+1) for probability, percent of time exceeded for duration.
+    ''' Each series type computes its points from the table: a long or width profile along the branch
+    ''' at the first time, plotting positions i/(n+1) for probability, percent of time exceeded for
+    ''' duration.
     ''' </summary>
     <Theory>
     <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.Profile, "Main", "1,0 2.5,10")>
+    <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.Width, "Main", "1,0 2.5,10")>
     <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.Probability, "B", "0.25,10 0.5,11 0.75,12")>
     <InlineData(WRDB.Interfaces.clsGraph.enumGraphType.FlowDuration, "B", "100,10 50,11 0,12")>
     Public Sub SeriesTypesComputeTheirPointsFromTheTable(GraphType As WRDB.Interfaces.clsGraph.enumGraphType, StationID As String, Expected As String)
