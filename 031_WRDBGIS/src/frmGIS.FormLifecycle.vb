@@ -180,8 +180,10 @@ Partial Public Class frmGIS
             If dtResults IsNot Nothing Then dtResults.Dispose()
             ' Release the shared form reference so other code no longer treats this window as
             ' open.
-            GISForm = Nothing
-            If WRDBStationTypes IsNot Nothing Then WRDBStationTypes.Clear()
+            If GISForm Is Me Then
+                GISForm = Nothing
+                If WRDBStationTypes IsNot Nothing Then WRDBStationTypes.Clear()
+            End If
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try

@@ -136,8 +136,10 @@ Partial Public Class frmGIS
 
             ' The shared form reference is released so module code no longer reaches this closed
             ' form.
-            modGIS.GISForm = Nothing
-            If Not modGIS.WRDBStationTypes Is Nothing Then modGIS.WRDBStationTypes.Clear()
+            If modGIS.GISForm Is Me Then
+                modGIS.GISForm = Nothing
+                If Not modGIS.WRDBStationTypes Is Nothing Then modGIS.WRDBStationTypes.Clear()
+            End If
 
         Catch myException As Exception
             ErrorMsg("", myException)

@@ -255,6 +255,22 @@ Public Class GISTests
     End Sub
 
     <Fact>
+    Public Sub ClosingAnOlderMapLeavesTheNewerOneInCharge()
+        OnUIThread(AddressOf TwoMaps)
+    End Sub
+
+    Private Sub TwoMaps()
+        Using Older As New frmGIS(), Newer As New frmGIS()
+            ShowAndWait(Older)
+            ShowAndWait(Newer)
+            Older.Close()
+            ' The map's dialogs (colour scheme, grid, raster) reach their window through GISForm.
+            Assert.Same(Newer, Get_(GetType(frmGIS).Assembly.GetType("WRDB.GIS.modGIS"), "GISForm"))
+            Newer.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CustomizedToolbarKeepsButtonsInTheOverflow()
         OnUIThread(AddressOf CustomizedToolbar)
     End Sub
