@@ -180,6 +180,8 @@ Partial Public Class frmBMDUtil
                         Dim iCnt As Integer = 0
                         Dim iSeg As List(Of Integer) = Nothing
                         Dim iVar As List(Of Integer) = Nothing
+                        ' Reset once before the first file, so a cancel stops the whole merge and the
+                        ' partial output is removed.
                         IsCancelled = False
                         For K As Integer = 0 To lstFileIndexes.Count - 1
                             If IsCancelled Then Exit For
@@ -226,8 +228,6 @@ Partial Public Class frmBMDUtil
                             Dim iFirst As Integer = lstDta(iFile).TimeIndex(lstStarting(K))
                             Dim iLast2 As Integer = lstDta(iFile).NumTimes - 1
                             If K < lstFileIndexes.Count - 1 AndAlso lstStarting(K + 1) <= lstDta(iFile).Time(iLast2) Then iLast2 = lstDta(iFile).TimeIndex(lstStarting(K + 1)) - 1
-                            ' The flag is reset once before the first file, so a cancel stops the
-                            ' whole merge and the partial output is removed.
 
                             For J As Integer = iFirst To iLast2
                                 If IsCancelled Then Exit For

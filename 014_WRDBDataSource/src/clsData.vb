@@ -470,17 +470,12 @@ Public MustInherit Class clsData
 
             'handle simple case where a station is being asked for on a specific date
             If MinDate = MaxDate Then
+                Dim drOne As DataRow = dt.Rows.Find(MinDate)
                 Select Case AggregateFunction
                     Case enumAggregateFunction.Num 'count aggregate function for only a single date returns 1 for stations with a value for the given day
-                        Dim drNum As DataRow = dt.Rows.Find(MinDate)
-                        Results.Add(StationID, If(drNum Is Nothing OrElse IsDBNull(drNum(1)), 0, 1))
+                        Results.Add(StationID, If(drOne Is Nothing OrElse IsDBNull(drOne(1)), 0, 1))
                     Case Else
-                        Dim drOne As DataRow = dt.Rows.Find(MinDate)
-                        If drOne Is Nothing Then
-                            Results.Add(StationID, -1)
-                        Else
-                            Results.Add(StationID, TestNull(drOne(1), -1))
-                        End If
+                        Results.Add(StationID, If(drOne Is Nothing, -1, TestNull(drOne(1), -1)))
                 End Select
             Else
                 'handle the case where min and max are different dates (aggregate function occurs during the range)

@@ -41,6 +41,18 @@ Public Class clsDataText
         Open(_Filename, tDelimiter, True, True)
     End Sub
 
+    ''' <summary>Starts a new delimited parser on sr at its current position.</summary>
+    Private Sub NewParser()
+        tfp = New Microsoft.VisualBasic.FileIO.TextFieldParser(sr)
+        tfp.TextFieldType = FileIO.FieldType.Delimited
+        tfp.Delimiters = New String() {New String(mDelimiters.ToCharArray)}
+
+        ' Lines starting with # or ; are skipped as comments.
+        tfp.CommentTokens = New String() {"#", ";"}
+        tfp.TrimWhiteSpace = True
+        tfp.HasFieldsEnclosedInQuotes = True
+    End Sub
+
     ''' <summary>
     ''' RewindOnly skips base initialization so that state kept by the base class survives a rewind.
     ''' Either way, the file is reopened from the start.
@@ -95,14 +107,7 @@ Public Class clsDataText
                 End If
 
                 If Not mIsCSV Then
-                    tfp = New Microsoft.VisualBasic.FileIO.TextFieldParser(sr)
-                    tfp.TextFieldType = FileIO.FieldType.Delimited
-                    tfp.Delimiters = New String() {New String(_Delimiters.ToCharArray)}
-
-                    ' Lines starting with # or ; are skipped as comments.
-                    tfp.CommentTokens = New String() {"#", ";"}
-                    tfp.TrimWhiteSpace = True
-                    tfp.HasFieldsEnclosedInQuotes = True
+                    NewParser()
 
                     mFieldNames.AddRange(tfp.ReadFields)
                     ' Runs of spaces produce empty fields, so they are removed, e.g. "a  b" gives
@@ -117,12 +122,7 @@ Public Class clsDataText
                 If mIsCSV Then
                     longestrow = csv.FieldCount
                 Else
-                    tfp = New Microsoft.VisualBasic.FileIO.TextFieldParser(sr)
-                    tfp.TextFieldType = FileIO.FieldType.Delimited
-                    tfp.Delimiters = New String() {New String(_Delimiters.ToCharArray)}
-                    tfp.CommentTokens = New String() {"#", ";"}
-                    tfp.TrimWhiteSpace = True
-                    tfp.HasFieldsEnclosedInQuotes = True
+                    NewParser()
 
                     If Read() Then
                         longestrow = mItems.Count
@@ -132,12 +132,7 @@ Public Class clsDataText
                     ' keep returning text from after the first record.
                     sr.DiscardBufferedData()
                     sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
-                    tfp = New Microsoft.VisualBasic.FileIO.TextFieldParser(sr)
-                    tfp.TextFieldType = FileIO.FieldType.Delimited
-                    tfp.Delimiters = New String() {New String(_Delimiters.ToCharArray)}
-                    tfp.CommentTokens = New String() {"#", ";"}
-                    tfp.TrimWhiteSpace = True
-                    tfp.HasFieldsEnclosedInQuotes = True
+                    NewParser()
                 End If
 
                 For icol As Integer = 0 To longestrow - 1

@@ -214,8 +214,6 @@ Public Class clsConnections
         ' The list is cached per INI path. A change of AppDataPath forces a rebuild.
         Static sPrevIniFile As String = ""
 
-
-
         ' The cached list is returned while the INI path is unchanged. Edits made through
         ' SetProjectInfo, DeleteProject or RenameProject are not reflected until ResetProjectList
         ' clears the cache.

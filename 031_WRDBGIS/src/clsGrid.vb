@@ -230,6 +230,8 @@ Partial Public Class clsGrid
             ' Must give the same size as CreateGrid did, so the clip layer and size settings must
             ' not change between the two calls.
             GetGridSize(NumRows, NumColumns)
+            Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
+            Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
 
             'Array recording type of cell
             Dim gridtype(NumColumns - 1, NumRows - 1) As enumCellType
@@ -237,8 +239,6 @@ Partial Public Class clsGrid
 
             'Center all cells inside the clipping layer.
             For Each pFeature In lyrGrid.DataSet.Features
-                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
-                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
                 Dim iC As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize))
                 Dim iR As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellHeight))
                 gridtype(iC, iR) = enumCellType.Inside
@@ -248,8 +248,6 @@ Partial Public Class clsGrid
             Dim AvgValue As Double = 0, NumberOfPoints As Integer = 0
             For Each pFeature In lyrSource.DataSet.Features
                 'Get actual point coordinate
-                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
-                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
                 Dim pX, pY As Double
                 If LayerType(lyrSource) = enumLayerType.PointLayer Then
                     pX = pFeature.Coordinates(0).X
@@ -327,8 +325,6 @@ Partial Public Class clsGrid
             For i = 0 To lyrGrid.DataSet.Features.Count - 1
                 Dim pFeature As IFeature = lyrGrid.DataSet.Features(i)
 
-                Dim CellSize As Double = lyrClip.Extent.Width / (NumColumns - 1)
-                Dim CellHeight As Double = lyrClip.Extent.Height / (NumRows - 1)
                 Dim iC As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).X - lyrClip.Extent.MinX) / CellSize))
                 Dim iR As Integer = CInt(Math.Floor((pFeature.Centroid.Coordinates(0).Y - lyrClip.Extent.MinY) / CellHeight))
                 Dim obj As New Object

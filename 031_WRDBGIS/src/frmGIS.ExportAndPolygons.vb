@@ -360,9 +360,9 @@ Partial Public Class frmGIS
                             'Update the datasource, then close the connections
                             da.Update(ds, FN)
 
-                            ' These are released only after Update has written the added rows.
+                            ' Released only after Update has written the added rows; the adapter is
+                            ' released in Finally.
                             ds.Dispose()
-                            da.Dispose()
                         End If
                     End If
                     Finally

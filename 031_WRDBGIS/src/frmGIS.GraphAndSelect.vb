@@ -314,7 +314,6 @@ Partial Public Class frmGIS
                             ' Keys are cumulative distances. If two consecutive centroids
                             ' coincide, they give the same key and Add throws.
                             Dim ProfileList As New Dictionary(Of Double, String)
-                            Dim blnSeriesAdded As Boolean = False
                             For i As Integer = 0 To Selection.Count - 1
 
                                 strLabel = ""
@@ -390,17 +389,6 @@ Partial Public Class frmGIS
                                             Selection.Item(i).DataRow.Item("River Mile") = Round(dblCumulativeDistance, 3)
                                             Selection.Item(i).DataRow.Item("Segment Name") = strLabel
 
-                                            ' Earlier features only add points to ProfileList.
-                                            ' Each layer pass adds one series, after its last
-                                            ' feature.
-                                            If i = Selection.Count - 1 Then
-                                                Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
-                                                blnSeriesAdded = True
-                                            Else
-                                                Continue For
-                                            End If
-
-
                                         Case clsGraph.enumGraphType.ProbFreq
 
                                             If i = 0 Then
@@ -411,13 +399,6 @@ Partial Public Class frmGIS
 
                                             ProfileList.Add(dblCumulativeDistance, strLabel)
 
-                                            If i = Selection.Count - 1 Then
-                                                Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
-                                                blnSeriesAdded = True
-                                            Else
-                                                Continue For
-                                            End If
-
                                         Case Else
                                             Graph.AddSeries(strLabel, cboVariable.Text, "Depth")
 
@@ -425,7 +406,9 @@ Partial Public Class frmGIS
 
                                 End If
                             Next
-                            If Not blnSeriesAdded AndAlso ProfileList.Count > 0 Then Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
+                            ' Features only add points to ProfileList. Each layer pass adds one series,
+                            ' after its last feature.
+                            If ProfileList.Count > 0 Then Graph.AddSeries(LayerLabel, ProfileList, cboVariable.Text, .ThisDate)
 
                         Next
 

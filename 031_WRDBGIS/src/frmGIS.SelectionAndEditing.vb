@@ -80,8 +80,8 @@ Partial Public Class frmGIS
         Try
             Dim newFS As FeatureLayer 'MapPolygonLayer, MapLineLayer, or MapPointLayer
             ' Too few vertices for the shape type (three for a polygon, two for a polyline, one for
-            ' points) saves nothing. Exit Try still runs the
-            ' Finally block, which returns the map to Select mode.
+            ' points) saves nothing. Exit Try still runs the Finally block, which returns the map to
+            ' Select mode.
             If lstPolygon.Count < If(MapMode = enumMapMode.PolygonCreate, 3, If(MapMode = enumMapMode.PolylineCreate, 2, 1)) Then Exit Try
             Dim dlg As New SaveFileDialog
             dlg.FileName = GetSetting("WRDBGIS", Me.Name, "SaveShapes", "")
@@ -197,7 +197,6 @@ Partial Public Class frmGIS
                 ActiveFeatureLayer.ResumeChangeEvent()
                 ActiveFeatureLayer.SelectByAttribute("[ID]=-999", ModifySelectionMode.Append)
 
-                tp.Close()
                 End Using
             End If
             dlg.Dispose() : dlg = Nothing
@@ -264,7 +263,6 @@ Partial Public Class frmGIS
                             sw.WriteLine(ft.DataRow(IDField(ActiveFeatureLayer)))
                         Next
                     End If
-                    sw.Close() : sw.Dispose()
                     End Using
                 End If
             End If

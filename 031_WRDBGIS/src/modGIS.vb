@@ -357,7 +357,6 @@ Module modGIS
                     Else
                         Return ""
                     End If
-                    .Dispose()
                 End With
                 End Using
             End If

@@ -450,4 +450,11 @@ Public MustInherit Class clsLayer
         End Set
     End Property
 #End Region
+
+    ''' <summary>A colour saved by its Name: a known name, or the hex ARGB text that a colour with no known name gives.</summary>
+    Protected Shared Function ColorFromName(Name As String) As Color
+        Dim Argb As Integer
+        If Not Color.FromName(Name).IsKnownColor AndAlso Integer.TryParse(Name, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, Argb) Then Return Color.FromArgb(Argb)
+        Return Color.FromName(Name)
+    End Function
 End Class

@@ -17,13 +17,7 @@ Public Class clsLayerPolygon : Inherits clsLayerPolyline
             Filled = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFilled, "True")
             ' A missing colour name gives White; hex ARGB text, saved for a colour with no known
             ' name, is read back as that colour.
-            Dim FillName As String = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillColor, "White")
-            Dim FillArgb As Integer
-            If Not Color.FromName(FillName).IsKnownColor AndAlso Integer.TryParse(FillName, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, FillArgb) Then
-                FillColor = Color.FromArgb(FillArgb)
-            Else
-                FillColor = Color.FromName(FillName)
-            End If
+            FillColor = ColorFromName(.GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillColor, "White"))
             FillStipple = [Enum].Parse(GetType(MapWinGIS.tkFillStipple), _
                           .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphPolygonFillStipple, MapWinGIS.tkFillStipple.fsNone.ToString))
             ' A missing key gives 1. Single values are written and read with the current culture,

@@ -16,13 +16,7 @@ Public Class clsLayerPolyline : Inherits clsLayer
             ' Missing keys give a black, zero-width, unpatterned line, while Add gives new layers
             ' width 1.
             ' Hex ARGB text, saved for a colour with no known name, is read back as that colour.
-            Dim LineName As String = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphLineColor, "Black")
-            Dim LineArgb As Integer
-            If Not Color.FromName(LineName).IsKnownColor AndAlso Integer.TryParse(LineName, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, LineArgb) Then
-                LineColor = Color.FromArgb(LineArgb)
-            Else
-                LineColor = Color.FromName(LineName)
-            End If
+            LineColor = ColorFromName(.GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphLineColor, "Black"))
             ' Width text converts implicitly with the current culture, matching ToString in Save.
             LineWidth = .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphLineSize, "0")
             LineStipple = [Enum].Parse(GetType(MapWinGIS.tkLineStipple), .GetKey("Layer_" & LayerNum, Project.clsWRDBIniFile.enumKey.GraphLineStipple, MapWinGIS.tkLineStipple.lsNone.ToString))

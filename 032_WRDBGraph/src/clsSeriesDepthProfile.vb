@@ -120,7 +120,7 @@ Friend Class clsSeriesDepthProfile
                                     Next
 
                                     'Sort list of segments in descending order
-                                    SegList.Sort(Function(a, b) Val(a.Substring(a.IndexOf("K=") + 2)).CompareTo(Val(b.Substring(b.IndexOf("K=") + 2))))
+                                    SegList.Sort(AddressOf CompareLayerK)
                                     ' The order comes from comparing the numeric K values in
                                     ' the names, and it decides which layer is
                                     ' stacked first from depth zero.
@@ -183,7 +183,7 @@ Friend Class clsSeriesDepthProfile
                                     Next
 
                                     'Sort list of segments in descending order
-                                    SegList.Sort(Function(a, b) Val(a.Substring(a.IndexOf("K=") + 2)).CompareTo(Val(b.Substring(b.IndexOf("K=") + 2))))
+                                    SegList.Sort(AddressOf CompareLayerK)
                                     SegList.Reverse()
 
                                     'Build profiles
@@ -350,4 +350,9 @@ Friend Class clsSeriesDepthProfile
             Call modCommon.ErrorMsg("", ex)
         End Try
     End Sub
+
+    ''' <summary>Orders segment names by the numeric layer K that follows "K=" in them.</summary>
+    Private Shared Function CompareLayerK(a As String, b As String) As Integer
+        Return Val(a.Substring(a.IndexOf("K=") + 2)).CompareTo(Val(b.Substring(b.IndexOf("K=") + 2)))
+    End Function
 End Class
