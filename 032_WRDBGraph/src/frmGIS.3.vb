@@ -24,7 +24,7 @@ Partial Public Class frmGIS
   Private Sub AddLayer()
     Try
       Dim openfile As New OpenFileDialog
-      openfile.InitialDirectory = GetSetting("WRDBGRAPH", Name, "AddLayer", My.Computer.FileSystem.SpecialDirectories.MyDocuments & "WRDB")
+      openfile.InitialDirectory = GetSetting("WRDBGRAPH", Name, "AddLayer", Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WRDB"))
       openfile.Filter = "ArcView Shape Files (*.shp)|*.shp"
       openfile.AddExtension = True
       openfile.CheckFileExists = True
@@ -43,14 +43,17 @@ Partial Public Class frmGIS
             WRDBShapefile.Close()
           End If
 
-          ActiveLayer = clsLayer.Add(GISMap, filename)
+          Try
+            ActiveLayer = clsLayer.Add(GISMap, filename)
+          Finally
+            If Not WRDBShapefile Is Nothing Then
+              WRDBShapefile.Open(activeName)
+            End If
+          End Try
 
           If Not ActiveLayer Is Nothing Then
             newLayerName = ActiveLayer.Name
             ActiveLayer.MoveBelowPolylineLayers()
-            If Not WRDBShapefile Is Nothing Then
-              WRDBShapefile.Open(activeName)
-            End If
 
             ' The folder of the last added file becomes the next dialog's starting folder.
             SaveSetting("WRDBGRAPH", Name, "AddLayer", GetDirectoryName(filename))
@@ -177,6 +180,8 @@ Partial Public Class frmGIS
       ' Both device contexts are released before either Graphics object is used again.
       objGraphic.ReleaseHdc(hdc1)
       grfx.ReleaseHdc(hdc2)
+      grfx.Dispose()
+      objGraphic.Dispose()
 
       doData.SetData(DataFormats.Bitmap, bmpA)
 
@@ -321,7 +326,7 @@ Partial Public Class frmGIS
               If DataColumn.DataType Is System.Type.GetType("System.String") Then
                 fld.Type = MapWinGIS.FieldType.STRING_FIELD
                 fld.Width = 60
-              ElseIf DataColumn.DataType Is System.Type.GetType("System.Integer") Then
+              ElseIf DataColumn.DataType Is GetType(Integer) Then
                 fld.Type = MapWinGIS.FieldType.INTEGER_FIELD
               Else
                 fld.Type = MapWinGIS.FieldType.DOUBLE_FIELD

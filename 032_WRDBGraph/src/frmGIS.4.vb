@@ -105,7 +105,7 @@ Partial Public Class frmGIS
                         If col.DataType Is System.Type.GetType("System.String") Then
                             f.Type = FieldType.STRING_FIELD
                             f.Width = 60
-                        ElseIf col.DataType Is System.Type.GetType("System.Integer") Then
+                        ElseIf col.DataType Is GetType(Integer) Then
                             f.Type = FieldType.INTEGER_FIELD
                         Else
                             f.Type = FieldType.DOUBLE_FIELD
