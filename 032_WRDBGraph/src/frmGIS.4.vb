@@ -280,6 +280,7 @@ Partial Public Class frmGIS
             If IsSelecting Then Exit Sub
             If GISMap.CursorMode <> tkCursorMode.cmSelection Then Exit Sub
             GISMap.PixelToProj(e.x, e.y, x, y)
+            Dim px As Double = x, py As Double = y
             ' x and y are converted in place to WGS84 longitude and latitude for display.
             Success = MapWinGeoProc.SpatialReference.ProjectPoint(x, y, ProjectProjection, "+proj=latlong +ellps=WGS84 +datum=WGS84")
 
@@ -331,7 +332,7 @@ Partial Public Class frmGIS
                 Dim shp As Shapefile = ActiveLayer.ShapeFile
                 For i As Integer = 0 To shp.NumShapes - 1
                     ' Only the first shape containing the point is described.
-                    If shp.PointInShape(i, x, y) Then
+                    If shp.PointInShape(i, px, py) Then
                         For j As Integer = 0 To shp.NumFields - 1
                             strText &= String.Format("{0}: {1}" & vbNewLine, shp.Field(j).Name, shp.CellValue(j, i))
                         Next
