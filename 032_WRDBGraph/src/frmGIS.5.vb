@@ -174,6 +174,7 @@ Partial Class frmGIS
             tmpINI = Nothing
 
         Catch ex As Exception
+            Me.SuspendMapUpdate = False
             ErrorMsg("An error occurred while trying to read the .GIS file.", ex)
         Finally
             Me.IsModified = False
@@ -188,7 +189,7 @@ Partial Class frmGIS
             '---Look for a match in the layer
             With WRDBShapefile
                 Dim IsFound As Boolean = False
-                For ndx As Integer = 0 To .NumShapes
+                For ndx As Integer = 0 To .NumShapes - 1
                     ' The typed text is trimmed and upper-cased, so the stored IDs must be upper
                     ' case to match.
                     If .CellValue(0, ndx) = txtLocation.Text.Trim.ToUpper Then
@@ -282,6 +283,7 @@ Partial Class frmGIS
                         Exit Sub
                     End If
                     NewFileName = .FileName
+                    .Dispose()
                 Else
                     .Dispose()
                     Exit Sub
