@@ -403,6 +403,7 @@ Partial Public Class frmGIS
             Dim frm As New frmTable()
             frm.SetShapeFile(CType(GISMap.GetObject(ActiveLayer.LayerHandle), MapWinGIS.Shapefile))
             frm.ShowDialog(Me)
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -419,6 +420,7 @@ Partial Public Class frmGIS
             Dim frm As New frmTable()
             frm.SetDataSource(AnimationInfo.dsData)
             frm.ShowDialog(Me)
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
             ErrorMsg("", ex)
