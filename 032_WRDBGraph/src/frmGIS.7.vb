@@ -17,6 +17,7 @@ Partial Public Class frmGIS
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub RefreshDisplay()
+        Dim hidLayer As Boolean = False
         Try
             ' After Pause, redraw requests are dropped until the trackbar value changes, which
             ' clears IsCancelled.
@@ -31,6 +32,7 @@ Partial Public Class frmGIS
                     ' The layer stays hidden while per-shape colors and visibility change, then
                     ' Finally shows it again.
                     GISMap.LayerVisible(WRDBLayerHandle) = False
+                    hidLayer = True
                 End If
                 'Labels
                 With GISMap
@@ -212,7 +214,7 @@ Partial Public Class frmGIS
             If Not tbAnim.Visible Then ProgressComplete()
             ' This runs on every exit from the Try, including the early Returns, and restores the
             ' layer hidden above during the redraw.
-            If Mode <> enumMode.Animate Then GISMap.LayerVisible(WRDBLayerHandle) = True
+            If hidLayer Then GISMap.LayerVisible(WRDBLayerHandle) = True
         End Try
     End Sub
 
@@ -231,7 +233,7 @@ Partial Public Class frmGIS
         Try
             ' When no row matches, Compute returns DBNull for Min, Max and Avg, and TestNull turns
             ' that into -1.
-            Dim tmpFilter As String = String.Format("Station_ID='{0}'", StationID)
+            Dim tmpFilter As String = String.Format("Station_ID='{0}'", If(StationID, "").Replace("'", "''"))
             Dim currValue As Double = -1
             Select Case DisplayMode()
                 Case enumDisplay.NumResult : currValue = TestNull(dtPolygon.Compute("Count(Result)", tmpFilter), -1)
