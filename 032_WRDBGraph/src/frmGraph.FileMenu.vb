@@ -176,6 +176,7 @@ Partial Public Class frmGraph
                 EnableMenus()
 
             End If
+            fCloseSelect.Dispose()
             fCloseSelect = Nothing
 
         Catch ex As Exception
@@ -303,7 +304,7 @@ Partial Public Class frmGraph
                     If .Series.Count = 1 Then
                         'with 1 series, it must have been added
                         'ZoomExtents() wants to be called once
-                        ActiveGraphTab.ZoomExtents(Nothing, Nothing)
+                        .ZoomExtents(Nothing, Nothing)
                     End If
                 End With
             Next
