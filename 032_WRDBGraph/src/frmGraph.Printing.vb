@@ -107,7 +107,10 @@ Partial Public Class frmGraph
     End Sub
 
     Private Sub PrintGraphPane(ByVal GraphTab As clsGraphTab, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal g As Graphics)
-        Dim ScreenDPI As Integer = CInt(Me.CreateGraphics.DpiX)
+        Dim ScreenDPI As Integer
+        Using sg As Graphics = Me.CreateGraphics
+            ScreenDPI = CInt(sg.DpiX)
+        End Using
         Dim PrinterDPI As Integer = CInt(g.DpiX)
 
         'Page dimensions
@@ -156,7 +159,10 @@ Partial Public Class frmGraph
     End Sub
 
     Private Sub PrintGraphPane(ByVal Html As String, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal g As Graphics)
-        Dim ScreenDPI As Integer = CInt(Me.CreateGraphics.DpiX)
+        Dim ScreenDPI As Integer
+        Using sg As Graphics = Me.CreateGraphics
+            ScreenDPI = CInt(sg.DpiX)
+        End Using
         Dim PrinterDPI As Integer = CInt(g.DpiX)
 
         'Page dimensions
@@ -192,7 +198,10 @@ Partial Public Class frmGraph
                 frmDlg.DefaultLayoutName = ActiveLayoutName
                 frmDlg.chkHide.Visible = True
                 frmDlg.btnClose.Text = "Print"
-                If frmDlg.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+                If frmDlg.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+                    frmDlg.Dispose()
+                    Exit Sub
+                End If
                 frmDlg.Dispose()
                 frmDlg = Nothing
             End If
