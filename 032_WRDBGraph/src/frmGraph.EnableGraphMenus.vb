@@ -37,6 +37,8 @@ Partial Public Class frmGraph
             mnuGraphPlotVersus.Visible = False : tbPlotVersus.Visible = False
             mnuGraphIntervals.Visible = False : tbIntervals.Visible = False
             mnuGraphAggregationPeriod.Visible = False : tbAggregationPeriod.Visible = False
+            mnuViewAnimate.Enabled = False : mnuViewAnimateSpeed.Enabled = False
+            mnuToolbarAnim.Enabled = False
 
             Select Case ActiveGraphTab.GraphType
                 Case modGraph.enumGraphType.TimeSeries
@@ -99,8 +101,8 @@ Partial Public Class frmGraph
                     Case modGraph.enumGraphType.Profile
                         For i As Integer = 0 To RMRange.Length - 1
                             With .Zed.GraphPane.XAxis.Scale
-                                CType(mnuGraphRMileRange.DropDownItems(i), System.Windows.Forms.ToolStripMenuItem).Checked = Math.Abs((.Max - .Min) - RMRange(i) / 24.0) < 0.001
-                                CType(tbRMileRange.DropDownItems(i), System.Windows.Forms.ToolStripMenuItem).Checked = Math.Abs((.Max - .Min) - RMRange(i) / 24.0) < 0.001
+                                CType(mnuGraphRMileRange.DropDownItems(i), System.Windows.Forms.ToolStripMenuItem).Checked = Math.Abs((.Max - .Min) - RMRange(i)) < 0.001
+                                CType(tbRMileRange.DropDownItems(i), System.Windows.Forms.ToolStripMenuItem).Checked = Math.Abs((.Max - .Min) - RMRange(i)) < 0.001
                             End With
                         Next
                         If .Series.Count > 0 Then
