@@ -423,6 +423,7 @@ Partial Public Class frmGraph
                                 TabGraph.TabPages.Insert(0, "")
                                 AddGraphTab(TabGraph.TabPages(0), Nothing)
                                 TabGraph.SelectedIndex = 0
+                                fTables.Dispose()
                                 Return
                             End If
                             fTables.Dispose()
@@ -763,7 +764,7 @@ Partial Public Class frmGraph
                                     s.YAxisIndex = YAxisIndex
                                     s.StatsAlignment = StatsAlignment
                                     s.StatsBorder = StatsBorder
-                                    s.StatsFont = s.StatsFont
+                                    s.StatsFont = StatsFont
                                     s.StatsPosition = StatsPosition
                                     s.StatsText = StatsText
                                     s.StatsVisible = StatsVisibile
@@ -876,7 +877,7 @@ Partial Public Class frmGraph
                                                 .Visible = CBool(ini.GetKeyText(Sect, "Visible", "True"))
                                                 .StatsAlignment = StatsAlignment
                                                 .StatsBorder = StatsBorder
-                                                .StatsFont = .StatsFont
+                                                .StatsFont = StatsFont
                                                 .StatsPosition = StatsPosition
 
                                                 .StatsText = StatsText

@@ -124,12 +124,15 @@ Public Class GraphTests
                 Dim Form1 As frmGraph = ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, "B", "DO")
                 Dim Shown As String = Points(Form1)
                 Assert.Equal("36526,10 36526.0416666667,11 36526.0833333333,12", Shown)
+                Form1.ActiveGraphTab(0).Series(0).StatsFont = New Drawing.Font(Drawing.FontFamily.GenericSansSerif, 14, Drawing.FontStyle.Bold)
                 Form1.SaveSettings(GraphFile, False, False)
                 Form1.Close()
                 Dim Form2 As New frmGraph
                 Form2.Show()
                 Form2.LoadSettings(GraphFile)
                 Assert.Equal(Shown, Points(Form2))
+                Dim StatsFont As Drawing.Font = Form2.ActiveGraphTab(0).Series(0).StatsFont ' the series' stats font is kept too
+                Assert.Equal({14.0F, Drawing.FontStyle.Bold}, {StatsFont.Size, CObj(StatsFont.Style)})
             End Sub)
         File.Delete(fn) : File.Delete(GraphFile)
     End Sub
