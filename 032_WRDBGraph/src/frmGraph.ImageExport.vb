@@ -133,7 +133,9 @@ Partial Public Class frmGraph
                     Dim g As Graphics = Graphics.FromImage(bmp)
                     ' A new bitmap is transparent. Filling it makes margins and empty cells white
                     ' in every output format.
-                    g.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, bmp.Width, bmp.Height))
+                    Using whiteBrush As New SolidBrush(Color.White)
+                        g.FillRectangle(whiteBrush, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                    End Using
 
                     If Layout.AutoAssign AndAlso Layout.NumCols = 1 AndAlso Layout.NumRows = 1 Then
                         fn = GraphForm.TabGraph.TabPages.Item(PageNum).Text
@@ -173,7 +175,7 @@ Partial Public Class frmGraph
                             Dim YOff As Double = (r * BmpHeight) + (Layout.RowColMargin * r)
 
                             If Layout.AutoAssign Then
-                                RenderGraphPane(ActiveGraphTab(PageNum), PrintWidth, bmpWidth, BmpHeight, XOff, YOff, Resolution, Graphics.FromImage(bmp))
+                                RenderGraphPane(ActiveGraphTab(PageNum), PrintWidth, bmpWidth, BmpHeight, XOff, YOff, Resolution, g)
                                 PageNum += 1
                                 ' This leaves only the column loop; the check after the row's
                                 ' columns ends the row loop as well.
@@ -189,11 +191,11 @@ Partial Public Class frmGraph
                                 If Layout.PageContents.Item(PageNum).Item(c, r) <> "None" Then
                                     If clsCalibration.TryParseCalibrationString(Layout.PageContents.Item(PageNum).Item(c, r), Gauge, parameter, pressure, calibration) Then
                                         Dim calContents As String = CalibrationTable(Gauge).Calibration.CreateReport(New List(Of String) From {pressure}, New List(Of String) From {calibration}, clsCalibration.enumReportStyle.Detailed, enumFontSize.Small)
-                                        RenderGraphPane(calContents, BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, Graphics.FromImage(bmp))
+                                        RenderGraphPane(calContents, BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, g)
                                     Else
                                         For tabNum As Integer = 0 To TabGraph.TabCount - 1
                                             If TabGraph.TabPages.Item(tabNum).Text = Layout.PageContents(PageNum).Item(c, r) Then
-                                                RenderGraphPane(ActiveGraphTab(tabNum), BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, Graphics.FromImage(bmp))
+                                                RenderGraphPane(ActiveGraphTab(tabNum), BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, g)
                                                 Exit For
                                             End If
                                         Next
@@ -203,6 +205,7 @@ Partial Public Class frmGraph
                         Next
                         If PageNum > endPage Then Exit For
                     Next
+                    g.Dispose()
 
                     PageCount += 1
                     ' When a whole layout is auto-assigned, the grid loop has already moved
@@ -220,7 +223,7 @@ Partial Public Class frmGraph
                             ' In expert mode later pages go straight to the stored folder as JPEG
                             ' without a dialog. A bad file name only warns, so the remaining pages
                             ' still run.
-                            If ExpertMode And PageNum <> startPage Then
+                            If ExpertMode And PageCount > 1 Then
                                 Try
                                     bmp.Save(fn, f)
                                 Catch ex As NotSupportedException
@@ -254,6 +257,8 @@ Partial Public Class frmGraph
                                 Else
                                     ' Cancelling the dialog ends the whole export, including any
                                     ' pages not yet sent.
+                                    dlg.Dispose()
+                                    bmp.Dispose()
                                     Exit Sub
                                 End If
                                 dlg.Dispose()
@@ -325,7 +330,11 @@ Partial Public Class frmGraph
                                 If doc.SelectDocument = False Then Exit Sub
                             End If
                             Dim desc As String = zed.GraphPane.Title.Text
-                            fn = CreateTempFile(desc.Replace("\", "_").Replace("/", "_").Replace(":", "_").Replace("=", "_") & ".jpg")
+                            Dim safeDesc As String = desc.Replace("\", "_").Replace("/", "_").Replace(":", "_").Replace("=", "_")
+                            For Each invalidChar As Char In IO.Path.GetInvalidFileNameChars
+                                safeDesc = safeDesc.Replace(CStr(invalidChar), "_")
+                            Next
+                            fn = CreateTempFile(safeDesc & ".jpg")
                             zed.GraphPane.GetImage().Save(fn, Imaging.ImageFormat.Jpeg)
                             doc.InsertImage(fn, desc)
                             My.Computer.FileSystem.DeleteFile(fn)
@@ -424,7 +433,10 @@ Partial Public Class frmGraph
     ''' </summary>
     Private Sub RenderGraphPane(ByVal GraphTab As clsGraphTab, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal Resolution As Integer, ByVal g As Graphics)
         With GraphTab
-            Dim BaseResolution As Integer = CInt(.Zed.CreateGraphics.DpiX)
+            Dim BaseResolution As Integer
+            Using zedGraphics As Graphics = .Zed.CreateGraphics
+                BaseResolution = CInt(zedGraphics.DpiX)
+            End Using
             .Zed.Visible = False
             .Zed.GraphPane.IsFontsScaled = True
             .Zed.GraphPane.IsPenWidthScaled = True
@@ -463,7 +475,10 @@ Partial Public Class frmGraph
     ''' it at its physical 3 inches, which is 900 pixels on the 300 dpi target.
     ''' </summary>
     Private Sub RenderGraphPane(ByVal Html As String, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal Resolution As Integer, ByVal g As Graphics)
-        Dim BaseResolution As Integer = CInt(Me.CreateGraphics.DpiX)
+        Dim BaseResolution As Integer
+        Using sg As Graphics = Me.CreateGraphics
+            BaseResolution = CInt(sg.DpiX)
+        End Using
         Dim wb As New Windows.Forms.WebBrowser
         Dim ResolutionFactor As Double = 1800 / Resolution
         wb.ClientSize = New Size(CInt(PrintWidth * BaseResolution * ResolutionFactor), CInt(PrintHeight * BaseResolution * ResolutionFactor))
@@ -511,8 +526,8 @@ Partial Public Class frmGraph
         selectColor.Color = ActiveGraphTab.DrawColor
         If selectColor.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             ActiveGraphTab.DrawColor = selectColor.Color
-            selectColor.Dispose()
         End If
+        selectColor.Dispose()
         selectColor = Nothing
     End Sub
 
