@@ -115,18 +115,21 @@ Partial Public Class frmGraph
             Dim AnnotateBranchName As String = ""
             Dim AnnotatePCode As String = ""
             Dim AnnotatePName As String = ""
+            Dim ListedBranchIDs As New List(Of String)
+            Dim ListedBranchNames As New List(Of String)
 
             'add normal series specs
             For Each StationID As String In Stations.Keys
                 AnnotateStationID &= IIf(AnnotateStationID = "", "", ", ") & StationID
                 AnnotateStationName &= IIf(AnnotateStationName = "", "", ", ") & Stations(StationID)(0)
                 ' This keeps a branch shared by several stations from being listed twice. The test
-                ' is a substring match on the joined list built so far, not a match on whole
-                ' entries.
-                If Not AnnotateBranchID.Contains(Stations(StationID)(1)) AndAlso Not String.IsNullOrEmpty(Stations(StationID)(1).Trim) Then
+                ' is a match on whole entries already listed.
+                If Not ListedBranchIDs.Contains(Stations(StationID)(1)) AndAlso Not String.IsNullOrEmpty(Stations(StationID)(1).Trim) Then
+                    ListedBranchIDs.Add(Stations(StationID)(1))
                     AnnotateBranchID &= IIf(AnnotateBranchID = "", "", ", ") & Stations(StationID)(1)
                 End If
-                If Not AnnotateBranchName.Contains(Stations(StationID)(2)) AndAlso Not String.IsNullOrEmpty(Stations(StationID)(2).Trim) Then
+                If Not ListedBranchNames.Contains(Stations(StationID)(2)) AndAlso Not String.IsNullOrEmpty(Stations(StationID)(2).Trim) Then
+                    ListedBranchNames.Add(Stations(StationID)(2))
                     AnnotateBranchName &= IIf(AnnotateBranchName = "", "", ", ") & Stations(StationID)(2)
                 End If
             Next
@@ -470,9 +473,11 @@ Partial Public Class frmGraph
                 ' Example: a window 0:00–10:00 (600 minutes) and 3:00 give 180/600 = 0.3, which is
                 ' 30 for Maximum 100.
                 TrackBarValue = CInt(((([DateTime].Subtract(.MinDate).TotalMinutes) / (.MaxDate.Subtract(.MinDate).TotalMinutes)) * trkAnim.Maximum))
+                trkAnim.Value = Math.Max(trkAnim.Minimum, Math.Min(trkAnim.Maximum, trkAnim.Minimum + TrackBarValue))
+                Return
             End If
-            ' SetAnimationTrackbar treats this value as a timestep and multiplies it by
-            ' TickFrequency.
+            ' In BMD time space, SetAnimationTrackbar treats this value as a timestep and
+            ' multiplies it by TickFrequency.
             Call SetAnimationTrackbar(TrackBarValue)
         End With
     End Sub
