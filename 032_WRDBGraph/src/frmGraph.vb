@@ -345,7 +345,7 @@ Partial Public Class frmGraph
             If Not TableForm Is Nothing Then TableForm.Close() : TableForm = Nothing
             If Not StatsForm Is Nothing Then StatsForm.Close() : StatsForm = Nothing
 
-            If Not GraphForm Is Nothing Then GraphForm.Dispose() : TableForm = Nothing
+            If Not GraphForm Is Nothing Then GraphForm.Dispose() : GraphForm = Nothing
             GC.Collect()
 
             ' An optional command is launched once the window has shut down.
