@@ -113,7 +113,7 @@ Partial Class frmLayout
         Me.cboLayout.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cboLayout.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboLayout.FormattingEnabled = True
-        Me.HelpProvider1.SetHelpKeyword(Me.cboLayout, "Select the desired names layout from this list. The 'Default' layout is always aut" & _
+        Me.HelpProvider1.SetHelpString(Me.cboLayout, "Select the desired names layout from this list. The 'Default' layout is always aut" & _
         "omatically created for you, designed to print a single graph per page.")
         Me.cboLayout.Location = New System.Drawing.Point(97, 9)
         Me.cboLayout.Name = "cboLayout"
