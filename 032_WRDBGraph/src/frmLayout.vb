@@ -340,9 +340,10 @@ Public Class frmLayout
                                     clsCalibration.GetCalibrationString(.cboCalibration.Text, .cboBranch.Text, .cboStation.Text, .cboParameter.Text)
                             Else
                                 ' Setting SelectedIndex in code does not raise
-                                ' SelectionChangeCommitted, so the stored cell value is left as it
-                                ' was.
+                                ' SelectionChangeCommitted, so the stored cell value is set here
+                                ' to match.
                                 Me.GetCombo(intRow, intCol).SelectedIndex = 0
+                                Layouts(Me.cboLayout.Text).PageContents(Me.sclPage.Value)(intRow, intCol) = Me.GetCombo(intRow, intCol).Text
                             End If
                         End With
                     Else
@@ -368,6 +369,7 @@ Public Class frmLayout
         If pageContents.Count > 1 Then
             pageContents.RemoveAt(Me.sclPage.Value)
             Me.sclPage.Maximum -= 1
+            Me.UpdatePage()
         Else
             WarningMsg("You must keep at least one page in your layout.")
         End If
@@ -386,8 +388,8 @@ Public Class frmLayout
 
     Private Sub UpdatePage()
         With Layouts(Me.cboLayout.Text)
-            For intRow As Integer = 0 To .NumRows - 1
-                For intCol As Integer = 0 To .NumCols - 1
+            For intRow As Integer = 0 To Val(Me.cboRows.Text) - 1
+                For intCol As Integer = 0 To Val(Me.cboCols.Text) - 1
                     ' Stored values that begin with "Calibration Stats..." are shown as that
                     ' single list entry.
                     If .PageContents(Me.sclPage.Value)(intCol, intRow).StartsWith("Calibration Stats...") Then
