@@ -12,6 +12,11 @@ Public Class frmSelectStaPCode
     Private Sub chk_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles chkParameter.ItemCheck, chkStation.ItemCheck
         ' Skipped during bulk check or uncheck so the selection is not cleared once per item.
         If Not IsUpdating Then CType(sender, CheckedListBox).ClearSelected()
+        ' CheckedItems still holds the old state here, so the pending change is counted in.
+        Dim delta As Integer = If(e.NewValue <> CheckState.Unchecked, 1, 0) - If(e.CurrentValue <> CheckState.Unchecked, 1, 0)
+        Dim staCount As Integer = chkStation.CheckedItems.Count + If(sender Is chkStation, delta, 0)
+        Dim parmCount As Integer = chkParameter.CheckedItems.Count + If(sender Is chkParameter, delta, 0)
+        btnOK.Enabled = staCount > 0 And parmCount > 0
     End Sub
 
     'Select or Deselect all \ none
