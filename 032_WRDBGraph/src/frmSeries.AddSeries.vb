@@ -51,7 +51,7 @@ Partial Public Class frmSeries
                         ' Starts at item 1, so item 0 of the branch list is never part of the
                         ' station list.
                         For j As Integer = 1 To cboBranch.Items.Count - 1
-                            s.Append(IIf(j = 0, "", ";") & cboBranch.Items(j))
+                            s.Append(IIf(j = 1, "", ";") & cboBranch.Items(j))
                         Next
 
                         StationList = s.ToString
@@ -129,11 +129,10 @@ Partial Public Class frmSeries
                 If .Series.Count = 0 Then Exit Sub
                 Dim ser As clsSeries = .Series(.Series.Count - 1)
                 ' A Y axis keeps its current scale if an earlier series already uses the same axis
-                ' and index. The IsLeftAxis test makes this possible only when adding to the left
-                ' axis, so a right axis is always set back to autoscale.
+                ' and index, whether that axis is on the left or the right.
                 Dim bFixedYAxis As Boolean = False
                 For i As Integer = 0 To .Series.Count - 2
-                    If .Series(i).YAxis = ser.YAxis And IsLeftAxis And .Series(i).YAxisIndex = ser.YAxisIndex Then
+                    If .Series(i).YAxis = ser.YAxis And .Series(i).YAxisIndex = ser.YAxisIndex Then
                         bFixedYAxis = True
                         Exit For
                     End If
