@@ -36,6 +36,7 @@ Partial Public Class frmSeries
 				If opd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 					SaveSetting(REGAPP, Me.Name, "FileFilter", opd.FilterIndex)
 					SaveSetting(REGAPP, "General", "LastOpenDir", Path.GetDirectoryName(opd.FileName))
+					Dim DbTables As New List(Of clsTable)
 					For i As Integer = 0 To opd.FileNames.Length - 1
 						Me.Cursor = Cursors.WaitCursor
 						WriteProgress(GraphForm, "Loading {0}...", opd.SafeFileNames(i))
@@ -67,21 +68,24 @@ Partial Public Class frmSeries
 								End If
 							Case Else 'Database File
 								' Other extensions are treated as database files. The table picker
-								' opens on the first selected file, and its chosen tables replace
-								' NewTables. Cancelling or choosing none adds nothing.
-								Dim SelectFile As String = opd.FileNames(0)
+								' opens on this file, and its chosen tables are added after the
+								' loop. Cancelling or choosing none adds nothing.
+								Dim SelectFile As String = opd.FileNames(i)
 								Dim stf As New frmSelectTable(SelectFile, ExpertMode)
 								stf.InitialDatabaseFile = SelectFile
+								Dim Selected As New List(Of clsTable)
 								If stf.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-									NewTables = stf.SelectedTables
-								Else
-									NewTables.Clear()
+									Selected = stf.SelectedTables
 								End If
 								stf.Dispose()
-								If NewTables.Count = 0 Then Exit Sub
+								If Selected.Count = 0 Then Exit Sub
 								stf = Nothing
+								DbTables.AddRange(Selected)
+								NewTables(i) = Nothing
 						End Select
 					Next
+					NewTables.RemoveAll(Function(t) t Is Nothing)
+					NewTables.AddRange(DbTables)
 					'Check to see if project is already open
 					For Each nwd As clsTable In NewTables
 						Dim Wait As Boolean = False
@@ -425,11 +429,10 @@ Partial Public Class frmSeries
 					If addXIndex = 0 Or addXIndex >= crv2.NPts Then addY = Double.MinValue : GoTo Jump
 
 					'Interpolate y2 value at x
-					With crv2.Points.Item(addXIndex - 1)
-						' Linear interpolation. With .X=3, .Y=10, Xvals(addXIndex)=5 and
-						' Yvals(addXIndex)=20, x=4 gives 10 + 1/2*10 = 15.
-						addY = .Y + (x - .X) / (Xvals(addXIndex) - .X) * (Yvals(addXIndex) - .Y)
-					End With
+					Dim loX As Double = Xvals(addXIndex - 1), loY As Double = Yvals(addXIndex - 1)
+					' Linear interpolation. With loX=3, loY=10, Xvals(addXIndex)=5 and
+					' Yvals(addXIndex)=20, x=4 gives 10 + 1/2*10 = 15.
+					addY = loY + (x - loX) / (Xvals(addXIndex) - loX) * (Yvals(addXIndex) - loY)
 				End If
 
 				'Add the values
