@@ -129,18 +129,17 @@ Partial Public Class frmSeries
 					newcrv.AddPoint(Double.MaxValue, Double.MaxValue)
 					dt = New Date(StartDate.Year, StartDate.Month, 1)
 					Do While dt <= EndDate
-						' The first month without a maximum limit ends the whole sub, and FitStats
-						' is left unchanged.
+						' The pass stops at the first month with no maximum limit.
 						If Criteria.TryGetCriteria(StationID, PCode, dt, "", 0, Min1, Max1) AndAlso Max1 <> Double.MaxValue Then
 							newcrv.AddPoint(dt.ToOADate, Max1)
 						Else
-							Exit Sub
+							Exit Do
 						End If
 						dt = dt.AddMonths(1).AddDays(-1)
 						If Criteria.TryGetCriteria(StationID, PCode, dt, "", 0, Min1, Max1) AndAlso Max1 <> Double.MaxValue Then
 							newcrv.AddPoint(dt.ToOADate, Max1)
 						Else
-							Exit Sub
+							Exit Do
 						End If
 						dt = dt.AddDays(1)
 					Loop
@@ -208,12 +207,12 @@ Partial Public Class frmSeries
 					ErrorMsg("Insufficient data to compute moving average.")
 					Exit Sub
 				End If
-				' The window covers Pt ± Period\2. Indices outside the curve are skipped, so
-				' points near the ends average fewer values. For example, with Period 5 and NPts
-				' 10, Pt runs 3 to 8 and each window spans 5 points. An even Period spans Period+1
+				' The window covers Pt ± Period\2. Pt stays Period\2 from each end, so every
+				' window lies inside the curve. For example, with Period 5 and NPts
+				' 10, Pt runs 2 to 7 and each window spans 5 points. An even Period spans Period+1
 				' points.
-				Dim FirstPoint As Integer = CInt(Int((Period + 1) / 2))
-				For Pt As Integer = FirstPoint To CInt(.NPts - Int(Period / 2))
+				Dim FirstPoint As Integer = Period \ 2
+				For Pt As Integer = FirstPoint To CInt(.NPts - 1 - Period \ 2)
 					Dim sum As Double = 0
 					Dim Cnt As Integer = 0
 					For i As Integer = Pt - Period \ 2 To Pt + Period \ 2
