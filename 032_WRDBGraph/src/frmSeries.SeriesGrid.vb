@@ -35,6 +35,7 @@ Partial Public Class frmSeries
             ProbCurr = MaxKN
             ' 100 steps give about 101 points. Floating-point accumulation can drop the last one.
             ProbStep = (MaxKN - MinKN) / 100
+            If ProbStep = 0 Then ProbStep = 1
 
             For KN As Double = ProbPrev To ProbCurr Step ProbStep
                 Dim Prob As Double = modProbability.Normal(KN)
