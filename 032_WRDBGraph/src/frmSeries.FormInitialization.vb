@@ -396,7 +396,7 @@ Partial Public Class frmSeries
       End If
     Next iPC
     ' Example: 2 stations and 3 PCodes selected give "6 Series Selected".
-    lblSeries.Text = String.Format("{0} Series Selected", lstStations.SelectedItems.Count * lstPCodes.SelectedItems.Count)
+    lblSeries.Text = String.Format("{0} Series Selected", IIf(GraphType = enumGraphType.Profile, IIf(cboBranch.SelectedIndex = 0, Math.Max(1, cboBranch.Items.Count - 1), 1), lstStations.SelectedItems.Count) * lstPCodes.SelectedItems.Count)
     btnPCodes.Enabled = (lstPCodes.Items.Count > 0)
   End Sub
 
