@@ -241,6 +241,7 @@ Partial Public Class frmSeries
                         ActiveGraphTab.Zed.Refresh()
                         ' Edit changes the existing series in place, so no new series is added and
                         ' the grid is not rebuilt.
+                        frm.Dispose()
                         Exit Sub
                     Else
                         'add these currents points to the new series
@@ -249,6 +250,7 @@ Partial Public Class frmSeries
                     NewLine.Label.Text &= " - Variable"
                 Else
                     'they cancelled
+                    frm.Dispose()
                     Exit Sub
                 End If
 
@@ -317,6 +319,7 @@ Partial Public Class frmSeries
                 If frm.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                     Dim s As String = frm.txtTime.Text
                     If Not IsDate(s) Then
+                        frm.Dispose()
                         WarningMsg("You must enter a valid time!")
                         Exit Sub
                     End If
@@ -327,7 +330,11 @@ Partial Public Class frmSeries
                     ' Choose is 1-based, so the enum value is shifted by one. Labels match only
                     ' while Avg, Min and Max are 0, 1 and 2.
                     NewLine.Label.Text &= " - Daily " & Choose(CInt(_opt) + 1, "Avg", "Min", "Max")
+                Else
+                    frm.Dispose()
+                    Exit Sub
                 End If
+                frm.Dispose()
                 frm = Nothing
 
             ElseIf sender Is mnuCalcMovingAvg Then
