@@ -44,7 +44,7 @@ Partial Public Class frmSeries
 
 			dr = tbl.WRDBProject.DB.ExecuteReader("SELECT MIN(Date_Time),MAX(Date_Time),MIN(Depth_M),MAX(Depth_M),MIN(LEW_Pct),MAX(LEW_Pct) FROM {0}{1}",
 												  tbl.TableName, tbl.SelectedByClause("WHERE"))
-			If Not dr Is Nothing And dr.Read Then
+			If Not dr Is Nothing AndAlso dr.Read Then
 				dtMin = TestNull(dr.GetValue(0), Date.MinValue)
 				dtMax = TestNull(dr.GetValue(1), Date.MaxValue)
 				DepthMin = TestNull(dr.GetValue(2), 0)
@@ -52,7 +52,7 @@ Partial Public Class frmSeries
 				WidthMin = TestNull(dr.GetValue(4), 0)
 				WidthMax = TestNull(dr.GetValue(5), 9999)
 			End If
-			dr.Close()
+			If Not dr Is Nothing Then dr.Close()
 
 			' MIN ignores nulls, so when any row lacks a depth the default lower bound drops to 0.
 			If tbl.WRDBProject.DB.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Depth_M IS NULL{1}", tbl.TableName, tbl.SelectedByClause("AND")) > 0 Then DepthMin = 0
@@ -70,6 +70,8 @@ Partial Public Class frmSeries
 
 			Next
 
+			Dim dtMinTbl As Date = dtMin, dtMaxTbl As Date = dtMax, DepthMinTbl As Double = DepthMin, DepthMaxTbl As Double = DepthMax, WidthMinTbl As Double = WidthMin, WidthMaxTbl As Double = WidthMax
+
 			' Saved criteria replace the table defaults only where set. MinValue and MaxValue mean
 			' unset.
 			With MoreCriteria
@@ -86,7 +88,7 @@ Partial Public Class frmSeries
 					Dim byMC As List(Of String) = Choose(i, .lstCCodes, .lstLCodes, .lstSCodes, .lstQCodes)
 
 					For x As Integer = 0 To byMoreCriteria.Items.Count - 1
-						If byMC.Contains(byMoreCriteria.Items(x)) Then byMoreCriteria.SetSelected(x, True)
+						If byMC.Contains(If(byMoreCriteria.Items(x).ToString = "<null>", "", byMoreCriteria.Items(x).ToString)) Then byMoreCriteria.SetSelected(x, True)
 					Next
 				Next
 
@@ -108,14 +110,14 @@ Partial Public Class frmSeries
 
 					' Only values the user moved away from the table's own range are stored, so an
 					' untouched field keeps its "no limit" sentinel.
-					If .dtStart.Value <> dtMin Then MoreCriteria.MinDate = .dtStart.Value
-					If .dtEnd.Value <> dtMax Then MoreCriteria.MaxDate = .dtEnd.Value
+					If .dtStart.Value <> dtMinTbl Then MoreCriteria.MinDate = .dtStart.Value
+					If .dtEnd.Value <> dtMaxTbl Then MoreCriteria.MaxDate = .dtEnd.Value
 					' A blank box sets no limit. Val reads only a leading number, so "abc" becomes
 					' 0.
-					If .txtDepthMin.Text <> "" AndAlso Val(.txtDepthMin.Text) <> DepthMin Then MoreCriteria.MinDepth = Val(.txtDepthMin.Text)
-					If .txtDepthMax.Text <> "" AndAlso Val(.txtDepthMax.Text) <> DepthMax Then MoreCriteria.MaxDepth = Val(.txtDepthMax.Text)
-					If .txtWidthMin.Text <> "" AndAlso Val(.txtWidthMin.Text) <> WidthMin Then MoreCriteria.MinWidth = Val(.txtWidthMin.Text)
-					If .txtWidthMax.Text <> "" AndAlso Val(.txtWidthMax.Text) <> WidthMax Then MoreCriteria.MaxWidth = Val(.txtWidthMax.Text)
+					If .txtDepthMin.Text <> "" AndAlso Val(.txtDepthMin.Text) <> DepthMinTbl Then MoreCriteria.MinDepth = Val(.txtDepthMin.Text)
+					If .txtDepthMax.Text <> "" AndAlso Val(.txtDepthMax.Text) <> DepthMaxTbl Then MoreCriteria.MaxDepth = Val(.txtDepthMax.Text)
+					If .txtWidthMin.Text <> "" AndAlso Val(.txtWidthMin.Text) <> WidthMinTbl Then MoreCriteria.MinWidth = Val(.txtWidthMin.Text)
+					If .txtWidthMax.Text <> "" AndAlso Val(.txtWidthMax.Text) <> WidthMaxTbl Then MoreCriteria.MaxWidth = Val(.txtWidthMax.Text)
 
 					With MoreCriteria
 
