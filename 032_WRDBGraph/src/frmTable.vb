@@ -113,6 +113,7 @@ Public Class frmTable
 
             ElseIf Not DataTable Is Nothing Then
                 .DataSource = DataTable
+                .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
             End If
 
             ' Sorting is disabled because one row holds unrelated points from several series.
@@ -194,7 +195,7 @@ Public Class frmTable
                 Dim YValue As Double = CType(crv, CurveItem).Points(i).Y
                 ' ZedGraph marks missing points with Double.MaxValue. Such points leave both cells
                 ' of the row empty instead of showing a huge number.
-                If XValue <> Double.MaxValue Then
+                If XValue <> Double.MaxValue AndAlso YValue <> Double.MaxValue Then
                     If GraphTab.GraphType = enumGraphType.TimeSeries Then
                         ' Time-series X values are OLE Automation dates, so 1.5 becomes 31 Dec
                         ' 1899 12:00.
