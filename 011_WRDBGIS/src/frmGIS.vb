@@ -370,7 +370,7 @@ Public Module modGIS
             Dim frm As Form = Form.ActiveForm
             Help.ShowHelp(frm, HelpFilePath)
         Else
-            WarningMsg("Unable to find help file: {0}", HelpFilePath.Replace("\", "/"))
+            WarningMsg("Unable to find help file: {0}", HelpFilePath.Replace("\", "\\"))
         End If
 
     End Sub

@@ -82,7 +82,7 @@ Public MustInherit Class clsLayer
                                             "\t\b Click OK to create and load a new reprojected shape file with '-reproject' appended to the name.\n" + _
                                             "\t\b Click Cancel to set this shapefile's projection the same as the map projection (which may cause shapes " + _
                                             "to appear incorrectly).", _
-                                          FileName.Replace("\", "/")) = Windows.Forms.DialogResult.OK Then
+                                          FileName.Replace("\", "\\")) = Windows.Forms.DialogResult.OK Then
                                 'Reproject.
                                 moShp.Close()
                                 If Not modGIS.Reproject(Map, FileName, ProjectProjection, wrdbStations) Then

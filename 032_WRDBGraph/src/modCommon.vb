@@ -19,6 +19,7 @@ ByVal lpWindowName As String) As IntPtr
     Optional AngleCCW As Single = 0, Optional HorizontalAlignment As StringAlignment = StringAlignment.Near, _
      Optional VerticalAlignment As StringAlignment = StringAlignment.Near, Optional Font As Font = Nothing, _
     Optional Brush As Brush = Nothing)
+        Dim OwnFont As Boolean = Font Is Nothing, OwnBrush As Boolean = Brush Is Nothing
         If Font Is Nothing Then Font = New Font("Arial", 10)
         If Brush Is Nothing Then Brush = New SolidBrush(Color.Black)
         Dim gs As Drawing2D.GraphicsState = g.Save
@@ -29,6 +30,9 @@ ByVal lpWindowName As String) As IntPtr
         sf.LineAlignment = VerticalAlignment
         g.DrawString(Text, Font, Brush, 0, 0, sf)
         g.Restore(gs)
+        sf.Dispose()
+        If OwnFont Then Font.Dispose()
+        If OwnBrush Then Brush.Dispose()
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -89,9 +93,9 @@ ByVal lpWindowName As String) As IntPtr
         Else
             StringFormat = String.Format(FormatString, Arguments)
         End If
-        StringFormat = StringFormat.Replace("\\", "/") ' Make backslash sequence literal by specifying a double backslash.
+        StringFormat = StringFormat.Replace("\\", vbNullChar) ' Make backslash sequence literal by specifying a double backslash.
         StringFormat = StringFormat.Replace("\n", vbCr).Replace("\t", vbTab).Replace("\b", "•")
-        StringFormat = StringFormat.Replace("/", "\")
+        StringFormat = StringFormat.Replace(vbNullChar, "\")
 
     End Function
 
@@ -155,14 +159,15 @@ ByVal lpWindowName As String) As IntPtr
         If removeAll Then
             words.RemoveAll(Function(x) x.Equals(value, compareType))
         Else
-            words.RemoveAt(words.FindIndex(Function(x) x.Equals(value, compareType)))
+            Dim idx As Integer = words.FindIndex(Function(x) x.Equals(value, compareType))
+            If idx >= 0 Then words.RemoveAt(idx)
         End If
     End Sub
 
     Friend Function TestNull(Value As Object, DefaultValue As Object) As Object
         If TypeOf Value Is String Then
             If String.IsNullOrEmpty(CStr(Value)) Then Return DefaultValue Else Return Value
-        ElseIf TypeOf Value Is Single Then
+        ElseIf TypeOf Value Is Single AndAlso Single.IsNaN(CType(Value, Single)) Then
             If Single.IsNaN(CType(Value, Single)) Then Return DefaultValue Else Return Value
         ElseIf TypeOf Value Is Single Then
             If Value = Single.MinValue Then Return DefaultValue Else Return Value
@@ -531,7 +536,7 @@ ByVal lpWindowName As String) As IntPtr
             Dim current As Integer = CInt(Val(Setting))
             With CType(Cntl, ComboBox)
                 If .Items.Count = 0 Then
-                    For Each s As String In GetSetting(RegAppName, Cntl.FindForm.Name, Cntl.Name & "_Items", "").Split(";"c)
+                    For Each s As String In StringToList(GetSetting(RegAppName, Cntl.FindForm.Name, Cntl.Name & "_Items", ""))
                         .Items.Add(s)
                     Next s
                 End If
@@ -568,14 +573,10 @@ ByVal lpWindowName As String) As IntPtr
     End Sub
 
     Public Sub GetControlValues(RegAppName As String, ByRef Container As Control)
-        For I As Integer = 0 To Container.Controls.Count - 1
-            For Each c As Control In Container.Controls
-                If c.TabIndex = I Then
-                    GetControlValue(RegAppName, c, "")
-                    GetControlValues(RegAppName, c)
-                End If
-            Next c
-        Next I
+        For Each c As Control In Container.Controls.Cast(Of Control)().OrderBy(Function(x) x.TabIndex).ToList()
+            GetControlValue(RegAppName, c, "")
+            GetControlValues(RegAppName, c)
+        Next c
     End Sub
 
     Public Sub SaveControlValue(RegAppName As String, ByRef Cntl As Control)
@@ -608,14 +609,10 @@ ByVal lpWindowName As String) As IntPtr
     End Sub
 
     Public Sub SaveControlValues(RegAppName As String, ByRef Container As Control)
-        For I As Integer = 0 To Container.Controls.Count - 1
-            For Each c As Control In Container.Controls
-                If c.TabIndex = I Then
-                    SaveControlValue(RegAppName, c)
-                    SaveControlValues(RegAppName, c)
-                End If
-            Next c
-        Next I
+        For Each c As Control In Container.Controls.Cast(Of Control)().OrderBy(Function(x) x.TabIndex).ToList()
+            SaveControlValue(RegAppName, c)
+            SaveControlValues(RegAppName, c)
+        Next c
     End Sub
 
     Friend Function MyCDate(DateString As String) As DateTime

@@ -72,7 +72,7 @@ Public Module modGIS
                   ShapeFileName = NewFile
                End If
             Else
-               WarningMsg("Unable to reproject the shape file: \n\n{0}\n\nError message was:\n\n{1}", ShapeFileName.Replace("\", "/"), MapWinGeoProc.Error.GetLastErrorMsg)
+               WarningMsg("Unable to reproject the shape file: \n\n{0}\n\nError message was:\n\n{1}", ShapeFileName.Replace("\", "\\"), MapWinGeoProc.Error.GetLastErrorMsg)
                Return False
             End If
          End If

@@ -296,6 +296,13 @@ Public Class GISTests
         End Using
     End Sub
 
+    ''' <summary>The map's messages (032's modCommon, which 031 links) show slashes, as in dates and paths, as they are.</summary>
+    <Fact>
+    Public Sub MessagesKeepTheirSlashes()
+        Dim Msg As String = Call_(GetType(frmGIS).Assembly.GetType("WRDB.GIS.modCommon"), "StringFormat", "Unable to delete file: {0} ({1})", New Object() {"/tmp/WRDB/Stations.shp", "1/2/2020"})
+        Assert.Equal("Unable to delete file: /tmp/WRDB/Stations.shp (1/2/2020)", Msg)
+    End Sub
+
     <Fact>
     Public Sub UTMProjectionMovesTheLayersIntoTheZone()
         Using frm As New frmGIS()
