@@ -376,9 +376,12 @@ Partial Public Class frmSeries
       For Each pcode As String In OpenTables(lstFiles.SelectedIndex).GetPCodeList(codes.ToArray)
         ' Same filter as above: case-insensitive substring match, with ?, # and [ in the filter
         ' text acting as Like wildcards.
-        If pcode.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then
-          lstPCodes.Items.Add(pcode)
-        End If
+        Try
+          If pcode.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then
+            lstPCodes.Items.Add(pcode)
+          End If
+        Catch ex As ArgumentException
+        End Try
       Next pcode
     End If
     ' The first PCode is selected even when the previous one is no longer in the list.

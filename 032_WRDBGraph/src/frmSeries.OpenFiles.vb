@@ -280,7 +280,10 @@ Partial Public Class frmSeries
 				For Each stn In SelTable.GetStationListFormatted(cboBranch.Text)
 					' Case-insensitive substring match. The characters ?, # and [ in the filter
 					' text act as Like pattern characters.
-					If stn.ToUpper Like "*" & txtStations.Text.ToUpper & "*" Then .Items.Add(stn)
+					Try
+						If stn.ToUpper Like "*" & txtStations.Text.ToUpper & "*" Then .Items.Add(stn)
+					Catch ex As ArgumentException
+					End Try
 				Next
 			End If
 			If .Items.Count > 0 Then .SelectedIndex = 0

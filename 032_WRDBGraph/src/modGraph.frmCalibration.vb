@@ -37,9 +37,13 @@ Partial Public Class frmCalibration
                         ' Both sides are uppercased for a case-insensitive match. Typed characters
                         ' such as ?, # or * act as Like wildcards, and empty text matches every
                         ' station.
-                        If sName.ToUpper Like "*" & txtSegments.Text.ToUpper & "*" Then
-                            .Items.Add(sName)
-                        End If
+                        ' Text that is not a valid Like pattern (e.g. an unclosed [) matches nothing.
+                        Try
+                            If sName.ToUpper Like "*" & txtSegments.Text.ToUpper & "*" Then
+                                .Items.Add(sName)
+                            End If
+                        Catch ex As ArgumentException
+                        End Try
                     Next
                     ' Only the first open table whose name matches the combo box is used.
                     Exit For
@@ -55,9 +59,12 @@ Partial Public Class frmCalibration
             For Each mTable As clsTable In OpenTables
                 If mTable.TableName = cboTableSim.Text Then
                     For Each sName As String In mTable.GetPCodeList("")
-                        If sName.ToUpper Like "*" & txtVariables.Text.ToUpper & "*" Then
-                            .Items.Add(sName)
-                        End If
+                        Try
+                            If sName.ToUpper Like "*" & txtVariables.Text.ToUpper & "*" Then
+                                .Items.Add(sName)
+                            End If
+                        Catch ex As ArgumentException
+                        End Try
                     Next
                     Exit For
                 End If
