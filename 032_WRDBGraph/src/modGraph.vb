@@ -390,9 +390,10 @@ Public Class ClipboardMetafileHelper
                             ' clipboard accepted enhHandle2, and once that happens the clipboard
                             ' owns it, so it must not be deleted here.
                             bSuccess = hRes.Equals(enhHandle2)
-                            CloseClipboard()
                         End If
+                        CloseClipboard()
                     End If
+                    If Not bSuccess Then DeleteEnhMetaFile(enhHandle2)
                 End If
                 ' Only the handle taken from the Metafile is freed. The copy stays with the
                 ' clipboard.
@@ -439,7 +440,9 @@ Public Class ClipboardMetafileHelper
         grfx = Nothing
 
         'create the actual metafile and copy it to the clipboard
-        Return ClipboardMetafileHelper.PutImageOnClipboard(GraphForm.Handle, mf)
+        Dim bSuccess As Boolean = ClipboardMetafileHelper.PutImageOnClipboard(GraphForm.Handle, mf)
+        mf.Dispose()
+        Return bSuccess
     End Function
     Public Shared Function CopyToClip(ByVal PageImage As Bitmap) As Boolean
         If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
@@ -457,6 +460,8 @@ Public Class ClipboardMetafileHelper
         grfx.Dispose()
         Dim grfx2 As Graphics = Graphics.FromImage(mf)
         Dim grfx3 As Graphics = Graphics.FromImage(PageImage)
+        grfx2.DrawImage(PageImage, 0, 0, PageImage.Width, PageImage.Height)
+        grfx2.Dispose()
 
         grfx3.Dispose()
 
@@ -465,7 +470,9 @@ Public Class ClipboardMetafileHelper
         grfx = Nothing
 
         'create the actual metafile and copy it to the clipboard
-        Return ClipboardMetafileHelper.PutImageOnClipboard(GraphForm.Handle, mf)
+        Dim bSuccess As Boolean = ClipboardMetafileHelper.PutImageOnClipboard(GraphForm.Handle, mf)
+        mf.Dispose()
+        Return bSuccess
     End Function
 
 End Class
