@@ -231,6 +231,8 @@ Friend Class frmDataEntry
                         CalcDt = Dt.AddMonths(1)
                     Case "Prior Day, Edit Time"
                         CalcDt = Dt.Date
+                    Case Else
+                        Exit Sub
                 End Select
 
                 Select Case WRDBImport.AutoIncrement
@@ -391,7 +393,7 @@ Friend Class frmDataEntry
 
         With dgvData
             .RowCount = 1000
-            .ColumnCount = 50
+            .ColumnCount = WRDBImport.NumCols
             .RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .RowHeadersVisible = True
             .ColumnHeadersVisible = True
@@ -625,8 +627,8 @@ Friend Class frmDataEntry
     End Sub
     Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDateTime.KeyPress, txtDepth.KeyPress, txtLEW.KeyPress
         ' A typed "." becomes the culture's decimal separator, for example "," where that is the
-        ' separator. This also applies to txtDateTime.
-        If e.KeyChar = "." Then e.KeyChar = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        ' separator. txtDateTime is left as typed.
+        If e.KeyChar = "." AndAlso sender IsNot txtDateTime Then e.KeyChar = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
     End Sub
     Private Sub txt_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtLEW.Validating, txtDepth.Validating
         Dim txt As TextBox = sender
