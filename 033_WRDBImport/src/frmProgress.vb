@@ -63,8 +63,6 @@ Friend Class frmProgress
         btnCancel.Enabled = False
         btnCopy.Enabled = True
         ImportCancelled = True
-        ' Unchecked so the auto-continue loop in DoImport stops.
-        chkAutoContinue.Checked = False
         ' With the text now "Close", this click returns Cancel.
         btnContinue.PerformClick()
         FileClose()
@@ -82,7 +80,7 @@ Friend Class frmProgress
         dProgress = Progress / (DateAndTime.Timer - StartTime)
 
         ' Zero progress gives a zero rate, and leaving here avoids dividing by it below.
-        If dProgress = 0 Then Exit Sub
+        If dProgress = 0 Or Double.IsNaN(dProgress) Then Exit Sub
 
         Dim nTimeRemaining As Integer, nMinutesRemaining As Integer
         ' Progress is a percent and dProgress is percent per second since StartTime, so 25% after
@@ -102,6 +100,8 @@ Friend Class frmProgress
     Friend Sub DoImport()
         Dim s As Single
 
+        ' Cancel during the read leaves the import cancelled.
+        If ImportCancelled Then Exit Sub
         DialogResult = Windows.Forms.DialogResult.None
         ImportCancelled = False
 
@@ -129,8 +129,17 @@ Friend Class frmProgress
                     Exit Do
                 End If
             Loop
-            btnCancel.Enabled = False
-            btnContinue.PerformClick()
+            If chkAutoContinue.Checked Or ImportCancelled Or DialogResult <> System.Windows.Forms.DialogResult.None Then
+                btnCancel.Enabled = False
+                btnContinue.PerformClick()
+            Else
+                ' Box was unchecked during the countdown, so wait for Continue or Cancel.
+                Frame1.Text = "Percent Complete"
+                Do
+                    System.Threading.Thread.Sleep(100)
+                    Application.DoEvents()
+                Loop While DialogResult = System.Windows.Forms.DialogResult.None
+            End If
         Else
             ' Pumps messages until Continue or Cancel sets DialogResult.
             Do
