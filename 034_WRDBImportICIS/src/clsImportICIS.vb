@@ -66,7 +66,7 @@ Public Class clsImportICIS
             Return _ImportURL
         End Get
         Set(ByVal value As String)
-            If UrlIsFTP() Then
+            If value.StartsWith("//") Then
                 ' The trailing separator lets file names be appended directly.
                 If Not value.EndsWith("/") Then value += "/"
             Else
@@ -336,6 +336,7 @@ Public Class clsImportICIS
         Dim CsvReader As CsvReader = Nothing
         Try
             Dim PCodeFields() As String = {"Parameter Code", "Parameter Desc", "Parameter Unit Group Desc", "Parameter SNC Group", "State Code", "Limit Unit Short Desc", "Std. Concentration Unit Short Desc", "Std. Quantity Unit Short Desc"}
+            dictPCodes.Clear()
             CsvReader = OpenCSV("PCodes")
             Dim OutputFile As String = clsProject.TempPath & "\PCodes.txt"
             With CsvReader
@@ -516,6 +517,7 @@ Public Class clsImportICIS
                 ' Choose is 1-based, hence CsvFile + 1. Row CsvFile of ValidFields holds that
                 ' file's expected headers.
                 Dim TableFileName As String = Choose(CsvFile + 1, "SCodes", "LCodes")
+                If CsvReader IsNot Nothing Then CsvReader.Dispose()
                 CsvReader = OpenCSV(TableFileName)
 
                 With CsvReader
@@ -536,7 +538,7 @@ Public Class clsImportICIS
                     ' Clears existing rows for this field before the combined file is imported.
                     ' The values must stay "SCode" and "LCode", the literals the report query
                     ' filters Validation on.
-                    _Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} Validation WHERE Field_Name='{1}'", _Project.FullTableName(clsProject.enumTableTypes.Validation), FieldName))
+                    _Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Field_Name='{1}'", _Project.FullTableName(clsProject.enumTableTypes.Validation), FieldName))
                 End With
             Next
 
@@ -582,6 +584,7 @@ Public Class clsImportICIS
 
             For Each FileName As String In My.Computer.FileSystem.GetFiles(_ImportURL, FileIO.SearchOption.SearchTopLevelOnly, FileSpec)
                 Dim NumRecords As Integer
+                If CsvReader IsNot Nothing Then CsvReader.Dispose()
                 CsvReader = OpenCSV(System.IO.Path.GetFileNameWithoutExtension(FileName), NumRecords)
                 With CsvReader
                     'CHECK FIELDS

@@ -106,6 +106,8 @@ Public Class ImportTests
         Next
         Dim icis As New clsImportICIS(p) With {.ImportURL = Folder}
         Assert.True(icis.ImportICIS())
+        ' A second run on the same instance replaces what the first one imported.
+        Assert.True(icis.ImportICIS())
         Assert.Equal({"GA0001234+001-1"}, p.DB.GetRecordList("Stations", "Station_ID"))
         ' The station's county comes from its FIPS county code (GA121 is 13121).
         Assert.Equal({"Fulton"}, p.DB.GetRecordList("Stations", "County_Name"))
