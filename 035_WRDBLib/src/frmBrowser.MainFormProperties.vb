@@ -127,7 +127,7 @@ Partial Public Class frmBrowser
                 mnuOptionsDelete.Visible = True
                 mnuOptionsAppend.Visible = True
                 With cboNumRecords
-                    .Text &= EditCaption
+                    Me.Text &= EditCaption
                 End With
             Else
                 mnuOptionsDropdowns.Visible = False
