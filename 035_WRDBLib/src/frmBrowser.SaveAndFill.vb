@@ -141,8 +141,10 @@ Partial Public Class frmBrowser
             End If
         Catch ex As DbSqlException
             WarningMsg(ex.Message, "", Nothing, False, "WRDB Warning")
+            Cancel = True
         Catch ex As Exception
             ErrorMsg("", ex)
+            Cancel = True
         Finally
             ' This runs on every path, including errors and No/Cancel answers, so the form is
             ' always re-enabled and the progress bar cleared.
@@ -306,10 +308,10 @@ Partial Public Class frmBrowser
                 Dim strUser As String = Replace(clsApplicationSettings.UserName, "'", "''")
                 Dim strWhere As String = ""
                 ' The owner filter is dropped only when all owners are shown and editing is off or
-                ' the user is neither logged in nor at least a ProjectManager. Otherwise only the
+                ' the user is logged in or at least a ProjectManager. Otherwise only the
                 ' user's own or unowned rows are loaded. Query tables are always limited to rows
                 ' the current user selected.
-                If ShowAllOwnerRecords And (Not AllowEditing OrElse Not (.IsLoggedIn OrElse .IsMinUserRole(clsProject.enumRoles.ProjectManager))) Then
+                If ShowAllOwnerRecords And (Not AllowEditing OrElse (.IsLoggedIn OrElse .IsMinUserRole(clsProject.enumRoles.ProjectManager))) Then
                     If MyTableType = clsProject.enumTableTypes.Temporary Then
                         strWhere = String.Format("WHERE Selected_By = '{0}'", strUser)
                     End If
@@ -362,7 +364,7 @@ Partial Public Class frmBrowser
                 If lstSortFields.Count > 0 Then strOrderBy = "ORDER BY " & ArrayToCSV(lstSortFields)
                 ' A MaxRecords of -1 means no row limit.
                 If MaxRecords = -1 Then
-                    strSQL = String.Format("SELECT {1} FROM {0} Dta {2}", .DB.AddBrackets(FullTableName), strFields, strQueryWhere)
+                    strSQL = String.Format("SELECT {1} FROM {0} Dta {2} {3}", .DB.AddBrackets(FullTableName), strFields, strQueryWhere, strOrderBy)
                 Else
                     ' Each database has its own row-limit syntax. Firebird puts FIRST n after
                     ' SELECT, while MySQL, SQLite and PostgreSQL append LIMIT n. Oracle adds a
@@ -401,7 +403,7 @@ Partial Public Class frmBrowser
 
     Friend Sub SetCaption()
         Dim strProject As String = ""
-        If MyProject.Name <> MyProject.Name Then
+        If MyProject.Name <> Project.Name Then
             strProject = String.Format(" in {0}", MyProject.Name)
         End If
         Select Case Project.GetTableType(MyTableName)
