@@ -135,6 +135,7 @@ Public Class frmCalcDO
 
                             Catch ex As Exception
                                 DataTable.Close(clsDataTable.enumEndTransaction.Rollback)
+                                Throw
                             Finally
                                 DataTable.Close(clsDataTable.enumEndTransaction.Abort)
                             End Try
@@ -214,7 +215,7 @@ Public Class frmCalcDO
                     ' The SELECT pairs DO and temperature records with the same Station_ID and
                     ' Date_Time. Column order is Station_ID, Date_Time, DO_, TEMP, DO_Sat,
                     ' Pct_Sat, DO_Def, and the calculation loop and grid setup index by those
-                    ' positions. Only D1 is limited to the current user's selection.
+                    ' positions. Both D1 and D2 are limited to the current user's selection.
                     MainForm.WriteProgress("Compiling data", ProgressBarStyle.Marquee, False)
                     'Construct the SQL to create a temporary table with joined sets of the DO/temp pair of data
                     Project.DB.AddTable(Project.DataSet, "CrossTab", _
@@ -227,7 +228,7 @@ Public Class frmCalcDO
                                       "0.0 as Pct_Sat," & _
                                       "0.0 as DO_Def " & _
                                       "FROM {0} D1, {0} D2 " & _
-                                      "WHERE D1.Selected_By='{3}' AND D1.Station_ID=D2.Station_ID AND D1.Date_Time=D2.Date_Time " & _
+                                      "WHERE D1.Selected_By='{3}' AND D2.Selected_By='{3}' AND D1.Station_ID=D2.Station_ID AND D1.Date_Time=D2.Date_Time " & _
                                       "and D1.PCode='{1}' and D2.PCode='{2}'", _
                                       TempData, Replace(Project.GetPickList(cboDO), "'", "''"), _
                                       Replace(Project.GetPickList(cboTemp), "'", "''"), Replace(UserName, "'", "''")))
