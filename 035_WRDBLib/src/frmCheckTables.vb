@@ -42,6 +42,7 @@ Public Class frmCheckTables
             ' While the text reads "Cancel", btnClose_Click only sets IsCancelled and does not
             ' close the form.
             btnClose.Text = "Cancel"
+            IsCancelled = False
 
             Dim dt As New DataTable
             With dt
@@ -76,6 +77,7 @@ Public Class frmCheckTables
                 tables.Sort()
 
                 For ctr As Integer = 0 To tables.Count - 1
+                    If IsCancelled Then Exit For
                     Dim tableName As String = tables(ctr)
                     Dim tableType As WRDB.Project.clsProject.enumTableTypes = .GetTableType(tableName)
                     ' GetTableList can return other table types; only working and master series
@@ -225,7 +227,7 @@ Public Class frmCheckTables
                     successList.Add(key)
 
                 End If
-                If Not MainForm.WriteProgress(ctr, dgResults.RowCount - 1, "Updating Support tables...", ProgressBarStyle.Blocks, True) Then Exit For
+                If Not MainForm.WriteProgress(ctr, dgResults.RowCount - 1, "Updating Support tables...", ProgressBarStyle.Blocks, True) Then Exit Sub
             Next
 
             Call WarningMsg("All indicated support tables have been updated with the missing records. You now need to edit " &
