@@ -107,7 +107,6 @@ Public Class frmConsolidate
         Dim nb As Integer
         Dim newLyr As MapWindow.Interfaces.Layer
 
-        Me.Hide()
         If txtNewShapefile.Text = "" Then
             MessageBox.Show("You must enter or select the name for the new shape file to be created.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -132,6 +131,7 @@ Public Class frmConsolidate
             Next i
         End With
         If lyr Is Nothing Then Exit Sub
+        Me.Hide()
 
         Windows.Forms.Application.UseWaitCursor = True
 
