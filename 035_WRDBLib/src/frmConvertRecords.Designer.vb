@@ -87,6 +87,7 @@ Partial Class frmConvertRecords
         '
         'btnJournal
         '
+        Me.btnJournal.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnJournal.Image = My.Resources.Resources._126_Edit_16x16_72
         Me.btnJournal.Location = New System.Drawing.Point(267, 366)
         Me.btnJournal.Name = "btnJournal"
