@@ -101,6 +101,7 @@ Friend Class frmConvertRecords
                 ' The update runs only after the user confirms. The dialog defaults to No.
                 numChangeRecs = RunQuery(False)
                 clsApplicationSettings.ResetEditTime()
+                If numChangeRecs < 0 Then Return False
                 If numChangeRecs > 0 And MainWRDB.ExpertMode = False Then MessageBox.Show(String.Format("A total of {0:N0} records were changed.", numChangeRecs), _
                     Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 frmJournal.AddJournalEntry(ActiveTableName(), frmJournal.enumJournalEntry.Convert, numChangeRecs, "", "", "", DateTime.MinValue, False)
@@ -132,17 +133,20 @@ Friend Class frmConvertRecords
                     ' inserted as they stand.
                     Dim rec As Common.DbDataReader = Project.DB.ExecuteReader(
                         "SELECT ConvFrom,ConvTo FROM ConvGrp WHERE ConvGroup={0}", Project.DB.SQLTextString(ConvGrp))
+                    Try
                     While Not rec Is Nothing AndAlso rec.Read() = True
                         'Put 'tests' around the returned values if they are text because Access will not take
                         'without qoutes and are enclosed in quotes to handle values that have qoutes.
-                        Dim sCFrom As String = Project.DB.SQLTextString(TestNull(rec.GetString(0), ""))
+                        Dim sCFrom As String = Project.DB.SQLTextString(TestNull(rec.GetValue(0), ""))
                         'Add the ConvFrom as the key and ConvTo as the value.
-                        Dim sCTo As String = Project.DB.SQLTextString(TestNull(rec.GetString(1), ""))
+                        Dim sCTo As String = Project.DB.SQLTextString(TestNull(rec.GetValue(1), ""))
                         ' A ConvFrom value repeated within one group makes Add throw, so the whole
                         ' run stops with an error and returns -1.
                         ConvIDs.Add(sCFrom, sCTo)
                     End While
-                    rec.Close()
+                    Finally
+                        If rec IsNot Nothing Then rec.Close()
+                    End Try
                     'Now do the update or select query for each old id (Key) and new id (Value).
                     Dim pct As Integer = 0
                     For Each KP As KeyValuePair(Of String, String) In ConvIDs
@@ -155,13 +159,14 @@ Friend Class frmConvertRecords
                         End If
                         Dim qResult As Object = Nothing
                         If GetCount = True Then
-                            ' The count drops the owner filter whenever all owners' records are
-                            ' shown. The result is summed over every pair and field into the total
-                            ' shown for confirmation.
+                            ' The count drops the owner filter only when all owners' records are
+                            ' shown and the user is at least Editor. The result is summed over every
+                            ' pair and field into the total shown for confirmation.
                             qResult = Project.DB.ExecuteScalar(
                                 "SELECT COUNT(*) FROM {0} WHERE {1}={2} {3}",
                                 ActiveBrowser.FullTableName, FieldName, KP.Key,
-                                IIf(ActiveBrowser.ShowAllOwnerRecords = True, "",
+                                IIf((ActiveBrowser.ShowAllOwnerRecords = True And
+                                Project.IsMinUserRole(clsProject.enumRoles.ProjectManager)), "",
                                 String.Format("AND Owner={0}", Project.DB.SQLTextString(clsApplicationSettings.UserName))))
                         Else
                             ' Each pair runs as its own UPDATE, so if progress is cancelled or a
