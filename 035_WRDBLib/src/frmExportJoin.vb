@@ -225,6 +225,7 @@ Public Class frmExportJoin
         Dim joins = modWRDB.Project.DB.FullTableName(WRDB.Project.clsProject.TempData) + " Data"
         Dim joinsWhere = ""
         Dim group = ""
+        Dim aliases As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
         With tvFields
             For Each node As TreeNode In .Nodes
                 For Each subnode As TreeNode In node.Nodes
@@ -234,16 +235,16 @@ Public Class frmExportJoin
                                 ' The order must match the cboAggregate items Minimum, Maximum,
                                 ' Average. With Average chosen this gives "AVG(Data.Result) AS
                                 ' Avg_Result".
-                                Dim aggFunc As String = Choose(cboAggregate.SelectedIndex + 1, "Min", "Max", "Avg")
+                                Dim aggFunc As String = Choose(Math.Max(cboAggregate.SelectedIndex, 0) + 1, "Min", "Max", "Avg")
                                 fields &= IIf(fields = "", "", ", ") & String.Format("{0}({1}.{2}) AS {3}_{4}", aggFunc.ToUpper, node.Name, subnode.Text, aggFunc, subnode.Text)
                             Else
                                 ' Every ticked field other than Result becomes a group key, and
                                 ' the same list is reused for ORDER BY.
-                                fields &= IIf(fields = "", "", ", ") & String.Format("{0}.{1} AS {2}", node.Name, subnode.Text, subnode.Text)
+                                fields &= IIf(fields = "", "", ", ") & String.Format("{0}.{1} AS {2}", node.Name, subnode.Text, UniqueAlias(aliases, node.Name, subnode.Text))
                                 group &= IIf(group = "", "", ", ") & String.Format("{0}.{1}", node.Name, subnode.Text)
                             End If
                         Else
-                            fields &= IIf(fields = "", "", ", ") & String.Format("{0}.{1} AS {2}", node.Name, subnode.Text, subnode.Text)
+                            fields &= IIf(fields = "", "", ", ") & String.Format("{0}.{1} AS {2}", node.Name, subnode.Text, UniqueAlias(aliases, node.Name, subnode.Text))
                         End If
                     End If
                 Next
@@ -278,5 +279,18 @@ Public Class frmExportJoin
 
             Return sqlStr
         End With
+    End Function
+
+    ''' <summary>
+    ''' Returns the field name as the column alias, prefixed with the table name when that alias
+    ''' is already taken.
+    ''' </summary>
+    Private Function UniqueAlias(aliases As HashSet(Of String), tableName As String, fieldName As String) As String
+        Dim name = fieldName
+        If Not aliases.Add(name) Then
+            name = tableName & "_" & fieldName
+            aliases.Add(name)
+        End If
+        Return name
     End Function
 End Class
