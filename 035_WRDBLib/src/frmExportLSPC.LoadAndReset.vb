@@ -255,13 +255,16 @@ Partial Public Class frmExportLSPC
             With Project
                 ' The date pickers start at the full date range of the temp data.
                 Dim dr As DbDataReader = .DB.ExecuteReader("SELECT MIN(Date_Time) as MinDate,MAX(Date_Time) as MaxDate FROM {0}", clsProject.TempData)
-                If dr IsNot Nothing And dr.Read Then
-                    dtStartDate.CustomFormat = MyDateFormat()
-                    dtStartDate.Value = dr.GetDateTime(0)
-                    dtEndDate.CustomFormat = MyDateFormat()
-                    dtEndDate.Value = dr.GetDateTime(1)
-                End If
-                dr.Close()
+                Try
+                    If dr IsNot Nothing And dr.Read Then
+                        dtStartDate.CustomFormat = MyDateFormat()
+                        dtStartDate.Value = dr.GetDateTime(0)
+                        dtEndDate.CustomFormat = MyDateFormat()
+                        dtEndDate.Value = dr.GetDateTime(1)
+                    End If
+                Finally
+                    dr.Close()
+                End Try
             End With
 
         Catch ex As Exception
