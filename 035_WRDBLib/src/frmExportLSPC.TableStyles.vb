@@ -179,7 +179,7 @@ Partial Public Class frmExportLSPC
                                     End If
                                 End If
                                 'check for a concentration outlier
-                                Dim dblConcOutlier As Double = statMean.StdDev * Val(txtOutlier.Text)
+                                Dim dblConcOutlier As Double = statConc.StdDev * Val(txtOutlier.Text)
                                 If chkOutlier.Checked And statConc.StdDev > 0 And (dblConc < statConc.Avg - dblConcOutlier Or dblConc > statConc.Avg + dblConcOutlier) Then
                                     styleC.Style = styOutlier
                                     bOutliers = True
@@ -196,6 +196,7 @@ Partial Public Class frmExportLSPC
                                         styleL.Style = styNoLoad
                                     ElseIf GetMissing(clmConstituent + 1, row) Then
                                         styleL.Style = styAverage
+                                        dblLoad = styleL.Value
                                     Else
                                         ' Inverse of the concentration formula: conc 1, flow 10
                                         ' and multiplier 5 give load 50.
@@ -219,7 +220,7 @@ Partial Public Class frmExportLSPC
                             ' This branch only marks gaps; cell values stay as loaded.
                             .Item(iFirstConst, row).Style = styMissing
                         End If
-                        For clmConstituent As Integer = iFirstConst + 2 To .ColumnCount - 1 Step 2
+                        For clmConstituent As Integer = iFirstConst + 1 To .ColumnCount - 1
                             If .Item(clmConstituent, row).Value Is Nothing Then .Item(clmConstituent, row).Style = styMissing
                         Next
                     End If
