@@ -249,7 +249,7 @@ Partial Public Class frmExportLSPC
                             lstMissingStations.Add(StationID)
                         End If
                         Continue For
-                    ElseIf (CBool(rw.Item(ColLoad)) = True) Then
+                    ElseIf (CBool(TestNull(rw.Item(ColLoad), False)) = True) Then
                     Else
                         Continue For
                     End If
