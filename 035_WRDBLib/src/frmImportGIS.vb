@@ -161,14 +161,14 @@ Public Class frmImportGIS
     Private Function ImportMet(ByVal Scenario As enumMet) As Boolean
         Try
             Dim file As String = GetFile(_GISProjectPath & "\met", "met*.wdm")
+            If file Is Nothing Then Return False
+            If file = "" Then Return True
             Dim dbffile As String = _GISProjectPath & "\met\" & file & ".dbf"
             If My.Computer.FileSystem.FileExists(dbffile) = False Then
                 WarningMsg("Unable to find " & dbffile)
                 Return False
             End If
 
-            If file = Nothing Then Return False
-            If file = "" Then Return True
             Dim table As DataTable = Nothing
 
             'Get a list of all stations already in the project.
@@ -183,19 +183,25 @@ Public Class frmImportGIS
             stations.DatabaseType = clsDB.enumDBType.DBase
             stations.DataSource = _GISProjectPath & "\met"
             stations.CreateConnection()
-            If stations.AddTable(table, "SELECT * FROM " & file) = False Then Return False
+            Dim writer As StreamWriter = Nothing
+            Try
+                If stations.AddTable(table, "SELECT * FROM " & file) = False Then Return False
 
-            Dim writer As New StreamWriter(clsProject.TempPath & "\Stations.txt", False)
-            writer.WriteLine(StringFormat("Station_ID\tStation_Name\tStation_Type\tLatitude\tLongitude"))
-            For Each row As System.Data.DataRow In table.Rows
-                Dim StationID As String = Strings.Left(row.Item("LOCATION"), 25).ToUpper
-                ' StationID is upper-cased and cut to 25 characters before the check, so the test
-                ' and the written ID agree.
-                If StationList.Contains(StationID) = False Then
-                    StationList.Add(StationID)
-                    writer.WriteLine(StringFormat("{0}\t{1}\tMET\t{2}\t{3}", StationID, Strings.Left(Proper(row.Item("STANAM")), 60), row.Item("LATITUDE"), row.Item("LONGITUDE")))
-                End If
-            Next
+                writer = New StreamWriter(clsProject.TempPath & "\Stations.txt", False)
+                writer.WriteLine(StringFormat("Station_ID\tStation_Name\tStation_Type\tLatitude\tLongitude"))
+                For Each row As System.Data.DataRow In table.Rows
+                    Dim StationID As String = Strings.Left(row.Item("LOCATION"), 25).ToUpper
+                    ' StationID is upper-cased and cut to 25 characters before the check, so the test
+                    ' and the written ID agree.
+                    If StationList.Contains(StationID) = False Then
+                        StationList.Add(StationID)
+                        writer.WriteLine(StringFormat("{0}\t{1}\tMET\t{2}\t{3}", StationID, Strings.Left(Proper(row.Item("STANAM")), 60), row.Item("LATITUDE"), row.Item("LONGITUDE")))
+                    End If
+                Next
+            Finally
+                If writer IsNot Nothing Then writer.Close()
+                stations.Connection.Close()
+            End Try
             writer.Close()
             writer.Dispose()
             table.Dispose()
@@ -303,7 +309,7 @@ Public Class frmImportGIS
             stations.DatabaseType = clsDB.enumDBType.DBase
             stations.DataSource = _GISProjectPath & "\nwis"
             stations.CreateConnection()
-            If stations.AddTable(table, "SELECT * FROM " & filename) = False Then Return False
+            If stations.AddTable(table, "SELECT * FROM " & filename) = False Then stations.Connection.Close() : Return False
 
             Dim writer As New StreamWriter(clsProject.TempPath & "\Stations.txt", False)
             writer.WriteLine("Station_ID\tStation_Name\tStation_Type\tAgency\tLatitude\tLongitude\tHUC\tDr_Area\tElevation".Replace("\t", vbTab))
@@ -441,7 +447,11 @@ Public Class frmImportGIS
 
                     ' A False result from WriteProgress is taken as a user cancel. The method
                     ' returns False and the remaining imports are skipped.
-                    If MainForm.WriteProgress(sr.BaseStream.Position, max, "Converting " & stafile) = False Then Return False
+                    If MainForm.WriteProgress(sr.BaseStream.Position, max, "Converting " & stafile) = False Then
+                        sr.Close()
+                        writer.Close()
+                        Return False
+                    End If
                 End While
                 sr.Close()
                 sr.Dispose()
@@ -515,7 +525,11 @@ Public Class frmImportGIS
                         writer.WriteLine(String.Format("{0}\t{1}\t{2}\t{3}\t{4}", data(1), data(5), dateValue.ToString(MyDateTimeFormat), FlagWRDB, data(2)).Replace("\t", vbTab))
                     End If
 
-                    If MainForm.WriteProgress(sr.BaseStream.Position, max, "Converting " & resfile) = False Then Return False
+                    If MainForm.WriteProgress(sr.BaseStream.Position, max, "Converting " & resfile) = False Then
+                        sr.Close()
+                        writer.Close()
+                        Return False
+                    End If
                 End While
                 sr.Close()
                 sr.Dispose()
@@ -558,14 +572,14 @@ Public Class frmImportGIS
             ' Looks only for storet.dbf, so GetFile returns "storet" or "" and never shows the
             ' picker.
             Dim filename As String = GetFile(_GISProjectPath & "\STORET", "storet.dbf")
+            If filename Is Nothing Then Return False
+            If filename = "" Then Return True
             Dim dBaseFile As String = _GISProjectPath & "\STORET\storet.dbf"
             If My.Computer.FileSystem.FileExists(dBaseFile) = False Then
                 WarningMsg("Unable to find " & dBaseFile)
                 Return False
             End If
 
-            If filename = Nothing Then Return False
-            If filename = "" Then Return True
             Dim StationList As New List(Of String)
 
             Dim table As DataTable = Nothing
@@ -573,7 +587,7 @@ Public Class frmImportGIS
             dbDBase.DatabaseType = clsDB.enumDBType.DBase
             dbDBase.DataSource = _GISProjectPath & "\storet"
             dbDBase.CreateConnection()
-            If dbDBase.AddTable(table, "SELECT * FROM " & filename) = False Then Return False
+            If dbDBase.AddTable(table, "SELECT * FROM " & filename) = False Then dbDBase.Connection.Close() : Return False
 
             Dim writer As New StreamWriter(clsProject.TempPath & "\StoretStations.txt", False)
             writer.WriteLine("Station_ID\tStation_Name\tStation_Type\tLatitude\tLongitude\tAgency".Replace("\t", vbTab))
@@ -650,7 +664,7 @@ Public Class frmImportGIS
             stations.DatabaseType = clsDB.enumDBType.DBase
             stations.DataSource = _GISProjectPath
             stations.CreateConnection()
-            If stations.AddTable(table, "SELECT * FROM " & filename) = False Then Return False
+            If stations.AddTable(table, "SELECT * FROM " & filename) = False Then stations.Connection.Close() : Return False
 
             'BSTAT_ID, location, type, agency, lat, long, mile, bcu, source_comment, DATA_SOURCE, COMMENT
             Dim writer As New StreamWriter(clsProject.TempPath & "\Stations.txt", False)
@@ -822,9 +836,9 @@ Public Class frmImportGIS
                         Dim csv() As String = reader.ReadLine.Split(",")
 
                         'Only import if all numbers and dates
-                        If csv.Length >= 12 AndAlso IsDate(csv(9)) AndAlso IsNumeric(csv(2)) Then
+                        If csv.Length >= 12 AndAlso IsDate(csv(9)) AndAlso IsNumeric(csv(2).TrimStart("<"c, ">"c)) Then
                             ' Only rows with at least 12 fields, a date in column 9 and a numeric
-                            ' result in column 2 get here.
+                            ' result, optionally prefixed with < or >, in column 2 get here.
                             Dim Flag As String = ""
                             Dim Value As Double
 
@@ -851,6 +865,7 @@ Public Class frmImportGIS
                             End If
                         End If
                     Loop
+                    reader.Close()
                 Next
                 writer.Close()
                 writer.Dispose()
