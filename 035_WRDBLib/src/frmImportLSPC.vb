@@ -74,8 +74,8 @@ Public Class frmImportLSPC
         dtEnd.CustomFormat = MyDateFormat()
 
         ' With nothing saved, the range defaults to the picker's full span, meaning all dates.
-        dtStart.Value = GetSetting("WRDB6", Me.Name, "StartDate", MyCDate(dtStart.MinDate))
-        dtEnd.Value = GetSetting("WRDB6", Me.Name, "EndDate", MyCDate(dtEnd.MaxDate))
+        dtStart.Value = Date.Parse(GetSetting("WRDB6", Me.Name, "StartDate", dtStart.MinDate.ToString(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat)), System.Globalization.CultureInfo.InvariantCulture)
+        dtEnd.Value = Date.Parse(GetSetting("WRDB6", Me.Name, "EndDate", dtEnd.MaxDate.ToString(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat)), System.Globalization.CultureInfo.InvariantCulture)
 
         chkFilter.Checked = GetSetting("WRDB6", "ImportFilter", "FilterChecked", False)
         txtThreshDev.Text = GetSetting("WRDB6", "ImportFilter", "ThreshDev", "10")

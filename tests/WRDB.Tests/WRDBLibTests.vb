@@ -393,6 +393,8 @@ Public Class WRDBLibTests
             Try
                 SelectFromWorkingTable(f, {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0),
                                            New clsDataRecord("S1", #6/2/2020#, "DO", 7.0), New clsDataRecord("S1", #6/2/2020#, "TEMP", 25.0)})
+                ' Another user's selection of the same temperatures pairs with none of this user's DO.
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) SELECT RecID, Station_ID, Date_Time, PCode, Result + 5, 'ZZZ' FROM {0} WHERE PCode='TEMP'", modWRDB.Project.FullTableName(clsProject.TempData)))
                 Using Calc As New frmCalcDO
                     Calc.Show()
                     Pick(Calc.cboDO, "DO") : Pick(Calc.cboTemp, "TEMP") : Pick(Calc.cboDoSat, "NEWDATA") : Pick(Calc.cboPctSat, "AGGR") : Pick(Calc.cboDoDef, "LOADS") : Pick(Calc.cboCCode, "1")
@@ -403,8 +405,57 @@ Public Class WRDBLibTests
                     Assert.Equal({1.09, 1.26}, Rows.Select(Function(r) CDbl(r("DO_Def"))))
                 End Using
             Finally
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Selected_By='ZZZ'", modWRDB.Project.FullTableName(clsProject.TempData)))
                 If modWRDB.Project.DataSet.Tables.Contains("CrossTab") Then modWRDB.Project.DataSet.Tables.Remove("CrossTab")
                 CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Edit | Convert Records by a user below Project Manager with all owners' records shown: the count asked about is that of the records the update changes, the user's own.</summary>
+    <Fact>
+    Public Sub ConvertsOwnRecordsByGroup()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM ConvGrp WHERE ConvGroup='G035'")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO ConvGrp (ConvGroup, ConvFrom, ConvTo) VALUES ('G035', 'S1', 'S9')")
+                NewWorkingTable("Conv035", {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0)})
+                Dim tn As String = modWRDB.Project.FullTableName("Conv035")
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("UPDATE {0} SET Owner='ZZZ' WHERE Result=7", tn))
+                ActiveBrowser = New frmBrowser("Conv035", clsProject.enumTableTypes.Working, modWRDB.Project, "Conv035") With {.ShowAllOwnerRecords = True}
+                Assert.False(modWRDB.Project.IsMinUserRole(clsProject.enumRoles.ProjectManager))
+                Using frm As New frmConvertRecords("Conv035")
+                    frm.Show()
+                    frm.dgv(1, frm.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "Station_ID").Index).Value = "G035"
+                    Assert.Contains(AnswerDialogs(AddressOf frm.btnOK.PerformClick, Function(d) False), Function(m) m.StartsWith("You are about to change 1 records"))
+                End Using
+                Assert.Equal(1L, CLng(modWRDB.Project.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} WHERE Station_ID='S9'", tn))))
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Edit | Import LSPC: the date range kept when the form closes comes back when it opens again, in a culture whose dates put the day first.</summary>
+    <Fact>
+    Public Sub KeepsLSPCImportDates()
+        OnUIThread(Sub()
+            Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Try
+                ' The program's date format is kept from its first use: taken here, in the culture of the other tests.
+                WRDB.Lib.modCommon.MyDateFormat()
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                For Each Start As Date In {#3/4/2020#, Nothing}
+                    Using frm As New frmImportLSPC
+                        frm.Initialize(New List(Of String) From {"ST1"}, New Dictionary(Of String, String) From {{"FLOW", "FLOW"}})
+                        frm.Show()
+                        If Start = Nothing Then Assert.Equal(#3/4/2020#, frm.dtStart.Value) Else frm.dtStart.Value = Start
+                        frm.Close()
+                    End Using
+                Next
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = Culture
             End Try
         End Sub)
     End Sub
