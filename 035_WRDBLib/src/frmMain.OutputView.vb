@@ -325,7 +325,7 @@ Partial Public Class frmMain
                 Case clsWRDB.enumSelectOption.SelectActiveAppend
                     If Project.QueryOption = clsProject.enumQueryOption.GuaranteeUnique Then
                         ' New rows are shifted past the largest RecID in the previous selection.
-                        Dim MaxValue As Integer = TestNull(Project.DB.ExecuteScalar(String.Format("SELECT MAX(RecID) FROM ({0})", OldView)), 0)
+                        Dim MaxValue As Integer = TestNull(Project.DB.ExecuteScalar(String.Format("SELECT MAX(Dta.RecID) FROM ({0}) Dta", OldView)), 0)
                         ReservedFields = ReservedFields.Replace("Dta.RecID", "Dta.RecID + " & MaxValue)
                     End If
 
