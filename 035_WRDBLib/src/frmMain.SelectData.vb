@@ -30,6 +30,7 @@ Partial Public Class frmMain
     Friend Function SelectData(ByVal SelectString As String, ByVal SelectOption As clsWRDB.enumSelectOption, Optional ByVal SuppressConfirmation As Boolean = True) As Boolean
 
         Dim Sw As New Stopwatch()
+        QuerySuccessful = False
 
         Try
 
@@ -73,7 +74,7 @@ Partial Public Class frmMain
                     End If
                     clsProject.TempData = clsProject.TempTable
                     ClearPriorQuery()
-                    strExecuteSQL = String.Format(String.Format("INSERT INTO {0} {1}", Project.DB.FullTableName(clsProject.TempData), SelectStringView))
+                    strExecuteSQL = String.Format("INSERT INTO {0} {1}", Project.DB.FullTableName(clsProject.TempData), SelectStringView)
 
             End Select
 
