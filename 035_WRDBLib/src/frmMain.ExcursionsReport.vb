@@ -71,6 +71,7 @@ Partial Public Class frmMain
                     End If
                 Catch ex As Exception
                     ErrorMsg("", ex)
+                    Return False
                 End Try
             End Using
 
@@ -268,7 +269,7 @@ Partial Public Class frmMain
                     Dim PCode As String = PCodeRow("PCode")
                     ' The filter limits the DefaultView, so the ToTable call below lists only
                     ' stations that have this PCode.
-                    dt_Detail.DefaultView.RowFilter = "PCode='" & PCode & "'"
+                    dt_Detail.DefaultView.RowFilter = "PCode='" & PCode.Replace("'", "''") & "'"
 
                     If Not WriteProgress( _
                             i, _
@@ -281,7 +282,7 @@ Partial Public Class frmMain
                     Dim mean, median, geomean, pct As Double
                     numExceed = 0 : numTotal = 0
                     mean = 0 : median = 0 : geomean = 0 : pct = 0
-                    Rows = dt_Detail.Select("PCode='" & PCode & "'")
+                    Rows = dt_Detail.Select("PCode='" & PCode.Replace("'", "''") & "'")
                     CalcCritStats(Rows, numExceed, numTotal, mean, median, geomean, pct)
 
                     ' The totals row for each parameter is always added, even when nothing was
@@ -309,7 +310,7 @@ Partial Public Class frmMain
                         Dim mean1, median1, geomean1, pct1 As Double
                         numExceed1 = 0 : numTotal1 = 0
                         mean1 = 0 : median1 = 0 : geomean1 = 0 : pct1 = 0
-                        Rows = dt_Detail.Select("Station_ID='" & StationID & "' AND PCode='" & PCode & "'")
+                        Rows = dt_Detail.Select("Station_ID='" & StationID.Replace("'", "''") & "' AND PCode='" & PCode.Replace("'", "''") & "'")
                         CalcCritStats(Rows, numExceed1, numTotal1, mean1, median1, geomean1, pct1)
 
                         ' A station row appears only when the station has at least one exceedance.
@@ -330,7 +331,7 @@ Partial Public Class frmMain
                         End If
 
                         If ShowDetails Then
-                            Rows = dt_Detail.Select("IsExceedance = 1 AND Station_ID='" & StationID & "' AND PCode='" & PCode & "'")
+                            Rows = dt_Detail.Select("IsExceedance = 1 AND Station_ID='" & StationID.Replace("'", "''") & "' AND PCode='" & PCode.Replace("'", "''") & "'")
                             For Each detRow As DataRow In Rows
                                 Dim RCode As String = CStr(TestNull(detRow("RCode"), ""))
                                 Dim Sig As String = CStr(TestNull(detRow("Sig_Figs"), ""))
@@ -406,6 +407,7 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             ErrorMsg("", ex)
+            Return False
         Finally
             ' This runs on every exit, including the early Return False paths, so the overall
             ' progress display is always reset.

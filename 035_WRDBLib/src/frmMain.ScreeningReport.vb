@@ -63,6 +63,7 @@ Partial Public Class frmMain
                 End If
             Catch ex As Exception
                 ErrorMsg("", ex)
+                Return False
             Finally
                 .Dispose()
             End Try
