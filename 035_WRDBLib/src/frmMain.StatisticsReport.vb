@@ -187,7 +187,7 @@ Partial Public Class frmMain
 				dtOutput.PrimaryKey = {dtOutput.Columns(0), dtOutput.Columns(1)}
 
 				'Create dictionary for this summary ID so that we can avoid possible duplication due to case in field name
-				S = New SortedDictionary(Of String, List(Of String))
+				S = New SortedDictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
 				' Collects each distinct pair of group value and station, sorted by group value.
 				dr2 = Project.DB.ExecuteReader(String.Format("SELECT DISTINCT " & vbCrLf &
 					"    Stations.{0}, " & vbCrLf &
@@ -275,13 +275,13 @@ Partial Public Class frmMain
 								Dim DL As New List(Of Double)
 								Dim isSummary As Boolean
 
-								For r As Integer = 0 To dtRpt.Rows.Count - 1
+								For r As Integer = 0 To dtRpt.Rows.Count - 2
 									isSummary = dtRpt.Rows(r).Item("Summary_ID").ToString.StartsWith("SUMMARY FOR")
 									' dtRpt holds rows for every PCode processed so far, so only
 									' this PCode's rows are averaged.
 									If dtRpt.Rows(r).Item("PCode") = PCode Then
-										If (AverageBasedOn = enumAverages.Stations AndAlso Not isSummary) OrElse (AverageBasedOn = enumAverages.Summary AndAlso isSummary) Then
-											DL.Add(TestNull(dtRpt.Rows(r).Item(Field), -1))
+										If (AverageBasedOn = enumAverages.Stations AndAlso Not isSummary) OrElse (AverageBasedOn = enumAverages.Summary AndAlso (isSummary OrElse Not ShowDetails)) Then
+											If Not IsDBNull(dtRpt.Rows(r).Item(Field)) Then DL.Add(TestNull(dtRpt.Rows(r).Item(Field), -1))
 										End If
 									End If
 								Next
@@ -335,7 +335,7 @@ Partial Public Class frmMain
 								If dtRpt.Rows(r).Item("PCode") = PCode Then
 									' Without details every group row counts. With details only
 									' the SUMMARY rows count.
-									If Not ShowDetails OrElse isSummary Then DL.Add(TestNull(dtRpt.Rows(r).Item(Field), -1))
+									If (Not ShowDetails OrElse isSummary) AndAlso Not IsDBNull(dtRpt.Rows(r).Item(Field)) Then DL.Add(TestNull(dtRpt.Rows(r).Item(Field), -1))
 								End If
 							Next
 							DL.Sort()
@@ -344,15 +344,15 @@ Partial Public Class frmMain
 								Dim Pos As Double, Pct1 As Integer
 								' The position in the sorted list is p(n+1)/100. Positions below
 								' 1, or at n-1 and above, give N/A. With 9 values, Pct25 has Pos =
-								' 2.5, so the result is DL(2) + 0.5 * (DL(3) - DL(2)). Pct5 (Pos
+								' 2.5, so the result is DL(1) + 0.5 * (DL(2) - DL(1)). Pct5 (Pos
 								' 0.5) and Pct95 (Pos 9.5) are N/A.
 								Pos = (I * 5 * (DL.Count + 1)) / 100
 								Pct1 = CInt(Fix(Pos))
 								If Pct1 < 1 Or Pct1 >= DL.Count - 1 Then
 									.Item(Field) = "N/A"
 								Else
-									Val(I - 1) = DL(Pct1)
-									.Item(Field) = String.Format("{0:N3}", Val(I - 1) + (Pos - Pct1) * (DL(Pct1 + 1) - Val(I - 1)))
+									Val(I - 1) = DL(Pct1 - 1)
+									.Item(Field) = String.Format("{0:N3}", Val(I - 1) + (Pos - Pct1) * (DL(Pct1) - Val(I - 1)))
 								End If
 							Next
 						End If
@@ -450,8 +450,8 @@ Partial Public Class frmMain
 					End If
 					V = Min(V, dblValue)
 					MaxResult = Max(MaxResult, dblValue)
-					FirstDate = Min(FirstDate, TestNull(dr.Item("Date_Time"), Date.MinValue))
-					LastDate = Max(LastDate, TestNull(dr.Item("Date_Time"), Date.MaxValue))
+					FirstDate = Min(FirstDate, TestNull(dr.Item("Date_Time"), Date.MaxValue))
+					LastDate = Max(LastDate, TestNull(dr.Item("Date_Time"), Date.MinValue))
 
 					'Build temporary population to determine percentile distribution
 					trList.Add(dblValue)

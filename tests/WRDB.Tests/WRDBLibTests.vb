@@ -77,6 +77,9 @@ Public Class WRDBLibTests
             Assert.True(f.SelectData(sql, clsWRDB.enumSelectOption.SelectActiveCreate))
             Assert.Equal(3, SelectedCount())
             Assert.True(f.IsSelectionCurrent())
+            ' An empty selection (a query that could not be built) is not run and leaves the previous one current.
+            Assert.False(f.SelectData("", clsWRDB.enumSelectOption.SelectActiveCreate))
+            Assert.NotEqual("", clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, ""))
             ' The selected-records browser names the table and stands for it when it is the active window.
             Dim Selected As New frmBrowser(clsProject.TempData, clsProject.enumTableTypes.Temporary, modWRDB.Project)
             Assert.StartsWith("Selected from " & clsApplicationSettings.GetKey(modSettings.enumKey.ActiveDB, "?") & " at ", Selected.Text)
@@ -138,6 +141,46 @@ Public Class WRDBLibTests
             Assert.Equal({"S1", "S2"}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Station_ID"))))
             Assert.Equal({2.0, 1.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Num"))))
             Assert.Equal({6.0, 6.0}, Rpt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Avg_Result"))))
+        End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Reports | Parameter Statistics by Branch ID, with the overall summary and its percentiles based on the branches' means:
+    ''' the overall mean is the average of the four branch means (1, 2, 4 and 9), and its 50th percentile lies between the
+    ''' second and third of them.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportsStatisticsOverBranchMeans()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('PS1','PS2','PS3','PS4')")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID) VALUES ('PS1','A'), ('PS2','B'), ('PS3','C'), ('PS4','D')")
+                NewWorkingTable("Stat035", {New clsDataRecord("PS1", #6/1/2020#, "DO", 1.0), New clsDataRecord("PS2", #6/1/2020#, "DO", 2.0), New clsDataRecord("PS3", #6/1/2020#, "DO", 4.0),
+                                            New clsDataRecord("PS4", #6/1/2020#, "DO", 8.0), New clsDataRecord("PS4", #6/2/2020#, "DO", 10.0)})
+                ActiveBrowser = New frmBrowser("Stat035", clsProject.enumTableTypes.Working, modWRDB.Project, "Stat035")
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, ""), clsWRDB.enumSelectOption.SelectActiveCreate))
+                AnswerDialogs(Sub() f.OutputReport(frmMain.enumReportType.SumStats),
+                              Function(d)
+                                  Dim p As frmParamStats = TryCast(d, frmParamStats)
+                                  If p Is Nothing Then Return False
+                                  p.cboField.Text = "Branch_ID"
+                                  p.chkTabular.Checked = False
+                                  p.cboAverages.SelectedIndex = frmMain.enumAverages.Summary
+                                  p.cboPercentiles.SelectedIndex = frmMain.enumPercentiles.Means
+                                  p.BeginInvoke(Sub() p.OK_Button.PerformClick())
+                                  Return True
+                              End Function)
+                Dim Report As frmReport = Application.OpenForms.OfType(Of frmReport).Single
+                Dim Loading As Stopwatch = Stopwatch.StartNew
+                Do While Report.dgBrowser.DataSource Is Nothing AndAlso Loading.ElapsedMilliseconds < 20000 : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+                Dim Overall As DataRow = CType(Report.dgBrowser.DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("Summary_ID")).StartsWith("SUMMARY FOR ALL"))
+                Assert.Equal("4.000", Overall("Mean"))
+                Assert.Equal("3.000", Overall("Pct50"))
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = False
+                CloseWindows()
+            End Try
         End Sub)
     End Sub
 
@@ -852,6 +895,34 @@ Public Class WRDBLibTests
                 ActiveBrowser.mnuSelectAll.PerformClick()
                 Assert.Equal(5, SelectedCount())
             Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Edit in Grid by the logged-in supervisor, with all owners shown and All records chosen: the browser holds every owner's records, in the order chosen by Edit | Sort.</summary>
+    <Fact>
+    Public Sub EditsAllOwnersRecordsInSortOrder()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                NewWorkingTable("Own035", {New clsDataRecord("S1", #6/1/2020#, "DO", 5.0), New clsDataRecord("S2", #6/1/2020#, "DO", 9.0), New clsDataRecord("S3", #6/1/2020#, "DO", 7.0)})
+                modWRDB.Project.DB.ExecuteNonQuery("UPDATE Own035 SET Owner='ZZZ' WHERE Station_ID='S2'")
+                modWRDB.Project.IsLoggedIn = True
+                Dim b As New frmBrowser("Own035", clsProject.enumTableTypes.Working, modWRDB.Project, "Own035") With {.ShowAllOwnerRecords = True}
+                ActiveBrowser = b
+                b.Show()
+                b.FillGrid()
+                b.AllowEditing = True
+                b.lstSortFields.Add("Result DESC")
+                b.cboNumRecords.SelectedIndex = b.cboNumRecords.Items.Count - 1 ' All
+                GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b.cboNumRecords, {EventArgs.Empty})
+                Dim Loading As Stopwatch = Stopwatch.StartNew
+                Do While b.dgBrowser.DataSource Is Nothing AndAlso Loading.ElapsedMilliseconds < 20000 : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+                Assert.Equal({9.0, 7.0, 5.0}, CType(b.dgBrowser.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Result"))))
+            Finally
+                modWRDB.Project.IsLoggedIn = False
+                Control.CheckForIllegalCrossThreadCalls = False
                 CloseWindows()
             End Try
         End Sub)
