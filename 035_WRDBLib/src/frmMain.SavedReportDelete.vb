@@ -16,11 +16,13 @@ Partial Public Class frmMain
 
     Friend Sub OutputSavedReportDelete()
 
+        Dim f As frmSelect = Nothing
+
         Try
 
             If Not TestConnection() Then Exit Sub
 
-            Dim f As New frmSelect(True)
+            f = New frmSelect(True)
             f.Text = "Select Saved Reports/Exports to Delete"
 
             ' Searches the top level only; a null RptDir falls back to MyDataPath.
@@ -44,6 +46,8 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             ErrorMsg("", ex)
+        Finally
+            If f IsNot Nothing Then f.Dispose()
         End Try
 
     End Sub
