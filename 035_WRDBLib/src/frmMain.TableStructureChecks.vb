@@ -180,7 +180,7 @@ Partial Public Class frmMain
                                                     frmJournal.AddJournalEntry(dRow("Temp_DB_Name"), frmJournal.enumJournalEntry.Transfer, 0, JournalInit, TestNull(dRow("Source"), ""), Strings.Left(TestNull(dRow("Transfer_Init"), ""), 3), TestNull(dRow("Transfer_Date"), Nothing), True)
                                                 End If
                                             End If
-                                            If .Columns.Contains("Transfer_Init") Then
+                                            If .Columns.Contains("Create_Init") Then
                                                 If Not IsDBNull(dRow("Create_Init")) Then
                                                     frmJournal.AddJournalEntry(dRow("Temp_DB_Name"), frmJournal.enumJournalEntry.Import, 0, JournalInit, TestNull(dRow("Master_DB_Name"), ""), Strings.Left(TestNull(dRow("Create_Init"), ""), 3), TestNull(dRow("Create_Date"), Nothing), True)
                                                 End If
@@ -248,7 +248,7 @@ Partial Public Class frmMain
                                     "\t\b Click 'Cancel' to bypass upgrade; you may not alter the table and may encounter errors when viewing it.\n\n" & _
                                     "Note: make sure you are using the latest version of WRDB before changing the structure of shared tables.", TableName) = DialogResult.OK Then
                         If Not SupervisorEnabled() Then Return False
-                        If Not HasTablePermissions(Project) Then Return False
+                        If Not HasTablePermissions(SelectedProject) Then Return False
                         WriteProgress("Upgrading table structure; please stand by...")
                         If .DB.UpgradeTableBruteForce(TableName, .GetTableTemplate(TableName)) Then
                             ' Tracking and owner records are updated only after a successful
@@ -375,7 +375,7 @@ Partial Public Class frmMain
             ' The SQL is kept in a field so the completion handler, which runs on the UI thread,
             ' can report it.
             QuerySQL = CStr(e.Argument)
-            Project.DB.ExecuteNonQuery(QuerySQL)
+            e.Result = Project.DB.ExecuteNonQuery(QuerySQL)
         Catch excp As Exception
             ' The rethrow reaches RunWorkerCompleted as e.Error rather than being lost on the
             ' worker thread.
