@@ -2119,7 +2119,7 @@ Partial Class frmMain
         Me.mnuOutputSave.Image = My.Resources.Save
         Me.mnuOutputSave.ImageTransparentColor = System.Drawing.Color.Fuchsia
         Me.mnuOutputSave.Name = "mnuOutputSave"
-        Me.mnuOutputSave.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.mnuOutputSave.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.mnuOutputSave.Size = New System.Drawing.Size(191, 22)
         Me.mnuOutputSave.Text = "&Save to Table..."
         Me.mnuOutputSave.ToolTipText = "Save selected data to new Working table " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "or append to an existing Workin" &
