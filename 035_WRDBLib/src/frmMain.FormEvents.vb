@@ -213,10 +213,11 @@ Partial Public Class frmMain
             If browseDialog.ShowDialog(Me) = DialogResult.OK Then
                 ' If no INI file found, warn user that a new INI file will be created if they proceed
                 If Not My.Computer.FileSystem.FileExists(browseDialog.FileName) AndAlso _
-                        WarningMsg("A WRDB workspace configuration file was not found in the folder you selected. Do you want to create a new empty file?", "", Nothing, False, "WRDB Warning") = DialogResult.Cancel Then Continue Do
+                        WarningMsg("A WRDB workspace configuration file was not found in the folder you selected. Do you want to create a new empty file?", "", Nothing, False, "WRDB Warning") = DialogResult.Cancel Then browseDialog.Dispose() : Continue Do
                 clsApplicationSettings.AppDataPath = Path.GetDirectoryName(browseDialog.FileName)
                 MainWRDB = New clsWRDB
             Else
+                browseDialog.Dispose()
                 Return False
             End If
             browseDialog.Dispose()
@@ -436,15 +437,19 @@ Partial Public Class frmMain
                         End If
                         ' Centers the scaled image in the leftover space. In the 1000x600 example
                         ' it is drawn at (0, 50).
-                        g.DrawImage(New Bitmap(bg, _w, _h), CInt((w - _w) / 2), CInt((h - _h) / 2))
+                        Using scaled As New Bitmap(bg, _w, _h)
+                            g.DrawImage(scaled, CInt((w - _w) / 2), CInt((h - _h) / 2))
+                        End Using
                     Case clsProject.enumDesktopGraphicOption.Tile
                         Dim h As Integer = frmMdiBackground.Height, w As Integer = frmMdiBackground.Width
                         Dim bh As Integer = bg.Height, bw As Integer = bg.Width
-                        ' Stretches one copy of the image to the full client size, ignoring aspect
-                        ' ratio.
-                        g.DrawImage(New Bitmap(bg, w, h), 0, 0)
+                        ' Repeats the image at its own size across the full client area.
+                        Using tb As New TextureBrush(bg)
+                            g.FillRectangle(tb, 0, 0, w, h)
+                        End Using
                     Case Else
                 End Select
+                bg.Dispose()
             End If
         Catch ex As Exception
             ErrorMsg("", ex)
