@@ -416,7 +416,7 @@ Partial Public Class frmMain
                 tbChangeSelected.Enabled = mnuEditChange.Enabled And mnuEdit.Available
                 tbImportFile.Enabled = mnuEditImport.Enabled And mnuEdit.Available
                 tbDownload.Enabled = mnuEditImportDownload.Enabled And mnuEdit.Available
-                tbImportSB19.Enabled = mnuEditImportSB19.Enabled And mnuEdit.Enabled
+                tbImportSB19.Enabled = mnuEditImportSB19.Enabled And mnuEdit.Available
                 tbAppend.Enabled = mnuEditAppend.Enabled And mnuEdit.Available
                 tbEditTS.Enabled = mnuEditTimeSeries.Enabled And mnuEdit.Available
                 tbValidate.Enabled = mnuEditValidate.Enabled And mnuEdit.Available
@@ -505,6 +505,8 @@ Partial Public Class frmMain
                     mnuEditImportLSPC.Visible = False
                     mnuEditAppend.Visible = False
                     mnuEditSepOwner.Visible = False
+                    tbDeleteAll.Enabled = False
+                    tbAppend.Enabled = False
                 End If
                 ' These use Available, so they must stay after 425 and 426 to pick up the
                 ' advanced-menu decision.
@@ -521,7 +523,9 @@ Partial Public Class frmMain
                     mnuFileLogin.Checked = True         'Admin Login
                     mnuFileLogin.Enabled = False        'Admin Login
                 Else
+                    tbLogin.Checked = bProject AndAlso modWRDB.Project.IsLoggedIn
                     tbLogin.Enabled = True
+                    mnuFileLogin.Checked = bProject AndAlso modWRDB.Project.IsLoggedIn
                     mnuFileLogin.Enabled = True
                 End If
             End With
