@@ -41,7 +41,7 @@ Partial Public Class frmMain
                     End If
                     ' The script path is quoted so a folder with spaces reaches the IDE as one
                     ' argument.
-                    System.Diagnostics.Process.Start(sPath, """" & Path.Combine(MainWRDB.ScriptDir, myForm.lstItems.Text) & """")
+                    System.Diagnostics.Process.Start(sPath, """" & Path.Combine(TestNull(MainWRDB.ScriptDir, MyDataPath), myForm.lstItems.Text) & """")
                 Catch ex As System.ComponentModel.Win32Exception
                     ' Process.Start raises Win32Exception when the file cannot be started.
                     ErrorMsg(String.Format("The file extension {0} is not associated with any program. You should create an appropriate file association by using File Explorer to browse to the R Script folder, right-click on one of these file types, select Open With..., and browse to the RStudio executable (recommended). Thereafter RStudio will be automatically used to edit the file.", Path.GetExtension(myForm.lstItems.Text)), ex)
@@ -72,7 +72,7 @@ Partial Public Class frmMain
             If myForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 ' Several files may be chosen; with none selected nothing is deleted.
                 For Each fname As String In myForm.lstItems.SelectedItems
-                    My.Computer.FileSystem.DeleteFile(Path.Combine(MainWRDB.ScriptDir, fname))
+                    My.Computer.FileSystem.DeleteFile(Path.Combine(TestNull(MainWRDB.ScriptDir, MyDataPath), fname))
                 Next
             End If
             myForm.Dispose()
@@ -444,6 +444,7 @@ Partial Public Class frmMain
         Catch ex As System.Exception
             ErrorMsg("", ex)
 
+            SuspendMapUpdate = False
             ProgressComplete()
             Return False
         End Try
