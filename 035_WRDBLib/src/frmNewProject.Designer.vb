@@ -394,7 +394,7 @@ Partial Class frmNewProject
         Me.btnHelp.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.btnHelp, "Display the help topic associated with this form.")
         Me.btnHelp.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnHelp.ImageIndex = 3
+        Me.btnHelp.ImageIndex = 10
         Me.btnHelp.ImageList = Me.ImageList1
         Me.btnHelp.Location = New System.Drawing.Point(7, 274)
         Me.btnHelp.Name = "btnHelp"
