@@ -8,8 +8,8 @@ Imports WRDB.Project
 Public Class frmNewProject
 
     Private Sub frmNewProject_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        ' Any exception in this block skips the menu fills and CloseSplashScreen, leaving both
-        ' split menus empty.
+        ' Any exception in this block skips the menu fills, leaving both split menus empty; the
+        ' splash screen is still closed before the error is shown.
         Try
             With Project
                 lblWorkspaceName.Text = clsConnections.WorkspaceName
@@ -38,6 +38,7 @@ Public Class frmNewProject
             ' Called last so the splash screen stays up until every count and menu is ready.
             MainWRDB.CloseSplashScreen()
         Catch ex As Exception
+            MainWRDB.CloseSplashScreen()
             ErrorMsg("", ex)
         End Try
     End Sub

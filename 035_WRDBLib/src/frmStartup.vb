@@ -16,6 +16,7 @@ Public Class frmStartup
             If lstProjects.SelectedIndex = -1 AndAlso lstProjects.Items.Count > 0 Then lstProjects.SelectedIndex = 0
             MainWRDB.CloseSplashScreen()
         Catch ex As Exception
+            MainWRDB.CloseSplashScreen()
             ErrorMsg("", ex)
         End Try
     End Sub
