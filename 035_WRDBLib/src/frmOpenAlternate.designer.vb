@@ -170,7 +170,7 @@ Partial Class frmOpenAlternate
         Me.btnHelp.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.btnHelp.BackColor = System.Drawing.Color.Transparent
         Me.btnHelp.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnHelp.ImageIndex = 2
+        Me.btnHelp.ImageIndex = 6
         Me.btnHelp.ImageList = Me.ImageList1
         Me.btnHelp.Location = New System.Drawing.Point(3, 5)
         Me.btnHelp.Name = "btnHelp"
