@@ -92,17 +92,20 @@ Partial Class frmOpenAlternate
         Try
             lst = Me.lstTables
             lst.BeginUpdate()
-            lst.Items.Clear()
+            Try
+                lst.Items.Clear()
 
-            ' SelectedProject is rebuilt on every project change, and btnOpen_Click reads it.
-            Me.SelectedProject = New WRDB.Project.clsProject(Me.lstProjects.Text, False)
-            Me.SelectedProject.CreateTableTemplates()
+                ' SelectedProject is rebuilt on every project change, and btnOpen_Click reads it.
+                Me.SelectedProject = New WRDB.Project.clsProject(Me.lstProjects.Text, False)
+                Me.SelectedProject.CreateTableTemplates()
 
-            For Each strTable As String In SelectedProject.GetTableList(WRDB.Project.clsProject.enumTableTypes.Master, WRDB.Project.clsProject.enumTableTypes.Working)
-                lst.Items.Add(strTable)
-            Next
+                For Each strTable As String In SelectedProject.GetTableList(WRDB.Project.clsProject.enumTableTypes.Master, WRDB.Project.clsProject.enumTableTypes.Working)
+                    lst.Items.Add(strTable)
+                Next
 
-            lst.EndUpdate()
+            Finally
+                lst.EndUpdate()
+            End Try
 
             If lst.Items.Count > 0 Then
                 ' Selecting the first table raises SelectedIndexChanged, which enables Open.
