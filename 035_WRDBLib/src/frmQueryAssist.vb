@@ -211,10 +211,10 @@ Public Class frmQueryAssist
 
   'reset decimal separator to decimal-comma as system default 
   Private Sub txt1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt1.KeyPress, txt2.KeyPress
-    ' The list label also contains "value", so a typed period becomes the local decimal separator
-    ' there too. Double.Parse and CDbl later read the text in the current culture. Date and
+    ' For real values the list label also contains "value", so a typed period becomes the local
+    ' decimal separator there too. Double.Parse and CDbl later read the text in the current culture. Date and
     ' wildcard labels don't contain "value", so their periods are kept.
-    If lbl1.Text.Contains("value") = True And e.KeyChar = "." Then e.KeyChar = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+    If AssistType = enumAssist.RealValue And lbl1.Text.Contains("value") = True And e.KeyChar = "." Then e.KeyChar = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
   End Sub
 
   Private Sub lstSelected_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstSelected.MouseDoubleClick
@@ -242,8 +242,8 @@ Public Class frmQueryAssist
           'Get records by parameter; then select those of available stations
           Dim List As String = ""
           For Each rec As String In .DB.GetRecordList(Me.TableName, FieldName)
-            ' Apostrophes are removed from each value so the filter expression stays parseable.
-            List &= String.Format("{0}'{1}'", IIf(List = "", "", ", "), rec.Replace("'", ""))
+            ' Apostrophes in each value are doubled so the filter expression stays parseable.
+            List &= String.Format("{0}'{1}'", IIf(List = "", "", ", "), rec.Replace("'", "''"))
           Next
           'Include "(IS NULL)" if observations have no value in the field
           List &= String.Format("{0}'{1}'", IIf(List = "", "", ", "), "(IS NULL)")
@@ -333,6 +333,7 @@ Public Class frmQueryAssist
     End If
     txt1.Text = ""
     txt2.Text = ""
+    btnOK2.Enabled = optNullValue.Checked
   End Sub
 
   ''' <summary>
@@ -379,6 +380,7 @@ Public Class frmQueryAssist
     End If
     txt1.Text = ""
     txt2.Text = ""
+    btnOK2.Enabled = optNull.Checked
     txt1.Focus()
   End Sub
 
@@ -404,13 +406,13 @@ Public Class frmQueryAssist
             ' test from firing at i = 0. With 2500 items the result is IN (items 0-999) OR IN
             ' (1000-1999) OR IN (2000-2499).
             If i - 1 > 0 AndAlso i Mod MaxInClauseValues = 0 Then List &= ") OR IN ("
-            ' Entries in a list are trimmed and upper-cased, and apostrophes are doubled.
-            List &= IIf(List.EndsWith("("), "'", ", '") & lstSelected.Items.Item(i).Trim.ToUpper.Replace("'", "''") & "'"
+            ' Entries in a list are trimmed, and apostrophes are doubled.
+            List &= IIf(List.EndsWith("("), "'", ", '") & lstSelected.Items.Item(i).Trim.Replace("'", "''") & "'"
           Next
           List &= ")"
-          ' "(IS NULL)" also stays inside the IN list as a literal, and this adds the null test
+          ' "(IS NULL)" or "~" also stays inside the IN list as a literal, and this adds the null test
           ' beside it.
-          If lstSelected.Items.Contains("(IS NULL)") Then List &= " OR IS NULL"
+          If lstSelected.Items.Contains("(IS NULL)") Or lstSelected.Items.Contains("~") Then List &= " OR IS NULL"
           Return List
         End If
       Case enumAssist.DateTimeValue
@@ -465,7 +467,7 @@ Public Class frmQueryAssist
         ElseIf optDTRange.Checked = True Then
           ' The first date is taken as entered. The second is moved to 23:59 of that day, so the
           ' whole last day is included.
-          Return String.Format("BETWEEN {0} and {1}", ActiveProject.DB.SQLDateTime(CDate(txt1.Text)), ActiveProject.DB.SQLDateTime(CDate(txt2.Text).AddDays(1).AddMinutes(-1)))
+          Return String.Format("BETWEEN {0} and {1}", ActiveProject.DB.SQLDateTime(CDate(txt1.Text)), ActiveProject.DB.SQLDateTime(CDate(txt2.Text).Date.AddDays(1).AddMinutes(-1)))
         ElseIf optNull.Checked Then
           Return "IS NULL"
         Else
@@ -562,8 +564,8 @@ Public Class frmQueryAssist
         For Each d As String In ActiveProject.DB.GetRecordList(TableName, SQLFieldname)
           ' Only these two fields are reformatted to the program's date formats.
           If FieldName.ToUpper = "DATE_TIME" Or FieldName.ToUpper = "CREATE_UPDATE" Then
-            If optDate.Checked Or optDTRange.Checked And IsDate(d) Then
-              d = CDate(d).ToString(MyDateFormat)
+            If optDate.Checked Or optDTRange.Checked Then
+              If IsDate(d) Then d = CDate(d).ToString(MyDateFormat)
             ElseIf optYear.Checked Then
               d = d
             Else
@@ -582,7 +584,7 @@ Public Class frmQueryAssist
         If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
           ' Values go to the text box that last lost focus, falling back to txt1. Clicking the
           ' list button takes focus from the box being edited, so that box receives the value.
-          If LastTxt Is Nothing Then LastTxt = txt1
+          If LastTxt Is Nothing OrElse Not LastTxt.Visible Then LastTxt = txt1
           If optList.Checked = True Then
             For Each Item As String In .ListBox1.SelectedItems
               LastTxt.Text &= IIf(txt1.Text = "", "", "; ") & Item
@@ -591,6 +593,7 @@ Public Class frmQueryAssist
             LastTxt.Text = .ListBox1.SelectedItem
           End If
         End If
+        .Dispose()
       End With
       If Me.LastTxt IsNot Nothing Then Me.LastTxt.Focus()
     Catch ex As Exception
@@ -603,10 +606,11 @@ Public Class frmQueryAssist
   Private Sub txt1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles txt1.TextChanged, txt2.TextChanged
     ' OK is disabled first and re-enabled only when the edited box holds text valid for the
-    ' current mode. List entries for real values are checked later, when they are parsed.
+    ' current mode and no shown box is empty. List entries for real values are checked later, when they are parsed.
     btnOK2.Enabled = False
     Dim s As String = CType(sender, TextBox).Text
     If s = "" Then Exit Sub
+    If txt2.Visible And (txt1.Text = "" Or txt2.Text = "") Then Exit Sub
     If AssistType = enumAssist.RealValue Then
       If optList.Checked = False And Not IsNumeric(s) Then Exit Sub
     ElseIf AssistType = enumAssist.DateTimeValue Then
@@ -690,6 +694,7 @@ Public Class frmQueryAssist
           rdr.Close()
           UpdateSelected()
         End If
+        .Dispose()
       End With
     Catch ex As Exception
       ErrorMsg(, ex)
