@@ -17,6 +17,8 @@ Public Class frmReport
     Dim MaxRecords As Integer = 1000
     Dim IsFillingGrid As Boolean = False
     Dim IsUsingDatatable As Boolean = False
+    Dim RefillPending As Boolean = False
+    Dim IsClosed As Boolean = False
 
   Public Sub New()
     ' This call is required by the Windows Form Designer.
@@ -70,7 +72,7 @@ Public Class frmReport
             Dim CurrentSelection As Integer = .SelectedIndex
             .Items.Clear()
             Dim Interval As Integer = Min(NumRows, 1000)
-            If Interval >= 1000 Then
+            If NumRows > 1000 Then
                 Do
                     Dim Interval2 As String = IIf(Interval = NumRows, "all", "first")
                     If Interval <> 0 Then .Items.Add(String.Format("Show {0} {1} records", Interval2, Interval))
@@ -89,6 +91,12 @@ Public Class frmReport
         End With
     End Sub
     Friend Sub FillGrid(ByVal FillInBackground As Boolean)
+
+        ' A load already running is followed by one more load once it completes.
+        If bwGetDataSource IsNot Nothing Then
+            RefillPending = True
+            Exit Sub
+        End If
 
         ' Any control access from the worker thread now throws, so GetDataSource must not touch
         ' controls.
@@ -281,7 +289,7 @@ Public Class frmReport
                     For irow = 0 To .RowCount - 1
                         For icol = 0 To .ColumnCount - 1
                             If _HighlightEmptyCells Then
-                                If .Item(icol, irow).Value = "" OrElse .Item(icol, irow).Value Is Nothing Then
+                                If .Item(icol, irow).Value Is Nothing OrElse IsDBNull(.Item(icol, irow).Value) OrElse .Item(icol, irow).Value.ToString = "" Then
                                     .Item(icol, irow).Style.BackColor = Color.Cyan
                                 End If
                             End If
@@ -352,16 +360,7 @@ Public Class frmReport
   ''' touch controls here.
   ''' </summary>
   Private Sub bwGetDataSource_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwGetDataSource.RunWorkerCompleted
-    FinishFillGrid()
-    bwGetDataSource.Dispose()
-    bwGetDataSource = Nothing
-  End Sub
-
-  Private Sub frmBrowser_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-    ' Cleanup only happens when a load is still running at close. The window position is always
-    ' saved.
-    If Not bwGetDataSource Is Nothing Then
-      bwGetDataSource.CancelAsync()
+    If IsClosed Then
       bwGetDataSource.Dispose()
       bwGetDataSource = Nothing
             If Project.DataSet.Tables.Contains(clsProject.RptData) Then
@@ -375,6 +374,23 @@ Public Class frmReport
 
             Project.DB.Connection.Close()
       MainForm.ProgressComplete()
+      Exit Sub
+    End If
+    FinishFillGrid()
+    bwGetDataSource.Dispose()
+    bwGetDataSource = Nothing
+    If RefillPending Then
+      RefillPending = False
+      FillGrid(True)
+    End If
+  End Sub
+
+  Private Sub frmBrowser_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    ' Cleanup only happens when a load is still running at close, once that load completes. The
+    ' window position is always saved.
+    If Not bwGetDataSource Is Nothing Then
+      bwGetDataSource.CancelAsync()
+      IsClosed = True
     End If
     SaveWindowPos("WRDB6", Me)
   End Sub
@@ -459,8 +475,9 @@ Public Class frmReport
 
       Dim commentsform As New frmReportComments
       ' Cancelling the comments dialog cancels the whole print or PDF.
-      If commentsform.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
+      If commentsform.ShowDialog(Me) = DialogResult.Cancel Then commentsform.Dispose() : Exit Sub
       MyComments = commentsform.txtComments.Text
+      commentsform.Dispose()
       commentsform = Nothing
 
       Dim DirectToPrinter As Boolean = (CType(sender, Control).Name = btnPreview.Name)
