@@ -22,6 +22,7 @@ Public Class frmReportAvail
     Private Sub RefreshForm()
         Try
             Me.UseWaitCursor = True
+            cboField.Enabled = False
             lblTooltipText.Text = "Initializing..."
             Zed.Visible = False
             cboField.Refresh()
@@ -164,7 +165,7 @@ Public Class frmReportAvail
 
                         ' Exit For leaves the outer For Each, so a cancelled curve is never added
                         ' to the chart.
-                        If IsCancelled Then Exit For
+                        If IsCancelled Then dbRead.Close() : Exit For
                         'Call into the Windows message pump loop every now and then to reduce the perceived freeze
                         If Curve.NPts Mod 10 = 0 Then Application.DoEvents()
 
@@ -199,6 +200,8 @@ Public Class frmReportAvail
 
         Catch ex As Exception
             Call ErrorMsg("", ex)
+        Finally
+            cboField.Enabled = True
         End Try
     End Sub
     Private Sub AddDay(ByRef Curve As LineItem, ByVal Day As Date, ByVal SeriesNum As Integer)
@@ -253,7 +256,6 @@ Public Class frmReportAvail
         ' built, so hovering must not overwrite them.
         If lblTooltipText.Text.EndsWith("...") Then Exit Sub
         If lstStaPCode Is Nothing OrElse lstStaPCode.Count = 0 Then Exit Sub
-        Dim NumBars As Integer = Math.Max(100 / lstStaPCode.Count, 2)
         With Zed.GraphPane
             Dim Index As Integer = 0
             Dim nearestObject As Object = Nothing
@@ -263,23 +265,25 @@ Public Class frmReportAvail
             If XValue >= .XAxis.Scale.Min And XValue <= .XAxis.Scale.Max And YValue >= .YAxis.Scale.Min And YValue <= .YAxis.Scale.Max Then
 
 
-                Dim StaPCodeIndex As Integer = YValue - (0.5 * (NumBars - 1) / 2)
+                Dim StaPCodeIndex As Integer = YValue - 1
                 ' Clamping keeps the lookup inside the list when the mouse is past the first or
                 ' last row.
                 StaPCodeIndex = Math.Max(0, Math.Min(lstStaPCode.Count - 1, StaPCodeIndex))
                 Dim StaPCode As String = lstStaPCode(StaPCodeIndex)
                 TipText = String.Format("Station-Parameter: {0}; Date: {1}", StaPCode, Date.FromOADate(XValue).ToString(MyDateFormat))
-                If Zed.GraphPane.FindNearestObject(New PointF(e.X, e.Y), Zed.CreateGraphics, _
-                                                                nearestObject, Index) Then
+                Using ZedGraphics As Graphics = Zed.CreateGraphics
+                    If Zed.GraphPane.FindNearestObject(New PointF(e.X, e.Y), ZedGraphics, _
+                                                                    nearestObject, Index) Then
 
-                    If TypeOf (nearestObject) Is LineItem Then
-                        With CType(nearestObject, LineItem)
-                            ' Each curve's label holds its field value, so the nearest curve tells
-                            ' which code the hovered bar has.
-                            TipText &= String.Format("; {0}: {1}", cboField.Text, TestNull(.Label.Text, "NULL"))
-                        End With
+                        If TypeOf (nearestObject) Is LineItem Then
+                            With CType(nearestObject, LineItem)
+                                ' Each curve's label holds its field value, so the nearest curve tells
+                                ' which code the hovered bar has.
+                                TipText &= String.Format("; {0}: {1}", cboField.Text, TestNull(.Label.Text, "NULL"))
+                            End With
+                        End If
                     End If
-                End If
+                End Using
             End If
 
             lblTooltipText.Text = TipText

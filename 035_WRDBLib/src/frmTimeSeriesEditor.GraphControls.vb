@@ -305,7 +305,10 @@ Partial Public Class frmTimeSeriesEditor
                 Dim nearestObject As Object = Nothing
                 Dim ptIndex As Integer
 
-                If Zed.GraphPane.FindNearestObject(pt, Zed.CreateGraphics(), nearestObject, ptIndex) Then
+                Dim g As Graphics = Zed.CreateGraphics()
+                Dim Found As Boolean = Zed.GraphPane.FindNearestObject(pt, g, nearestObject, ptIndex)
+                g.Dispose()
+                If Found Then
 
                     If TypeOf nearestObject Is LineItem Then
                         Dim curve As LineItem = CType(nearestObject, LineItem)
