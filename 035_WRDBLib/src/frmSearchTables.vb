@@ -37,6 +37,8 @@ Public Class frmSearchTables
 
         Try
 
+            IsCancelled = False
+            ProgressCancel = False
             Windows.Forms.Application.UseWaitCursor = True
             lnkOpen.Visible = False
             dgResults.Visible = False
@@ -168,7 +170,7 @@ Public Class frmSearchTables
             For i As Integer = 0 To .RowCount - 1
                 Dim strTable As String = .Rows(i).Cells(0).Value
                 ' Tables already open are skipped, so no duplicate window opens.
-                If Not WRDBForms.Contains(strTable) Then
+                If Not strTable.EndsWith(" (Invalid)") AndAlso Not WRDBForms.Contains(strTable) Then
                     MainForm.OpenDataTable(strTable, Nothing, "")
                 End If
             Next

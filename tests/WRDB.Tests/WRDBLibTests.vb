@@ -106,6 +106,17 @@ Public Class WRDBLibTests
             Assert.Equal(1, SelectedCount())
             Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveAppend, "WHERE Dta.Station_ID='S1' AND Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveAppend))
             Assert.Equal(3, SelectedCount())
+
+            ' The query assistant's date range takes the whole of its second day, whatever time of day that date holds.
+            Using qa As New frmQueryAssist(ActiveBrowser.FullTableName, "Date_Time", frmQueryAssist.enumAssist.DateTimeValue)
+                qa.Show()
+                qa.optDTRange.Checked = True
+                qa.txt1.Text = #6/1/2020#.ToString
+                qa.txt2.Text = #6/1/2020 12:00:00 PM#.ToString
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Date_Time " & qa.QueryString), clsWRDB.enumSelectOption.SelectActiveCreate))
+                qa.Close()
+            End Using
+            Assert.Equal(4, SelectedCount())
         End Sub)
     End Sub
 
@@ -123,6 +134,24 @@ Public Class WRDBLibTests
                     Assert.True(f.SelectData(Ranges.BuildSQL(), clsWRDB.enumSelectOption.SelectActiveCreate))
                 End Using
                 Assert.Equal(4, SelectedCount())
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>Edit | Search: the tables' station and PCode groups are listed, also after an earlier operation was cancelled.</summary>
+    <Fact>
+    Public Sub SearchesTablesAfterCancelledOperation()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                modWRDB.ProgressCancel = True
+                Using Search As New frmSearchTables
+                    Search.Show()
+                    Search.btnSearch.PerformClick()
+                    Assert.Contains("S2", Search.dgResults.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value).ToLower = "master").Select(Function(r) CStr(r.Cells(1).Value)))
+                End Using
             Finally
                 CloseWindows()
             End Try
