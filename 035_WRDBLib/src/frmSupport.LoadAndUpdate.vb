@@ -205,7 +205,7 @@ Partial Public Class frmSupport
                         .Items.Add(rs.GetString(0))
                     End If
                 Loop
-                rs.Close()
+                If rs IsNot Nothing Then rs.Close()
                 ' Index 0 is always "(All Groups)", since it is added first on each pass.
                 .SelectedIndex = 0
             End With
