@@ -196,7 +196,7 @@ Public Class frmSupportGroup
             SaveChanges()
 			With lstGroup
 				.Items.Clear()
-                Dim dr = Project.DB.ExecuteReader("SELECT DISTINCT {0} FROM {1} WHERE {2}='{3}'", SupportField, GroupTable, GroupField, cboGroup.Text.Replace("'", "''"))
+                Dim dr = Project.DB.ExecuteReader("SELECT DISTINCT {0} FROM {1} WHERE {2}='{3}'", SupportField, Project.FullTableName(GroupTable), GroupField, cboGroup.Text.Replace("'", "''"))
                 If dr Is Nothing Then Exit Sub
                 Do While dr.Read
                     .Items.Add(dr.GetString(0))
