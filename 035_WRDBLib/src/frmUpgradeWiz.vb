@@ -176,11 +176,11 @@ StartUpgrade:
 
                             ' Cancel, or an empty name below, stops the whole run, so later
                             ' selected projects are not processed either.
-                            If MergeConflictOptions = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                            If MergeConflictOptions = Windows.Forms.DialogResult.Cancel Then btnNext.Enabled = True : btnPrevious.Enabled = True : Exit Sub
 
                             If MergeConflictOptions = DialogResult.No Then
                                 newprojname = InputBox("Enter new name for project being imported:", "Upgrade Wizard", newprojname)
-                                If newprojname = "" Then Exit Sub
+                                If newprojname = "" Then btnNext.Enabled = True : btnPrevious.Enabled = True : Exit Sub
                                 GoTo StartUpgrade
                             End If
 
@@ -316,7 +316,7 @@ NextTable:
                         Try
                             ' Runs for both options; a failure only warns and the remaining
                             ' projects still run.
-                            Project.SynchTrackingRecords()
+                            If optParadox.Checked Then PDoxProject.SynchTrackingRecords() Else Project.SynchTrackingRecords()
                         Catch ex As Exception
                             WarningMsg(ex.Message, "", Nothing, False, "WRDB Warning")
                         End Try
