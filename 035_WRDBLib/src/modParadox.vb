@@ -238,7 +238,9 @@ Module modParadox
             If Not sw Is Nothing Then
                 sw.Close()
                 sw.Dispose()
-                br.Close()
+            End If
+            If Not br Is Nothing Then br.Close()
+            If Not fs Is Nothing Then
                 fs.Close()
                 fs.Dispose()
             End If
@@ -506,8 +508,10 @@ Module modParadox
             If Not sr Is Nothing Then
                 sr.Close()
                 sr.Dispose()
-                br.Close()
-                bw.Close()
+            End If
+            If Not br Is Nothing Then br.Close()
+            If Not bw Is Nothing Then bw.Close()
+            If Not fs Is Nothing Then
                 fs.Close()
                 fs.Dispose()
             End If
@@ -580,11 +584,11 @@ Module modParadox
         Static recIdx As Integer
         Static ptr As Integer
 
-        ' A new block starts on the first record, or when one more record would pass blockSizeCode
-        ' * 1024 bytes. With recordSize 100 and code 1, the eleventh record (11 * 100 = 1100)
-        ' opens a new block, so ten fit per block.
-        If BlockNum = 0 Or (recIdx + 1) * Hdr.recordSize > Hdr.blockSizeCode * 1024 Then
-            If Hdr.numRecords > 0 Then WriteBlock(bw, Hdr, Block, BlockNum, False)
+        ' A new block starts on the first record, or when one more record would pass the
+        ' blockSizeCode * 1024 - 6 data bytes. With recordSize 100 and code 1, the eleventh record
+        ' (11 * 100 = 1100 > 1018) opens a new block, so ten fit per block.
+        If BlockNum = 0 Or (recIdx + 1) * Hdr.recordSize > Hdr.blockSizeCode * 1024 - 6 Then
+            If BlockNum > 0 Then WriteBlock(bw, Hdr, Block, BlockNum, False)
             BlockNum += 1
             ReDim Block.fileData(Hdr.blockSizeCode * 1024 - 6 - 1)
             ptr = 0
@@ -657,9 +661,11 @@ Module modParadox
                     b = BitConverter.GetBytes(CDbl(Val(Value)))
 
                 Case enumFieldType.pxfLogical
-                    ' Only T or F in any case, or the text True or False, is recognised; any other
-                    ' string is stored as False.
+                    ' Only T or F in any case, 1 or 0, or the text True or False, is recognised; any
+                    ' other string is stored as False.
                     If TypeOf (Value) Is String Then
+                        If Value.ToString = "1" Then Value = "True"
+                        If Value.ToString = "0" Then Value = "False"
                         If Value.ToString.ToUpper = "T" Then Value = "True"
                         If Value.ToString.ToUpper = "F" Then Value = "False"
                         If Value <> "True" And Value <> "False" Then
@@ -676,7 +682,7 @@ Module modParadox
                     b = BitConverter.GetBytes(CDate(Value).Subtract(A).TotalMilliseconds + 86400000)
 
                 Case Else
-                    Return "UNKNOWN"
+                    ' Other field types are not converted; b stays all zero and is stored blank.
             End Select
         End If
 
