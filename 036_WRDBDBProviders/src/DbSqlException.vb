@@ -13,7 +13,7 @@ Public Class DbSqlException : Inherits Exception
     End Sub
     Public Sub New(ByVal ErrorMsg As String, ByVal SQLString As String, ByRef ex As Exception)
         ' The timeout hint goes first. The SQL section is left out when SQLString is empty.
-        MyBase.New(String.Format("{0}\n\n" & IIf(SQLString = "", "", String.Format("The SQL string was:\n\n{0}\n\n", modDB.FormatSQL(SQLString))) & "The detailed error was:\n\n{1}", TimeoutMsg(ex) & ErrorMsg, ex.Message), ex)
+        MyBase.New(String.Format("{0}\n\n{2}The detailed error was:\n\n{1}", TimeoutMsg(ex) & ErrorMsg, ex.Message, IIf(SQLString = "", "", String.Format("The SQL string was:\n\n{0}\n\n", modDB.FormatSQL(SQLString)))), ex)
     End Sub
 
     ''' <summary>
