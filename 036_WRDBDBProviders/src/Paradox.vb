@@ -335,7 +335,7 @@ Module modParadox
             Or CInt(.fType) >= 20 And CInt(.fType) <= 22 _
             Or .fType = enumFieldType.pxfLogical Then
 
-                If .fType = enumFieldType.pxfNumber Then
+                If .fType = enumFieldType.pxfNumber Or .fType = enumFieldType.pxfCurrency Then
 
                     isFieldPositive = Not (btn(0) And 128) = 128
 
@@ -357,7 +357,7 @@ Module modParadox
             Select Case .fType
                 Case enumFieldType.pxfAlpha, enumFieldType.pxfMemoBLOb
                     '// Return an empty string if the field is empty
-                    Return System.Text.Encoding.UTF8.GetString(btn).TrimEnd(ControlChars.NullChar)
+                    Return System.Text.Encoding.Default.GetString(btn).TrimEnd(ControlChars.NullChar)
 
                 Case enumFieldType.pxfShort
                     Return System.BitConverter.ToInt16(btn, 0)
@@ -366,7 +366,8 @@ Module modParadox
                     Return System.BitConverter.ToInt32(btn, 0)
 
                 Case enumFieldType.pxfCurrency
-                    Return System.BitConverter.ToDouble(btn, 0)
+                    If isFieldEmpty Then Return 0.0
+                    Return System.BitConverter.ToDouble(btn, 0) * If(isFieldPositive, 1.0, -1.0)
 
                 Case enumFieldType.pxfNumber
                     Dim holdnumber As Double = System.BitConverter.ToDouble(btn, 0)
@@ -380,6 +381,8 @@ Module modParadox
                     Dim mNow As New Date(1, 1, 1)
                     If isFieldEmpty Then
                         mNow = New Date(1900, 1, 1)
+                    ElseIf .fType = enumFieldType.pxfDate Then
+                        mNow = mNow.AddDays(System.BitConverter.ToInt32(btn, 0) - 1)
                     Else
                         mNow = mNow.AddMilliseconds(System.BitConverter.ToDouble(btn, 0)).AddDays(-1)
                     End If
@@ -642,7 +645,7 @@ Module modParadox
             Try
                 pDbFile = New System.IO.FileStream(PDoxFilename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read, 1024)
             Catch ex As Exception
-                Return Nothing
+                Throw
             End Try
             If pDbFile.Length = 0 Then Throw New ApplicationException(String.Format("Paradox file appears to be corrupt ({0}). Please use table repair utility.", PDoxFilename))
 
