@@ -1844,15 +1844,18 @@ Public MustInherit Class clsDB
     Public Overridable Function GetDatabaseList() As List(Of String)
         Dim dbList As New List(Of String)
         If OpenConnection() Then
-            Dim trSchema As DataTable = Connection.GetSchema("DATABASES")
-            Dim bIsSystem As Boolean = False
+            Try
+                Dim trSchema As DataTable = Connection.GetSchema("DATABASES")
+                Dim bIsSystem As Boolean = False
 
-            For Each thisRecord As DataRow In trSchema.Rows
-                dbList.Add(thisRecord.Item("Database_Name").ToString)
-            Next
-            trSchema.Dispose()
-            trSchema = Nothing
-            Connection.Close()
+                For Each thisRecord As DataRow In trSchema.Rows
+                    dbList.Add(thisRecord.Item("Database_Name").ToString)
+                Next
+                trSchema.Dispose()
+                trSchema = Nothing
+            Finally
+                Connection.Close()
+            End Try
         End If
         Return dbList
     End Function

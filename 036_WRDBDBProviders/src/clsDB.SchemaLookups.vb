@@ -188,7 +188,7 @@ Partial Public MustInherit Class clsDB
           lRecCount = -1
       End Select
       Try : dtr = ExecuteReader(SQLString, CommandBehavior.Default)
-      Catch ex As Exception : Return True : End Try
+      Catch ex As Exception : LastException = ex : Return False : End Try
       If dtr Is Nothing Then Return False
       Dim oData(dtr.FieldCount - 1) As Object
       ' ExportFileName is ByRef, so the caller gets back the default path when none was given.
@@ -373,7 +373,7 @@ Partial Public MustInherit Class clsDB
       TableName = RemoveBrackets(TableName)
 
       ' The connection is opened only when the column schema must be fetched.
-      If Schema_Columns Is Nothing Then If Not OpenConnection() Then Return Nothing
+      If Schema_Columns Is Nothing Then If Not OpenConnection() Then Return New List(Of String)
 
       Try
         ' For these engines, the schema fetch is restricted to this table name.
@@ -428,11 +428,15 @@ Partial Public MustInherit Class clsDB
     If OpenConnection() Then
       ' If the connection cannot be opened, an empty list is returned. Otherwise the connection is
       ' closed after reading.
-      dtSchema = Connection.GetSchema("DATABASES")
-      For Each oRow As DataRow In dtSchema.Rows
-        sList.Add(oRow.Item("Database_Name").ToString)
-      Next
-      dtSchema.Dispose() : dtSchema = Nothing : Connection.Close()
+      Try
+        dtSchema = Connection.GetSchema("DATABASES")
+        For Each oRow As DataRow In dtSchema.Rows
+          sList.Add(oRow.Item("Database_Name").ToString)
+        Next
+        dtSchema.Dispose() : dtSchema = Nothing
+      Finally
+        Connection.Close()
+      End Try
     End If
 
     Return sList
@@ -583,6 +587,7 @@ Partial Public MustInherit Class clsDB
     cmd.CommandText = String.Format("SELECT COUNT(*) FROM {0} Dta", FullTableName(TableName))
     If dbType = enumDBType.SQL_Server_CE Then CommandTimeout = 0
     SetCommandTimeout(cmd)
+    cmd.CommandTimeout = CommandTimeout
     ' Only a DbException gives -1. Any other exception propagates.
     Try : GetRecordCount = cmd.ExecuteScalar
     Catch ex As DbException : Return -1
@@ -640,7 +645,7 @@ Partial Public MustInherit Class clsDB
 
       Try
         Dim dt As DataTable = Nothing
-        If Not OpenConnection() Then Return Nothing
+        If Not OpenConnection() Then aList = Nothing : Return Nothing
         dt = dbConnection.GetSchema("ReservedWords")
         For Each row As DataRow In dt.Rows
           Dim sColName As String = "ReservedWord"
@@ -650,6 +655,7 @@ Partial Public MustInherit Class clsDB
         Next
       Catch ex As Exception
         LastException = ex
+        aList = Nothing
         Throw
       End Try
 
