@@ -164,7 +164,8 @@ Partial Public MustInherit Class clsDB
         If TableViewList IsNot Nothing Then
             ' GetViewList clears LastException on entry, so a table-listing error is no longer
             ' visible after this call, and view-listing exceptions reach the caller.
-            TableViewList.AddRange(GetViewList)
+            Dim ViewList As List(Of String) = GetViewList()
+            If ViewList IsNot Nothing Then TableViewList.AddRange(ViewList)
         End If
         Return TableViewList
 
