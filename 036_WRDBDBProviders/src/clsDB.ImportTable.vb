@@ -381,6 +381,8 @@ Partial Public MustInherit Class clsDB
                             cmdInsert.Parameters(intObjectTypeCol).Value = DBNull.Value
                             cmdInsert.Parameters(intObjectValueCol).Value = DBNull.Value
                         End If
+                        cmdUpdate.Parameters(intObjectTypeCol).Value = cmdInsert.Parameters(intObjectTypeCol).Value
+                        cmdUpdate.Parameters(intObjectValueCol).Value = cmdInsert.Parameters(intObjectValueCol).Value
                     End If
 
                     cmdInsert.Prepare()
@@ -391,8 +393,14 @@ Partial Public MustInherit Class clsDB
                     ' other case the row is inserted directly and any duplicate-key error is
                     ' logged for that line.
                     If Append_Update AndAlso IsIndexed AndAlso pKeyExist.Count > 0 AndAlso HasKeyValues Then
+                        ' The key parameters follow the WHERE clause, which is in column order.
+                        pKeyExist.Clear()
+                        For c As Integer = 0 To Columns.Count - 1
+                            If Fields.Contains(Columns(c)) AndAlso lstPrimaryKeys.Contains(Columns(c)) Then pKeyExist.Add(cmdUpdate.Parameters(c))
+                        Next
                         For p As Integer = 0 To pKeyExist.Count - 1
                             cmdExists.Parameters(p).Value = pKeyExist(p).Value
+                            cmdUpdate.Parameters(Columns.Count + p).Value = pKeyExist(p).Value
                         Next
                         Dim exists As Integer = cmdExists.ExecuteScalar
                         ' With AppendOnly, existing rows are left untouched. Otherwise they
@@ -433,6 +441,9 @@ Partial Public MustInherit Class clsDB
                     sw.WriteLine(String.Format("{0}\t{1}\t{2}", LineNo, "Unexpected error", ex.Message).Replace("\t", vbTab))
                     Transaction.Commit()
                     Transaction = dbConnection.BeginTransaction
+                    cmdInsert.Transaction = Transaction
+                    cmdUpdate.Transaction = Transaction
+                    cmdExists.Transaction = Transaction
                 Finally
                     ' Progress is raised at most once every half second.
                     Dim tDiff As TimeSpan = Now.Subtract(PrevClock)
