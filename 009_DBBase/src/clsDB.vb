@@ -2767,7 +2767,7 @@ Public MustInherit Class clsDB
         Try
             Me.IsQueryBusy = True
             With CType(e.Argument, Collection)
-                If bwAddTable.CancellationPending Then e.Cancel = True
+                If bwAddTable.CancellationPending Then e.Cancel = True : Exit Sub
                 Me.bwAddTableDataAdapter = Me.AddTable(.Item(1), .Item(2), .Item(3))
                 e.Result = Me.bwAddTableDataAdapter
             End With
@@ -2787,14 +2787,17 @@ Public MustInherit Class clsDB
     End Sub
 
     Private Sub bwExecuteNonQuery_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles bwExecuteNonQuery.RunWorkerCompleted
-        RaiseEvent Progress(100, 100, "")
+        Try
+            RaiseEvent Progress(100, 100, "")
 
-        If e.Result = -2 Then
-            Throw New DbSqlException("Unable to execute SQL string.", Me.QuerySQL, e.Error)
-        End If
-        IsQueryBusy = False
-        bwExecuteNonQuery.Dispose()
-        bwExecuteNonQuery = Nothing
+            If e.Error IsNot Nothing OrElse e.Result = -2 Then
+                Throw New DbSqlException("Unable to execute SQL string.", Me.QuerySQL, e.Error)
+            End If
+        Finally
+            IsQueryBusy = False
+            bwExecuteNonQuery.Dispose()
+            bwExecuteNonQuery = Nothing
+        End Try
     End Sub
 
     Private Sub bwExecuteScalar_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwExecuteScalar.DoWork

@@ -185,6 +185,7 @@ Partial Public MustInherit Class clsDB
 
             If bwAddTable.CancellationPending = True Then
                 e.Cancel = True
+                Exit Sub
             End If
 
             ' vColl is a VB Collection, whose items start at index 1, and its three items are
@@ -217,15 +218,18 @@ Partial Public MustInherit Class clsDB
     Private Sub bwExecuteNonQuery_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwExecuteNonQuery.RunWorkerCompleted
         ' Progress reports 100 of 100 before the result is checked, so listeners are told the run
         ' has ended even when it failed.
-        RaiseEvent Progress(Me, 100, 100, "", False)
-        ' An ExecuteNonQuery result of -2 is treated as failure, and the saved QuerySQL is put
-        ' into the exception.
-        If e.Result = -2 Then Throw New DbSqlException("Unable to execute SQL string.", QuerySQL, e.Error)
-        IsQueryBusy = False
-        ' The worker is released after each run, so bwExecuteNonQuery must be assigned again
-        ' before the next background call.
-        bwExecuteNonQuery.Dispose()
-        bwExecuteNonQuery = Nothing
+        Try
+            RaiseEvent Progress(Me, 100, 100, "", False)
+            ' An ExecuteNonQuery result of -2 is treated as failure, and the saved QuerySQL is put
+            ' into the exception.
+            If e.Error IsNot Nothing OrElse e.Result = -2 Then Throw New DbSqlException("Unable to execute SQL string.", QuerySQL, e.Error)
+        Finally
+            IsQueryBusy = False
+            ' The worker is released after each run, so bwExecuteNonQuery must be assigned again
+            ' before the next background call.
+            bwExecuteNonQuery.Dispose()
+            bwExecuteNonQuery = Nothing
+        End Try
     End Sub
 
     Private Sub bwExecuteScalar_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwExecuteScalar.DoWork
@@ -588,6 +592,7 @@ Partial Public MustInherit Class clsDB
                     Case enumDateFormat.MM01YYYY
                         sDateFormat = "MM/01/YYYY"
                         iSqlConvDTFormat = 101
+                        DateTimeFieldName = String.Format("DATEADD(day, 1 - DATEPART(day, {0}), {0})", DateTimeFieldName)
                     Case enumDateFormat.YYYYMM
                         sDateFormat = "YYYYMM"
                         iSqlConvDTFormat = 112
