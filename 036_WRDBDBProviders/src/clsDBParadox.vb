@@ -109,11 +109,9 @@ Public Class clsDBParadox
 			' Import into TEMP table first, then drop and rename -- OLE DB hates DROP, ALTER TABLE, and CREATE TABLE
 			Dim iStart As Int32 = My.Computer.Clock.TickCount
 
-			' The target is dropped first because RenameTable at the end refuses an existing
+			' The target is dropped just before the rename because RenameTable refuses an existing
 			' target. When appending, the target must exist to receive rows.
-			If Not Append_Update Then
-				DropTable(TableName)
-			ElseIf Not TableExists(TableName) Then
+			If Append_Update AndAlso Not TableExists(TableName) Then
 				CreateTable(TableName, dtTemplate)
 			End If
 
@@ -137,6 +135,7 @@ Public Class clsDBParadox
 						End Try
 					End If
 
+					DropTable(TableName)
 					Return RenameTable(strTempTable, TableName)
 				End If
 			End If
@@ -297,8 +296,10 @@ Public Class clsDBParadox
 			If Not srInput Is Nothing Then
 				srInput.Close()
 				srInput.Dispose()
-				brPDox.Close()
-				bwPDox.Close()
+			End If
+			If Not brPDox Is Nothing Then brPDox.Close()
+			If Not bwPDox Is Nothing Then bwPDox.Close()
+			If Not fsPDox Is Nothing Then
 				fsPDox.Close()
 				fsPDox.Dispose()
 			End If
@@ -383,7 +384,9 @@ Public Class clsDBParadox
 			If Not swOutput Is Nothing Then
 				swOutput.Close()
 				swOutput.Dispose()
-				brInput.Close()
+			End If
+			If Not brInput Is Nothing Then brInput.Close()
+			If Not fsPDox Is Nothing Then
 				fsPDox.Close()
 				fsPDox.Dispose()
 			End If
