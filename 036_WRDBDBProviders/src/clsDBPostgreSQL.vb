@@ -193,13 +193,15 @@ Public Class clsDBPostgreSQL
                     Trans = BeginTransaction()
 
                     RaiseProgress(-1, 100, String.Format("Clearing data from {0}...", IMPORT_TABLE_NAME), False)
+                    ExecuteNonQuery(Trans, "SAVEPOINT import_truncate")
                     Try
                         ' PostgreSQL TRUNCATE is transactional, so rolling back Trans on
                         ' cancel also restores the cleared rows.
                         ExecuteNonQuery(Trans, String.Format("TRUNCATE TABLE {0}", FullTableName(IMPORT_TABLE_NAME)))
                     Catch Ex As Exception
                         CommandTimeoutOverride = 0
-                        ExecuteNonQuery(Trans, String.Format("SELECT 'Starting'; WHILE @@ROWCOUNT <> 0 DELETE TOP (10000) FROM {0}", FullTableName(IMPORT_TABLE_NAME)))
+                        ExecuteNonQuery(Trans, "ROLLBACK TO SAVEPOINT import_truncate")
+                        ExecuteNonQuery(Trans, String.Format("DELETE FROM {0}", FullTableName(IMPORT_TABLE_NAME)))
                     End Try
 
                 End If
@@ -315,7 +317,7 @@ Public Class clsDBPostgreSQL
                             ' Boolean text is matched after ToUpper. Anything other than
                             ' 0/F/FALSE or 1/T/TRUE is stored as null.
                             If TypeCol(I) Is GetType(Boolean) Then
-                                Select Case csv(I).ToUpper
+                                Select Case If(csv(I), "").ToUpper
                                     Case "0", "F", "FALSE"
                                         newRow(I) = "False"
                                     Case "1", "T", "TRUE"
@@ -325,7 +327,7 @@ Public Class clsDBPostgreSQL
                                 End Select
 
                             Else
-                                If csv(I).Trim = "" Then
+                                If If(csv(I), "").Trim = "" Then
                                     ' nTable columns keep the DataColumn default AllowDBNull =
                                     ' True, so blank text always becomes DBNull at this point.
                                     ' The template decides the final value in ImportDataTable.
@@ -438,6 +440,7 @@ Public Class clsDBPostgreSQL
 
 
             For r As Integer = 0 To dtBulkInsert.Rows.Count - 1
+                Dim FirstField As Boolean = True
                 For I As Integer = 0 To dtBulkInsert.Columns.Count - 1
                     If dtTemplate.Columns.Contains(dtBulkInsert.Columns(I).ColumnName) Then
                         Dim value = dtBulkInsert.Rows(r).ItemArray(I)
@@ -445,7 +448,8 @@ Public Class clsDBPostgreSQL
                         ' each one is doubled to reach the table literally, e.g. C:\x becomes
                         ' C:\\x. This runs before the \N substitution below, so the null
                         ' marker keeps its single backslash.
-                        If TypeOf (value) Is String Then value = Replace(value.ToString, "\", "\\")
+                        If TypeOf (value) Is String Then value = Replace(Replace(Replace(Replace(value.ToString, "\", "\\"), vbTab, "\t"), vbLf, "\n"), vbCr, "\r")
+                        If TypeOf (value) Is Byte() Then value = "\\x" & BitConverter.ToString(CType(value, Byte())).Replace("-", "")
                         ' DBNull becomes the \N marker declared in the COPY command, but only
                         ' if the template column allows nulls. Otherwise it is sent as an
                         ' empty string.
@@ -456,7 +460,8 @@ Public Class clsDBPostgreSQL
                                 value = ""
                             End If
                         End If
-                        If I > 0 Then writer.Write(vbTab)
+                        If Not FirstField Then writer.Write(vbTab)
+                        FirstField = False
                         writer.Write(value)
                     End If
                 Next
