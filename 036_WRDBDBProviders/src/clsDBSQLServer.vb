@@ -732,7 +732,7 @@ Public Class clsDBSQLServer
             ' Get Column information for the entire table if "Append"
             ' Outside of the record loop, we want a row counter
             Dim row_count As Integer = 1
-            If Append_Update And dtTemplate.Columns.Contains("RECID") Then
+            If Append_Update And dtTemplate.Columns.Contains("RECID") AndAlso TableExists(TableName) Then
                 ' Appending continues numbering after the highest existing RecID. An empty
                 ' table gives NULL, read as 0, so numbering starts at 1. For example, MAX 250
                 ' gives 251, 252 and so on.
@@ -901,7 +901,7 @@ Public Class clsDBSQLServer
                             ' give True. Any other value, including an empty field, gives
                             ' NULL. The TFP and CSV routines turn unrecognised values into
                             ' False instead.
-                            Dim value As String = importParser(i).ToUpper
+                            Dim value As String = If(importParser(i), "").ToUpper
                             If Not (value = "0" OrElse
                                     value = "F" OrElse
                                     value = "FALSE") Then
@@ -920,7 +920,7 @@ Public Class clsDBSQLServer
                         Else
                             ' Fields are already trimmed by ValueTrimmingOptions.All, so empty
                             ' and blank fields become NULL.
-                            If importParser(i).Trim = "" Then
+                            If If(importParser(i), "").Trim = "" Then
                                 row(i) = DBNull.Value
                             Else
                                 row(i) = importParser(i)
@@ -941,8 +941,11 @@ Public Class clsDBSQLServer
                         ' user's regional settings. The user's culture is restored right
                         ' after.
                         My.Application.ChangeCulture(Globalization.CultureInfo.InvariantCulture.Name)
-                        bulkCopy.WriteToServer(dtTable)
-                        My.Application.ChangeCulture(culture_name)
+                        Try
+                            bulkCopy.WriteToServer(dtTable)
+                        Finally
+                            My.Application.ChangeCulture(culture_name)
+                        End Try
                         dtTable.Clear()
 
                     End If
@@ -967,10 +970,12 @@ Public Class clsDBSQLServer
             End While
 
             My.Application.ChangeCulture(Globalization.CultureInfo.InvariantCulture.Name)
-            bulkCopy.WriteToServer(dtTable)
+            Try
+                bulkCopy.WriteToServer(dtTable)
+            Finally
+                My.Application.ChangeCulture(culture_name)
+            End Try
             bulkCopy.Close()
-
-            My.Application.ChangeCulture(culture_name)
 
 
             EndTransaction(trans, enumEndTransaction.Commit)
