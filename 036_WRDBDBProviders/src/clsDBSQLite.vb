@@ -207,6 +207,10 @@ Public Class clsDBSQLite
         e.Result = SqlCommand.ExecuteScalar()
     End Sub
     Private Sub bwGetRecordCount_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bwGetRecordCount.RunWorkerCompleted
+        IsQueryBusy = False
+        bwGetRecordCount.Dispose() : bwGetRecordCount = Nothing
+        ' DoWork opened the connection, so it is closed here once the worker has finished.
+        If Connection IsNot Nothing Then Connection.Close()
         If e.Error IsNot Nothing Then Throw e.Error
         If e.Cancelled Then
             ' -1 marks a cancelled count so it can be told apart from an empty table.
@@ -216,10 +220,6 @@ Public Class clsDBSQLite
             ' this conversion throw OverflowException.
             RecordCount = CType(e.Result, Integer)
         End If
-        IsQueryBusy = False
-        bwGetRecordCount.Dispose() : bwGetRecordCount = Nothing
-        ' DoWork opened the connection, so it is closed here once the count has been read.
-        Connection.Close()
     End Sub
 #End Region
 
