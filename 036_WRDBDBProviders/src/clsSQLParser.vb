@@ -93,6 +93,7 @@ keep_going:
                 ParsePhrase &= IIf(ParsePhrase = "", "", " ") & SQLTokens(tokenNum)
             End If
 
+            parenDepth += SQLTokens(tokenNum).Split("("c).Length - SQLTokens(tokenNum).Split(")"c).Length
             If tokenNum >= SQLTokens.Length - 1 Then Exit Function
             If sFollowingTokens.Contains(SQLTokens(tokenNum + 1).ToUpper) AndAlso parenDepth = 0 Then Exit Do
         Loop
@@ -148,6 +149,7 @@ keep_going:
 
                     'Strip out table names
                     For fieldNum As Integer = 0 To FieldList.Count - 1
+                        FieldList(fieldNum) = FieldList(fieldNum).Trim
                         ' An alias after " AS " wins, then a table prefix is dropped. "t.name AS
                         ' nm" gives "nm" and "t.name" gives "name".
                         Dim posPeriod As Integer = FieldList(fieldNum).ToUpper.IndexOf(" AS ")
