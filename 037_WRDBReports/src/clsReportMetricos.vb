@@ -165,6 +165,8 @@ Public Class clsReportMetricos
 
                 Dim Sum As Double = 0
                 Dim nSum As Integer = 0
+                Dim flrLower As Double = 0
+                Dim flrUpper As Double = 0
 
                 Dim Cnt As Integer = 0
                 Dim NumExceed As Integer = 0
@@ -188,6 +190,8 @@ Public Class clsReportMetricos
                             If row.PCodeGrp.StartsWith("GRUPO III") OrElse row.PCodeGrp.ToUpper.StartsWith("ASEP_C") Then
                                 nSum += 1
                                 Sum += rec.Result
+                                flrLower = lowerLimit
+                                flrUpper = upperLimit
                                 Continue For
                             End If
                         End If
@@ -201,7 +205,7 @@ Public Class clsReportMetricos
                 If nSum > 0 Then
                     Dim ScenarioValue As Double = Sum / nSum
                     Cnt += 1
-                    If ScenarioValue < lowerLimit Or ScenarioValue > upperLimit Then NumExceed += 1
+                    If ScenarioValue < flrLower Or ScenarioValue > flrUpper Then NumExceed += 1
                 End If
 
                 Dim Value As Double = 0
