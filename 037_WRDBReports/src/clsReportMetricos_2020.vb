@@ -137,6 +137,8 @@ Public Class clsReportMetricos_2020
                 Dim intCombCount As Integer = 0
                 Dim intCount As Integer = 0
                 Dim intNumExceed As Integer = 0
+                Dim sngFlrMin As Double = 0.0
+                Dim sngFlrMax As Double = 0.0
 
                 For Each objDR As clsDataRecord In objCol.Value
                     ' The lookup runs before the branch because the OTR case reads the
@@ -155,6 +157,8 @@ Public Class clsReportMetricos_2020
                         If objDR.PCode = "FLR" AndAlso (CType(objRow, clsRow).PCodeGrp.ToUpper = "GRUPO III-2020" OrElse CType(objRow, clsRow).PCodeGrp.ToUpper = "ASEP_C-2020") Then
                             intCombCount += 1
                             sngComb += objDR.Result
+                            sngFlrMin = sngStdMin
+                            sngFlrMax = sngStdMax
                         Else
                             intCount += 1
                             If objDR.Result < sngStdMin Or objDR.Result > sngStdMax Then intNumExceed += 1
@@ -166,7 +170,7 @@ Public Class clsReportMetricos_2020
                     ' at most one to NumExceed.
                     Dim sngAvg As Double = sngComb / intCombCount
                     intCount += 1
-                    If sngAvg < sngStdMin Or sngAvg > sngStdMax Then intNumExceed += 1
+                    If sngAvg < sngFlrMin Or sngAvg > sngFlrMax Then intNumExceed += 1
                 End If
 
                 Dim sngValue As Double = 0.0
