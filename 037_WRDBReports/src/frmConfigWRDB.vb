@@ -53,7 +53,7 @@ Public Class frmConfigWRDB
     ''' </summary>
     Private Sub btnWRDBDir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWRDBDir.Click
         While True
-            Dim FD As New VistaFolderBrowserDialog
+            Using FD As New VistaFolderBrowserDialog
             FD.SelectedPath = txtWRDBDir.Text
             If FD.ShowDialog(Me) = DialogResult.OK Then
                 ' The name clsConnections gives the file (its case matters off Windows).
@@ -67,8 +67,7 @@ Public Class frmConfigWRDB
             Else
                 Exit While
             End If
-            FD.Dispose()
-            FD = Nothing
+            End Using
         End While
     End Sub
 
@@ -89,7 +88,7 @@ Public Class frmConfigWRDB
 
     Private Sub btnReportDir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReportDir.Click
         While True
-            Dim FD As New VistaFolderBrowserDialog
+            Using FD As New VistaFolderBrowserDialog
             FD.SelectedPath = txtReportDir.Text
             If FD.ShowDialog(Me) = DialogResult.OK Then
                 If My.Computer.FileSystem.GetFiles(FD.SelectedPath, FileIO.SearchOption.SearchTopLevelOnly, "*.rdl").Count > 0 Then
@@ -102,8 +101,7 @@ Public Class frmConfigWRDB
             Else
                 Exit While
             End If
-            FD.Dispose()
-            FD = Nothing
+            End Using
         End While
     End Sub
 
@@ -138,8 +136,9 @@ Public Class frmConfigWRDB
 
     Private Sub txtWRDBDir_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtWRDBDir.Validating
         If My.Computer.FileSystem.DirectoryExists(txtWRDBDir.Text) AndAlso My.Computer.FileSystem.FileExists(txtWRDBDir.Text & "\WRDB6.ini") Then
-            ' The project list is reloaded only when the currently chosen project connects.
-            If Accept() Then ResetWRDBDir(txtWRDBDir.Text)
+            ' The project list is reloaded from the new folder whether or not the chosen project connects.
+            Accept()
+            ResetWRDBDir(txtWRDBDir.Text)
         Else
             WarningMsg("You must select a folder containing WRDB6.ini.", "", Nothing, False, "WRDB Warning")
             e.Cancel = True
