@@ -80,6 +80,9 @@ Public Class frmParameters
                                 .Text = Date.Parse(Evaluate(Parm.DefaultValues(0)), System.Globalization.CultureInfo.InvariantCulture).ToString("d")
                             End If
                         End With
+                    Case Else
+                        input = New TextBox
+                        If Parm.Value IsNot Nothing Then input.Text = Parm.Value
                 End Select
                 Label = New Windows.Forms.Label
                 With Label

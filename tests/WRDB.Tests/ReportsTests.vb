@@ -26,10 +26,11 @@ Public Class ReportsTests
         Next
         Assert.True(p.CreateTable(clsProject.enumTableTypes.Master, "Maestra"))
         db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Name) VALUES ('S1','Lake'), ('S2','River')")
-        db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Min_Criteria, Max_Criteria) VALUES ('PH',6.5,8.5), ('FLR',NULL,0.8)")
-        db.ExecuteNonQuery("INSERT INTO StaGrp VALUES ('Grp','S1'); INSERT INTO PCodeGrp VALUES ('CLR_PH_TURB','PH'), ('GRUPO III','FLR')")
+        db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Min_Criteria, Max_Criteria) VALUES ('PH',6.5,8.5), ('FLR',NULL,0.8), ('NO3',NULL,0.5)")
+        db.ExecuteNonQuery("INSERT INTO StaGrp VALUES ('Grp','S1'), ('Grp','S3'); INSERT INTO PCodeGrp VALUES ('CLR_PH_TURB','PH'), ('GRUPO III','FLR'), ('GRUPO III','NO3')")
         db.ExecuteNonQuery("INSERT INTO Maestra (RecID, Station_ID, Date_Time, PCode, Result) VALUES (1,'S1','2020-03-10','PH',9), (2,'S1','2020-03-20','PH',7), " &
-                           "(3,'S1','2020-03-11','FLR',0.6), (4,'S1','2020-03-12','FLR',1.0), (5,'S2','2020-03-10','PH',9), (6,'S1','2019-01-10','PH',7)")
+                           "(3,'S1','2020-03-11','FLR',0.6), (4,'S1','2020-03-12','FLR',1.0), (5,'S2','2020-03-10','PH',9), (6,'S1','2019-01-10','PH',7), " &
+                           "(7,'S3','2020-04-11','FLR',0.7), (8,'S3','2020-04-12','FLR',0.9), (9,'S3','2020-04-25','NO3',0.3)")
         db.ExecuteNonQuery("CREATE SCHEMA IF NOT EXISTS dbo; DROP TABLE IF EXISTS dbo.StaGrp, dbo.Maestra_Algas, dbo.Maestra_Otros; " &
                            "CREATE TABLE dbo.StaGrp AS SELECT * FROM StaGrp; CREATE TABLE dbo.Maestra_Algas AS SELECT * FROM Maestra WHERE FALSE; " &
                            "CREATE TABLE dbo.Maestra_Otros AS SELECT * FROM dbo.Maestra_Algas; " &
@@ -122,6 +123,8 @@ Public Class ReportsTests
         Assert.Equal("2/1/0.5", Cell("Cl Residual", 202003))
         ' Fluoride 0.6 and 1.0 average to 0.8: one sample, within the limit.
         Assert.Equal("1/0/1", Cell("Grupo III ", 202003))
+        ' Likewise in April, where the fluoride average is held to fluoride's limit, not to that of nitrate read after it.
+        Assert.Equal("2/0/1", Cell("Grupo III ", 202004))
         ' Any algae found counts against Grupo VI, and ASEP A scales by its target 0.5.
         Assert.Equal("1/1/0", Cell("Grupo VI", 202003))
         Assert.Equal("1/1/0", Cell("A-Car", 202003))
@@ -135,7 +138,8 @@ Public Class ReportsTests
     Public Sub ParameterPromptShowsAndKeepsATextDefault()
         ' A single-value text parameter with a default: its box shows it, so accepting the prompt keeps it.
         Dim FileName As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".rdl")
-        Call <Report><ReportParameters><ReportParameter Name="Agency"><DataType>String</DataType><DefaultValue><Values><Value>EPA</Value></Values></DefaultValue></ReportParameter></ReportParameters></Report>.Save(FileName)
+        Call <Report><ReportParameters><ReportParameter Name="Agency"><DataType>String</DataType><DefaultValue><Values><Value>EPA</Value></Values></DefaultValue></ReportParameter>
+                 <ReportParameter Name="Final"><DataType>Boolean</DataType><DefaultValue><Values><Value>true</Value></Values></DefaultValue></ReportParameter></ReportParameters></Report>.Save(FileName)
         Dim Info As New clsReportInfo(FileName)
         Info.Initialize()
         Info.SetParameterDefaults(Nothing)
@@ -146,6 +150,8 @@ Public Class ReportsTests
                        End Using
                    End Sub)
         Assert.Equal("EPA", Info.ReportParameters(0).Value)
+        ' A parameter of another type gets a text box too.
+        Assert.Equal("true", Info.ReportParameters(1).Value)
     End Sub
 
 End Class
