@@ -65,8 +65,8 @@ Public Class frmReporting
             ' name, e.g. "Reports" becomes "/Reports/".
             If Not _ReportPath.StartsWith("/") Then _ReportPath = "/" & _ReportPath
             If Not _ReportPath.EndsWith("/") Then _ReportPath &= "/"
-            ' A trailing backslash on the folder is kept as a rule for the rest of the class.
-            If Not Me.ReportDir.EndsWith("\") Then Me.ReportDir &= "\"
+            ' A trailing backslash on a non-empty folder is kept as a rule for the rest of the class.
+            If Me.ReportDir <> "" AndAlso Not Me.ReportDir.EndsWith("\") Then Me.ReportDir &= "\"
 
             _ReportName = ReportName
 
