@@ -338,7 +338,7 @@ Public Class clsImportAquarius
             parser.Close()
             parser.Dispose()
         Catch ex As TimeoutException
-            Datasets = Nothing
+            Datasets = New SortedDictionary(Of String, clsAquariusDataset)
             AppendError($"Time out occurred during Aquarius import at station {LocationID}; size of dataset string: {str.Length}; " &
                             $"contents: {str}: {ex.ToString()}; StackTrace: {ex.StackTrace}")
         End Try
@@ -438,11 +438,11 @@ Public Class clsImportAquarius
     Public Overrides Sub BuildMapping(MappingFile As String)
 
         Static dict As New SortedDictionary(Of String, SortedDictionary(Of String, clsAquariusDataset))
+        Dim client As AquariusPublishService.AquariusPublishServiceClient = Nothing
 
         Try
             MyBase.BuildMapping(MappingFile)
 
-            Dim client As AquariusPublishService.AquariusPublishServiceClient = Nothing
             Dim token As String = ""
             Dim wc As WebClientEx = Nothing
 
@@ -494,7 +494,7 @@ Public Class clsImportAquarius
                     wc = New WebClientEx() With {.Timeout = 300000}
 
                     Try
-                        wc.DownloadData($"{baseURL()}GetAuthToken?userName={UserName}&encryptedPassword={Password}")
+                        wc.DownloadData($"{baseURL()}GetAuthToken?userName={Uri.EscapeDataString(UserName)}&encryptedPassword={Uri.EscapeDataString(Password)}")
                     Catch ex As WebException
                         WarningMsg("Unable to connect to Aquarius; check server name and username/password.", "", ex, False, "WRDB Warning")
                         ErrorsOccurred = True
@@ -556,6 +556,7 @@ Public Class clsImportAquarius
 
             If dlg.ShowDialog() = DialogResult.OK Then SaveMapping()
 
+            dlg.Dispose()
             dlg = Nothing
 
         Catch ex As Exception
@@ -563,6 +564,7 @@ Public Class clsImportAquarius
             dict = New SortedDictionary(Of String, SortedDictionary(Of String, clsAquariusDataset))
         Finally
             If ImportForm IsNot Nothing Then ImportForm.lblProgress.Text = ""
+            CloseClient(client)
         End Try
     End Sub
 
@@ -585,6 +587,8 @@ Public Class clsImportAquarius
                 Catch exception As Exception
                     ex = exception
                     Return False
+                Finally
+                    CloseClient(Client)
                 End Try
 
             Case enumAPIVer.V2, enumAPIVer.V2021_1
@@ -592,7 +596,7 @@ Public Class clsImportAquarius
                 wc = New WebClientEx() With {.Timeout = 300000}
 
                 Try
-                    wc.DownloadData($"{baseURL()}GetAuthToken?userName={UserName}&encryptedPassword={Password}")
+                    wc.DownloadData($"{baseURL()}GetAuthToken?userName={Uri.EscapeDataString(UserName)}&encryptedPassword={Uri.EscapeDataString(Password)}")
                     Return True
                 Catch exception As Exception
                     ex = exception
@@ -608,6 +612,7 @@ Public Class clsImportAquarius
     Public Overrides Sub Import()
 
         Dim TargetDBTrans As Common.DbTransaction = Nothing
+        Dim Client As AquariusPublishService.AquariusPublishServiceClient = Nothing
         Try
 
             MyBase.Import()
@@ -624,7 +629,6 @@ Public Class clsImportAquarius
 
                 TargetDBTrans = Project.DB.BeginTransaction
 
-                Dim Client As AquariusPublishService.AquariusPublishServiceClient = Nothing
                 Dim token As String = ""
 
                 Dim wc As WebClientEx = Nothing
@@ -667,7 +671,7 @@ Public Class clsImportAquarius
                         wc = New WebClientEx() With {.Timeout = 300000}
 
                         Try
-                            wc.DownloadData($"{baseURL()}GetAuthToken?userName={UserName}&encryptedPassword={Password}")
+                            wc.DownloadData($"{baseURL()}GetAuthToken?userName={Uri.EscapeDataString(UserName)}&encryptedPassword={Uri.EscapeDataString(Password)}")
                         Catch ex As Exception
                             AppendError("Unable to connect to Aquarius; check server name and username/password.")
                             AppendError(ex.ToString)
@@ -837,8 +841,9 @@ Public Class clsImportAquarius
 
                                 For Each row As DataRow In table.Rows
 
-                                    Dim DataValue As Double = TestNull(Double.Parse(row("Value"), Globalization.CultureInfo.InvariantCulture), Double.NaN)
-                                    Dim Timestamp As Date = TestNull(DateTime.Parse(row.GetChildRows("TimeSeriesPoint_Timestamp")(0)("DateTime"), Globalization.CultureInfo.InvariantCulture), Date.MinValue)
+                                    Dim DataValue As Double = ParseDoubleOrNaN(row("Value"))
+                                    Dim TimestampRows As DataRow() = row.GetChildRows("TimeSeriesPoint_Timestamp")
+                                    Dim Timestamp As Date = If(TimestampRows.Length > 0, ParseDateOrMin(TimestampRows(0)("DateTime")), Date.MinValue)
                                     Dim GradeIdentifier As String = TestNull(row("Grade"), "")
                                     Dim ApprovalLevel As String = TestNull(row("Approval"), "")
 
@@ -903,8 +908,10 @@ Public Class clsImportAquarius
                                             Dim table2 As DataTable = ds2.Tables("TimeSeriesPoint")
 
                                             For Each row As DataRow In table2.Rows
-                                                Dim DataValue As Double = TestNull(Double.Parse(row.GetChildRows("TimeSeriesPoint_Value")(0)("Numeric"), Globalization.CultureInfo.InvariantCulture), Double.NaN)
-                                                Dim Timestamp As Date = TestNull(DateTime.Parse(row.GetChildRows("TimeSeriesPoint_Timestamp")(0).GetChildRows("Timestamp_DateTimeOffset")(0)("DateTime"), Globalization.CultureInfo.InvariantCulture), Date.MinValue)
+                                                Dim ValueRows As DataRow() = row.GetChildRows("TimeSeriesPoint_Value")
+                                                Dim DataValue As Double = If(ValueRows.Length > 0, ParseDoubleOrNaN(ValueRows(0)("Numeric")), Double.NaN)
+                                                Dim TimestampRows As DataRow() = row.GetChildRows("TimeSeriesPoint_Timestamp")
+                                                Dim Timestamp As Date = If(TimestampRows.Length > 0, ParseDateOrMin(TimestampRows(0).GetChildRows("Timestamp_DateTimeOffset")(0)("DateTime")), Date.MinValue)
 
                                                 'Only record values at designated time interval if "Resample" is set.
                                                 If Resample And ResampleInterval <> 0 Then
@@ -1027,7 +1034,7 @@ Public Class clsImportAquarius
                                             SELECT * 
                                             FROM {Project.FullTableName(clsProject.enumTableTypes.Validation)} Validation 
                                             WHERE 
-                                                Field_Name='SCODE' AND Valid_Value={Project.DB.SQLTextString(kvp.Value.Code, 3)})
+                                                Field_Name='SCODE' AND Valid_Value={Project.DB.SQLTextString(kvp.Value.Code, 120)})
                                               INSERT INTO {Project.FullTableName(clsProject.enumTableTypes.Validation)} (Field_Name,Valid_Value,Description)
                                               VALUES (
                                                 {Project.DB.SQLTextString("SCODE")},
@@ -1069,6 +1076,7 @@ Public Class clsImportAquarius
                 ErrorsOccurred = True
             Finally
                 If Project IsNot Nothing Then RemoveHandler Project.Progress, AddressOf modWRDBTasks.Progress
+                CloseClient(Client)
             End Try
         Catch ex As Exception
             If TargetDBTrans IsNot Nothing Then TargetDBTrans.Rollback()
@@ -1135,6 +1143,27 @@ Public Class clsImportAquarius
 
     Private Function DownloadJsonRecord(wc As WebClientEx, url As String) As Dictionary(Of String, Object)
         DownloadJsonRecord = JsonConvert.DeserializeObject(DownloadJson(wc, url), GetType(Dictionary(Of String, Object)))
+    End Function
+
+    Private Sub CloseClient(client As AquariusPublishService.AquariusPublishServiceClient)
+        If client Is Nothing Then Return
+        Try
+            client.Close()
+        Catch
+            client.Abort()
+        End Try
+    End Sub
+
+    Private Function ParseDoubleOrNaN(value As Object) As Double
+        Dim result As Double
+        If value Is Nothing OrElse IsDBNull(value) OrElse Not Double.TryParse(CStr(value), Globalization.NumberStyles.Float Or Globalization.NumberStyles.AllowThousands, Globalization.CultureInfo.InvariantCulture, result) Then Return Double.NaN
+        Return result
+    End Function
+
+    Private Function ParseDateOrMin(value As Object) As Date
+        Dim result As Date
+        If value Is Nothing OrElse IsDBNull(value) OrElse Not DateTime.TryParse(CStr(value), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, result) Then Return Date.MinValue
+        Return result
     End Function
 
 End Class

@@ -73,6 +73,7 @@ Public Class clsImportHydrolynx : Inherits clsImport
             .SelectedNode = Nothing
         End With
         If MapForm.ShowDialog() = DialogResult.OK Then SaveMapping()
+        MapForm.Dispose()
     End Sub
 
     Public Overrides Sub Import()

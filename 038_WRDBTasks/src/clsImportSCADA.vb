@@ -163,6 +163,7 @@ Public Class clsImportSCADA
                 SaveMapping()
             End If
 
+            MapForm.Dispose()
             MapForm = Nothing
 
             If ImportForm IsNot Nothing Then
