@@ -165,8 +165,10 @@ Public Class clsImportFile : Inherits clsImport
                                     ' replaces the earlier data instead of duplicating it.
                                     Dim Date1 As Date = TestNull(Project.DB.ExecuteScalar(String.Format("SELECT MIN(Date_Time) FROM {0} WHERE RecID>{1}", Project.FullTableName(WRDBTable), MaxRecID)), Date.MinValue)
                                     Dim Date2 As Date = TestNull(Project.DB.ExecuteScalar(String.Format("SELECT MAX(Date_Time) FROM {0} WHERE RecID>{1}", Project.FullTableName(WRDBTable), MaxRecID)), Date.MaxValue)
-                                    Dim nRecs As Integer = Project.DB.ExecuteScalar(String.Format("DELETE FROM {0} WHERE RecID<={1} AND Date_Time BETWEEN {2} AND {3}",
-                                                                                                  Project.FullTableName(WRDBTable), MaxRecID, Project.DB.SQLDateTime(Date1), Project.DB.SQLDateTime(Date2)))
+                                    If Date1 <> Date.MinValue AndAlso Date2 <> Date.MaxValue Then
+                                        Dim nRecs As Integer = Project.DB.ExecuteScalar(String.Format("DELETE FROM {0} WHERE RecID<={1} AND Date_Time BETWEEN {2} AND {3}",
+                                                                                                      Project.FullTableName(WRDBTable), MaxRecID, Project.DB.SQLDateTime(Date1), Project.DB.SQLDateTime(Date2)))
+                                    End If
                                 End If
                                 ' The tracking count is taken after the overlapping rows have been
                                 ' removed.
@@ -178,7 +180,6 @@ Public Class clsImportFile : Inherits clsImport
                                     Project.UpdateTrackingRecord(WRDBTable, Integer.MinValue, False, Integer.MinValue)
                                 End If
                             End If
-                            .Dispose()
                             ' This is the net change, not the number of rows read. For example,
                             ' 100 rows before, 30 imported and 10 overlapping ones deleted logs
                             ' 20.
@@ -189,6 +190,7 @@ Public Class clsImportFile : Inherits clsImport
                             ErrorsOccurred = True
                         End Try
                     Next
+                    .Dispose()
                 End With 'WRDBImport
             Catch ex As Exception
                 AppendError("Unable to open project: {0}.", WRDBProjectName)

@@ -89,6 +89,10 @@ Public Class TasksTests
         imp.Import()
         Assert.Equal(2, p.GetRecordCount("Imported"))
         Assert.Equal(21.0, CDbl(p.DB.ExecuteScalar("SELECT SUM(Result) FROM Imported WHERE Station_ID='S1' AND PCode='TEMP'")))
+        ' A file that adds no rows replaces nothing.
+        File.WriteAllText(Path.Combine(Folder, "logger.txt"), "When" & vbTab & "Value" & vbLf)
+        imp.Import()
+        Assert.Equal(2, p.GetRecordCount("Imported"))
 
         imp.ImportFolder = Path.Combine(Dir, "missing")
         imp.Import()
