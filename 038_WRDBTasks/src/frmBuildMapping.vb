@@ -98,14 +98,14 @@ Public Class frmBuildMapping
                 ' Guesses only fill fields still blank, so values already in the mapping win. For
                 ' "STA 1.DO" the "." branch gives StationID "STA_1" and PCode "DO"; PCode is cut
                 ' to 10 characters and StationID to 25.
-                If pCode = "" Then pCode = Microsoft.VisualBasic.Left(s.Split(".")(0), 10).Trim.ToUpper.Replace(" ", "_")
+                If pCode = "" Then pCode = Microsoft.VisualBasic.Left(s.Split("@")(0).Split(".")(0), 10).Trim.ToUpper.Replace(" ", "_")
                 If stationID = "" Then stationID = Microsoft.VisualBasic.Left(s.Split("@")(1), 25).Trim.ToUpper.Replace(" ", "_")
             ElseIf s.Contains(".") Then
                 If pCode = "" Then pCode = Microsoft.VisualBasic.Left(s.Split(".")(1), 10).Trim.ToUpper.Replace(" ", "_")
                 If stationID = "" Then stationID = Microsoft.VisualBasic.Left(s.Split(".")(0), 25).Trim.ToUpper.Replace(" ", "_")
             ElseIf s.Contains("/") Then
                 If pCode = "" Then pCode = Microsoft.VisualBasic.Left(s.Split("/")(1), 10).Trim.ToUpper.Replace(" ", "_")
-                If stationID = "" Then stationID = Microsoft.VisualBasic.Left(s.Split("/")(0), 10).Trim.ToUpper.Replace(" ", "_")
+                If stationID = "" Then stationID = Microsoft.VisualBasic.Left(s.Split("/")(0), 25).Trim.ToUpper.Replace(" ", "_")
             End If
 
             ' Remove then Add keeps one entry per series name, and leaves every checked leaf with
@@ -139,7 +139,7 @@ Public Class frmBuildMapping
     End Sub
 
     Private Sub txt_Validated(sender As Object, e As EventArgs) Handles cboStationID.Validated, cboPCode.Validated, txtDepth.Validated, cboLCode.Validated, cboCCode.Validated, cboQCode.Validated
-        If TreeView1.SelectedNode.Checked Then
+        If TreeView1.SelectedNode IsNot Nothing AndAlso TreeView1.SelectedNode.Checked Then
             Dim s As String = TreeView1.SelectedNode.Text
             If dictMapping.ContainsKey(s) Then dictMapping(s) = New clsMapping With {.StationID = cboStationID.Text, .PCode = cboPCode.Text, .Depth = TestNull(txtDepth.Text.Trim, CDbl(Double.NaN)), .LCode = cboLCode.Text, .CCode = cboCCode.Text, .QCode = cboQCode.Text}
         End If
