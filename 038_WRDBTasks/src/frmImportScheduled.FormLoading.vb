@@ -88,7 +88,7 @@ Partial Public Class frmImportScheduled
         cboProjectDest.Items.Clear()
         cboProjectDest.Items.AddRange(clsConnections.GetProjectList().Keys.ToArray())
 
-        cboDatabaseType.Items.AddRange(System.Enum.GetNames(GetType(WRDB.DBProviders.clsDB.enumDBType)))
+        If cboDatabaseType.Items.Count = 0 Then cboDatabaseType.Items.AddRange(System.Enum.GetNames(GetType(WRDB.DBProviders.clsDB.enumDBType)))
 
         'select last import connection
         strConnectionName = GetKey(enumTaskKey.LastConnection, "", Nothing)
