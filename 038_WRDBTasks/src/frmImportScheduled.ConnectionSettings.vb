@@ -16,7 +16,7 @@ Partial Public Class frmImportScheduled
             ' This is paired with ResumeLayout in Finally, so layout resumes even when loading
             ' fails.
             SuspendLayout()
-            Dim objConnection As clsImport = dictImports.Item(cboConnectionName.Text)
+            Dim objConnection As clsImport = If(cboConnectionName.Text = "", Nothing, dictImports.Item(cboConnectionName.Text))
             With objConnection
                 ' An empty name clears and disables the destination controls instead of loading a
                 ' connection.
@@ -42,7 +42,7 @@ Partial Public Class frmImportScheduled
                     tblSCADA.Visible = .ConnectionType = clsImport.enumConnectionType.SCADA
                     tblAquarius.Visible = .ConnectionType = clsImport.enumConnectionType.Aquarius
                     tblHydrolynx.Visible = .ConnectionType = clsImport.enumConnectionType.Hydrolynx
-                    txtMinDays.Enabled = (.ConnectionType = clsImport.enumConnectionType.File)
+                    txtMinDays.Enabled = (.ConnectionType <> clsImport.enumConnectionType.File)
                     ' The project goes in before the table. Its change handler clears cboTableDest
                     ' and reloads it from that project, so the Contains test below checks the
                     ' freshly loaded list.
@@ -231,7 +231,7 @@ Partial Public Class frmImportScheduled
                         cboTableDest.SelectedIndex = 0
                     End If
                 Catch ex As Exception
-
+                    ErrorMsg("", ex)
                 End Try
             End If
 
@@ -352,6 +352,7 @@ Partial Public Class frmImportScheduled
                         ds = Nothing
 
                         If Not blnDBFound Then
+                            DB.Connection.Close()
                             WarningMsg("The selected database was not found. Please contact your database administrator for assistance.")
                             Return False
                         End If
@@ -384,12 +385,14 @@ Partial Public Class frmImportScheduled
                 .AutoCompleteSource = AutoCompleteSource.None
 
                 .Items.Clear()
-                .Items.AddRange(DB.GetTableList.ToArray)
+                Try
+                    .Items.AddRange(DB.GetTableList.ToArray)
+                Finally
+                    ' This closes the connection opened during the test so it is not held after the table
+                    ' list is read.
+                    DB.Connection.Close()
+                End Try
             End With
-
-            ' This closes the connection opened during the test so it is not held after the table
-            ' list is read.
-            DB.Connection.Close()
 
             Return True
 
@@ -637,10 +640,12 @@ Partial Public Class frmImportScheduled
     End Sub
 
     Private Sub chkActiveConnection_CheckedChanged(sender As Object, e As EventArgs) Handles chkActiveConnection.CheckedChanged
+        If cboConnectionName.SelectedIndex = -1 Then Exit Sub
         dictImports(cboConnectionName.Text).Activated = chkActiveConnection.Checked
     End Sub
 
     Private Sub chkHideProgress_CheckedChanged(sender As Object, e As EventArgs) Handles chkHideProgress.CheckedChanged
+        If cboConnectionName.SelectedIndex = -1 Then Exit Sub
         dictImports(cboConnectionName.Text).HideProgress = chkHideProgress.Checked
     End Sub
 
@@ -674,6 +679,7 @@ Partial Public Class frmImportScheduled
     End Sub
 
     Private Sub chkDateRange_CheckedChanged(sender As Object, e As EventArgs) Handles chkDateRange.CheckedChanged
+        If cboConnectionName.SelectedIndex = -1 Then Exit Sub
 
         dictImports(cboConnectionName.Text).OverrideDateRange = chkDateRange.Checked
         dtFirstDate.Enabled = chkDateRange.Checked
