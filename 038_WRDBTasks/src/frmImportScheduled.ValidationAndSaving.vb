@@ -152,6 +152,15 @@ Partial Public Class frmImportScheduled
     End Sub
 
     Private Function SaveConnections() As Boolean
+        For Each conImport As KeyValuePair(Of String, clsImport) In dictImports
+            ' Last-import dates are reset before each connection is checked and saved; under the
+            ' Interval option this also makes its import times.
+            conImport.Value.ResetLastImportDates()
+            If conImport.Value.ImportTimes.Count = 0 Then
+                WarningMsg("You must set one or more import times for each connection.")
+                Return False
+            End If
+        Next
         SetKey(enumTaskKey.LastConnection, cboConnectionName.Text)
         SetKey(enumTaskKey.ImportActivated, chkActivate.Checked)
         ' The count comes from the combo items, while the loop below numbers the dictionary
@@ -163,15 +172,7 @@ Partial Public Class frmImportScheduled
         For Each conImport As KeyValuePair(Of String, clsImport) In dictImports
             strConnection = "Connection_" & intConnectionNumber
             With conImport.Value
-                ' Last-import dates are reset before each connection is saved.
-                .ResetLastImportDates()
                 .Save(strConnection)
-                ' The check follows Save, so the first connection without import times has already
-                ' been stored; connections after it are not saved.
-                If .ImportTimes.Count = 0 Then
-                    WarningMsg("You must set one or more import times for each connection.")
-                    Return False
-                End If
             End With
             intConnectionNumber += 1
         Next
@@ -252,18 +253,20 @@ Partial Public Class frmImportScheduled
             Dim iniFile As New WRDB.IniFile.clsIniFile(diaOpenFile.FileName, True)
 
             Dim intNumConnections As Integer = GetKey(enumTaskKey.NumConnections, 0, iniFile)
-            SetKey(enumTaskKey.NumConnections, intNumConnections)
+            Dim intLoaded As Integer = 0
 
             For intConnectionNumber As Integer = 0 To intNumConnections - 1
                 Dim strConnection As String = "Connection_" & intConnectionNumber
                 Dim tempImport As clsImport = clsImport.GetImport(strConnection, iniFile)
-                ' A section that GetImport cannot turn into an import is skipped, but its number
-                ' still counts toward the total.
+                ' A section that GetImport cannot turn into an import is skipped and does not
+                ' count toward the total.
                 If tempImport IsNot Nothing Then
                     tempImport.Load(strConnection, iniFile)
-                    tempImport.Save(strConnection)
+                    tempImport.Save("Connection_" & intLoaded)
+                    intLoaded += 1
                 End If
             Next
+            SetKey(enumTaskKey.NumConnections, intLoaded)
 
             SetKey(enumTaskKey.ImportActivated, GetKey(enumTaskKey.ImportActivated, False, iniFile))
 
@@ -274,8 +277,8 @@ Partial Public Class frmImportScheduled
     End Sub
 
     Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
-        ' The relative name resolves against the current working directory and opens with the
+        ' The name resolves against the program's startup folder and opens with the
         ' viewer associated with .pdf.
-        Process.Start("Data Integration Memo.pdf")
+        Process.Start(IO.Path.Combine(Application.StartupPath, "Data Integration Memo.pdf"))
     End Sub
 End Class
