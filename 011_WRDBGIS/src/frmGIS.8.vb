@@ -475,6 +475,8 @@ Partial Public Class frmGIS
             Dim szText As SizeF = g.MeasureString(strText, picLegend.Font, 0)
             g.FillRectangle(Brushes.Black, 0, 0, szText.Width, szText.Height)
             g.DrawString(strText, picLegend.Font, Brushes.White, New Point(0, 0), sf)
+            sf.Dispose()
+            g.Dispose()
 
             Crop = bmp
 

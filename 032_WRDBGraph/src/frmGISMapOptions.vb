@@ -72,7 +72,7 @@ Partial Public Class frmGIS
                 .OverwritePrompt = True
                 .Title = "Export Data File"
                 .ValidateNames = True
-                .InitialDirectory = GetSetting("WRDBGRAPH", Me.Name, "AddLayer", My.Computer.FileSystem.SpecialDirectories.MyDocuments & "WRDB")
+                .InitialDirectory = GetSetting("WRDBGRAPH", Me.Name, "AddLayer", System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WRDB"))
                 .FileName = String.Format("WRDBGIS_{0}", fieldname)
 
                 ' Display the dialog and see if it really is okay
@@ -108,6 +108,7 @@ Partial Public Class frmGIS
                 GISFile = New MapWinGIS.Shapefile
                 If GISFile.Open(filename) = False Then Exit Sub
                 ' Either failure ends the export without writing values.
+                Try
                 If GISFile.StartEditingTable = False Then Exit Sub
 
                 ' Get/create the data field
@@ -152,7 +153,9 @@ Partial Public Class frmGIS
                 Next
 
                 GISFile.StopEditingTable()
+                Finally
                 GISFile.Close()
+                End Try
             Else                                ' Database file
                 wrdbfile.DatabaseType = DBProviders.clsDB.enumDBType.FileSystem_dBase
                 wrdbfile.DataSource = System.IO.Path.GetDirectoryName(filename)
@@ -279,7 +282,7 @@ Partial Public Class frmGIS
         Try
             With picLegend
                 ' Crop also titles the movie frames with this font.
-                .Font = New Font("Arial", 8)
+                If .Font.Name <> "Arial" Or .Font.Size <> 8 Then .Font = New Font("Arial", 8)
                 g = e.Graphics
                 ' Each legend row is 1.5 times the text height.
                 dy = g.MeasureString("0.00", .Font).Height * 1.5
@@ -306,6 +309,8 @@ Partial Public Class frmGIS
                     g.DrawString(Value.ToString("N3"), .Font, Brushes.Black, i, sf)
                     i = New PointF(.Width / 2, (Row + 0.5) * dy)
                     g.DrawString(Value.ToString("N3"), .Font, Brushes.White, i, sf)
+                    sf.Dispose()
+                    b.Dispose()
                 Next
             End With
         Catch ex As Exception
@@ -491,8 +496,12 @@ Partial Public Class frmGIS
             BitBlt(dcDest, 0, 0, Me.ClientSize.Width, Me.ClientSize.Height, dcDisplay, 0, 0, 13369376)
             g.ReleaseHdc(dcDisplay)
             g2.ReleaseHdc(dcDest)
+            g2.Dispose()
+            g.Dispose()
 
-            Return Crop(ns)
+            Dim bmCrop As Bitmap = Crop(ns)
+            ns.Dispose()
+            Return bmCrop
 
         Catch ex As Exception
             ErrorMsg("", ex)
@@ -534,6 +543,8 @@ Partial Public Class frmGIS
             ' A black box behind white text keeps the title readable over any map colours.
             g.FillRectangle(Brushes.Black, 0, 0, ts.Width, ts.Height)
             g.DrawString(txt, Me.picLegend.Font, Brushes.White, New Point(0, 0), sf)
+            sf.Dispose()
+            g.Dispose()
 
             Return bmMap
         Catch ex As Exception
