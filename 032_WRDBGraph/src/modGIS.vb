@@ -75,6 +75,8 @@ Public Module modGIS
                WarningMsg("Unable to reproject the shape file: \n\n{0}\n\nError message was:\n\n{1}", ShapeFileName.Replace("\", "\\"), MapWinGeoProc.Error.GetLastErrorMsg)
                Return False
             End If
+         Else
+            .Close()
          End If
       End With
 
