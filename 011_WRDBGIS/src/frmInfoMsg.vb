@@ -8,7 +8,7 @@ Public Class frmInfoMsg
         ' Add any initialization after the InitializeComponent() call.
         Me.Text = Caption
         Me.lblInfo.Text = modCommon.StringFormat( _
-                              MessageTextFormat.Replace(vbCr, vbCrLf).Replace("\n", vbCrLf), _
+                              MessageTextFormat.Replace(vbCrLf, vbCr).Replace(vbCr, vbCrLf).Replace("\n", vbCrLf), _
                               Args)
 
         ' Starts invisible so a hidden message can close in Load without flashing on screen.

@@ -119,7 +119,7 @@ Partial Public Class frmInfoMsg
         Me.Text = Caption
         ' Only the format string has its \n markers converted, so text passed in Args keeps any
         ' literal \n as it is.
-        Me.lblInfo.Text = StringFormat(MessageTextFormat.Replace(vbCr, vbNewLine).Replace("\n", vbNewLine), Args)
+        Me.lblInfo.Text = StringFormat(MessageTextFormat.Replace(vbCrLf, vbCr).Replace(vbCr, vbNewLine).Replace("\n", vbNewLine), Args)
         'Make this invisible because we start it here and display it on the load event after we know how
         'strinsg great the message is. Otherwise it will start to display at correct size then jump to the 
         'correct location and this is ugly.
