@@ -282,6 +282,7 @@ Public Module modHelp
         SubKey = RegKeyApp.GetValue(Nothing).ToString
         RegKeyApp.Close()
       Catch ' extension is not registered. 
+        If RegKeyApp IsNot Nothing Then RegKeyApp.Close()
         Return False
       End Try
 

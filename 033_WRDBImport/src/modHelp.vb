@@ -228,6 +228,7 @@ Module modHelp
                 KeyDesc = RegKey.GetValue(Nothing).ToString()
                 RegKey.Close()
             Catch
+                If RegKey IsNot Nothing Then RegKey.Close()
                 Return False
             End Try
             Try
