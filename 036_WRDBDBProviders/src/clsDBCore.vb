@@ -177,9 +177,9 @@ Partial Public MustInherit Class clsDB
     ' A name starting with "(" is a subquery and is returned unchanged.
     If tn.StartsWith("(") Then Return tn
     ' Keeps the part after the first dot once ".DBO" is removed, e.g. "MYDB.DBO.STATIONS"
-    ' becomes "MYDB.STATIONS" and then "STATIONS". The removal is case-sensitive.
+    ' becomes "MYDB.STATIONS" and then "STATIONS". The removal ignores case.
     If tn.Contains(".") Then
-      tn = tn.Replace(".DBO", "")
+      tn = Replace(tn, ".DBO", "", Compare:=CompareMethod.Text)
       Return tn.Split(".")(1)
     Else
       Return tn
@@ -291,13 +291,13 @@ Partial Public MustInherit Class clsDB
       ' Opens only if needed but always closes afterwards, so a caller that had the connection
       ' open must reopen it.
       If dbConnection.State <> ConnectionState.Open Then dbConnection.Open()
+      Try
       ' Only records with no CREATE_UPDATE yet get stamped. Existing stamps are kept, and every
       ' record stamped in this call gets the same Now value.
       Dim s As String = String.Format("UPDATE {0} SET CREATE_UPDATE={1} WHERE CREATE_UPDATE IS NULL", FullTableName(TableName), ParameterName("Create_Update"))
       If WhereClause <> "" Then
-        ' The whole clause is upper-cased, including any quoted text, and a "WHERE " prefix is
-        ' removed before it is ANDed on.
-        s &= " AND " & WhereClause.ToUpper.Replace("WHERE ", "")
+        ' A "WHERE " prefix, in any case, is removed before the clause is ANDed on.
+        s &= " AND " & Replace(WhereClause, "WHERE ", "", Compare:=CompareMethod.Text)
       End If
       Dim cmd As DbCommand = dbConnection.CreateCommand
       With cmd
@@ -309,7 +309,9 @@ Partial Public MustInherit Class clsDB
         .Prepare()
         .ExecuteNonQuery()
       End With
+      Finally
       If dbConnection.State <> ConnectionState.Closed Then dbConnection.Close()
+      End Try
       RaiseProgress(100, 100, "", False)
     End If
     '----
@@ -404,7 +406,7 @@ Partial Public MustInherit Class clsDB
         If colsNew.Contains(col) = False Then
           '----
           If GetIndexList(TableName).Contains(col) Or TableName = "Tracking" Then  'Does it relate to an index field that has changed?
-            UpgradeTableBruteForce(TableName, dtTemplate)                        'For some reason, a field thats part of an index cannot be removed, so create new table
+            Return UpgradeTableBruteForce(TableName, dtTemplate)                 'For some reason, a field thats part of an index cannot be removed, so create new table
           Else
             Dim sTemplate As String = ""
             Select Case DatabaseType

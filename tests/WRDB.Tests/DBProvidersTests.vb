@@ -79,6 +79,18 @@ Public Class DBProvidersTests
             Assert.True(db.ImportTable(tnCopy, fn, Template))
             Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tnCopy))))
             Assert.Equal(1.5, CDbl(db.ExecuteScalar("SELECT Result FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("ST1"))))
+            ' An append whose file names the keys in another order updates the record they name.
+            File.WriteAllLines(fn, {"Date_Time" & vbTab & "Station_ID" & vbTab & "Result", "2020-01-03" & vbTab & "STATION_TW" & vbTab & "7"})
+            Assert.True(db.ImportTable(tnCopy, fn, Template, True))
+            Assert.Equal(7.0, CDbl(db.ExecuteScalar("SELECT Result FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("STATION_TW"))))
+            Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tnCopy))))
+            ' A column the table lacks is left out, and a line shorter than the header leaves the
+            ' missing fields empty.
+            File.WriteAllLines(fn, {"Note" & vbTab & "Station_ID" & vbTab & "Date_Time" & vbTab & "Result" & vbTab & "Validated", "x" & vbTab & "ST7" & vbTab & "2020-01-07"})
+            Assert.True(db.ImportTable(tnCopy, fn, Template))
+            Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Result IS NULL", db.FullTableName(tnCopy))))
+            ' An export whose query fails says so.
+            Assert.False(db.ExportTable(tn, fn, "SELECT Nope FROM " & db.FullTableName(tn)))
 
             ' A save that fails part way (a ratio that came out infinite) leaves no transaction open
             ' behind it: the next statement runs and stays.
@@ -96,6 +108,16 @@ Public Class DBProvidersTests
             Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Date_Time = {1}", db.FullTableName(tn), db.SQLDateTime(#1/5/2020 6:07:00 AM#))))
 
             Assert.Throws(Of DbSqlException)(Sub() db.ExecuteNonQuery("INSERT INTO {0} VALUES (1)", "Test036_Missing"))
+            Assert.Throws(Of DbSqlException)(Sub() db.ExecuteNonQuery("INSERT INTO {0} VALUES ('{1}')", "Test036_Missing", "{x}"))
+
+            ' The time stamp goes on the record that the filter names, its text compared as written.
+            Dim tnStamp As String = "Test036_Stamp", dtStamp As DataTable = Template()
+            dtStamp.Columns.Add("Create_Update", GetType(Date))
+            db.DropTable(tnStamp) : Assert.True(db.CreateTable(tnStamp, dtStamp))
+            Insert(db, tnStamp, "st1", #1/1/2020#, 1, True)
+            db.UpdateRecordTimeStamp(tnStamp, "WHERE Station_ID='st1'")
+            Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Create_Update IS NOT NULL", db.FullTableName(tnStamp))))
+            db.DropTable(tnStamp)
             db.DropTable(tn) : db.DropTable(tnCopy)
             Assert.False(db.TableExists(tn))
         End Using
