@@ -208,6 +208,8 @@ Partial Public MustInherit Class clsDB
             Dim sqlWhere As String = ""
             Dim pKeyUpd As New List(Of DbParameter)
             Dim pKeyExist As New List(Of DbParameter)
+            ' The update command's key columns, in the WHERE clause's (column) order.
+            Dim pKeyWhere As New List(Of DbParameter)
             ' Parameters are added in Columns order, so parameter c belongs to column c. Only
             ' key columns that also appear in the import header go into the WHERE clause. On
             ' SQL Server, for example, columns STATION, DATE_TIME and RESULT with keys STATION
@@ -224,6 +226,7 @@ Partial Public MustInherit Class clsDB
                     sqlWhere &= IIf(sqlWhere = "", " WHERE ", " AND ") & dc.ColumnName & " = " & sParamName
                     pKeyUpd.Add(Me.Parameter(cmdUpdate, sParamName & "_Key", dc.DataType, dc.MaxLength))
                     pKeyExist.Add(Me.Parameter(cmdExists, sParamName, dc.DataType, dc.MaxLength))
+                    pKeyWhere.Add(cmdUpdate.Parameters(c))
                 End If
                 dc = Nothing
             Next
@@ -349,8 +352,8 @@ Partial Public MustInherit Class clsDB
                             ' The update command gets the same value, so the row is complete
                             ' whichever command runs.
                             cmdUpdate.Parameters(FieldMapIn(f)).Value = cmdInsert.Parameters(FieldMapIn(f)).Value
-                            ' Key values are gathered in file field order. pKeyExist is then
-                            ' copied by position into the cmdExists parameters.
+                            ' Key values are gathered in file field order; the commands take them from
+                            ' pKeyWhere, in column order.
                             If FieldIsKey(f) Then
                                 pKeyUpd.Add(cmdUpdate.Parameters(FieldMapIn(f)))
                                 pKeyExist.Add(cmdUpdate.Parameters(FieldMapIn(f)))
@@ -393,14 +396,9 @@ Partial Public MustInherit Class clsDB
                     ' other case the row is inserted directly and any duplicate-key error is
                     ' logged for that line.
                     If Append_Update AndAlso IsIndexed AndAlso pKeyExist.Count > 0 AndAlso HasKeyValues Then
-                        ' The key parameters follow the WHERE clause, which is in column order.
-                        pKeyExist.Clear()
-                        For c As Integer = 0 To Columns.Count - 1
-                            If Fields.Contains(Columns(c)) AndAlso lstPrimaryKeys.Contains(Columns(c)) Then pKeyExist.Add(cmdUpdate.Parameters(c))
-                        Next
-                        For p As Integer = 0 To pKeyExist.Count - 1
-                            cmdExists.Parameters(p).Value = pKeyExist(p).Value
-                            cmdUpdate.Parameters(Columns.Count + p).Value = pKeyExist(p).Value
+                        For p As Integer = 0 To pKeyWhere.Count - 1
+                            cmdExists.Parameters(p).Value = pKeyWhere(p).Value
+                            cmdUpdate.Parameters(Columns.Count + p).Value = pKeyWhere(p).Value
                         Next
                         Dim exists As Integer = cmdExists.ExecuteScalar
                         ' With AppendOnly, existing rows are left untouched. Otherwise they
