@@ -181,16 +181,16 @@ Partial Public Class frmGraph
                                 ' columns ends the row loop as well.
                                 If PageNum > endPage Then Exit For
                             Else
-                                Dim Gauge As String = ""
-                                Dim parameter As String = ""
-                                Dim pressure As String = ""
-                                Dim calibration As String = ""
+                                Dim CalibrationName As String = ""
+                                Dim BranchID As String = ""
+                                Dim StationID As String = ""
+                                Dim PCode As String = ""
                                 ' "None" cells stay blank. A calibration string becomes an HTML
                                 ' report. Any other text must match a tab's caption, and an
                                 ' unmatched name leaves the cell blank.
                                 If Layout.PageContents.Item(PageNum).Item(c, r) <> "None" Then
-                                    If clsCalibration.TryParseCalibrationString(Layout.PageContents.Item(PageNum).Item(c, r), Gauge, parameter, pressure, calibration) Then
-                                        Dim calContents As String = CalibrationTable(Gauge).Calibration.CreateReport(New List(Of String) From {pressure}, New List(Of String) From {calibration}, clsCalibration.enumReportStyle.Detailed, enumFontSize.Small)
+                                    If clsCalibration.TryParseCalibrationString(Layout.PageContents.Item(PageNum).Item(c, r), CalibrationName, BranchID, StationID, PCode) Then
+                                        Dim calContents As String = CalibrationTable(CalibrationName).Calibration.CreateReport(New List(Of String) From {StationID}, New List(Of String) From {PCode}, clsCalibration.enumReportStyle.Detailed, enumFontSize.Small)
                                         RenderGraphPane(calContents, BaseDimension, bmpWidth, BmpHeight, XOff, YOff, Resolution, g)
                                     Else
                                         For tabNum As Integer = 0 To TabGraph.TabCount - 1

@@ -64,18 +64,18 @@ Partial Public Class frmGraph
                     Else
                         If CurrentPageNum <= Layout.PageContents.Count Then
                             'Graph custom specification
-                            Dim Strings As String = ""
-                            Dim CalibrationID As String = ""
-                            Dim SerNum As String = ""
-                            Dim AsocVar As String = ""
+                            Dim CalibrationName As String = ""
+                            Dim BranchID As String = ""
+                            Dim StationID As String = ""
+                            Dim PCode As String = ""
                             ' PageContents is indexed (Col, Row), and "None" leaves that pane
                             ' blank.
                             If Layout.PageContents(CurrentPageNum - 1)(Col, Row) <> "None" Then
                                 ' Text that does not parse as a calibration is taken as a tab
                                 ' caption. Only the first tab with that caption is printed, and a
                                 ' caption with no match leaves the pane blank.
-                                If clsCalibration.TryParseCalibrationString(Layout.PageContents(CurrentPageNum - 1)(Col, Row), Strings, CalibrationID, SerNum, AsocVar) Then
-                                    Dim CalReport As String = CalibrationTable(Strings).Calibration.CreateReport(New List(Of String) From {SerNum}, New List(Of String) From {AsocVar}, _
+                                If clsCalibration.TryParseCalibrationString(Layout.PageContents(CurrentPageNum - 1)(Col, Row), CalibrationName, BranchID, StationID, PCode) Then
+                                    Dim CalReport As String = CalibrationTable(CalibrationName).Calibration.CreateReport(New List(Of String) From {StationID}, New List(Of String) From {PCode}, _
                                                                                                                  clsCalibration.enumReportStyle.Detailed, clsHTMLBuilder.enumFontSize.Y_Small)
                                     PrintGraphPane(CalReport, BaseDimension, PrintWidth, PrintHeight, XOffset, YOffset, e.Graphics)
                                 Else
