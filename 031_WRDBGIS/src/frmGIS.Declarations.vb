@@ -1,7 +1,7 @@
 Imports DotSpatial.Controls
 Imports DotSpatial.Symbology
 
-' The form's modes, map modes, display enums and structures (from the older copy, 011 frmGIS.9.vb,
+' The form's modes, map modes, display enums and structures (from the older copy, 011 frmGIS.DeclarationsAndTools.vb,
 ' extended with what this version reads).
 Partial Public Class frmGIS
 

@@ -2,7 +2,7 @@ Imports DotSpatial.Controls
 Imports DotSpatial.Symbology
 
 ' Handlers for the form's controls that no other file joins (AnimTimer, GISMap.MouseDown, btnHelp
-' and btnWhatsThis start from the older copy's bodies, 011 frmGIS.5.vb).
+' and btnWhatsThis start from the older copy's bodies, 011 frmGIS.StationsAndEvents.vb).
 Partial Public Class frmGIS
 
     ''' <summary>True when tbOpen repeats Data | Open Data Table rather than Open Data File.</summary>
