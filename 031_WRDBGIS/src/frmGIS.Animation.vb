@@ -278,7 +278,7 @@ Partial Public Class frmGIS
                                 ' Each database dialect needs its own date-part syntax. The string
                                 ' begins with a comma because it is appended to "GROUP BY
                                 ' Dta.Station_ID", so each period becomes its own row per station.
-                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", DATEPART(HOUR,Date_Time), DAY(Date_Time), MONTH(Date_Time), YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%H',Date_Time), STRFTIME('%d',Date_Time), STRFTIME('%m',Date_Time), STRFTIME('%Y',Date_Time)"
@@ -288,9 +288,9 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Hour
                         Case enumAggregate.Day
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", DATE(Date_Time)"
-                                Case clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown
+                                Case clsDB.enumDBType.Unknown
                                     Select_DateTimeCommaString = ", CONVERT(DATE,Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", DATE(Date_Time)"
@@ -300,7 +300,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Day
                         Case enumAggregate.Month
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", MONTH(Date_Time), YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%m',Date_Time), STRFTIME('%Y',Date_Time)"
@@ -310,7 +310,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Month
                         Case enumAggregate.Growing
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", YEAR(Date_Time)"
                                     ' The growing season is 15 March to 15 November inclusive,
                                     ' tested as month * 100 + day. For example, 2 April gives 402,
@@ -328,7 +328,7 @@ Partial Public Class frmGIS
                             AnimationInfo.TimeUnits = enumTimeUnits.Year
                         Case enumAggregate.Annual
                             Select Case Proj.DB.DatabaseType
-                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
+                                Case clsDB.enumDBType.Access, clsDB.enumDBType.Unknown, clsDB.enumDBType.MySQL, clsDB.enumDBType.DBase, clsDB.enumDBType.PostgreSQL
                                     Select_DateTimeCommaString = ", YEAR(Date_Time)"
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%Y',Date_Time)"
