@@ -80,10 +80,10 @@ Public Module modGIS
             If Not NewProj.IsValid Then Return True
 
             ' If the existing input reproject file exists, delete it
-            ShpFileName = CType(.Filename, String)
+            ShpFileName = .Filename
             ' For example, "rivers.shp" becomes "rivers-reproject.shp". This is the output name
             ' used when the original is not replaced.
-            ShpFileName = CType(Replace(ShpFileName, ".shp", "-reproject.shp", , , CompareMethod.Text), String)
+            ShpFileName = Replace(ShpFileName, ".shp", "-reproject.shp", , , CompareMethod.Text)
             If My.Computer.FileSystem.FileExists(ShpFileName) Then
                 ' An old output is removed first, so sidecar files from an earlier run are not
                 ' left next to the new one.
