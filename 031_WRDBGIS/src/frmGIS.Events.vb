@@ -151,9 +151,7 @@ Partial Public Class frmGIS
 
     ''' <summary>Links the data file to a polygon layer (asking which) and shows its values.</summary>
     Friend Function OpenData(FileName As String) As Boolean
-        With AnimationInfo
-            If Not AssignData(FileName, "", "", enumLinkageType.StationID, False, "", "", 0, Color.Black, True) Then Return False
-        End With
+        If Not AssignData(FileName, "", "", enumLinkageType.StationID, False, "", "", 0, Color.Black, True) Then Return False
         tblData.Visible = True
         ResetAnimation()
         RefreshStationsDisplay()
