@@ -141,7 +141,7 @@ Public Class frmBuildMapping
     Private Sub txt_Validated(sender As Object, e As EventArgs) Handles cboStationID.Validated, cboPCode.Validated, txtDepth.Validated, cboLCode.Validated, cboCCode.Validated, cboQCode.Validated
         If TreeView1.SelectedNode IsNot Nothing AndAlso TreeView1.SelectedNode.Checked Then
             Dim s As String = TreeView1.SelectedNode.Text
-            If dictMapping.ContainsKey(s) Then dictMapping(s) = New clsMapping With {.StationID = cboStationID.Text, .PCode = cboPCode.Text, .Depth = TestNull(txtDepth.Text.Trim, CDbl(Double.NaN)), .LCode = cboLCode.Text, .CCode = cboCCode.Text, .QCode = cboQCode.Text}
+            If dictMapping.ContainsKey(s) Then dictMapping(s) = New clsMapping With {.StationID = cboStationID.Text, .PCode = cboPCode.Text, .Depth = TestNull(txtDepth.Text.Trim, Double.NaN), .LCode = cboLCode.Text, .CCode = cboCCode.Text, .QCode = cboQCode.Text}
         End If
     End Sub
 
