@@ -766,7 +766,7 @@ Public Class clsImportICIS
                         ' Every record is scanned for every month. When several match the same
                         ' month, the last one read overwrites the cells.
                         If CurRow("PCode") = DataRecord.PCode AndAlso CurRow("CCode") = DataRecord.CCode AndAlso CurRow("LCode") = DataRecord.LCode AndAlso CurRow("SCode") = DataRecord.SCode Then
-                            If CType(DataRecord.DateTime, DateTime).Month = Month + 1 Then
+                            If DataRecord.DateTime.Month = Month + 1 Then
                                 CurRow(MonthsAbbr(Month)) = DataRecord.RCode
                                 ' The month cell is the remark code followed by the rounded
                                 ' result, e.g. "<" and 0.456 give "<0.46". Val later reads only a
