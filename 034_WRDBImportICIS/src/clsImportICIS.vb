@@ -711,8 +711,7 @@ Public Class clsImportICIS
             ' SQLite's STRFTIME returns text, so the year is compared as a quoted string there.
             ' The other dialects compare numbers.
             Select Case _Project.DB.DatabaseType
-                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle, _
-                            clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.Oracle
+                Case clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.Sql_Server, clsDB.enumDBType.Oracle
                     StrYear = String.Format("YEAR(Date_Time)={0}", Year)
                 Case clsDB.enumDBType.SQLite
                     StrYear = String.Format("STRFTIME('%Y',Date_Time)='{0}'", Year)
