@@ -496,7 +496,7 @@ Public Class clsExternalData
                                 Dim IsTxtFile As Boolean = DataType = clsData.enumDataType.Text AndAlso Path.GetExtension(ActiveDataSource.FileName).Equals(".txt", StringComparison.OrdinalIgnoreCase)
                                 ' Files of these types hold several tables, so the active table
                                 ' must be switched before reading.
-                                If DataType = clsData.enumDataType.ContUtahDaily OrElse DataType = clsData.enumDataType.OleDB OrElse DataType = clsData.enumDataType.OleDB Then
+                                If DataType = clsData.enumDataType.ContUtahDaily OrElse DataType = clsData.enumDataType.OleDB Then
                                     ActiveDataSource.ActiveTable = tbl
                                 End If
                                 ActiveDataSource.FieldIndex("Station_ID")
