@@ -276,14 +276,6 @@ Public Class frmConnect
     End Sub
 
 
-    ''' <summary>
-    ''' The name 036 declares first for a database type: its enum also holds other parts' names for the
-    ''' same values, and ToString may return one of those (SQL_Server gives "enumMSSQL").
-    ''' </summary>
-    Private Shared Function DBTypeName(DatabaseType As enumDBType) As String
-        Return GetType(enumDBType).GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).First(Function(f) CInt(f.GetValue(Nothing)) = DatabaseType).Name
-    End Function
-
     Private Sub frmConnect_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Saved on every close, including Cancel, so the next Load restores the last selection.
         SaveSetting("EXTDATA", Me.Name, "LastConnection", cboConnectionName.Text)
@@ -302,7 +294,7 @@ Public Class frmConnect
                 For i As enumDBType = 0 To 9
                     Select Case i
                         Case enumDBType.SQL_Server, enumDBType.Oracle, enumDBType.Firebird, enumDBType.MySQL, enumDBType.PostgreSQL
-                            Dim item As String = DBTypeName(i).Replace("_", " ")
+                            Dim item As String = i.ToString().Replace("_", " ")
                             .Items.Add(item)
                         Case Else
                             'No action
@@ -389,7 +381,7 @@ Public Class frmConnect
                     ' Windows security and so blanks the user name and password. The credential
                     ' fields must therefore be assigned after this line, and the checkbox is
                     ' derived from them further down.
-                    cboDatabaseType.Text = DBTypeName(.DatabaseType).Replace("_", " ")
+                    cboDatabaseType.Text = .DatabaseType.ToString.Replace("_", " ")
                     txtDataSource.Text = .ServerAddress
                     txtDatabaseName.Text = .DatabaseName
                     txtUserName.Text = .UserName
