@@ -322,13 +322,13 @@ Public Class clsImportAquarius
 
                 'Replace the parameter ID with its display ID
                 Dim id As String = fields(1)
-                Dim str2 As String = fields(2)
-                id = id.Replace(str2, ParamIDToDisplayID(str2))
+                Dim ParamID As String = fields(2)
+                id = id.Replace(ParamID, ParamIDToDisplayID(ParamID))
 
                 Datasets.Add(id, New clsAquariusDataset() With {
                                                   .LocationID = fields(0),
                                                   .DataID = id,
-                                                  .ParameterID = str2,
+                                                  .ParameterID = ParamID,
                                                   .Units = fields(3),
                                                   .TotalSamples = TestNull(fields(12), 0)
                              })
@@ -400,13 +400,13 @@ Public Class clsImportAquarius
 
             'Replace the parameter ID with its display ID
             Dim id As String = fields(1)
-            Dim str2 As String = fields(2)
-            id = id.Replace(str2, ParamIDToDisplayID(str2))
+            Dim ParamID As String = fields(2)
+            id = id.Replace(ParamID, ParamIDToDisplayID(ParamID))
 
             Datasets.Add(id, New clsAquariusDataset() With {
                                               .LocationID = fields(0),
                                               .DataID = id,
-                                              .ParameterID = str2,
+                                              .ParameterID = ParamID,
                                               .Units = fields(3),
                                               .TotalSamples = TestNull(fields(12), 0)
                          })
