@@ -696,12 +696,12 @@ Friend Class frmDataEntry
         ' returns the combo to its first item.
         If Cbo.Text = "(Create New)" Then
 
-            Dim New_Renamed As String = InputBox("Enter the new item you wish to add (later you can edit the Support table to add the name/description and other fields):", "Create New Item", "").ToUpper
-            If New_Renamed = "" Then
+            Dim NewItem As String = InputBox("Enter the new item you wish to add (later you can edit the Support table to add the name/description and other fields):", "Create New Item", "").ToUpper
+            If NewItem = "" Then
                 Cbo.SelectedIndex = 0
             Else
-                Cbo.Items.Add(New_Renamed)
-                Cbo.Text = New_Renamed
+                Cbo.Items.Add(NewItem)
+                Cbo.Text = NewItem
             End If
         End If
     End Sub
