@@ -395,7 +395,7 @@ namespace HydroAnalyzer
                     {
                         total = total + a;
                     }
-                    Coordinate coo = GetCentroid(resultDt.Columns[i].ColumnName.ToString());
+                    Coordinate coo = GetCentroid(resultDt.Columns[i].ColumnName);
                     if (coo == null) continue;
                     // The area of a pie grows with the area's total. The product and the division
                     // are int arithmetic done before the square root. With a map 519 pixels high
