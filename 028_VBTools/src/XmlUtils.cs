@@ -117,7 +117,7 @@ namespace VBTools
             }
             catch (XPathException exception)
             {
-                throw new ApplicationException("Xpath problem: " + exception.Message.ToString());
+                throw new ApplicationException("Xpath problem: " + exception.Message);
             }
             return num;
         }
