@@ -46,7 +46,7 @@ Public Class clsDBAccess
 			Dim Prefix As String
 
 			Select Case DatabaseType
-				Case clsDB.enumDBType.Access, clsDB.enumDBType.Access
+				Case clsDB.enumDBType.Access
 					Prefix = ""
 				Case clsDB.enumDBType.SQL_Server
 					Prefix = "Provider=SQLOLEDB;"
