@@ -277,7 +277,7 @@ Public Class clsProjectSettings
                     Case clsDB.enumDBType.Access
                         .SQLDir = .WorkingDir
 
-                    Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.SQL_Server_CE
+                    Case clsDB.enumDBType.SQL_Server_CE
                         .SQLDir = IO.Path.GetDirectoryName(.DB.DataSource)
 
                 End Select
@@ -296,7 +296,7 @@ Public Class clsProjectSettings
                     Case clsDB.enumDBType.Access
                         .RptDir = .WorkingDir
 
-                    Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.SQL_Server_CE
+                    Case clsDB.enumDBType.SQL_Server_CE
                         .RptDir = IO.Path.GetDirectoryName(.DB.DataSource)
 
                 End Select
