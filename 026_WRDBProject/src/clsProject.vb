@@ -313,13 +313,13 @@ Public Class clsProject
     Private Shared ReadOnly SupportTableNames As String() = {"Stations", "PCodes", "CCodes", "RCodes", "QCodes", "Branches",
         "StaGrp", "PCodeGrp", "ConvGrp", "Agencies", "FIPSCodes", "Criteria", "Validation", "Tracking", "Journal", "Settings"}
 
-    ''' <summary>The name of the table of the given type (the current master table for Master).</summary>
     ''' <summary>Writes the project's preferences (its settings) back to the project.</summary>
     Public Sub SavePreferences()
         Dim Settings As New clsProjectSettings(Me)
         Settings.SetProjectInfo()
     End Sub
 
+    ''' <summary>The name of the table of the given type (the current master table for Master).</summary>
     Public Function TableName(ByVal TableType As enumTableTypes) As String
         Select Case TableType
             Case enumTableTypes.Temporary : Return TempData
