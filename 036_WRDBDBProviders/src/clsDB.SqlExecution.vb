@@ -1,9 +1,8 @@
 Imports System.Data.Common
 Imports System.Globalization
 
-' The slices of clsDB that the alphabetical cut lost: transactions (B, E), the Execute* queries
-' (E), SetCommandTimeout and the SQL value helpers (S). Ported from the older DBBase copy of
-' this class and adapted to the database types and fields of this version.
+' Transactions, the Execute* queries, SetCommandTimeout and the SQL value helpers of clsDB, as
+' the older DBBase copy of this class has them, adapted to the database types and fields of this version.
 Partial Public MustInherit Class clsDB
     Implements IDisposable
 
