@@ -1251,11 +1251,11 @@ Public Class clsBMD2
     ''' </summary>
     Public Property SegmentName(index As Integer) As String
         Get
-            Dim s As String = SegmentMetaData(index, SegmentMetadataIndex("NAME"))
+            Dim s As String = SegmentMetaData(index, SegmentMetadataIndex(METADATA_SEGMENT_NAME))
             Return ReplaceSpaces(s)
         End Get
         Set(value As String)
-            SegmentMetaData(index, "NAME") = ReplaceNBSP(value)
+            SegmentMetaData(index, METADATA_SEGMENT_NAME) = ReplaceNBSP(value)
         End Set
     End Property
 
@@ -1278,11 +1278,11 @@ Public Class clsBMD2
     ''' </summary>
     Public Property VariableName(index As Integer) As String
         Get
-            Dim s As String = VariableMetaData(index, VariableMetadataIndex("NAME"))
+            Dim s As String = VariableMetaData(index, VariableMetadataIndex(METADATA_VARIABLE_NAME))
             Return ReplaceSpaces(s)
         End Get
         Set(value As String)
-            VariableMetaData(index, "NAME") = ReplaceNBSP(value)
+            VariableMetaData(index, METADATA_VARIABLE_NAME) = ReplaceNBSP(value)
         End Set
     End Property
 
