@@ -408,7 +408,7 @@ Public Class clsConnections
                     ' For these provider types, a relative data source is resolved under My
                     ' Documents\WRDB. For example, "Proj\data" becomes
                     ' "<MyDocuments>\WRDB\Proj\data". Empty and rooted paths are left as they are.
-                    Case 0, 1, 3, 6, 9
+                    Case clsDB.enumDBType.Paradox, clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server_CE, clsDB.enumDBType.Firebird_Embedded, clsDB.enumDBType.SQLite
                         If .DB.DataSource.Trim <> "" AndAlso Path.IsPathRooted(.DB.DataSource) = False Then
                             .DB.DataSource = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WRDB", .DB.DataSource) 'main project file(s), including supporting docs
                         End If
