@@ -64,7 +64,7 @@ Public Class clsInstantiate
     Public Shared Function LoadLibrary(ByVal Library As clsInstantiate.enumLibrary) As Object
         Dim DLL As String = "" 'Assembly name
         Dim Path As String = "" 'Runtime directory
-        Dim X As String = "" 'Name of the type to be instantiated
+        Dim ClassName As String = "" 'Name of the type to be instantiated
 
 #Region " Library Defaults "
 
@@ -72,39 +72,39 @@ Public Class clsInstantiate
         Select Case Library
             Case clsInstantiate.enumLibrary.WRDB
                 DLL = "WRDBLib"
-                X = "WRDB.Lib.clsWRDB"
+                ClassName = "WRDB.Lib.clsWRDB"
 
                 '----- WRDB 5 -----
             Case clsInstantiate.enumLibrary.Project
                 DLL = "WRDBProject"
-                X = "WRDB.Project.clsProject"
+                ClassName = "WRDB.Project.clsProject"
             Case clsInstantiate.enumLibrary.IniFile
                 DLL = "WRDBProject"
-                X = "WRDB.Project.clsWRDBIniFile"
+                ClassName = "WRDB.Project.clsWRDBIniFile"
             Case clsInstantiate.enumLibrary.Report
                 DLL = "WRDBControls"
-                X = "WRDB.Controls.clsReport"
+                ClassName = "WRDB.Controls.clsReport"
             Case clsInstantiate.enumLibrary.Editor
                 DLL = "WRDBControls"
-                X = "WRDB.Controls.DGVEditor"
+                ClassName = "WRDB.Controls.DGVEditor"
             Case clsInstantiate.enumLibrary.Printer
                 DLL = "WRDBControls"
-                X = "WRDB.Controls.DGVPrinter"
+                ClassName = "WRDB.Controls.DGVPrinter"
             Case clsInstantiate.enumLibrary.Excel
                 DLL = "WRDBExcel"
-                X = "WRDB.Excel.clsExcel"
+                ClassName = "WRDB.Excel.clsExcel"
             Case clsInstantiate.enumLibrary.DataSource
                 DLL = "WRDBData"
-                X = "WRDB.DataSource.clsData"
+                ClassName = "WRDB.DataSource.clsData"
             Case clsInstantiate.enumLibrary.BMD
                 DLL = "WRDBData"
-                X = "WRDB.DataSource.clsBMD"
+                ClassName = "WRDB.DataSource.clsBMD"
             Case clsInstantiate.enumLibrary.Table
                 DLL = "WRDBGraphLib"
-                X = "WRDB.Graph.clsTable"
+                ClassName = "WRDB.Graph.clsTable"
             Case clsInstantiate.enumLibrary.Graph
                 DLL = "WRDBGraphLib"
-                X = "WRDB.Graph.clsGraph"
+                ClassName = "WRDB.Graph.clsGraph"
         End Select
 
         'First, see if the library is in the same directory as the assembly
@@ -122,9 +122,9 @@ Public Class clsInstantiate
 
         'Return the instantiated object
         If Path <> "" AndAlso File.Exists(Path) Then
-            ' X must be the namespace-qualified type name; the object is created from that
+            ' ClassName must be the namespace-qualified type name; the object is created from that
             ' file path and unwrapped for the caller to cast.
-            Dim objHandle As Runtime.Remoting.ObjectHandle = Activator.CreateInstanceFrom(Path, X)
+            Dim objHandle As Runtime.Remoting.ObjectHandle = Activator.CreateInstanceFrom(Path, ClassName)
             Return objHandle.Unwrap()
         Else
             ' VB string literals have no escapes, so the literal \n markers are replaced with
