@@ -147,8 +147,7 @@ Namespace DotSpatial.Symbology
             Return Me.Select(Function(i) FeatureSet.Features(i)).ToList
         End Function
         Public Function ToFeatureSet() As FeatureSet
-            Dim fs As New FeatureSet(ToFeatureList()) With {.Projection = FeatureSet.Projection}
-            Return fs
+            Return New FeatureSet(ToFeatureList()) With {.Projection = FeatureSet.Projection}
         End Function
     End Class
 
