@@ -22,6 +22,7 @@ Namespace HTMLBuilder
             X_Large
             XX_Large
             Size3 = Medium
+            Size4 = Large
         End Enum
 
         ''' <summary>
@@ -69,6 +70,7 @@ Namespace HTMLBuilder
         Public Enum enumBorderStyle
             None
             [Single]
+            Solid1Pixel = [Single]
         End Enum
 
         Public Enum enumDividerStyle
