@@ -144,7 +144,7 @@ Public Class frmSummaryRpt
     ''' "(All ...)" entry. It also reads the check boxes and the weighting combo directly. It needs
     ''' the combos already filled by Load, because "(All ...)" expands from their items.
     ''' </summary>
-    Public Function CreateReport(Station As String, Parameter As String, Optional FontSize As HTMLBuilder.clsHTMLBuilder.enumFontSize = HTMLBuilder.clsHTMLBuilder.enumFontSize.Large) As String
+    Public Function CreateReport(Station As String, Parameter As String, Optional FontSize As HTMLBuilder.clsHTMLBuilder.enumFontSize = HTMLBuilder.clsHTMLBuilder.enumFontSize.Size4) As String
 
         Dim Stations As List(Of String)
         Dim Parameters As List(Of String)
@@ -208,7 +208,7 @@ Public Class frmSummaryRpt
                 If SingleStationParam Then
                     'we have single Station/parameter - display the 
                     HTML.AppendPara(HTMLBuilder.clsHTMLBuilder.enumAlign.Left, String.Format("Station: {0}; Parameter: {1}", Stations(0), Param))
-                    HTML.AppendTable(0, HTMLBuilder.clsHTMLBuilder.enumWidthUnits.Percent, HTMLBuilder.clsHTMLBuilder.enumBorderStyle.[Single], 1)
+                    HTML.AppendTable(0, HTMLBuilder.clsHTMLBuilder.enumWidthUnits.Percent, HTMLBuilder.clsHTMLBuilder.enumBorderStyle.Solid1Pixel, 1)
                     HTML.AppendTableColumn("Statistic", HTMLBuilder.clsHTMLBuilder.enumAlign.Left, HTMLBuilder.clsHTMLBuilder.enumAlign.Left, , , HTMLBuilder.clsHTMLBuilder.enumColors.White, HTMLBuilder.clsHTMLBuilder.enumColors.Gray)
                     HTML.AppendTableColumn(Path.GetFileName(dta(0).FileName), HTMLBuilder.clsHTMLBuilder.enumAlign.Left, HTMLBuilder.clsHTMLBuilder.enumAlign.Left, , , HTMLBuilder.clsHTMLBuilder.enumColors.White, HTMLBuilder.clsHTMLBuilder.enumColors.Gray)
                     If IsComparison Then
@@ -219,7 +219,7 @@ Public Class frmSummaryRpt
                     ' The date range shown is the first and last time in the first source. It is
                     ' not the dtStarting/dtEnding window used to select values.
                     HTML.AppendPara(HTMLBuilder.clsHTMLBuilder.enumAlign.Left, String.Format("Parameter: {0}; Date Range: {1:d} - {2:d}", Param, dta(0).Time(0), dta(0).Time(dta(0).NumTimes - 1)))
-                    HTML.AppendTable(0, HTMLBuilder.clsHTMLBuilder.enumWidthUnits.Percent, HTMLBuilder.clsHTMLBuilder.enumBorderStyle.[Single], 1)
+                    HTML.AppendTable(0, HTMLBuilder.clsHTMLBuilder.enumWidthUnits.Percent, HTMLBuilder.clsHTMLBuilder.enumBorderStyle.Solid1Pixel, 1)
                     HTML.AppendTableRow()
                     HTML.AppendTableColumnHeading("Station", 1, 2, , , HTMLBuilder.clsHTMLBuilder.enumColors.White, HTMLBuilder.clsHTMLBuilder.enumColors.Gray)
                     ' This heading spans one column per statistic shown for a source: 4 base
