@@ -424,9 +424,9 @@ Public Class frmQueryAssist
           Return String.Format("BETWEEN {0} and {1}", ActiveProject.DB.SQLDateTime(CDate(txt1.Text)), ActiveProject.DB.SQLDateTime(CDate(txt1.Text).AddDays(1).AddMinutes(-1)))
         ElseIf optTime.Checked = True Then
           Select Case ActiveProject.DB.DatabaseType
-            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.Access, clsDB.enumDBType.DBase
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase
               Return String.Format("HOUR({2})={0} AND MINUTE({2})={1}", NumericLiteral(txt1.Text), NumericLiteral(txt2.Text), FieldName)
-            Case clsDB.enumDBType.SQL_Server, clsDB.enumDBType.SQL_Server
+            Case clsDB.enumDBType.SQL_Server
               Return String.Format("DATEPART(hour,{2})={0} AND DATEPART(minute,{2})={1}", NumericLiteral(txt1.Text), NumericLiteral(txt2.Text), FieldName)
             Case clsDB.enumDBType.SQLite
               ' STRFTIME returns zero-padded text, so hour 7 only matches when entered as 07. The
@@ -439,7 +439,7 @@ Public Class frmQueryAssist
           End Select
         ElseIf optMonthYear.Checked = True Then
           Select Case ActiveProject.DB.DatabaseType
-            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.SQL_Server
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.SQL_Server
               Return String.Format("MONTH({2})={0} AND YEAR({2})={1}", NumericLiteral(txt1.Text), NumericLiteral(txt2.Text), FieldName)
             Case clsDB.enumDBType.SQLite
               Return String.Format("STRFTIME('%m',{2})='{0}' AND STRFTIME('%Y',{2})='{1}'", txt1.Text.Replace("'", "''"), txt2.Text.Replace("'", "''"), FieldName)
@@ -448,7 +448,7 @@ Public Class frmQueryAssist
           End Select
         ElseIf optMonth.Checked = True Then
           Select Case ActiveProject.DB.DatabaseType
-            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.SQL_Server
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.SQL_Server
               Return String.Format("MONTH({1})={0}", NumericLiteral(txt1.Text), FieldName)
             Case clsDB.enumDBType.SQLite
               Return String.Format("STRFTIME('%m',{1})='{0}'", txt1.Text.Replace("'", "''"), FieldName)
@@ -457,7 +457,7 @@ Public Class frmQueryAssist
           End Select
         ElseIf optYear.Checked = True Then
           Select Case ActiveProject.DB.DatabaseType
-            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.Access, clsDB.enumDBType.DBase, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.SQL_Server
+            Case clsDB.enumDBType.Access, clsDB.enumDBType.Excel, clsDB.enumDBType.dBase, clsDB.enumDBType.SQL_Server
               Return String.Format("YEAR({1})={0}", NumericLiteral(txt1.Text), FieldName)
             Case clsDB.enumDBType.SQLite
               Return String.Format("STRFTIME('%Y',{1})='{0}'", txt1.Text.Replace("'", "''"), FieldName)
@@ -552,7 +552,7 @@ Public Class frmQueryAssist
             End Select
           ElseIf optYear.Checked Then
             Select Case ActiveProject.DB.DatabaseType
-              Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server, clsDB.enumDBType.SQL_Server
+              Case clsDB.enumDBType.Access, clsDB.enumDBType.SQL_Server
                 SQLFieldname = String.Format("YEAR({0})", FieldName)
               Case clsDB.enumDBType.SQLite
                 SQLFieldname = String.Format("STRFTIME('%Y',{0})", FieldName)

@@ -148,7 +148,7 @@ Public Class frmReport
                     Select Case .DB.DatabaseType
                         Case DBProviders.clsDB.enumDBType.Access, DBProviders.clsDB.enumDBType.Excel
                             SQL = String.Format("SELECT FIRST {1} * from {0}", clsProject.RptData, MaxRecords)
-                        Case DBProviders.clsDB.enumDBType.MySQL, DBProviders.clsDB.enumDBType.MySQL, DBProviders.clsDB.enumDBType.SQLite
+                        Case DBProviders.clsDB.enumDBType.MySQL, DBProviders.clsDB.enumDBType.SQLite
                             SQL = String.Format("SELECT * FROM {0} LIMIT {1}", clsProject.RptData, MaxRecords)
                         Case DBProviders.clsDB.enumDBType.Oracle
                             SQL = String.Format("SELECT * FROM {0} WHERE ROWNUM<={1}", clsProject.RptData, MaxRecords)
