@@ -71,7 +71,7 @@ Public Class frmCalc
                 ctl.Visible = Shown.Contains(ctl)
             Next
             If cboOp.Items.Count > 0 Then cboOp.SelectedIndex = 0
-            If cboPeriod.Items.Count > 0 Then cboPeriod.SelectedIndex = If(Mode = enumCalc.Aggregate, 1, 1)
+            If cboPeriod.Items.Count > 0 Then cboPeriod.SelectedIndex = 1
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try
