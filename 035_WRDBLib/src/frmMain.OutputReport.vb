@@ -188,8 +188,7 @@ Partial Public Class frmMain
         Dim k As Double
         If Not Double.TryParse(InputBox("Records whose result lies more than this number of standard deviations from the mean of their station and PCode are listed:", "Screen for Outliers", "3"), k) OrElse k <= 0 Then Return False
         WriteProgress("Preparing report", ProgressBarStyle.Marquee, False)
-        Dim dt As New DataTable
-        dt = SelectedRecordsTable(String.Format("SELECT Dta.Station_ID, Dta.PCode, Dta.Date_Time, Dta.Result FROM {0} Dta WHERE Dta.Selected_By={1} AND Dta.Result IS NOT NULL ORDER BY Dta.Station_ID, Dta.PCode, Dta.Date_Time",
+        Dim dt As DataTable = SelectedRecordsTable(String.Format("SELECT Dta.Station_ID, Dta.PCode, Dta.Date_Time, Dta.Result FROM {0} Dta WHERE Dta.Selected_By={1} AND Dta.Result IS NOT NULL ORDER BY Dta.Station_ID, Dta.PCode, Dta.Date_Time",
                                               Project.FullTableName(clsProject.TempData), Project.DB.ParameterName("SelBy")))
         dtRpt = dt.Clone
         dtRpt.Columns.Add("Mean", GetType(Double))
