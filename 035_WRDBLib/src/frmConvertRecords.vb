@@ -160,7 +160,7 @@ Friend Class frmConvertRecords
                         Dim qResult As Object = Nothing
                         If GetCount = True Then
                             ' The count drops the owner filter only when all owners' records are
-                            ' shown and the user is at least Editor. The result is summed over every
+                            ' shown and the user is at least ProjectManager. The result is summed over every
                             ' pair and field into the total shown for confirmation.
                             qResult = Project.DB.ExecuteScalar(
                                 "SELECT COUNT(*) FROM {0} WHERE {1}={2} {3}",
@@ -172,7 +172,7 @@ Friend Class frmConvertRecords
                             ' Each pair runs as its own UPDATE, so if progress is cancelled or a
                             ' later pair fails, the pairs already run stay applied. The owner
                             ' filter is dropped only when all owners' records are shown and the
-                            ' user is at least Editor.
+                            ' user is at least ProjectManager.
                             qResult = Project.DB.ExecuteNonQuery(
                                 "UPDATE {0} SET {1}={2} WHERE {1}={3} {4}",
                                 ActiveBrowser.FullTableName, FieldName, KP.Value, KP.Key,

@@ -226,7 +226,7 @@ Partial Public Class frmMain
       mnuEditGrid.Checked = Not mnuEditGrid.Checked
       If ActiveBrowser IsNot Nothing Then
         With ActiveBrowser
-          ' Either being logged in or holding at least the Supervisor role skips the warning. If
+          ' Either being logged in or holding at least the Admin role skips the warning. If
           ' the user continues, EditShowAll flips ShowAllOwnerRecords to False and refills the
           ' grid, so only the user's own records stay visible for editing.
           If mnuEditGrid.Checked AndAlso .ShowAllOwnerRecords AndAlso Not (Project.IsLoggedIn OrElse Project.IsMinUserRole(enumRoles.Admin)) Then

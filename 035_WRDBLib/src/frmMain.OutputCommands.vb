@@ -313,7 +313,7 @@ Partial Public Class frmMain
             ' added.
             Dim OriginalSQL As String = clsApplicationSettings.GetKey(modSettings.enumKey.ActiveQuerySelect, "").Replace("Dta.", "")
             If OriginalSQL.ToUpper.Contains(" WHERE ") Then ExtraSQL = OriginalSQL.Substring(OriginalSQL.ToUpper.IndexOf(" WHERE "))
-            ' Users who are neither logged in nor at least SuperUser are limited to deleting rows
+            ' Users who are neither logged in nor at least Admin are limited to deleting rows
             ' they own. The owner test becomes the WHERE clause, or is ANDed onto the copied one.
             If Not Project.IsLoggedIn AndAlso Not Project.IsMinUserRole(clsProject.enumRoles.Admin) Then
                 ExtraSQL &= String.Format(" {0} Owner ='{1}'", IIf(ExtraSQL = "", "WHERE", "AND"), clsApplicationSettings.UserName.Replace("'", "''"))

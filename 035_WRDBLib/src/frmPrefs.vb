@@ -1358,7 +1358,7 @@ Public Class frmPrefs
                     ' Load list of database providers
                     .Items.Clear()
                     ' The list walks the enum's numeric range, so every provider must be declared
-                    ' from Access12_mdb_JET_OLEDB_4_0 through SQLite, and list order follows
+                    ' from Access through SQLite, and list order follows
                     ' declaration order.
                     For provider As clsDB.enumDBType = clsDB.enumDBType.Access To clsDB.enumDBType.SQLite
                         Dim ProviderName As String = provider.ToString.Replace("_", " ")
@@ -1383,8 +1383,8 @@ Public Class frmPrefs
 
                 Else
                     ' Enum names are shown with underscores turned into spaces, and
-                    ' SelectedDatabaseType turns them back: "SQL Server Compact" becomes
-                    ' SQL_Server_Compact. Setting Text raises SelectedIndexChanged, which fills
+                    ' SelectedDatabaseType turns them back: "SQL Server CE" becomes
+                    ' SQL_Server_CE. Setting Text raises SelectedIndexChanged, which fills
                     ' the fields from .DB.
                     cboDatabaseType.Text = [Enum].GetName(GetType(clsDB.enumDBType), .DB.DatabaseType).Replace("_", " ")
                 End If

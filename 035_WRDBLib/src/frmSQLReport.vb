@@ -21,7 +21,7 @@ Public Class frmSQLReport
         lstTables.Items.Add("Current Browser")
         For eType As clsProject.enumTableTypes = clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.Tracking
             Select Case eType
-                ' Only Station to RCode and SDI to Track are listed. QCode and any other type in
+                ' Only Stations to RCodes and StationGroup to Tracking are listed. QCodes and any other type in
                 ' the range are skipped.
                 Case clsProject.enumTableTypes.Stations To clsProject.enumTableTypes.RCodes, clsProject.enumTableTypes.StationGroup To clsProject.enumTableTypes.Tracking
                     lstTables.Items.Add(modWRDB.Project.TableName(eType))
@@ -92,7 +92,7 @@ Public Class frmSQLReport
                     selList.Add(s)
                 End If
                 Dim thisType As clsProject.enumTableTypes
-                ' The Dta alias does not name a real table, so it is mapped straight to the Data
+                ' The Dta alias does not name a real table, so it is mapped straight to the Temporary
                 ' type instead of being looked up by name.
                 If Me.GetTable(s.Replace("Group By ", "")) = "Dta" Then
                     thisType = clsProject.enumTableTypes.Temporary
@@ -118,7 +118,7 @@ Public Class frmSQLReport
 
             'The working data table uses the alias Dta; all other tables use their own table name
             baseTableName = "Dta"
-            ' Any type below Station in the enum keeps the Dta alias.
+            ' Any type below Stations in the enum keeps the Dta alias.
             If baseType >= clsProject.enumTableTypes.Stations Then
                 baseTableName = modWRDB.Project.TableName(baseType)
             End If

@@ -7,7 +7,7 @@ Imports WRDB.Project.clsProject
 Partial Public Class frmSupport
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Tables shown here that the background load (Stations to Validate) does not read, with their adapters.</summary>
+    ''' <summary>Tables shown here that the background load (Stations to Tracking) does not read, with their adapters.</summary>
     Private ReadOnly OtherAdapters As New Dictionary(Of String, DbDataAdapter)
 
     Public Sub New()

@@ -260,7 +260,7 @@ Partial Public Class frmTimeSeriesEditor
             System.Windows.Forms.Application.DoEvents()
 
             ' Stations are limited to those selected by the current user. Owner is added only when
-            ' the user is below Editor role, not logged in, and not showing all owners. Single
+            ' the user is below ProjectManager role, not logged in, and not showing all owners. Single
             ' quotes are doubled in every embedded value.
             Project.FillPickList(cboMonPCode, clsProject.TempData, "PCodes", "PCode", "Anal_Name", "(Select PCode)", TestNull(cboMonPCode.Text, "(Select PCode)"), $"WHERE Station_ID='{Replace(Project.GetPickList(cboMonStationID), "'", "''")}' AND Selected_By='{Replace(clsApplicationSettings.UserName, "'", "''")}'" & IIf(Project.IsMinUserRole(clsProject.enumRoles.ProjectManager) OrElse Project.IsLoggedIn OrElse ActiveBrowser.ShowAllOwnerRecords, "", $" AND Owner ='{Replace(clsApplicationSettings.UserName, "'", "''")}'"))
             ' A count of 2 means the placeholder plus exactly one real entry, so that entry is
