@@ -660,19 +660,19 @@ Partial Public Class frmGraph
                                     ' becomes DateTime.MinValue and a blank MaxDate becomes
                                     ' DateTime.MaxValue; depth and width fall back to the full
                                     ' Double range.
-                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MinDate", CStr("")), CultureInfo.InvariantCulture, DateTimeStyles.None, .MinDate) Then .MinDate = CDate(Nothing)
-                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MaxDate", CStr("")), CultureInfo.InvariantCulture, DateTimeStyles.None, .MaxDate) Then .MaxDate = CDate(DateTime.MaxValue)
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinDepth", CStr("")), NumberStyles.Float, CultureInfo.InvariantCulture, .MinDepth) Then .MinDepth = Double.MinValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxDepth", CStr("")), NumberStyles.Float, CultureInfo.InvariantCulture, .MaxDepth) Then .MaxDepth = Double.MaxValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinWidth", CStr("")), NumberStyles.Float, CultureInfo.InvariantCulture, .MinWidth) Then .MinWidth = Double.MinValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxWidth", CStr("")), NumberStyles.Float, CultureInfo.InvariantCulture, .MaxWidth) Then .MaxWidth = Double.MaxValue
+                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MinDate", ""), CultureInfo.InvariantCulture, DateTimeStyles.None, .MinDate) Then .MinDate = CDate(Nothing)
+                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MaxDate", ""), CultureInfo.InvariantCulture, DateTimeStyles.None, .MaxDate) Then .MaxDate = CDate(DateTime.MaxValue)
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinDepth", ""), NumberStyles.Float, CultureInfo.InvariantCulture, .MinDepth) Then .MinDepth = Double.MinValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxDepth", ""), NumberStyles.Float, CultureInfo.InvariantCulture, .MaxDepth) Then .MaxDepth = Double.MaxValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinWidth", ""), NumberStyles.Float, CultureInfo.InvariantCulture, .MinWidth) Then .MinWidth = Double.MinValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxWidth", ""), NumberStyles.Float, CultureInfo.InvariantCulture, .MaxWidth) Then .MaxWidth = Double.MaxValue
                                 Else
-                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MinDate", CStr("")), .MinDate) Then .MinDate = CDate(Nothing)
-                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MaxDate", CStr("")), .MaxDate) Then .MaxDate = CDate(DateTime.MaxValue)
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinDepth", CStr("")), .MinDepth) Then .MinDepth = Double.MinValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxDepth", CStr("")), .MaxDepth) Then .MaxDepth = Double.MaxValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinWidth", CStr("")), .MinWidth) Then .MinWidth = Double.MinValue
-                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxWidth", CStr("")), .MaxWidth) Then .MaxWidth = Double.MaxValue
+                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MinDate", ""), .MinDate) Then .MinDate = CDate(Nothing)
+                                    If Not DateTime.TryParse(ini.GetKeyText(Sect, "MaxDate", ""), .MaxDate) Then .MaxDate = CDate(DateTime.MaxValue)
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinDepth", ""), .MinDepth) Then .MinDepth = Double.MinValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxDepth", ""), .MaxDepth) Then .MaxDepth = Double.MaxValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MinWidth", ""), .MinWidth) Then .MinWidth = Double.MinValue
+                                    If Not Double.TryParse(ini.GetKeyText(Sect, "MaxWidth", ""), .MaxWidth) Then .MaxWidth = Double.MaxValue
                                 End If
                                 For i As Integer = 1 To 4
                                     Dim t As String = ini.GetKeyText(Sect, Choose(i, "CCodes", "LCodes", "QCodes", "SCodes"), "")
