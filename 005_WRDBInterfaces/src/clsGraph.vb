@@ -14,13 +14,6 @@ Public Interface clsGraph
         Histogram
         Probability
         FlowDuration
-        ' the names the GIS form uses, by the place of each graph in its Graph menu
-        Longitudinal = Profile
-        VertProfile = Depth
-        ProbFreq = Width
-        ParamFreq = Histogram
-        Duration = Probability
-        ProbFreqDepth = FlowDuration
     End Enum
 
     Sub ShowGraph(ByVal OwnerForm As Form, ByVal ProjectName As String, ByVal TableName As String, ByVal GraphType As enumGraphType, ByVal BypassManageSeries As Boolean, ByVal SqlString As String)

@@ -122,7 +122,7 @@ Partial Public Class frmGIS
         ' those menu items changes which graph each one makes. Positions 2 and 6 map to Nothing,
         ' and any position past the list also gives Nothing; converted to the enum, Nothing
         ' becomes its zero value.
-        GraphType = Choose(mnuGraph.DropDownItems.IndexOf(sender) + 1, clsGraph.enumGraphType.TimeSeries, Nothing, clsGraph.enumGraphType.Longitudinal, clsGraph.enumGraphType.VertProfile, clsGraph.enumGraphType.ProbFreq, Nothing, clsGraph.enumGraphType.Scatter, clsGraph.enumGraphType.ParamFreq, clsGraph.enumGraphType.Duration, clsGraph.enumGraphType.ProbFreqDepth)
+        GraphType = Choose(mnuGraph.DropDownItems.IndexOf(sender) + 1, clsGraph.enumGraphType.TimeSeries, Nothing, clsGraph.enumGraphType.Profile, clsGraph.enumGraphType.Depth, clsGraph.enumGraphType.Width, Nothing, clsGraph.enumGraphType.Scatter, clsGraph.enumGraphType.Histogram, clsGraph.enumGraphType.Probability, clsGraph.enumGraphType.FlowDuration)
 
         OutputGraph(GraphType)
 
@@ -163,7 +163,7 @@ Partial Public Class frmGIS
                 End If
 
 
-                If GraphType = clsGraph.enumGraphType.TimeSeries Or GraphType = clsGraph.enumGraphType.VertProfile Then
+                If GraphType = clsGraph.enumGraphType.TimeSeries Or GraphType = clsGraph.enumGraphType.Depth Then
 
 
                     ' With no stations selected, the graph opens without preset series.
@@ -204,7 +204,7 @@ Partial Public Class frmGIS
 
                         ' Vertical profiles always use only the current layer, so the choice is
                         ' not offered for them.
-                        If cboLayer.Enabled And GraphType <> clsGraph.enumGraphType.VertProfile Then
+                        If cboLayer.Enabled And GraphType <> clsGraph.enumGraphType.Depth Then
                             Select Case frmSelectOption.SelectOption(Me, "Layer Selection", "Only a single layer is displayed on the map but you have the option of graphing multiple layers. What do you want to do?", "Use this option for the rest of this session", String.Format("Create a single graph for the currently selected layer ({0}).", cboLayer.Text), "Create graphs for all layers.")
 
                                 Case frmSelectOption.enumResult.Button1
@@ -224,7 +224,7 @@ Partial Public Class frmGIS
                         Static moConversion As Double = 1
                         Static moOffset As Double = 0
 
-                        If GraphType = clsGraph.enumGraphType.Longitudinal Then
+                        If GraphType = clsGraph.enumGraphType.Profile Then
 
                             Dim frmProfile As New frmGraphProfile
 
@@ -344,7 +344,7 @@ Partial Public Class frmGIS
                                 If strLabel <> "" And cboVariable.Text <> "None" Then
 
                                     Select Case GraphType
-                                        Case clsGraph.enumGraphType.VertProfile
+                                        Case clsGraph.enumGraphType.Depth
 
                                             If i = 0 Then
                                                 Dim frmDepthVar As New frmGraphDepth
@@ -372,7 +372,7 @@ Partial Public Class frmGIS
 
                                             Graph.AddSeries(strLabel, cboVariable.Text, strGraphParameter)
 
-                                        Case clsGraph.enumGraphType.Longitudinal
+                                        Case clsGraph.enumGraphType.Profile
 
                                             If i = 0 Then
                                                 dblCumulativeDistance = 0
@@ -389,7 +389,7 @@ Partial Public Class frmGIS
                                             Selection.Item(i).DataRow.Item("River Mile") = Round(dblCumulativeDistance, 3)
                                             Selection.Item(i).DataRow.Item("Segment Name") = strLabel
 
-                                        Case clsGraph.enumGraphType.ProbFreq
+                                        Case clsGraph.enumGraphType.Width
 
                                             If i = 0 Then
                                                 dblCumulativeDistance = 0
