@@ -291,7 +291,7 @@ Public Class frmConnect
             With cboDatabaseType
                 .Items.Clear()
                 'Fill combo boxes
-                For i As enumDBType = 0 To 9
+                For i As enumDBType = enumDBType.Paradox To enumDBType.SQLite
                     Select Case i
                         Case enumDBType.SQL_Server, enumDBType.Oracle, enumDBType.Firebird, enumDBType.MySQL, enumDBType.PostgreSQL
                             Dim item As String = i.ToString().Replace("_", " ")

@@ -19,7 +19,7 @@ Partial Public Class frmImportScheduled
                 .Items.Clear()
                 ' Only Access, SQL Server, SQLite and MySQL are offered; underscores become
                 ' spaces, so SQL_Server shows as "SQL Server".
-                For enumDB As WRDB.DBProviders.clsDB.enumDBType = 0 To 9
+                For enumDB As WRDB.DBProviders.clsDB.enumDBType = WRDB.DBProviders.clsDB.enumDBType.Paradox To WRDB.DBProviders.clsDB.enumDBType.SQLite
                     Select Case enumDB
                         Case WRDB.DBProviders.clsDB.enumDBType.Access, WRDB.DBProviders.clsDB.enumDBType.SQL_Server, WRDB.DBProviders.clsDB.enumDBType.SQLite, WRDB.DBProviders.clsDB.enumDBType.MySQL
                             Dim s As String = enumDB.ToString().Replace("_", " ")
