@@ -19,7 +19,7 @@ Public Class frmCopyTables
         With cboTableType
             .Items.Add("Working & Master Tables")
             .Items.Add("Support Tables")
-            If Project.DB.DatabaseType <> 0 Then
+            If Project.DB.DatabaseType <> WRDB.DBProviders.clsDB.enumDBType.Paradox Then
                 .Items.Add("All Tables")
             End If
             .SelectedIndex = 0
