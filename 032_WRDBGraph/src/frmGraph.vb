@@ -169,9 +169,9 @@ Partial Public Class frmGraph
             mnuViewZoomLimits.Enabled = IsGraph
             mnuViewZoomAll.Enabled = IsGraph
             mnuViewZoomMode.Enabled = IsGraph
-            ' Animation is offered only when GraphType is not 0.
-            mnuViewAnimate.Enabled = IsGraph And ActiveGraphTab.GraphType <> 0
-            mnuViewAnimateSpeed.Enabled = IsGraph And ActiveGraphTab.GraphType <> 0
+            ' Animation is offered for every graph but a time series.
+            mnuViewAnimate.Enabled = IsGraph And ActiveGraphTab.GraphType <> enumGraphType.TimeSeries
+            mnuViewAnimateSpeed.Enabled = IsGraph And ActiveGraphTab.GraphType <> enumGraphType.TimeSeries
             mnuViewGridlines.Enabled = IsGraph
             mnuViewLegend.Enabled = IsGraph
             mnuViewData.Enabled = IsGraph

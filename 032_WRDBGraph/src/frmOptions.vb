@@ -91,7 +91,7 @@ Friend Class frmOptions
     ' False.
     Dim GraphSeriesOption As Boolean = False
 
-    If ActiveGraphTab.GraphType = 0 Then
+    If ActiveGraphTab.GraphType = enumGraphType.TimeSeries Then
       Dim s As New frmSaveDefaults
       s.ShowDialog(Me)
       Select Case s.SaveAction
