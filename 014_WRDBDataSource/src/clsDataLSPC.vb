@@ -25,8 +25,7 @@ Public Class clsDataLSPC
 			mStationIDs.Add(IO.Path.GetFileNameWithoutExtension(lstSpext))
 		Next
 		mStationIDs.Sort()
-		' Throws if the folder has no .out files.
-		mActiveStationID = mStationIDs(0)
+		mActiveStationID = IO.Path.GetFileNameWithoutExtension(_FileName)
 	End Sub
 
 	Public Overrides Property ActiveTable() As String

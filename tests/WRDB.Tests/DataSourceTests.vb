@@ -170,6 +170,19 @@ Public Class DataSourceTests
         Assert.Equal({"w1;01/02/2000 00:00;5.5"}, ReadAll(air).ToArray)
     End Sub
 
+    ''' <summary>The older LSPC reader opened on the last station file of a folder reads that station once, as the file chosen.</summary>
+    <Fact>
+    Public Sub LspcReaderStartsAtTheChosenStation()
+        Dim Header As String = "TT LSPC output" & vbCrLf & "TT Label" & vbCrLf & "TT FLOW cfs" & vbCrLf & "TT" & vbCrLf
+        Dim fn As String = NewFile("st2.out", Header & "st2|2000|1|1|1|0|0|7" & vbCrLf)
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(fn), "st1.out"), (Header & "st1|2000|1|1|1|0|0|5" & vbCrLf).Replace("|", vbTab))
+        Dim d As New clsDataLSPC
+        d.Initialize(fn)
+        Assert.Equal("st2", d.ActiveStationID)
+        Assert.Equal({"st2;7"}, ReadAll(d).Select(Function(r) r.Split(";"c)(0) & ";" & r.Split(";"c)(2)).ToArray)
+        d.Close()
+    End Sub
+
     <Fact>
     Public Sub WritesAndReadsWdm()
         Dim fn As String = NewFile("a.wdm")
