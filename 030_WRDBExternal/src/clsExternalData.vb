@@ -634,7 +634,7 @@ Public Class clsExternalData
                                         ' RecsReadTotal is incremented after this test, so the
                                         ' first message fires on the first row.
                                         If RecsReadTotal Mod 10000 = 0 Then RaiseEvent Progress(DB, -1, 100, "Reading record " & RecsReadTotal.ToString("N0"), True)
-                                        If IsCancelled OrElse (ActiveProject IsNot Nothing AndAlso ActiveProject.DB.Cancelled) Then Exit For
+                                        If IsCancelled OrElse (ActiveProject IsNot Nothing AndAlso ActiveProject.DB.Cancelled) Then Return False
                                         RecsReadTotal += 1
                                     Loop
                                 Next

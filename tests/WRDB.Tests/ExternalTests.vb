@@ -105,6 +105,16 @@ Public Class ExternalTests
         End Using
         Dim Records As List(Of clsDataRecord) = New clsDataTable(p, clsProject.ExtData).SelectRecords("", "Station_ID, PCode")
         Assert.Equal({"RIV01 DO 4.5", "RIV01 TEMP 20", "RIV02 DO 5", "RIV02 TEMP "}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, r.Result)))
+
+        ' Cancelled at the first progress message: nothing is kept, and the caller is told so.
+        Using Source As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(File)
+            Dim ext As New clsExternalData(p, Source, False) With {.TableConnectionName = "wrdb030.csv"}
+            AddHandler ext.Progress, Sub(ByRef DB As clsDB, Value As Long, MaxValue As Long, ProgressText As String, CanCancel As Boolean)
+                                         If CanCancel Then ext.CancelProgress()
+                                     End Sub
+            Assert.False(ext.GetData(Nothing, ""))
+        End Using
+        Assert.Empty(New clsDataTable(p, clsProject.ExtData).SelectRecords("", ""))
     End Sub
 
     ''' <summary>File | Open Data File on a BMD2 file as Save Data File writes it (a column per variable, -999 where a station has no value): each value under its station, date and PCode, and no record for the empty slot.</summary>
