@@ -555,11 +555,13 @@ Public Class frmD4EM
             ' and the closing prompt still respond. On cancel it returns at once without waiting
             ' for the task. The Finally block still resets IsDownloading and the progress display,
             ' and nothing is added to the map.
-            While HUC.Status <> TaskStatus.RanToCompletion
+            While Not HUC.IsCompleted
                 System.Threading.Thread.Sleep(100)
                 If IsCancelled Then Exit Sub
                 Application.DoEvents()
             End While
+            ' A group that throws ends the task Faulted; its error is shown by the Catch below.
+            If HUC.IsFaulted Then Throw HUC.Exception.GetBaseException
 
             ' Layers are added to the main map on the UI thread, and only after every group has
             ' finished.
