@@ -68,6 +68,7 @@ Public Class clsDataLSPC
 		csv = New LumenWorks.Framework.IO.Csv.CsvReader(sr, False, ControlChars.Tab, """"c, "\"c, "T"c, True)
 
 		mFieldNames.Clear()
+		mPCodes.Clear()
 
 		'read header lines until the constituent label section, then read constituent names until the TT line
 		mLastLineRead = ""

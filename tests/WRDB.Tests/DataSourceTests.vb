@@ -180,6 +180,9 @@ Public Class DataSourceTests
         d.Initialize(fn)
         Assert.Equal("st2", d.ActiveStationID)
         Assert.Equal({"st2;7"}, ReadAll(d).Select(Function(r) r.Split(";"c)(0) & ";" & r.Split(";"c)(2)).ToArray)
+        ' Moving to another station lists its parameters once.
+        d.ActiveStationID = "st1"
+        Assert.Equal({"FLOW cfs"}, d.PCodes.ToArray)
         d.Close()
     End Sub
 
