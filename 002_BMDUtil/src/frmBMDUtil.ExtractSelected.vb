@@ -230,8 +230,8 @@ Partial Public Class frmBMDUtil
                             .SegmentName(SegmentIdx) = dta.SegmentName(Segments(SegmentIdx))
                             ' Branch_Num and River Mile values, when present in the source, are
                             ' kept as segment metadata of the new file.
-                            If dta.VarIndex("Branch_Num") <> -1 Then .SegmentMetaData(SegmentIdx, "BRANCH") = dta.Conc(dta.VarIndex("Branch_Num"), SegmentIdx, 0)
-                            If dta.VarIndex("River Mile") <> -1 Then .SegmentMetaData(SegmentIdx, "RIVERMILE") = dta.Conc(dta.VarIndex("River Mile"), SegmentIdx, 0)
+                            If dta.VarIndex("Branch_Num") <> -1 Then .SegmentMetaData(SegmentIdx, "BRANCH") = dta.Conc(dta.VarIndex("Branch_Num"), Segments(SegmentIdx), 0)
+                            If dta.VarIndex("River Mile") <> -1 Then .SegmentMetaData(SegmentIdx, "RIVERMILE") = dta.Conc(dta.VarIndex("River Mile"), Segments(SegmentIdx), 0)
                         Next
                         For VariableIdx = 0 To Vars.Count - 1
                             .VariableName(VariableIdx) = dta.VarName(Vars(VariableIdx))

@@ -63,6 +63,30 @@ Public Class BMDUtilTests
         r.Close()
     End Sub
 
+    <Fact>
+    Public Sub BatchExtractToBmd2KeepsEachChosenSegmentsBranchAndRiverMile()
+        ' Segment s of S1 to S3 lies on branch s + 1 at river mile 10 * (s + 1).
+        Dim dir As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)
+        Directory.CreateDirectory(dir)
+        Dim bmd As New clsBMD(Path.Combine(dir, "in.bmd"), True, 1970, False, 2, 3, 3)
+        bmd.BypassBoundsChecking = True
+        bmd.VarName(0) = "Branch_Num" : bmd.VarName(1) = "River Mile" : bmd.VarName(2) = "DO"
+        For s As Integer = 0 To 2
+            bmd.SegmentName(s) = "S" & s + 1
+        Next
+        For t As Integer = 0 To 1
+            bmd.Time(t) = #1/1/2020#.AddHours(t)
+            bmd.Conc(t) = New Single(,) {{1, 10, 7}, {2, 20, 7}, {3, 30, 7}}
+        Next
+        bmd.Close()
+
+        RunBatch("INPUT=" & Path.Combine(dir, "in.bmd"), "OUTPUT=" & Path.Combine(dir, "out.bmd2"), "SEGMENTS=S3", "VARIABLES=DO", "DATES=", "OPERATION=EXTRACT")
+        Dim r As New clsBMD2(Path.Combine(dir, "out.bmd2"))
+        Assert.Equal({"S3"}, r.SegmentNames.ToArray)
+        Assert.Equal({"3", "30"}, {r.SegmentMetaData(0)("BRANCH"), r.SegmentMetaData(0)("RIVERMILE")})
+        r.Close()
+    End Sub
+
     ''' <summary>A BMD2 file of segment S1 and variable DO, hourly from 1/1/2020 FirstHour:00, holding Offset + the hour.</summary>
     Private Shared Function WriteBmd2(FirstHour As Integer, Count As Integer, Optional Offset As Single = 0) As String
         Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".bmd2")
