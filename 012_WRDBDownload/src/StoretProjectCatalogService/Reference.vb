@@ -82,11 +82,7 @@ Namespace StoretProjectCatalogService
         
         Public Event getProjectInfoByParametersCompleted As getProjectInfoByParametersCompletedEventHandler
         
-        ''' <summary>
-        ''' The SOAP action sent is getProjectCount, not the method name, so the request header and
-        ''' the operation name differ.
-        ''' </summary>
-        <System.Web.Services.Protocols.SoapRpcMethodAttribute("urn:gov-epa-storet-projectcatalogservice-ProjectCatalogService/getProjectCount",  _
+        <System.Web.Services.Protocols.SoapRpcMethodAttribute("urn:gov-epa-storet-projectcatalogservice-ProjectCatalogService/getProjectCountByLatLong",  _
          RequestNamespace:="urn:gov-epa-storet-projectcatalogservice-ProjectCatalogService", ResponseNamespace:="urn:gov-epa-storet-projectcatalogservice-ProjectCatalogService")>  _
         Public Function getProjectCountByLatLong(ByVal MinimumLatitude As Double, ByVal MaximumLatitude As Double, ByVal MinimumLongitude As Double, ByVal MaximumLongitude As Double) As <System.Xml.Serialization.SoapElementAttribute("return")> Long
             ' Arguments are matched by position to this method's parameters, so their order must
