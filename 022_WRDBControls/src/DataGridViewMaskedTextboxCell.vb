@@ -170,4 +170,14 @@ Public Class DataGridViewMaskedTextboxCell
 		End Try
 	End Sub
 
+	''' <summary>
+	''' Keeps the text entered for CellValidated to write back.
+	''' </summary>
+	Private Sub dgv_CellValidating(ByVal sender As Object, ByVal e As _
+	 System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgv.CellValidating
+		If TypeOf dgv.CurrentCell Is DataGridViewMaskedTextboxCell Then
+			NewCellValue = CStr(e.FormattedValue)
+		End If
+	End Sub
+
 End Class

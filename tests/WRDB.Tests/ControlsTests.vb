@@ -257,4 +257,21 @@ Public Class ControlsTests
                          File.Delete(fn)
                      End Sub)
     End Sub
+    <Fact>
+    Public Sub MaskedCellKeepsTheTypedTextWhenValidated()
+        ' A masked cell built with its grid; the date typed into it is the value the grid holds as it reports the cell validated.
+        GridForm.Run(Sub(f)
+                         f.Grid.Columns.Add(New DataGridViewMaskedTextboxColumn("00/00/0000"))
+                         f.Grid.Rows.Add(2)
+                         f.Grid(0, 0) = New DataGridViewMaskedTextboxCell(f.Grid) With {.Value = "01/02/2020", .Mask = "00/00/0000"}
+                         Dim Validated As Object = Nothing
+                         AddHandler f.Grid.CellValidated, Sub(s, e) Validated = f.Grid(0, 0).Value
+                         f.Grid.CurrentCell = f.Grid(0, 0)
+                         f.Grid.BeginEdit(True)
+                         f.Grid.EditingControl.Text = "05/06/2021"
+                         f.Grid.CurrentCell = f.Grid(0, 1)
+                         Assert.Equal("05/06/2021", Validated)
+                         Assert.Equal("05/06/2021", f.Grid(0, 0).Value)
+                     End Sub)
+    End Sub
 End Class
