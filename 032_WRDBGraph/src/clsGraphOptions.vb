@@ -96,8 +96,6 @@ Friend Class clsGraphOptions
             SymbolSize = 4
             SymbolFill = True
 
-            ShowPoints = True
-
             With Zed
                 .PointDateFormat = MyDateTimeFormat()
                 .PointValueFormat = "N3"

@@ -217,6 +217,23 @@ Public Class GraphTests
         File.Delete(fn)
     End Sub
 
+    ''' <summary>A new graph window takes the show-points option that the options window saved.</summary>
+    <Fact>
+    Public Sub NewGraphKeepsTheSavedShowPointsOption()
+        Dim Saved As String = GetSetting(modGraph.REGAPP, "GraphOptions", "ShowPoints", "")
+        SaveSetting(modGraph.REGAPP, "GraphOptions", "ShowPoints", "False")
+        Try
+            OnGraphThread(
+                Sub()
+                    Dim f As New frmGraph
+                    f.Show()
+                    Assert.False(f.ActiveGraphTab(0).GraphOptions.ShowPoints)
+                End Sub)
+        Finally
+            If Saved = "" Then DeleteSetting(modGraph.REGAPP, "GraphOptions", "ShowPoints") Else SaveSetting(modGraph.REGAPP, "GraphOptions", "ShowPoints", Saved)
+        End Try
+    End Sub
+
     ''' <summary>A day's aggregation plots one point, the mean of the day's values, at midday.</summary>
     <Fact>
     Public Sub AggregationPlotsThePeriodMeanAtItsMiddle()
