@@ -181,12 +181,15 @@ Partial Public MustInherit Class clsDB
 
         LastException = Nothing
         Try
+            comd.Transaction = dbConnection.BeginTransaction
             comd.ExecuteNonQuery()
             Return True
         Catch ex As Exception
             LastException = ex
             Return False
         Finally
+            ' The transaction is never committed: disposing it rolls the statement back.
+            If comd.Transaction IsNot Nothing Then comd.Transaction.Dispose()
             comd.Dispose()
         End Try
     End Function

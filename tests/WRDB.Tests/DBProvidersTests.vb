@@ -72,6 +72,9 @@ Public Class DBProvidersTests
             ' an OR deletes nothing.
             Assert.True(db.IsSqlValid("DELETE FROM {0} WHERE Result = 1.5 OR Result IS NULL", db.FullTableName(tn)))
             Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
+            ' Nor does one whose only WHERE is in a subquery.
+            Assert.True(db.IsSqlValid("DELETE FROM {0} WHERE Station_ID NOT IN (SELECT Station_ID FROM {0} WHERE Result > 100)", db.FullTableName(tn)))
+            Assert.Equal(2L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0}", db.FullTableName(tn))))
 
             ' Tab-delimited round trip into a new table.
             Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".txt")
