@@ -199,6 +199,9 @@ Partial Public MustInherit Class clsDB
             ' One transaction covers the import, apart from the Oracle batch commits and the
             ' commits after errors below.
             Transaction = dbConnection.BeginTransaction
+            ' PostgreSQL aborts the whole transaction at a failed statement, so a savepoint, renewed
+            ' after each row, lets the commit after an error keep the rows before it.
+            If Me.DatabaseType = enumDBType.PostgreSQL Then ExecuteNonQuery(Transaction, "SAVEPOINT ImportRow")
             Dim cmdInsert As DbCommand = dbConnection.CreateCommand
             Dim cmdUpdate As DbCommand = dbConnection.CreateCommand
             Dim cmdExists As DbCommand = dbConnection.CreateCommand
@@ -422,6 +425,7 @@ Partial Public MustInherit Class clsDB
                     Else
                         cmdInsert.ExecuteNonQuery()
                     End If
+                    If Me.DatabaseType = enumDBType.PostgreSQL Then ExecuteNonQuery(Transaction, "RELEASE SAVEPOINT ImportRow; SAVEPOINT ImportRow")
 
                     If Me.DatabaseType = enumDBType.Oracle AndAlso LineNo Mod 5000 = 0 Then
                         Transaction.Commit()
@@ -437,8 +441,10 @@ Partial Public MustInherit Class clsDB
                     Me.LastException = ex
                     ImportError = True
                     sw.WriteLine(String.Format("{0}\t{1}\t{2}", LineNo, "Unexpected error", ex.Message).Replace("\t", vbTab))
+                    If Me.DatabaseType = enumDBType.PostgreSQL Then ExecuteNonQuery(Transaction, "ROLLBACK TO SAVEPOINT ImportRow")
                     Transaction.Commit()
                     Transaction = dbConnection.BeginTransaction
+                    If Me.DatabaseType = enumDBType.PostgreSQL Then ExecuteNonQuery(Transaction, "SAVEPOINT ImportRow")
                     cmdInsert.Transaction = Transaction
                     cmdUpdate.Transaction = Transaction
                     cmdExists.Transaction = Transaction

@@ -92,6 +92,11 @@ Public Class DBProvidersTests
             File.WriteAllLines(fn, {"Note" & vbTab & "Station_ID" & vbTab & "Date_Time" & vbTab & "Result" & vbTab & "Validated", "x" & vbTab & "ST7" & vbTab & "2020-01-07"})
             Assert.True(db.ImportTable(tnCopy, fn, Template))
             Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Result IS NULL", db.FullTableName(tnCopy))))
+            ' A row that the database refuses (a key without a date) keeps the rows before it. Mono here
+            ' opens no document by its type, so opening the error log fails (README).
+            File.WriteAllLines(fn, {"Station_ID" & vbTab & "Date_Time" & vbTab & "Result", "ST8" & vbTab & "2020-01-08" & vbTab & "8", "ST9" & vbTab & "" & vbTab & "9"})
+            Try : db.ImportTable(tnCopy, fn, Template, True) : Catch ex As ComponentModel.Win32Exception : End Try
+            Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("ST8"))))
             ' An export whose query fails says so.
             Assert.False(db.ExportTable(tn, fn, "SELECT Nope FROM " & db.FullTableName(tn)))
 
