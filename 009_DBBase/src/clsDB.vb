@@ -374,11 +374,14 @@ Public MustInherit Class clsDB
         SqlString = NullSQLString(SqlString)
         dbCommand.CommandText = SqlString.Replace("\N", Microsoft.VisualBasic.vbCr).Replace("\n", Microsoft.VisualBasic.vbCr)
         Try
+            dbCommand.Transaction = dbConnection.BeginTransaction
             dbCommand.ExecuteNonQuery()
             Return True
         Catch e As Exception
             Return False
         Finally
+            ' The transaction is never committed: disposing it rolls the statement back.
+            If dbCommand.Transaction IsNot Nothing Then dbCommand.Transaction.Dispose()
             dbCommand.Dispose()
         End Try
     End Function
