@@ -742,7 +742,7 @@ Public Class frmQueryAssist
       ' One trailing line break is dropped, then line breaks and tabs become ", ". For example,
       ' A<tab>B<CR><LF>C<CR><LF> pastes as "A, B, C".
       Value = Value.Replace(vbCrLf, ", ").Replace(vbCr, ", ").Replace(vbTab, ", ")
-      .Text = .Text.Insert(.SelectionStart, Value).Trim()
+      .Text = .Text.Insert(insertionPoint, Value).Trim()
       If .Text.EndsWith(",") Then .Text = .Text.Substring(0, .Text.Length - 1)
       ' The caret goes back to where the selection began, if that is still inside the text.
       If insertionPoint >= 0 And insertionPoint <= .Text.Length Then .SelectionStart = insertionPoint

@@ -985,3 +985,40 @@ Public Class WRDBLibTests
     End Sub
 
 End Class
+
+''' <summary>The query assistant's context menu.</summary>
+Public Class BackupAndQueryAssistTests
+
+    ''' <summary>The main window with the test project open, as WRDBLibTests makes it.</summary>
+    Private Shared Function OpenProject() As frmMain
+        Return CType(GetType(WRDBLibTests).GetMethod("OpenProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing), frmMain)
+    End Function
+
+    Private Shared Sub CloseWindows()
+        GetType(WRDBLibTests).GetMethod("CloseWindows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>The query assistant's Paste (context menu) puts the clipboard text in place of the selected text.</summary>
+    <Fact>
+    Public Sub PastesInPlaceOfSelection()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                Using qa As New frmQueryAssist(ActiveBrowser.FullTableName, "Result", frmQueryAssist.enumAssist.RealValue)
+                    qa.Show()
+                    qa.txt1.Text = "1, x, 4"
+                    qa.txt1.Select(3, 1)
+                    Clipboard.SetText("2" & vbCrLf & "3" & vbCrLf)
+                    ' As a right-click on the box and a click on Paste do, without the drop-down window.
+                    GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(qa.ContextMenuStrip1, {qa.txt1})
+                    GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(qa.ContextMenuStrip1, {New ToolStripItemClickedEventArgs(qa.mnuPaste)})
+                    Assert.Equal("1, 2, 3, 4", qa.txt1.Text)
+                    qa.Close()
+                End Using
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
+End Class
