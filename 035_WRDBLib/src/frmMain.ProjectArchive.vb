@@ -402,7 +402,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    ''' <summary>Writes the archive of the chosen content to ArchiveFile (the work of Backup to Archive after its dialogs); False when an export failed.</summary>
+    ''' <summary>Writes the archive of the chosen content to ArchiveFile (the work of Backup to Archive after its dialogs); False when an export failed or the zip was cancelled.</summary>
     Friend Function WriteArchive(ByVal ArchiveOption As frmArchive.enumArchiveOption, ByVal ArchiveFile As String) As Boolean
         'Get temp directory
         With Project
@@ -531,7 +531,8 @@ Partial Public Class frmMain
             Call ArchiveFolderContents(ArchiveFile, TempDir)
             Call ProgressComplete()
         End With
-        Return True
+        ' Cancelling in the progress display while zipping leaves the archive incomplete.
+        Return Not ProgressCancel
     End Function
 
     ''' <summary>

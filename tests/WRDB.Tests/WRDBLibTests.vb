@@ -986,7 +986,7 @@ Public Class WRDBLibTests
 
 End Class
 
-''' <summary>The query assistant's context menu.</summary>
+''' <summary>The main program's File | Backup to Archive and the query assistant's context menu.</summary>
 Public Class BackupAndQueryAssistTests
 
     ''' <summary>The main window with the test project open, as WRDBLibTests makes it.</summary>
@@ -996,6 +996,23 @@ Public Class BackupAndQueryAssistTests
 
     Private Shared Sub CloseWindows()
         GetType(WRDBLibTests).GetMethod("CloseWindows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>File | Backup to Archive cancelled in the progress display while the zip is written: the archive is not reported as written.</summary>
+    <Fact>
+    Public Sub CancelledBackupIsNotReportedWritten()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim Zip As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".zip")
+            Try
+                ProgressCancel = True ' the user has answered Yes to Cancel
+                Assert.False(f.WriteArchive(frmArchive.enumArchiveOption.Project, Zip))
+            Finally
+                ProgressCancel = False
+                File.Delete(Zip)
+                CloseWindows()
+            End Try
+        End Sub)
     End Sub
 
     ''' <summary>The query assistant's Paste (context menu) puts the clipboard text in place of the selected text.</summary>
