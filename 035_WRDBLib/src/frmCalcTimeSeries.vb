@@ -234,7 +234,7 @@ Public Class frmCalcTimeSeries
             oDB.Close(clsDataTable.enumEndTransaction.Rollback, True)
             Return False
         Finally
-            oDB.Close(clsDataTable.enumEndTransaction.Commit, True)
+            oDB.Close(clsDataTable.enumEndTransaction.Rollback, True)
             MainForm.ProgressComplete()
         End Try
     End Function

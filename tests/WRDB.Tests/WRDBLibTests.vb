@@ -984,6 +984,33 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Calculate | Synthetic Time Series cancelled from the progress bar after its first record: nothing is added to the table.</summary>
+    <Fact>
+    Public Sub CancelledSyntheticSeriesAddsNothing()
+        OnUIThread(Sub()
+            OpenProject()
+            Try
+                AddCalcCodes()
+                NewWorkingTable("Calc035", {})
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID='SY1'")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID) VALUES ('SY1')")
+                Using Calc As New frmCalcTimeSeries
+                    Calc.Show()
+                    Calc.txtMean.Text = "10" : Calc.txtStdDev.Text = "1" : Calc.txtLagOne.Text = "0.5" : Calc.txtTimeStep.Text = "24"
+                    Calc.dtStart.Value = #6/1/2020# : Calc.dtEnd.Value = #6/10/2020#
+                    Pick(Calc.cboStationID, "SY1") : Pick(Calc.cboPCodeOut, "NEWDATA") : Pick(Calc.cboCCodeOut, "1")
+                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+                    modWRDB.ProgressCancel = True
+                    Calc.btnCalc.PerformClick()
+                End Using
+                Assert.Equal(0, modWRDB.Project.GetRecordCount("Calc035", "", ""))
+            Finally
+                modWRDB.ProgressCancel = False
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
 End Class
 
 ''' <summary>The main program's File | Backup to Archive and the query assistant's context menu.</summary>
