@@ -149,14 +149,16 @@ Partial Public Class frmExportLSPC
                 ' Both queries order by station and then date, so each station's rows arrive
                 ' together. The fill and padding logic below depends on that order.
                 If chkStairstep.Checked Then
-                    SQL = String.Format("Select Station_ID, {3}, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({5}) GROUP BY Station_ID, {4}, PCode ORDER BY Station_ID, {4}, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.MM01YYYY), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.YYYYMM), strStaList)
+                    SQL = String.Format("Select Station_ID, {3}, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({5}) AND Selected_By={6} GROUP BY Station_ID, {4}, PCode ORDER BY Station_ID, {4}, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.MM01YYYY), Project.DB.SQLDateFormat("Date_Time", enumDateFormat.YYYYMM), strStaList, Project.DB.ParameterName("SelBy"))
                 Else
-                    SQL = String.Format("Select Station_ID, Date_Time, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({3}) GROUP BY Station_ID, Date_Time, PCode ORDER BY Station_ID, Date_Time, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), strStaList)
+                    SQL = String.Format("Select Station_ID, Date_Time, PCode, ROUND(AVG(Result),8) FROM {0} WHERE Date_Time BETWEEN {1} AND {2} AND Station_ID IN ({3}) AND Selected_By={4} GROUP BY Station_ID, Date_Time, PCode ORDER BY Station_ID, Date_Time, PCode", clsProject.TempData, Project.DB.SQLDateTime(dtStartDate.Value), Project.DB.SQLDateTime(dtEndDate.Value), strStaList, Project.DB.ParameterName("SelBy"))
                 End If
                 ' The count is only used as the progress bar total.
                 Dim strCount As String = String.Format("Select COUNT(*) FROM ({0}) AS CNT", SQL)
-                Dim cntTotal As Integer = CInt(Project.DB.ExecuteScalar(strCount))
-                reader = Project.DB.ExecuteReader(SQL, CommandBehavior.Default)
+                ' The selected records are this user's.
+                Dim SelBy As New List(Of KeyValuePair(Of String, Object)) From {New KeyValuePair(Of String, Object)("SelBy", clsApplicationSettings.UserName)}
+                Dim cntTotal As Integer = CInt(NewCommand(Project.DB, strCount, SelBy).ExecuteScalar)
+                reader = NewCommand(Project.DB, SQL, SelBy).ExecuteReader(CommandBehavior.Default)
                 If reader Is Nothing Then Exit Try
                 Dim LastDateTime As String = ""
                 Dim j2 As Integer = 0

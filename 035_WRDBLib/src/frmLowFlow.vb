@@ -38,7 +38,8 @@ Partial Public Class frmLowFlow
             End If
             ' The records must come from exactly one Station_ID among this user's selected
             ' records; with none or several, the method stops with a warning.
-            Dim lstStationID As List(Of String) = DataTable.SelectDistinctRecords("Station_ID", String.Format("PCode='{0}' AND CCode {1} AND Date_Time BETWEEN {2} AND {3} AND Selected_By='{4}'", Replace(Project.GetPickList(cboPCodeIn), "'", "''"), ccode, Project.DB.SQLDateTime(txtMinDate.Text), Project.DB.SQLDateTime(txtMaxDate.Text), Replace(clsApplicationSettings.UserName, "'", "''")))
+            Dim strWhere As String = String.Format("PCode='{0}' AND CCode {1} AND Date_Time BETWEEN {2} AND {3} AND Selected_By='{4}'", Replace(Project.GetPickList(cboPCodeIn), "'", "''"), ccode, Project.DB.SQLDateTime(txtMinDate.Text), Project.DB.SQLDateTime(txtMaxDate.Text), Replace(clsApplicationSettings.UserName, "'", "''"))
+            Dim lstStationID As List(Of String) = DataTable.SelectDistinctRecords("Station_ID", strWhere)
             If lstStationID Is Nothing OrElse lstStationID.Count = 0 Then
                 WarningMsg("There are no selected records having the PCode and CCode within the date range that you specified.", "", Nothing, False, "WRDB Warning")
                 Return False
@@ -48,7 +49,9 @@ Partial Public Class frmLowFlow
                 Return False
             End If
             Dim strStationID As String = lstStationID(0)
-            lstDataRecord = DataTable.SelectRecords(String.Format("PCode='{0}' AND CCode {1} AND Date_Time BETWEEN {2} AND {3}", Replace(Project.GetPickList(cboPCodeIn), "'", "''"), ccode, Project.DB.SQLDateTime(txtMinDate.Text), Project.DB.SQLDateTime(txtMaxDate.Text)), "Date_Time")
+            ' The series is read with the same filter, so it holds only this station's records among
+            ' this user's selected ones.
+            lstDataRecord = DataTable.SelectRecords(strWhere, "Date_Time")
             ' The selection table is closed before DataTable is reassigned to the output table.
             DataTable.Close(Nothing, True)
             TableName = cboTableName.Text

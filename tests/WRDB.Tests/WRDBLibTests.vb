@@ -1011,6 +1011,32 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Calculate | Low Flow while another user's selection holds the same station's flows: the series is made of this user's selected records alone.</summary>
+    <Fact>
+    Public Sub CalculatesLowFlowsOfOwnSelection()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim Temp As String = modWRDB.Project.FullTableName(clsProject.TempData)
+            Try
+                Dim Flow = Function(d As Date) If(d >= #8/10/2020# AndAlso d <= #8/16/2020#, 2.0, If(d >= #9/1/2021# AndAlso d <= #9/7/2021#, 5.0, 10.0))
+                SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", Flow(d), "1")))
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, CCode, Result, Selected_By) SELECT RecID, Station_ID, Date_Time, PCode, CCode, 1, 'ZZZ' FROM {0} WHERE PCode='FLOW'", Temp))
+                Using Calc As New frmLowFlow
+                    Calc.Show()
+                    Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
+                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+                    Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
+                    Assert.Empty(AnswerDialogs(Sub() Assert.True(Calc.CalcLowFlow()), Function(d) False))
+                    Assert.Equal({2.0, 5.0}, Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CDbl(r.Cells(1).Value)))
+                End Using
+            Finally
+                modWRDB.Project.DB.CloseConnection()
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Selected_By='ZZZ'", Temp))
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
 End Class
 
 ''' <summary>The main program's File | Backup to Archive and the query assistant's context menu.</summary>
