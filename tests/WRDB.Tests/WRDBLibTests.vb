@@ -1011,6 +1011,36 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Output | Export to LSPC, stairstep: the raw crosstab holds a row a month with the month's average of this user's selected flows (another user's selection of the same station is left out).</summary>
+    <Fact>
+    Public Sub BuildsMonthlyStairstepCrosstabForLSPC()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Dim Temp As String = modWRDB.Project.FullTableName(clsProject.TempData)
+            Try
+                SelectFromWorkingTable(f, {New clsDataRecord("S1", #6/1/2020#, "FLOW", 10.0), New clsDataRecord("S1", #6/15/2020#, "FLOW", 20.0), New clsDataRecord("S1", #7/1/2020#, "FLOW", 30.0)})
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) SELECT RecID, Station_ID, Date_Time, PCode, Result + 100, 'ZZZ' FROM {0} WHERE PCode='FLOW'", Temp))
+                Using frm As New frmExportLSPC("LSPC.mdb")
+                    Dim ds As DataSet = CType(GetType(frmExportLSPC).GetField("dsLSPC", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataSet)
+                    ds.Tables.Add("WRDB_Stations").Columns.AddRange({New DataColumn("Station_ID"), New DataColumn("Subbasin", GetType(Integer))})
+                    ds.Tables("WRDB_Stations").Rows.Add("S1", 1)
+                    ds.Tables.Add("WRDB_PCodes").Columns.AddRange({New DataColumn("Parm"), New DataColumn("PCode_Conc"), New DataColumn("PCode_Load")})
+                    ds.Tables.Add("WRDB_Defaults").PrimaryKey = {ds.Tables("WRDB_Defaults").Columns.Add("Parm")}
+                    frm.cboFlowPCode.SelectedIndex = frm.cboFlowPCode.Items.Add("FLOW")
+                    frm.chkStairstep.Checked = True : frm.chkAddMissing.Checked = False : frm.txtOutlier.Text = "3"
+                    frm.dtStartDate.Value = #1/1/2020# : frm.dtEndDate.Value = #12/31/2020#
+                    Assert.Empty(AnswerDialogs(Sub() GetType(frmExportLSPC).GetMethod("CreateCrossTabRaw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing), Function(d) False))
+                    Dim Rows As List(Of DataGridViewRow) = frm.dgCrosstabRaw.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                    Assert.Equal({#6/1/2020#, #7/1/2020#}, Rows.Select(Function(r) CDate(r.Cells("Date_Time").Value)))
+                    Assert.Equal({15.0, 30.0}, Rows.Select(Function(r) CDbl(r.Cells("Flow").Value)))
+                End Using
+            Finally
+                modWRDB.Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Selected_By='ZZZ'", Temp))
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>Calculate | Low Flow while another user's selection holds the same station's flows: the series is made of this user's selected records alone.</summary>
     <Fact>
     Public Sub CalculatesLowFlowsOfOwnSelection()
