@@ -166,7 +166,8 @@ Partial Public Class frmExportLSPC
                     ' An ID of the form "permit+outfall" is split into the Permit and Outfall
                     ' columns. Without a "+", the permit is the whole ID and the outfall is "1".
                     Dim strStation_ID As String = reader.GetString(0) 'NOTE: +## could be appended to sta ID
-                    Dim dtDateTime As DateTime = CDate(reader.GetValue(1))
+                    ' The stairstep month comes as MM/01/YYYY text, whatever the culture.
+                    Dim dtDateTime As DateTime = Convert.ToDateTime(reader.GetValue(1), Globalization.CultureInfo.InvariantCulture)
                     If DictStations.ContainsKey(strStation_ID) Then
                         Dim Subbasin As String = CStr(DictStations.Item(strStation_ID))
                         Dim Sta_ID As String = strStation_ID

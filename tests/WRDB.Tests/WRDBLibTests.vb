@@ -1011,30 +1011,38 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Output | Export to LSPC, stairstep: the raw crosstab holds a row a month with the month's average of this user's selected flows (another user's selection of the same station is left out).</summary>
+    ''' <summary>Output | Export to LSPC, stairstep: the raw crosstab holds a row a month with the month's average of this user's selected flows (another user's selection of the same station is left out), also in a culture whose dates put the day first.</summary>
     <Fact>
     Public Sub BuildsMonthlyStairstepCrosstabForLSPC()
         OnUIThread(Sub()
             Dim f As frmMain = OpenProject()
             Dim Temp As String = modWRDB.Project.FullTableName(clsProject.TempData)
+            Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
             Try
                 SelectFromWorkingTable(f, {New clsDataRecord("S1", #6/1/2020#, "FLOW", 10.0), New clsDataRecord("S1", #6/15/2020#, "FLOW", 20.0), New clsDataRecord("S1", #7/1/2020#, "FLOW", 30.0)})
                 modWRDB.Project.DB.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) SELECT RecID, Station_ID, Date_Time, PCode, Result + 100, 'ZZZ' FROM {0} WHERE PCode='FLOW'", Temp))
-                Using frm As New frmExportLSPC("LSPC.mdb")
-                    Dim ds As DataSet = CType(GetType(frmExportLSPC).GetField("dsLSPC", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataSet)
-                    ds.Tables.Add("WRDB_Stations").Columns.AddRange({New DataColumn("Station_ID"), New DataColumn("Subbasin", GetType(Integer))})
-                    ds.Tables("WRDB_Stations").Rows.Add("S1", 1)
-                    ds.Tables.Add("WRDB_PCodes").Columns.AddRange({New DataColumn("Parm"), New DataColumn("PCode_Conc"), New DataColumn("PCode_Load")})
-                    ds.Tables.Add("WRDB_Defaults").PrimaryKey = {ds.Tables("WRDB_Defaults").Columns.Add("Parm")}
-                    frm.cboFlowPCode.SelectedIndex = frm.cboFlowPCode.Items.Add("FLOW")
-                    frm.chkStairstep.Checked = True : frm.chkAddMissing.Checked = False : frm.txtOutlier.Text = "3"
-                    frm.dtStartDate.Value = #1/1/2020# : frm.dtEndDate.Value = #12/31/2020#
-                    Assert.Empty(AnswerDialogs(Sub() GetType(frmExportLSPC).GetMethod("CreateCrossTabRaw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing), Function(d) False))
-                    Dim Rows As List(Of DataGridViewRow) = frm.dgCrosstabRaw.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
-                    Assert.Equal({#6/1/2020#, #7/1/2020#}, Rows.Select(Function(r) CDate(r.Cells("Date_Time").Value)))
-                    Assert.Equal({15.0, 30.0}, Rows.Select(Function(r) CDbl(r.Cells("Flow").Value)))
-                End Using
+                ' The program's date format is kept from its first use: taken here, in the culture of the other tests.
+                WRDB.Lib.modCommon.MyDateTimeFormat()
+                For Each c As Globalization.CultureInfo In {Culture, New Globalization.CultureInfo("de-DE")}
+                    Threading.Thread.CurrentThread.CurrentCulture = c
+                    Dim Months As String() = {#6/1/2020#.ToString(WRDB.Lib.modCommon.MyDateTimeFormat()), #7/1/2020#.ToString(WRDB.Lib.modCommon.MyDateTimeFormat())}
+                    Using frm As New frmExportLSPC("LSPC.mdb")
+                        Dim ds As DataSet = CType(GetType(frmExportLSPC).GetField("dsLSPC", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataSet)
+                        ds.Tables.Add("WRDB_Stations").Columns.AddRange({New DataColumn("Station_ID"), New DataColumn("Subbasin", GetType(Integer))})
+                        ds.Tables("WRDB_Stations").Rows.Add("S1", 1)
+                        ds.Tables.Add("WRDB_PCodes").Columns.AddRange({New DataColumn("Parm"), New DataColumn("PCode_Conc"), New DataColumn("PCode_Load")})
+                        ds.Tables.Add("WRDB_Defaults").PrimaryKey = {ds.Tables("WRDB_Defaults").Columns.Add("Parm")}
+                        frm.cboFlowPCode.SelectedIndex = frm.cboFlowPCode.Items.Add("FLOW")
+                        frm.chkStairstep.Checked = True : frm.chkAddMissing.Checked = False : frm.txtOutlier.Text = "3"
+                        frm.dtStartDate.Value = #1/1/2020# : frm.dtEndDate.Value = #12/31/2020#
+                        Assert.Empty(AnswerDialogs(Sub() GetType(frmExportLSPC).GetMethod("CreateCrossTabRaw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing), Function(d) False))
+                        Dim Rows As List(Of DataGridViewRow) = frm.dgCrosstabRaw.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                        Assert.Equal(Months, Rows.Select(Function(r) CStr(r.Cells("Date_Time").Value)))
+                        Assert.Equal({15.0, 30.0}, Rows.Select(Function(r) CDbl(r.Cells("Flow").Value)))
+                    End Using
+                Next
             Finally
+                Threading.Thread.CurrentThread.CurrentCulture = Culture
                 modWRDB.Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Selected_By='ZZZ'", Temp))
                 CloseWindows()
             End Try
