@@ -1075,20 +1075,6 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-End Class
-
-''' <summary>The main program's File | Backup to Archive and the query assistant's context menu.</summary>
-Public Class BackupAndQueryAssistTests
-
-    ''' <summary>The main window with the test project open, as WRDBLibTests makes it.</summary>
-    Private Shared Function OpenProject() As frmMain
-        Return CType(GetType(WRDBLibTests).GetMethod("OpenProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing), frmMain)
-    End Function
-
-    Private Shared Sub CloseWindows()
-        GetType(WRDBLibTests).GetMethod("CloseWindows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
-    End Sub
-
     ''' <summary>File | Backup to Archive cancelled in the progress display while the zip is written: the archive is not reported as written.</summary>
     <Fact>
     Public Sub CancelledBackupIsNotReportedWritten()
