@@ -257,6 +257,7 @@ Public Class ControlsTests
                          File.Delete(fn)
                      End Sub)
     End Sub
+
     <Fact>
     Public Sub MaskedCellKeepsTheTypedTextWhenValidated()
         ' A masked cell built with its grid; the date typed into it is the value the grid holds as it reports the cell validated.
