@@ -355,8 +355,8 @@ Public Class frmSummaryRpt
                             Next t
                         Next ds
                         'calc the error statistics:
-                        ErrorStat.MinError = 0
-                        ErrorStat.MaxError = 0
+                        ErrorStat.MinError = If(Cnt > 0, Data2D(1, 0) - Data2D(0, 0), 0)
+                        ErrorStat.MaxError = ErrorStat.MinError
                         For t As Integer = 0 To Cnt - 1
                             ErrorStat.MinError = Math.Min(ErrorStat.MinError, Data2D(1, t) - Data2D(0, t))
                             ErrorStat.MaxError = Math.Max(ErrorStat.MaxError, Data2D(1, t) - Data2D(0, t))

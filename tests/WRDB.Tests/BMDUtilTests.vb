@@ -174,4 +174,18 @@ Public Class BMDUtilTests
         Assert.Contains("<td align=""left"">Wtd Mean:</td><td align=""left"">7.111</td>", Weighted)
     End Sub
 
+    <Fact>
+    Public Sub ComparisonReportsTheSmallestDifferenceWhenAllArePositive()
+        ' With two files open the report compares them; the second is 10 above the first at every time.
+        Dim Report As String = Nothing
+        WithFiles({WriteBmd2(0, 3), WriteBmd2(0, 3, 10)}, Nothing,
+                  Sub(frm)
+                      CType(GISTests.Get_(frm, "mnuViewSummary"), ToolStripMenuItem).PerformClick()
+                      Using rpt As frmSummaryRpt = Application.OpenForms.OfType(Of frmSummaryRpt).Single
+                          Report = rpt.CreateReport("S1", "DO")
+                      End Using
+                  End Sub)
+        Assert.Contains("Minimum Difference:</td><td align=""left"" rowspan=""1"" colspan=""2"">10.000</td>", Report)
+    End Sub
+
 End Class
