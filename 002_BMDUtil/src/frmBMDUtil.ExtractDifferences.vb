@@ -101,7 +101,9 @@ Partial Public Class frmBMDUtil
                 Dim C(lngNumSegments - 1, lngNumVariables - 1) As Single
 
                 For yr As Integer = t1 To t2
-                    If IsCancelled Then Exit For
+                    ' A cancel closes the file and leaves the method, as for .BMD2, so the
+                    ' partial file is not opened.
+                    If IsCancelled Then bmd.Close() : Return
 
                     ' The second argument is True only on the first step of the window.
                     Dim d As Single(,) = lstDta(0).Conc(yr, yr = t1)
@@ -279,8 +281,6 @@ Partial Public Class frmBMDUtil
                 End With
             End If
 
-            ' A cancelled .BMD run also reaches this line, because it leaves the loop with Exit
-            ' For.
             OpenDta(FileName)
         Catch ex As Exception
             Call ErrorMsg("", ex)

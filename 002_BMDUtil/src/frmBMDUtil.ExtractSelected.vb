@@ -148,7 +148,9 @@ Partial Public Class frmBMDUtil
                     ' stale flag would end the loop at once.
                     IsCancelled = False
                     For dt = TimeIdxStart To TimeIdxEnd
-                        If IsCancelled Then Exit For
+                        ' Cancelling closes the partial file and returns, as for .BMD2 output,
+                        ' so it is neither opened nor exported as text.
+                        If IsCancelled Then .Close() : Return
                         ' The second argument is True only for the first step of the range.
                         Dim entries(,) As Single = dta.Conc(dt, dt = TimeIdxStart)
                         For SegmentIdx = 0 To Segments.Count - 1

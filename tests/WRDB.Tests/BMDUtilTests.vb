@@ -188,4 +188,17 @@ Public Class BMDUtilTests
         Assert.Contains("Minimum Difference:</td><td align=""left"" rowspan=""1"" colspan=""2"">10.000</td>", Report)
     End Sub
 
+    <Fact>
+    Public Sub ExtractionCancelledByADateChangeWritesNoText()
+        ' The date change is posted to the window first, so the extraction's first DoEvents runs it.
+        Dim fn As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".csv")
+        WithFiles({WriteBmd2(0, 200)}, Nothing,
+                  Sub(frm)
+                      Dim h As IntPtr = frm.Handle
+                      frm.BeginInvoke(New Action(Sub() CType(GISTests.Get_(frm, "dtEnding"), DateTimePicker).Value = #1/1/2020 5:00:00 AM#))
+                      GISTests.Call_(frm, "ExtractSelected", fn)
+                  End Sub)
+        Assert.False(File.Exists(fn))
+    End Sub
+
 End Class
