@@ -198,8 +198,9 @@ Partial Public Class frmGraph
       End If
       frmOpen = Nothing
     End If
-    ' A single open table is returned directly, before the calibration filter is applied.
-    If OpenTables.Count = 1 Then
+    ' A single open table is returned directly, unless only calibration tables may be chosen; then
+    ' it goes through the filter below.
+    If OpenTables.Count = 1 AndAlso Not CalibrationOnly Then
       Return OpenTables(0)
     End If
 

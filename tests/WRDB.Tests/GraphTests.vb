@@ -72,10 +72,10 @@ Public Class GraphTests
 
     ''' <summary>
     ''' Runs Body on a UI thread of its own, as the graph program runs. Dialogs that open (errors)
-    ''' are closed and fail the test; the windows Body opened are closed on that thread, and none
-    ''' may stay open, nor their error handler stay joined.
+    ''' are closed and fail the test unless Expected names them; the windows Body opened are closed on
+    ''' that thread, and none may stay open, nor their error handler stay joined.
     ''' </summary>
-    Private Shared Sub OnGraphThread(Body As Action)
+    Private Shared Sub OnGraphThread(Body As Action, ParamArray Expected() As String)
         Dim Dialogs As New List(Of String)
         OnUIThread(
             Sub()
@@ -100,7 +100,7 @@ Public Class GraphTests
                 End Using
                 Assert.Empty(Opened().Select(Function(f) f.Text))
             End Sub)
-        Assert.Empty(Dialogs)
+        Assert.Equal(Expected, Dialogs.ToArray)
     End Sub
 
     ''' <summary>The program's path: a graph window on a BMD2 file, of one graph type, with one series added.</summary>
@@ -135,6 +135,14 @@ Public Class GraphTests
                 Assert.Equal({14.0F, Drawing.FontStyle.Bold}, {StatsFont.Size, CObj(StatsFont.Style)})
             End Sub)
         File.Delete(fn) : File.Delete(GraphFile)
+    End Sub
+
+    ''' <summary>Building calibration graphs with only a model file open warns that there is no calibration dataset.</summary>
+    <Fact>
+    Public Sub CalibrationBuildTakesNoOtherTable()
+        Dim fn As String = MakeBmd2()
+        OnGraphThread(Sub() CType(GISTests.Get_(ShowBmd2(fn, WRDB.Interfaces.clsGraph.enumGraphType.TimeSeries, "B", "DO"), "mnuToolsBuildCalib"), ToolStripMenuItem).PerformClick(), "Warning")
+        File.Delete(fn)
     End Sub
 
     ''' <summary>The archive of a saved graph holds its data file, then the graph file.</summary>
