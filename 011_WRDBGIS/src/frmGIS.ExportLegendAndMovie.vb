@@ -241,10 +241,11 @@ Partial Public Class frmGIS
                     sf.LineAlignment = StringAlignment.Center
                     Dim pt As PointF
                     pt = New PointF((.Width / 2) + 1, ((SegCount + 0.5) * LineHeight) + 1)
-                    ' The extra 0.01 widens every band, so the top edge of the last band lies
-                    ' above MaxValue and MaxValue still falls into a category. With Min 0, Max 14
-                    ' and 14 bands, the step is 1.01 and the labels read 0.505, 1.515 and so on.
-                    ValueStep = (AnimationInfo.MaxValue - AnimationInfo.MinValue) / NumSegs + 0.01
+                    ' The extra 0.0001 on the range lifts the top edge of the last band just above
+                    ' MaxValue, so MaxValue still falls into a category, and keeps the step above
+                    ' zero when all values are equal. With Min 0, Max 14 and 14 bands, the step is
+                    ' about 1.00001 and the labels read 0.500, 1.500 and so on.
+                    ValueStep = (AnimationInfo.MaxValue - AnimationInfo.MinValue + 0.0001) / NumSegs
                     Dim SegValue As Double = AnimationInfo.MinValue + ((SegCount + 0.5) * ValueStep)
                     ' The black text is drawn one pixel down and right before the white text,
                     ' which gives a shadow that stays readable on any band colour.
