@@ -197,10 +197,10 @@ Partial Public Class frmBMDUtil
                         ' Branch number and river mile are written per segment as metadata, taken
                         ' from the first step.
                         If lstDta(0).VarIndex("Branch_Num") <> -1 Then
-                            .SegmentMetaData(i, "BRANCH") = lstDta(0).Conc(dta.VarIndex("Branch_Num"), i, 0)
+                            .SegmentMetaData(i, "BRANCH") = lstDta(0).Conc(dta.VarIndex("Branch_Num"), Seg(i), 0)
                         End If
                         If lstDta(0).VarIndex("River Mile") <> -1 Then
-                            .SegmentMetaData(i, "RIVERMILE") = lstDta(0).Conc(dta.VarIndex("River Mile"), i, 0)
+                            .SegmentMetaData(i, "RIVERMILE") = lstDta(0).Conc(dta.VarIndex("River Mile"), Seg(i), 0)
                         End If
                     Next
 

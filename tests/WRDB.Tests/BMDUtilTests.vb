@@ -85,6 +85,17 @@ Public Class BMDUtilTests
         Assert.Equal({"S3"}, r.SegmentNames.ToArray)
         Assert.Equal({"3", "30"}, {r.SegmentMetaData(0)("BRANCH"), r.SegmentMetaData(0)("RIVERMILE")})
         r.Close()
+
+        ' So does Extract > Differences, here of the file with itself.
+        WithFiles({Path.Combine(dir, "in.bmd"), Path.Combine(dir, "in.bmd")}, Nothing,
+                  Sub(frm)
+                      CType(GISTests.Get_(frm, "lstSegments"), ListBox).SelectedItem = "S3"
+                      CType(GISTests.Get_(frm, "lstVariables"), ListBox).SelectedItem = "DO"
+                      GISTests.Call_(frm, "ExtractDifferences", Path.Combine(dir, "diff.bmd2"))
+                  End Sub)
+        r = New clsBMD2(Path.Combine(dir, "diff.bmd2"))
+        Assert.Equal({"3", "30"}, {r.SegmentMetaData(0)("BRANCH"), r.SegmentMetaData(0)("RIVERMILE")})
+        r.Close()
     End Sub
 
     ''' <summary>A BMD2 file of segment S1 and variable DO, hourly from 1/1/2020 FirstHour:00, holding Offset + the hour.</summary>
