@@ -303,7 +303,8 @@ Public Class clsDataText
     End Sub
 
     Public Overrides Function GetDataTable(ByVal StationID As String, ByVal PCode As String) As DataTable
-        If Not StationIDs.Contains(StationID) Then Throw New ApplicationException("Text file does not contain the station: " & StationID)
+        ' A file without a STATION_ID column holds one station, so any StationID reads all of its rows.
+        If ContainsFieldName("STATION_ID") AndAlso Not StationIDs.Contains(StationID) Then Throw New ApplicationException("Text file does not contain the station: " & StationID)
 
         Dim RESULT_Index As Integer = -1, _STATION_ID As Integer = -1, _PCodeIndex As Integer = -1
 
@@ -333,7 +334,7 @@ Public Class clsDataText
             If _PCodeIndex = -1 Then
                 dt.Rows.Add(mItems(Date_Index), mItems(RESULT_Index))
             Else
-                If mItems(_PCodeIndex) = PCode And mItems(_STATION_ID) = StationID Then
+                If mItems(_PCodeIndex) = PCode And (_STATION_ID = -1 OrElse mItems(_STATION_ID) = StationID) Then
                     dt.Rows.Add(mItems(Date_Index), mItems(RESULT_Index))
                 End If
             End If

@@ -63,6 +63,10 @@ Public Class DataSourceTests
         n.Initialize(NewFile("n.txt", "A, 1" & vbCrLf & "B, 2" & vbCrLf), ", ", False, True)
         Assert.Equal({"A;1", "B;2"}, ReadAll(n).ToArray)
         w.Close()
+        ' A file without a station column is one station's series, in either layout.
+        For Each fn In {NewFile("w.csv", "Date_Time,00300" & vbCrLf & "6/1/2020,7.5" & vbCrLf), NewFile("l.csv", "Date_Time,PCode,Result" & vbCrLf & "6/1/2020,00300,7.5" & vbCrLf)}
+            Assert.Equal({7.5}, clsData.Instantiate(fn).GetDataTable("S1", "00300").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
+        Next
     End Sub
 
     <Fact>
