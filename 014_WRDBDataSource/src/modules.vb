@@ -625,6 +625,10 @@ Public Class clsDataOleDB
             cmd.CommandText = String.Format("SELECT DATE_TIME,[{0}] AS RESULT FROM {1} WHERE STATION_ID=? ORDER BY DATE_TIME", PCode, Me.ActiveTable)
             cmd.Parameters.AddWithValue("@STATION_ID", If(StationID, ""))
         End If
+        ' One open reader at a time: the main reader is closed (Rewind or ActiveStationID opens it
+        ' again), and the connection reopened if the end of data closed it.
+        If Me.mDataReader.IsClosed = False Then Me.mDataReader.Close()
+        If Me.mConnection.State = ConnectionState.Closed Then Me.mConnection.Open()
         Dim adoDR As OleDb.OleDbDataReader = cmd.ExecuteReader
         While Not adoDR Is Nothing And adoDR.Read
             dt.Rows.Add(New Object() {adoDR.GetValue(0), adoDR.GetValue(1)})
