@@ -280,18 +280,16 @@ Public MustInherit Class clsWebProvider
             Dim req As HttpWebRequest = HttpWebRequest.Create(New Uri(URL))
             ' Timeout is in seconds but the request takes milliseconds, so 60 becomes 60000.
             req.Timeout = Timeout * 1000
-            Dim response As System.Net.WebResponse = req.GetResponse()
-            Dim fs As FileStream = New FileStream(FileName, FileMode.Create)
-            Dim s As Stream = response.GetResponseStream()
-            Dim buffer(1023) As Byte
-            ' The response is copied in 1024-byte chunks until Read returns 0.
-            Dim size As Integer = s.Read(buffer, 0, buffer.Length)
-            Do While size > 0
-                fs.Write(buffer, 0, size)
-                size = s.Read(buffer, 0, buffer.Length)
-            Loop
-            fs.Close()
-            s.Close()
+            ' The file and the response are closed also when reading the body fails.
+            Using response As System.Net.WebResponse = req.GetResponse(), fs As FileStream = New FileStream(FileName, FileMode.Create), s As Stream = response.GetResponseStream()
+                Dim buffer(1023) As Byte
+                ' The response is copied in 1024-byte chunks until Read returns 0.
+                Dim size As Integer = s.Read(buffer, 0, buffer.Length)
+                Do While size > 0
+                    fs.Write(buffer, 0, size)
+                    size = s.Read(buffer, 0, buffer.Length)
+                Loop
+            End Using
             Return True
         Catch EX As WebException
             Return False

@@ -184,6 +184,25 @@ Public Class DataWebTests
         Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM Agencies WHERE Agency='USGS-GA'")))
     End Sub
 
+    ''' <summary>A download whose connection drops while the body is read fails, and leaves its file closed.</summary>
+    <Fact>
+    Public Sub DroppedDownloadLeavesTheFileClosed()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Tasks.Task.Run(Sub()
+                           Using c = l.AcceptTcpClient(), s = c.GetStream()
+                               s.Read(New Byte(4095) {}, 0, 4096)
+                               Dim b = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & "7d0" & vbCrLf & New String("x"c, 1000))
+                               s.Write(b, 0, b.Length)
+                           End Using
+                       End Sub)
+        Dim fn As String = Path.GetTempFileName
+        Assert.False(CBool(GISTests.Call_(clsWebProvider.GetWebProvider(clsWebProvider.enumProviderType.NwisDV), "DownloadWebPage", "http://127.0.0.1:" & CType(l.LocalEndpoint, Net.IPEndPoint).Port & "/", fn)))
+        File.Open(fn, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+        File.Delete(fn)
+        l.Stop()
+    End Sub
+
     Private Shared Function Find(ByVal f As Form, ByVal Name As String) As Object
         Return f.Controls.Find(Name, True)(0)
     End Function
