@@ -33,8 +33,8 @@ Public Class DataGridViewComboBoxEditColumn
 				' the ComboBox
 				cbo.Items.Add(s)
 
-				'This saves the value permanently to the column's Items collection
-				CType(dgv.Columns(dgv.CurrentCell.ColumnIndex), DataGridViewComboBoxColumn).Items.Add(s)
+				'This saves the value permanently to the column's items (those of its cell template, which new rows copy)
+				CType(CellTemplate, DataGridViewComboBoxCell).Items.Add(s)
 				' And set the selected value in the ComboBox
 				dgv.CurrentCell.Value = s
 			End If

@@ -275,4 +275,20 @@ Public Class ControlsTests
                          Assert.Equal("05/06/2021", f.Grid(0, 0).Value)
                      End Sub)
     End Sub
+
+    ''' <summary>A value typed into a cell of a combo-edit column (its Validating handler) is kept in the cell and listed in rows added later.</summary>
+    <Fact>
+    Public Sub ComboEditColumnKeepsTypedValue()
+        GridForm.Run(Sub(f)
+                         Dim c As New DataGridViewComboBoxEditColumn
+                         f.Grid.Columns.Add(c)
+                         f.Grid.Rows.Add()
+                         f.Grid.CurrentCell = f.Grid(0, 0)
+                         Dim cbo As New DataGridViewComboBoxEditingControl With {.EditingControlDataGridView = f.Grid, .DropDownStyle = ComboBoxStyle.DropDown, .Text = "new"}
+                         GISTests.Call_(c, "cbo_Validating", cbo, New System.ComponentModel.CancelEventArgs)
+                         f.Grid.Rows.Add()
+                         Assert.Equal("new", f.Grid(0, 0).Value)
+                         Assert.True(CType(f.Grid(0, 1), DataGridViewComboBoxCell).Items.Contains("new"))
+                     End Sub)
+    End Sub
 End Class
