@@ -646,6 +646,7 @@ Public Class clsExternalData
                     NewTable.Close(clsDataTable.enumEndTransaction.Commit, CreatePermanent)
                     'All good and done
                 Case enumSQLType.ViewMapped
+                    NewProject = ActiveProject
                     ' Connection "Lab" and table "Results" give DataPrefix & "Lab_Results" when
                     ' the data is not permanent.
                     Tablename = Prefix & ConnectionName & "_" & TableConnectionName
