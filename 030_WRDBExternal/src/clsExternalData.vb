@@ -245,7 +245,7 @@ Public Class clsExternalData
                 Dim Value As String = ""
                 If i = 0 AndAlso TableMapping.alSelectedStations.Count > 0 Then
                     Value = TableMapping.alSelectedStations(0)
-                ElseIf TableMapping.alSelectedParameters.Count > 0 Then
+                ElseIf i = 1 AndAlso TableMapping.alSelectedParameters.Count > 0 Then
                     Value = TableMapping.alSelectedParameters(0)
                 End If
                 ' Single quotes are doubled for the SQL literal, so RIV'S becomes 'RIV''S'.

@@ -28,13 +28,13 @@ Public Class ExternalTests
 
     ''' <summary>Stores the table configuration "Samples": Station_ID, PCode, Date_Time and Result mapped unless given otherwise.</summary>
     Private Shared Sub StoreMapping(Optional Station As String = "site", Optional Selected As String() = Nothing,
-                                    Optional MinDate As Date = Nothing, Optional MaxDate As Date = Nothing, Optional Bypass As Boolean = False)
+                                    Optional MinDate As Date = Nothing, Optional MaxDate As Date = Nothing, Optional Bypass As Boolean = False, Optional PCodes As String() = Nothing)
         Dim Fields As New ArrayList({Station, "param", "sampled", "val"})
         For i As Integer = 4 To 19
             Fields.Add("(None)")
         Next
         clsConnections.TableMappingInfo(Conn, "Samples") = New clsTableMapping("Samples", "samples", Bypass, Fields, New ArrayList({"S1", "S2"}),
-            New ArrayList(If(Selected, {})), New ArrayList({"DO", "TEMP"}), New ArrayList, MinDate, If(MaxDate = Nothing, Date.MaxValue, MaxDate))
+            New ArrayList(If(Selected, {})), New ArrayList({"DO", "TEMP"}), New ArrayList(If(PCodes, {})), MinDate, If(MaxDate = Nothing, Date.MaxValue, MaxDate))
     End Sub
 
     Private Shared Function OpenProject() As clsProject
@@ -164,6 +164,8 @@ Public Class ExternalTests
         Dim Sql As String = New clsExternalData(p, Conn, "Samples").BuildSQL(p.DB, "X")
         Assert.Contains("'S9' AS Station_ID", Sql)
         Assert.DoesNotContain("BETWEEN", Sql)
+        StoreMapping(Station:="(None)", PCodes:={"DO"})
+        Assert.Contains("'' AS Station_ID", New clsExternalData(p, Conn, "Samples").BuildSQL(p.DB, "X"))
         StoreMapping(MinDate:=#1/1/2021#, MaxDate:=#12/31/2021#)
         Assert.Contains("Dta.Date_Time BETWEEN", New clsExternalData(p, Conn, "Samples").BuildSQL(p.DB, "X"))
         'Stored and read back where the day comes before the month, the dates stay the same
