@@ -508,11 +508,11 @@ Public Class frmD4EM
 
                                                     Dim LayerDirectory = System.IO.Path.Combine(GISForm.LayerDirectory, GroupNamePlusHUC)
 
-                                                    gps += 1
+                                                    Dim gp As Integer = Threading.Interlocked.Increment(gps)
                                                     ' Progress counts groups started, not finished. The
                                                     ' first group shows a bar of 0 of N with the text "1
                                                     ' of N".
-                                                    GISForm.WriteProgress(gps - 1, gpCount, "Downloading {0} of {1} layers; please stand by...", gps, gpCount)
+                                                    GISForm.WriteProgress(gp - 1, gpCount, "Downloading {0} of {1} layers; please stand by...", gp, gpCount)
 
                                                     Application.DoEvents()
 
@@ -537,13 +537,19 @@ Public Class frmD4EM
                                                             For Each sFile As String In My.Computer.FileSystem.GetFiles(LayerDirectory,
                                                                                 FileIO.SearchOption.SearchAllSubDirectories,
                                                                                 "*.shp", "*.tif")
-                                                                Layers.Add(sFile, GroupName)
+                                                                SyncLock Layers
+                                                                    Layers.Add(sFile, GroupName)
+                                                                End SyncLock
                                                             Next
                                                         Else
-                                                            Warnings.Add(String.Format("{0} in {1}; No downloaded data could be found.", GroupName, LayerDirectory))
+                                                            SyncLock Warnings
+                                                                Warnings.Add(String.Format("{0} in {1}; No downloaded data could be found.", GroupName, LayerDirectory))
+                                                            End SyncLock
                                                         End If
                                                     Catch ex As Exception
-                                                        Warnings.Add(String.Format("{0} in {1}; Unable to download and/or extract information; the projection string on the downloaded layer may be invalid; you can try to manually open the file and correct this condition.", GroupName, LayerDirectory))
+                                                        SyncLock Warnings
+                                                            Warnings.Add(String.Format("{0} in {1}; Unable to download and/or extract information; the projection string on the downloaded layer may be invalid; you can try to manually open the file and correct this condition.", GroupName, LayerDirectory))
+                                                        End SyncLock
                                                     End Try
 
                                                 End Sub)
