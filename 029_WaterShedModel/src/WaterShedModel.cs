@@ -185,10 +185,8 @@ namespace WaterShedModel
                 // Read a LASPoint and print it
                 LibLAS.LASPoint pt = LasReader.GetPoint();
 
-                // One message box per point, so a file with N points needs N clicks before it
-                // finishes.
                 string messageBoxText = pt.X + "," + pt.Y + "," + pt.Z;
-                MessageBox.Show(messageBoxText);
+                Console.WriteLine(messageBoxText);
                 // Write a LASPoint
                 LasWriter.WritePoint(pt);
                 
