@@ -309,10 +309,10 @@ Partial Public Class frmMain
                     For c As Integer = 0 To cols.Count - 1
                         bmd2File.SegmentName(c) = cols(c)
                     Next
+                    cons.Sort()
                     For c As Integer = 0 To cons.Count - 1
                         bmd2File.VariableName(c) = cons(c)
                     Next
-                    cons.Sort()
                     '-------------------------------------------------------- Add stations, variables, times --
                     '--- Add data ------------------------------------------------------------------------------
                     bmd2File.BeginFrames()

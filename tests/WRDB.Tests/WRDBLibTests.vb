@@ -284,7 +284,8 @@ Public Class WRDBLibTests
         OnUIThread(Sub()
             Dim f As frmMain = OpenProject()
             Try
-                NewWorkingTable("Save035", {New clsDataRecord("S1", #6/1/2020#, "DO", 5.0), New clsDataRecord("S2", #6/1/2020#, "DO", 6.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0)})
+                ' The database lists "DO" before "cond"; the file's variables take their values by name all the same.
+                NewWorkingTable("Save035", {New clsDataRecord("S1", #6/1/2020#, "DO", 5.0), New clsDataRecord("S2", #6/1/2020#, "DO", 6.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0), New clsDataRecord("S1", #6/1/2020#, "cond", 90.0)})
                 Dim FileName As String = Path.Combine(AppData, "Save035.bmd2")
                 ' The dialog's filter is the one chosen last; the menu passes the active table.
                 SaveSetting("WRDB6", "OutputExport", "FilterIndex", "7")
@@ -292,6 +293,7 @@ Public Class WRDBLibTests
                 Dim Saved As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(FileName)
                 Assert.Equal({"S1", "S2"}, Saved.StationIDs.OrderBy(Function(s) s))
                 Assert.Equal({5.0, 7.0}, Saved.GetDataTable("S1", "DO").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
+                Assert.Equal(90.0, CDbl(Saved.GetDataTable("S1", "cond").Rows(0)(1)))
                 Saved.Close()
             Finally
                 CloseWindows()
