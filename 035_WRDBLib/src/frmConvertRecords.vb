@@ -169,16 +169,23 @@ Friend Class frmConvertRecords
                                 Project.IsMinUserRole(clsProject.enumRoles.ProjectManager)), "",
                                 String.Format("AND Owner={0}", Project.DB.SQLTextString(clsApplicationSettings.UserName))))
                         Else
-                            ' Each pair runs as its own UPDATE, so if progress is cancelled or a
-                            ' later pair fails, the pairs already run stay applied. The owner
-                            ' filter is dropped only when all owners' records are shown and the
-                            ' user is at least ProjectManager.
-                            qResult = Project.DB.ExecuteNonQuery(
-                                "UPDATE {0} SET {1}={2} WHERE {1}={3} {4}",
-                                ActiveBrowser.FullTableName, FieldName, KP.Value, KP.Key,
+                            ' All pairs of the group run as one UPDATE, on the first pair, so a
+                            ' record converted by one pair is not converted again by another (a
+                            ' chain of codes or a swap); the ELSE keeps the field's own type. If
+                            ' progress is cancelled or a later field fails, the fields already run
+                            ' stay applied. The owner filter is dropped only when all owners'
+                            ' records are shown and the user is at least ProjectManager.
+                            Dim WhenThen As New List(Of String)
+                            For Each Pair As KeyValuePair(Of String, String) In ConvIDs
+                                WhenThen.AddRange({FieldName & "=" & Pair.Key, Pair.Value})
+                            Next
+                            WhenThen.Add(FieldName)
+                            qResult = If(pct > 0, 0, Project.DB.ExecuteNonQuery(
+                                "UPDATE {0} SET {1}={2} WHERE {1} IN ({3}) {4}",
+                                ActiveBrowser.FullTableName, FieldName, Project.DB.SQLCase(WhenThen.ToArray), String.Join(",", ConvIDs.Keys),
                                 IIf((ActiveBrowser.ShowAllOwnerRecords = True And
                                 Project.IsMinUserRole(clsProject.enumRoles.ProjectManager)), "",
-                                String.Format("AND Owner={0}", Project.DB.SQLTextString(clsApplicationSettings.UserName))))
+                                String.Format("AND Owner={0}", Project.DB.SQLTextString(clsApplicationSettings.UserName)))))
                         End If
                         ' A null or negative result from either query counts as failure for the
                         ' whole run.

@@ -486,15 +486,15 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Edit | Convert Records by a user below Project Manager with all owners' records shown: the count asked about is that of the records the update changes, the user's own.</summary>
+    ''' <summary>Edit | Convert Records by a user below Project Manager with all owners' records shown: the count asked about is that of the records the update changes, the user's own; a group that swaps two codes converts each record once.</summary>
     <Fact>
     Public Sub ConvertsOwnRecordsByGroup()
         OnUIThread(Sub()
             OpenProject()
             Try
                 modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM ConvGrp WHERE ConvGroup='G035'")
-                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO ConvGrp (ConvGroup, ConvFrom, ConvTo) VALUES ('G035', 'S1', 'S9')")
-                NewWorkingTable("Conv035", {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0)})
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO ConvGrp (ConvGroup, ConvFrom, ConvTo) VALUES ('G035', 'S1', 'S9'), ('G035', 'S9', 'S1')")
+                NewWorkingTable("Conv035", {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/2/2020#, "DO", 7.0), New clsDataRecord("S9", #6/3/2020#, "DO", 6.0)})
                 Dim tn As String = modWRDB.Project.FullTableName("Conv035")
                 modWRDB.Project.DB.ExecuteNonQuery(String.Format("UPDATE {0} SET Owner='ZZZ' WHERE Result=7", tn))
                 ActiveBrowser = New frmBrowser("Conv035", clsProject.enumTableTypes.Working, modWRDB.Project, "Conv035") With {.ShowAllOwnerRecords = True}
@@ -502,9 +502,9 @@ Public Class WRDBLibTests
                 Using frm As New frmConvertRecords("Conv035")
                     frm.Show()
                     frm.dgv(1, frm.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "Station_ID").Index).Value = "G035"
-                    Assert.Contains(AnswerDialogs(AddressOf frm.btnOK.PerformClick, Function(d) False), Function(m) m.StartsWith("You are about to change 1 records"))
+                    Assert.Contains(AnswerDialogs(AddressOf frm.btnOK.PerformClick, Function(d) False), Function(m) m.StartsWith("You are about to change 2 records"))
                 End Using
-                Assert.Equal(1L, CLng(modWRDB.Project.DB.ExecuteScalar(String.Format("SELECT COUNT(*) FROM {0} WHERE Station_ID='S9'", tn))))
+                Assert.Equal(8.0, CDbl(modWRDB.Project.DB.ExecuteScalar(String.Format("SELECT SUM(Result) FROM {0} WHERE Station_ID='S9'", tn))))
             Finally
                 CloseWindows()
             End Try
