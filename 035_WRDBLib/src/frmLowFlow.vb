@@ -250,14 +250,14 @@ Partial Public Class frmLowFlow
                           Or intIndex = iLastIndex Then
                         'Add minimum recorded for current year to list
                         Dim dRec As clsDataRecord = lstMovingAvg(intPeriodsOut)
-                        If dRec.Result = 0 And Not ZeroWarningGiven Then
+                        ' Rounding to two decimals happens before the zero substitution (so
+                        ' 0.005 stays), and applies to both the stored value and the displayed value.
+                        dRec.Result = Math.Round(dRec.Result, 2)
+                        If dRec.Result = 0 Then
                             dRec.Result = 0.005
-                            WarningMsg("One or more years in the annual series had values of 0.00; for the purposes of the low flow analysis and graphing these have been changed to 0.005. The user should evaluate these data and consider a more advanced frequency analysis which better accounts for zero flows.", "", Nothing, False, "WRDB Warning")
+                            If Not ZeroWarningGiven Then WarningMsg("One or more years in the annual series had values of 0.00; for the purposes of the low flow analysis and graphing these have been changed to 0.005. The user should evaluate these data and consider a more advanced frequency analysis which better accounts for zero flows.", "", Nothing, False, "WRDB Warning")
                             ZeroWarningGiven = True
                         End If
-                        ' Rounding to two decimals happens after the zero substitution, and
-                        ' applies to both the stored value and the displayed value.
-                        dRec.Result = Math.Round(dRec.Result, 2)
                         dRec.PCode = PCode
                         ' For a <NULL> output CCode, ccode was set to an empty string above.
                         dRec.CCode = ccode

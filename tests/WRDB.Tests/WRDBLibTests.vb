@@ -1077,6 +1077,28 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>Calculate | Low Flow of two years whose 7-day minimum is zero: each year's zero becomes 0.005, told once.</summary>
+    <Fact>
+    Public Sub RaisesEveryZeroLowFlow()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", If(d.Month = 8, 0.0, 10.0), "1")))
+                Using Calc As New frmLowFlow
+                    Calc.Show()
+                    Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
+                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+                    Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
+                    Assert.Single(AnswerDialogs(Sub() Assert.True(Calc.CalcLowFlow()), Function(d) False))
+                    Assert.Equal({0.005, 0.005}, Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CDbl(r.Cells(1).Value)))
+                End Using
+            Finally
+                modWRDB.Project.DB.CloseConnection()
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>File | Backup to Archive cancelled in the progress display while the zip is written: the archive is not reported as written.</summary>
     <Fact>
     Public Sub CancelledBackupIsNotReportedWritten()
