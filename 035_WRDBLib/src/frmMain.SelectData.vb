@@ -393,6 +393,7 @@ Partial Public Class frmMain
                             SelectAll(True)
                         Case DialogResult.Retry ' user hit Select Again (start with previous selection)
                             sCurrentSelect = strModSPrevSQL
+                            If Not SelectData(sCurrentSelect, clsWRDB.enumSelectOption.SelectActiveCreate, True) Then Return False
                         Case DialogResult.Yes ' user hit Select New (start fresh)
                             SelectAdvanced()
                         Case DialogResult.Cancel ' user hit Cancel (exit the calling routine)

@@ -1099,6 +1099,28 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
+    ''' <summary>An output job after the active table changed, with Select Again picked in the confirm-selection window: the previous criteria select from the active table.</summary>
+    <Fact>
+    Public Sub SelectsAgainFromActiveTable()
+        OnUIThread(Sub()
+            Dim f As frmMain = OpenProject()
+            Try
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                NewWorkingTable("Again035", {New clsDataRecord("S1", #6/1/2020#, "DO", 8.0), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0)})
+                ActiveBrowser = New frmBrowser("Again035", clsProject.enumTableTypes.Working, modWRDB.Project, "Again035")
+                Assert.Empty(AnswerDialogs(Sub() Assert.True(f.ConfirmSelection()),
+                                           Function(d)
+                                               If TypeOf d IsNot frmConfirmSelection Then Return False
+                                               CType(d, frmConfirmSelection).btnSelectPrev.PerformClick()
+                                               Return True
+                                           End Function))
+                Assert.Equal(1, SelectedCount())
+            Finally
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
     ''' <summary>File | Backup to Archive cancelled in the progress display while the zip is written: the archive is not reported as written.</summary>
     <Fact>
     Public Sub CancelledBackupIsNotReportedWritten()
