@@ -82,9 +82,9 @@ Public Class frmCalcTimeSeries
 
             'Check to see if there are already records there matching the CCode & PCode
             sTableName = cboTableName.Text
-            ' When "(Current Table)" is present it sits at index 0, and it maps to the active
-            ' browser's table.
-            If cboTableName.SelectedIndex = 0 Then sTableName = ActiveBrowser.FullTableName
+            ' "(Current Table)", listed only when the active table is a Working table, maps to the
+            ' active browser's table.
+            If sTableName = "(Current Table)" Then sTableName = ActiveBrowser.FullTableName
             oData = New clsDataTable(Project, sTableName)
             ' Quotes are doubled so the code can sit inside a SQL literal. A "<Null>" choice needs
             ' IS NULL, because = NULL never matches a row.

@@ -1162,3 +1162,38 @@ Public Class WRDBLibTests
     End Sub
 
 End Class
+
+''' <summary>The main program's library (035), more jobs; they run on WRDBLibTests' project, with its helpers.</summary>
+Public Class WRDBLibMendTests
+
+    ''' <summary>Runs WRDBLibTests' shared helper Name.</summary>
+    Private Shared Function Helper(Name As String, ParamArray Args() As Object) As Object
+        Return GetType(WRDBLibTests).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Args)
+    End Function
+
+    ''' <summary>Calculate | Synthetic Time Series with the new-table entry still chosen (its creation cancelled) while the Master table is active: nothing is written to the Master table.</summary>
+    <Fact>
+    Public Sub SyntheticSeriesLeavesActiveMasterAlone()
+        OnUIThread(Sub()
+            Helper("OpenProject")
+            Try
+                Helper("AddCalcCodes")
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID='SY1'")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID) VALUES ('SY1')")
+                Using Calc As New frmCalcTimeSeries
+                    Calc.Show()
+                    Calc.txtMean.Text = "10" : Calc.txtStdDev.Text = "1" : Calc.txtLagOne.Text = "0.5" : Calc.txtTimeStep.Text = "24"
+                    Calc.dtStart.Value = #6/1/2020# : Calc.dtEnd.Value = #6/3/2020#
+                    Helper("Pick", Calc.cboStationID, "SY1") : Helper("Pick", Calc.cboPCodeOut, "NEWDATA") : Helper("Pick", Calc.cboCCodeOut, "1")
+                    Calc.cboTableName.SelectedIndex = 0
+                    Helper("AnswerDialogs", New Action(Sub() Calc.btnCalc.PerformClick()), New Func(Of Form, Boolean)(Function(d) False))
+                End Using
+                Assert.Equal(0, New clsDataTable(modWRDB.Project, "Master").GetCount("PCode='NEWDATA'"))
+            Finally
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Master WHERE PCode='NEWDATA'")
+                Helper("CloseWindows")
+            End Try
+        End Sub)
+    End Sub
+
+End Class
