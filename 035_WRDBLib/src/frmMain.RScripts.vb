@@ -416,6 +416,7 @@ Partial Public Class frmMain
                             rowNum += 1
                         End If
                     End While
+                    dr.Close()
                     If r IsNot Nothing Then dt.Rows.Add(r)
                     ' This overwrites any earlier file. The header uses the underscored column
                     ' names, not the captions.

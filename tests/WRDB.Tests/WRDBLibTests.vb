@@ -1196,4 +1196,24 @@ Public Class WRDBLibMendTests
         End Sub)
     End Sub
 
+    ''' <summary>The scripts' data file in the station-per-column layout is written, and the project's connection is free for the next query.</summary>
+    <Fact>
+    Public Sub WritesSelectedDataByStationColumns()
+        OnUIThread(Sub()
+            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)).FullName
+            Try
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                MainWRDB.ScriptDir = Dir
+                MainWRDB.DataFrameFormat = clsWRDB.enumRDataFrameFormat.Cross_Tab
+                GetType(frmMain).GetMethod("RefreshSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                Assert.Equal(2, File.ReadAllLines(Path.Combine(Dir, "Selected Data.txt")).Length)
+                Assert.Equal(2, modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName))
+            Finally
+                Directory.Delete(Dir, True)
+                Helper("CloseWindows")
+            End Try
+        End Sub)
+    End Sub
+
 End Class
