@@ -478,14 +478,14 @@ Partial Public Class frmMain
                                                                             sTableName,
                                                                             SelectColumn,
                                                                             SelectData), False) Then Exit Function
-                            ' Branches are kept when their Branch_ID belongs to a station
-                            ' whose Station_ID appears in SelectInto.
+                            ' Branches are kept, once each, when their Branch_ID belongs to a
+                            ' station whose Station_ID appears in SelectInto.
                             Case enumTableTypes.Branches
                                 Dim SelectData As String = String.Format("SELECT Dta.Station_ID FROM {0} Dta",
                                                                          Project.FullTableName(SelectInto))
                                 If Not Project.DB.ExportTable(sTableName, TempDir & "\" & sTableName & ".txt",
-                                                              String.Format("SELECT {0}.* FROM {1} {2}, {3} Stations " &
-                                                                            "WHERE Stations.{4}={5}.{6} AND Stations.Station_ID IN ({7})",
+                                                              String.Format("SELECT {0}.* FROM {1} {2} WHERE {5}.{6} IN " &
+                                                                            "(SELECT Stations.{4} FROM {3} Stations WHERE Stations.Station_ID IN ({7}))",
                                                                             sTableName,
                                                                             Project.FullTableName(sTableName),
                                                                             sTableName,

@@ -1216,4 +1216,28 @@ Public Class WRDBLibMendTests
         End Sub)
     End Sub
 
+    ''' <summary>File | Backup to Archive of the active table: a branch that two of its stations belong to is archived once.</summary>
+    <Fact>
+    Public Sub ArchivesSharedBranchOnce()
+        OnUIThread(Sub()
+            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim Zip As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".zip")
+            Try
+                With modWRDB.Project.DB
+                    .ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('S1','S2')")
+                    .ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID) VALUES ('S1','BR1'), ('S2','BR1')")
+                    .ExecuteNonQuery("DELETE FROM Branches WHERE Branch_ID='BR1'")
+                    .ExecuteNonQuery("INSERT INTO Branches (Branch_ID) VALUES ('BR1')")
+                End With
+                Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Table, Zip))
+                Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(Zip), r As New StreamReader(z.GetInputStream(z.GetEntry("Branches.txt")))
+                    Assert.Equal(1, r.ReadToEnd.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("BR1")))
+                End Using
+            Finally
+                File.Delete(Zip)
+                Helper("CloseWindows")
+            End Try
+        End Sub)
+    End Sub
+
 End Class
