@@ -111,9 +111,9 @@ Partial Public Class frmMain
                             If frm.cboDateFormat.Text.Contains("Julian") Then
                                 ' In Julian format the date becomes decimal days since the
                                 ' reference date, with 4 places. For example, 36 hours after the
-                                ' reference gives "1.5000". N4 also adds group separators, so
-                                ' 1234.5 days gives "1,234.5000" under a US culture.
-                                StringDateValue = MyCDate(DateValue).Subtract(frm.dtRefDate.Value).TotalDays.ToString("N4")
+                                ' reference gives "1.5000", and 1234.5 days gives "1234.5000",
+                                ' without group separators.
+                                StringDateValue = MyCDate(DateValue).Subtract(frm.dtRefDate.Value).TotalDays.ToString("F4")
                             End If
 
                             ' The separator is a tab by default. A format whose name contains

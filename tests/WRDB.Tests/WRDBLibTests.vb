@@ -1240,4 +1240,28 @@ Public Class WRDBLibMendTests
         End Sub)
     End Sub
 
+    ''' <summary>Output | Export Multiple to text with Julian dates: the days after the reference date are plain numbers.</summary>
+    <Fact>
+    Public Sub ExportsJulianDaysAsPlainNumbers()
+        OnUIThread(Sub()
+            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim Dir As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)
+            Try
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                Helper("AnswerDialogs", New Action(Sub() f.OutputExportMult("Master")),
+                       New Func(Of Form, Boolean)(Function(d)
+                                                      Dim m As frmExportMult = TryCast(d, frmExportMult)
+                                                      If m Is Nothing Then Return False
+                                                      m.txtDestFolder.Text = Dir : m.cboFileFormat.SelectedIndex = 1 : m.cboDateFormat.SelectedIndex = 1 : m.dtRefDate.Value = #1/1/2017#
+                                                      m.BeginInvoke(Sub() m.OK_Button.PerformClick())
+                                                      Return True
+                                                  End Function))
+                Assert.Contains("1247.0000" & vbTab & "5", File.ReadAllLines(Path.Combine(Dir, "DO", "S1.txt")))
+            Finally
+                If Directory.Exists(Dir) Then Directory.Delete(Dir, True)
+                Helper("CloseWindows")
+            End Try
+        End Sub)
+    End Sub
+
 End Class
