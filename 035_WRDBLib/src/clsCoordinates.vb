@@ -224,11 +224,11 @@ Public Class clsCoordinates
 
     ''' <summary>
     ''' Minutes and seconds may equal 60. The sign comes from D alone, so -12°30'36" gives -12.51.
-    ''' With D = 0, Math.Sign returns 0 and the result is 0 whatever M and S are.
+    ''' With D = 0 the result is positive, so 0°30'0" gives 0.5.
     ''' </summary>
     Private Function DMStoDeg(ByVal D As Integer, ByVal M As Integer, ByVal S As Double) As Double
         If M < 0 Or M > 60 Or S < 0 Or S > 60 Then Throw New ArgumentOutOfRangeException
-        Return (Math.Abs(D) + M / 60 + S / 3600) * Math.Sign(D)
+        Return (Math.Abs(D) + M / 60 + S / 3600) * If(D < 0, -1, 1)
     End Function
 
 End Class

@@ -1264,4 +1264,11 @@ Public Class WRDBLibMendTests
         End Sub)
     End Sub
 
+    ''' <summary>Degrees, minutes and seconds with no whole degrees (half a degree north) land where the same decimal degrees do.</summary>
+    <Fact>
+    Public Sub ConvertsDmsWithZeroDegrees()
+        Dim c As New clsCoordinates(clsCoordinates.enumEllipsoid.WGS84, 16, clsCoordinates.enumNorthSouth.North)
+        Assert.Equal(c.LatLontoUTM(-84.5, 0.5), CType(c.LatLontoUTM(-84, 30, 0, 0, 30, 0), PointF))
+    End Sub
+
 End Class
