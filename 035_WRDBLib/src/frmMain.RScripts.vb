@@ -380,11 +380,11 @@ Partial Public Class frmMain
                             Dim Result As Double = TestNull(dr.GetValue(4), Double.NaN)
                             Dim Modifier As String = ""
                             Dim SigFigs As String = TestNull(dr.GetValue(5), "")
-                            Dim FormatString As String = "N3"
-                            ' Sig figs set the number of decimals. For example, "2" gives N2, so
-                            ' 3.14159 becomes "3.14". N formats also add group separators: 1234.5
-                            ' with N3 gives "1,234.500".
-                            If Not Double.IsNaN(Result) AndAlso IsNumeric(SigFigs) Then FormatString = "N" & SigFigs
+                            Dim FormatString As String = "F3"
+                            ' Sig figs set the number of decimals. For example, "2" gives F2, so
+                            ' 3.14159 becomes "3.14". No group separators are written: 1234.5
+                            ' with F3 gives "1234.500".
+                            If Not Double.IsNaN(Result) AndAlso IsNumeric(SigFigs) Then FormatString = "F" & SigFigs
 
                             Dim dblCritMin As Double = 0
                             Dim dblCritMax As Double = 0

@@ -1196,18 +1196,22 @@ Public Class WRDBLibMendTests
         End Sub)
     End Sub
 
-    ''' <summary>The scripts' data file in the station-per-column layout is written, and the project's connection is free for the next query.</summary>
+    ''' <summary>The scripts' data file in the station-per-column layout holds plain numbers, and the project's connection is free for the next query.</summary>
     <Fact>
     Public Sub WritesSelectedDataByStationColumns()
         OnUIThread(Sub()
             Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
             Dim Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)).FullName
             Try
-                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.Station_ID='S2'"), clsWRDB.enumSelectOption.SelectActiveCreate))
+                Helper("NewWorkingTable", "Wide035", {New clsDataRecord("S1", #6/1/2020#, "DO", 1234.5), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0)})
+                ActiveBrowser = New frmBrowser("Wide035", clsProject.enumTableTypes.Working, modWRDB.Project, "Wide035")
+                Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, ""), clsWRDB.enumSelectOption.SelectActiveCreate))
                 MainWRDB.ScriptDir = Dir
                 MainWRDB.DataFrameFormat = clsWRDB.enumRDataFrameFormat.Cross_Tab
                 GetType(frmMain).GetMethod("RefreshSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
-                Assert.Equal(2, File.ReadAllLines(Path.Combine(Dir, "Selected Data.txt")).Length)
+                Dim Lines() As String = File.ReadAllLines(Path.Combine(Dir, "Selected Data.txt"))
+                Assert.Equal(2, Lines.Length)
+                Assert.Contains(vbTab & "1234.500", Lines(1))
                 Assert.Equal(2, modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName))
             Finally
                 Directory.Delete(Dir, True)
