@@ -55,9 +55,10 @@ Public Class frmCalcDO
 
                 'Confirm the operation
                 Dim TableName As String = cboTableName.Text
-                ' Item 0 of the table list stands for the table in the active browser, so its full
-                ' name is used instead of the displayed text.
-                If cboTableName.SelectedIndex = 0 Then
+                ' "(Current Table)", listed only when the active table is a Working table, stands
+                ' for the table in the active browser, so its full name is used instead of the
+                ' displayed text.
+                If TableName = "(Current Table)" Then
                     TableName = ActiveBrowser.FullTableName
                 End If
 

@@ -55,8 +55,9 @@ Partial Public Class frmLowFlow
             ' The selection table is closed before DataTable is reassigned to the output table.
             DataTable.Close(Nothing, True)
             TableName = cboTableName.Text
-            ' Index 0 sends the results to the table open in the active browser.
-            If cboTableName.SelectedIndex = 0 Then TableName = ActiveBrowser.FullTableName
+            ' "(Current Table)", listed only when the active table is a Working table, sends the
+            ' results to the table open in the active browser.
+            If TableName = "(Current Table)" Then TableName = ActiveBrowser.FullTableName
             If Not MainForm.CheckDataTableStructure(TableName, Nothing) Then Return False
             DataTable = New clsDataTable(Project, TableName)
             Dim PCode As String = Project.GetPickList(cboPCodeOut)
