@@ -1161,37 +1161,27 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-End Class
-
-''' <summary>The main program's library (035), more jobs; they run on WRDBLibTests' project, with its helpers.</summary>
-Public Class WRDBLibMendTests
-
-    ''' <summary>Runs WRDBLibTests' shared helper Name.</summary>
-    Private Shared Function Helper(Name As String, ParamArray Args() As Object) As Object
-        Return GetType(WRDBLibTests).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Args)
-    End Function
-
     ''' <summary>Calculate | Synthetic Time Series with the new-table entry still chosen (its creation cancelled) while the Master table is active: nothing is written to the Master table.</summary>
     <Fact>
     Public Sub SyntheticSeriesLeavesActiveMasterAlone()
         OnUIThread(Sub()
-            Helper("OpenProject")
+            OpenProject()
             Try
-                Helper("AddCalcCodes")
+                AddCalcCodes()
                 modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID='SY1'")
                 modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO Stations (Station_ID) VALUES ('SY1')")
                 Using Calc As New frmCalcTimeSeries
                     Calc.Show()
                     Calc.txtMean.Text = "10" : Calc.txtStdDev.Text = "1" : Calc.txtLagOne.Text = "0.5" : Calc.txtTimeStep.Text = "24"
                     Calc.dtStart.Value = #6/1/2020# : Calc.dtEnd.Value = #6/3/2020#
-                    Helper("Pick", Calc.cboStationID, "SY1") : Helper("Pick", Calc.cboPCodeOut, "NEWDATA") : Helper("Pick", Calc.cboCCodeOut, "1")
+                    Pick(Calc.cboStationID, "SY1") : Pick(Calc.cboPCodeOut, "NEWDATA") : Pick(Calc.cboCCodeOut, "1")
                     Calc.cboTableName.SelectedIndex = 0
-                    Helper("AnswerDialogs", New Action(Sub() Calc.btnCalc.PerformClick()), New Func(Of Form, Boolean)(Function(d) False))
+                    AnswerDialogs(AddressOf Calc.btnCalc.PerformClick, Function(d) False)
                 End Using
                 Assert.Equal(0, New clsDataTable(modWRDB.Project, "Master").GetCount("PCode='NEWDATA'"))
             Finally
                 modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM Master WHERE PCode='NEWDATA'")
-                Helper("CloseWindows")
+                CloseWindows()
             End Try
         End Sub)
     End Sub
@@ -1200,10 +1190,10 @@ Public Class WRDBLibMendTests
     <Fact>
     Public Sub WritesSelectedDataByStationColumns()
         OnUIThread(Sub()
-            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim f As frmMain = OpenProject()
             Dim Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)).FullName
             Try
-                Helper("NewWorkingTable", "Wide035", {New clsDataRecord("S1", #6/1/2020#, "DO", 1234.5), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0)})
+                NewWorkingTable("Wide035", {New clsDataRecord("S1", #6/1/2020#, "DO", 1234.5), New clsDataRecord("S1", #6/1/2020#, "TEMP", 20.0)})
                 ActiveBrowser = New frmBrowser("Wide035", clsProject.enumTableTypes.Working, modWRDB.Project, "Wide035")
                 Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, ""), clsWRDB.enumSelectOption.SelectActiveCreate))
                 MainWRDB.ScriptDir = Dir
@@ -1215,7 +1205,7 @@ Public Class WRDBLibMendTests
                 Assert.Equal(2, modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName))
             Finally
                 Directory.Delete(Dir, True)
-                Helper("CloseWindows")
+                CloseWindows()
             End Try
         End Sub)
     End Sub
@@ -1224,7 +1214,7 @@ Public Class WRDBLibMendTests
     <Fact>
     Public Sub ArchivesSharedBranchOnce()
         OnUIThread(Sub()
-            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim f As frmMain = OpenProject()
             Dim Zip As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".zip")
             Try
                 With modWRDB.Project.DB
@@ -1239,7 +1229,7 @@ Public Class WRDBLibMendTests
                 End Using
             Finally
                 File.Delete(Zip)
-                Helper("CloseWindows")
+                CloseWindows()
             End Try
         End Sub)
     End Sub
@@ -1248,22 +1238,22 @@ Public Class WRDBLibMendTests
     <Fact>
     Public Sub ExportsJulianDaysAsPlainNumbers()
         OnUIThread(Sub()
-            Dim f As frmMain = CType(Helper("OpenProject"), frmMain)
+            Dim f As frmMain = OpenProject()
             Dim Dir As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)
             Try
                 Assert.True(f.SelectData(f.SelectBuildQuery(clsWRDB.enumSelectOption.SelectActiveCreate, "WHERE Dta.PCode='DO'"), clsWRDB.enumSelectOption.SelectActiveCreate))
-                Helper("AnswerDialogs", New Action(Sub() f.OutputExportMult("Master")),
-                       New Func(Of Form, Boolean)(Function(d)
-                                                      Dim m As frmExportMult = TryCast(d, frmExportMult)
-                                                      If m Is Nothing Then Return False
-                                                      m.txtDestFolder.Text = Dir : m.cboFileFormat.SelectedIndex = 1 : m.cboDateFormat.SelectedIndex = 1 : m.dtRefDate.Value = #1/1/2017#
-                                                      m.BeginInvoke(Sub() m.OK_Button.PerformClick())
-                                                      Return True
-                                                  End Function))
+                AnswerDialogs(Sub() f.OutputExportMult("Master"),
+                              Function(d)
+                                  Dim m As frmExportMult = TryCast(d, frmExportMult)
+                                  If m Is Nothing Then Return False
+                                  m.txtDestFolder.Text = Dir : m.cboFileFormat.SelectedIndex = 1 : m.cboDateFormat.SelectedIndex = 1 : m.dtRefDate.Value = #1/1/2017#
+                                  m.BeginInvoke(Sub() m.OK_Button.PerformClick())
+                                  Return True
+                              End Function)
                 Assert.Contains("1247.0000" & vbTab & "5", File.ReadAllLines(Path.Combine(Dir, "DO", "S1.txt")))
             Finally
                 If Directory.Exists(Dir) Then Directory.Delete(Dir, True)
-                Helper("CloseWindows")
+                CloseWindows()
             End Try
         End Sub)
     End Sub
