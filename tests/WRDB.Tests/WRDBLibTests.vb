@@ -534,32 +534,41 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Calculate | Low Flow: the annual series of 7-day minima of two calendar years of daily flows.</summary>
+    ''' <summary>Calculate | Low Flow: the annual series of 7-day minima of two calendar years of daily flows; years whose minimum is zero get 0.005, told once.</summary>
     <Fact>
     Public Sub CalculatesAnnualLowFlows()
-        OnUIThread(Sub()
-            Dim f As frmMain = OpenProject()
-            Try
-                Dim Flow = Function(d As Date) If(d >= #8/10/2020# AndAlso d <= #8/16/2020#, 2.0, If(d >= #9/1/2021# AndAlso d <= #9/7/2021#, 5.0, 10.0))
-                SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", Flow(d), "1")))
-                Using Calc As New frmLowFlow
-                    Calc.Show()
-                    Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
-                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
-                    Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
-                    Assert.True(Calc.CalcLowFlow())
-                    Dim Annual As List(Of DataGridViewRow) = Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
-                    Assert.Equal({#8/13/2020#, #9/4/2021#}, Annual.Select(Function(r) CDate(r.Cells(0).Value)))
-                    Assert.Equal({2.0, 5.0}, Annual.Select(Function(r) CDbl(r.Cells(1).Value)))
-                    Dim Plotting As List(Of DataGridViewRow) = Calc.dgPlotting.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
-                    Assert.Equal({1 / 3, 2 / 3}, Plotting.Select(Function(r) CDbl(r.Cells(0).Value)))
-                End Using
-            Finally
-                ' The series waits in an open transaction for Finish's confirmation: closing the connection rolls it back.
-                modWRDB.Project.DB.CloseConnection()
-                CloseWindows()
-            End Try
-        End Sub)
+        Dim Flow As Func(Of Date, Double) = Function(d) If(d >= #8/10/2020# AndAlso d <= #8/16/2020#, 2.0, If(d >= #9/1/2021# AndAlso d <= #9/7/2021#, 5.0, 10.0))
+        Dim ZeroFlow As Func(Of Date, Double) = Function(d) If(d.Month = 8, 0.0, 10.0)
+        For Each Series In {Flow, ZeroFlow}
+            OnUIThread(Sub()
+                Dim f As frmMain = OpenProject()
+                Try
+                    SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", Series(d), "1")))
+                    Using Calc As New frmLowFlow
+                        Calc.Show()
+                        Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
+                        Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
+                        Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
+                        Dim Warnings As List(Of String) = AnswerDialogs(Sub() Assert.True(Calc.CalcLowFlow()), Function(d) False)
+                        Dim Annual As List(Of DataGridViewRow) = Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                        If Series Is ZeroFlow Then
+                            Assert.Single(Warnings)
+                            Assert.Equal({0.005, 0.005}, Annual.Select(Function(r) CDbl(r.Cells(1).Value)))
+                            Return
+                        End If
+                        Assert.Empty(Warnings)
+                        Assert.Equal({#8/13/2020#, #9/4/2021#}, Annual.Select(Function(r) CDate(r.Cells(0).Value)))
+                        Assert.Equal({2.0, 5.0}, Annual.Select(Function(r) CDbl(r.Cells(1).Value)))
+                        Dim Plotting As List(Of DataGridViewRow) = Calc.dgPlotting.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+                        Assert.Equal({1 / 3, 2 / 3}, Plotting.Select(Function(r) CDbl(r.Cells(0).Value)))
+                    End Using
+                Finally
+                    ' The series waits in an open transaction for Finish's confirmation: closing the connection rolls it back.
+                    modWRDB.Project.DB.CloseConnection()
+                    CloseWindows()
+                End Try
+            End Sub)
+        Next
     End Sub
 
     ''' <summary>Reports menu: the annual summary, a sorted listing, the laboratory-limit screen and a saved report, each written to the report table.</summary>
@@ -1072,28 +1081,6 @@ Public Class WRDBLibTests
             Finally
                 modWRDB.Project.DB.CloseConnection()
                 modWRDB.Project.DB.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE Selected_By='ZZZ'", Temp))
-                CloseWindows()
-            End Try
-        End Sub)
-    End Sub
-
-    ''' <summary>Calculate | Low Flow of two years whose 7-day minimum is zero: each year's zero becomes 0.005, told once.</summary>
-    <Fact>
-    Public Sub RaisesEveryZeroLowFlow()
-        OnUIThread(Sub()
-            Dim f As frmMain = OpenProject()
-            Try
-                SelectFromWorkingTable(f, Enumerable.Range(0, 731).Select(Function(i) #1/1/2020#.AddDays(i)).Select(Function(d) New clsDataRecord("S1", d, "FLOW", If(d.Month = 8, 0.0, 10.0), "1")))
-                Using Calc As New frmLowFlow
-                    Calc.Show()
-                    Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
-                    Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
-                    Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
-                    Assert.Single(AnswerDialogs(Sub() Assert.True(Calc.CalcLowFlow()), Function(d) False))
-                    Assert.Equal({0.005, 0.005}, Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CDbl(r.Cells(1).Value)))
-                End Using
-            Finally
-                modWRDB.Project.DB.CloseConnection()
                 CloseWindows()
             End Try
         End Sub)
