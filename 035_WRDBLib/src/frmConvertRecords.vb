@@ -147,6 +147,13 @@ Friend Class frmConvertRecords
                     Finally
                         If rec IsNot Nothing Then rec.Close()
                     End Try
+                    ' The update's SET expression: each pair's key and value as a WHEN/THEN of the
+                    ' database's CASE, and the field itself as its ELSE.
+                    Dim WhenThen As New List(Of String)
+                    For Each Pair As KeyValuePair(Of String, String) In ConvIDs
+                        WhenThen.AddRange({FieldName & "=" & Pair.Key, Pair.Value})
+                    Next
+                    WhenThen.Add(FieldName)
                     'Now do the update or select query for each old id (Key) and new id (Value).
                     Dim pct As Integer = 0
                     For Each KP As KeyValuePair(Of String, String) In ConvIDs
@@ -175,11 +182,6 @@ Friend Class frmConvertRecords
                             ' progress is cancelled or a later field fails, the fields already run
                             ' stay applied. The owner filter is dropped only when all owners'
                             ' records are shown and the user is at least ProjectManager.
-                            Dim WhenThen As New List(Of String)
-                            For Each Pair As KeyValuePair(Of String, String) In ConvIDs
-                                WhenThen.AddRange({FieldName & "=" & Pair.Key, Pair.Value})
-                            Next
-                            WhenThen.Add(FieldName)
                             qResult = If(pct > 0, 0, Project.DB.ExecuteNonQuery(
                                 "UPDATE {0} SET {1}={2} WHERE {1} IN ({3}) {4}",
                                 ActiveBrowser.FullTableName, FieldName, Project.DB.SQLCase(WhenThen.ToArray), String.Join(",", ConvIDs.Keys),
