@@ -1108,13 +1108,24 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>File | Backup to Archive cancelled in the progress display while the zip is written: the archive is not reported as written.</summary>
+    ''' <summary>File | Backup to Archive: a table archive holds a branch that two of its stations belong to once; an archive cancelled in the progress display while the zip is written is not reported as written.</summary>
     <Fact>
-    Public Sub CancelledBackupIsNotReportedWritten()
+    Public Sub BacksUpToArchive()
         OnUIThread(Sub()
             Dim f As frmMain = OpenProject()
             Dim Zip As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".zip")
             Try
+                With modWRDB.Project.DB
+                    .ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('S1','S2')")
+                    .ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID) VALUES ('S1','BR1'), ('S2','BR1')")
+                    .ExecuteNonQuery("DELETE FROM Branches WHERE Branch_ID='BR1'")
+                    .ExecuteNonQuery("INSERT INTO Branches (Branch_ID) VALUES ('BR1')")
+                End With
+                Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Table, Zip))
+                Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(Zip), r As New StreamReader(z.GetInputStream(z.GetEntry("Branches.txt")))
+                    Assert.Equal(1, r.ReadToEnd.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("BR1")))
+                End Using
+                File.Delete(Zip)
                 ProgressCancel = True ' the user has answered Yes to Cancel
                 Assert.False(f.WriteArchive(frmArchive.enumArchiveOption.Project, Zip))
             Finally
@@ -1192,30 +1203,6 @@ Public Class WRDBLibTests
                 Assert.Equal(2, modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName))
             Finally
                 Directory.Delete(Dir, True)
-                CloseWindows()
-            End Try
-        End Sub)
-    End Sub
-
-    ''' <summary>File | Backup to Archive of the active table: a branch that two of its stations belong to is archived once.</summary>
-    <Fact>
-    Public Sub ArchivesSharedBranchOnce()
-        OnUIThread(Sub()
-            Dim f As frmMain = OpenProject()
-            Dim Zip As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".zip")
-            Try
-                With modWRDB.Project.DB
-                    .ExecuteNonQuery("DELETE FROM Stations WHERE Station_ID IN ('S1','S2')")
-                    .ExecuteNonQuery("INSERT INTO Stations (Station_ID, Branch_ID) VALUES ('S1','BR1'), ('S2','BR1')")
-                    .ExecuteNonQuery("DELETE FROM Branches WHERE Branch_ID='BR1'")
-                    .ExecuteNonQuery("INSERT INTO Branches (Branch_ID) VALUES ('BR1')")
-                End With
-                Assert.True(f.WriteArchive(frmArchive.enumArchiveOption.Table, Zip))
-                Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(Zip), r As New StreamReader(z.GetInputStream(z.GetEntry("Branches.txt")))
-                    Assert.Equal(1, r.ReadToEnd.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("BR1")))
-                End Using
-            Finally
-                File.Delete(Zip)
                 CloseWindows()
             End Try
         End Sub)
