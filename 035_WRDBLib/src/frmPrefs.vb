@@ -1594,7 +1594,8 @@ Public Class frmPrefs
                                 txtUserName.Text, txtPswd.Text, CInt(Val(txtTimeout.Text)))
                             ' From here on, .DB is a provider on the server's system database
                             ' (master or mysql), opened to list existing databases. DatabaseName
-                            ' is set back to the project database only when one is created below.
+                            ' is set back to the project database only when one is created below;
+                            ' otherwise the test fails.
                             If .DB Is Nothing Then Return False
                             ' Make sure server is connected and list is returned, otherwise, don't perform this test
                             Try
@@ -1624,7 +1625,11 @@ Public Class frmPrefs
                                     .DB.DatabaseName = .DB.GetValidObjectName(tmpName)
                                     If .DB.CreateDatabase(tmpName) = False Then Return False
                                     txtDatabaseName.Text = tmpName
+                                Else
+                                    Return False
                                 End If
+                            Else
+                                Return False
                             End If
 
                         Case clsDB.enumDBType.Oracle
@@ -1655,6 +1660,7 @@ Public Class frmPrefs
                                 WarningMsg("Unable to connect to specified data " _
                                      & "provider database. Please check all connection " _
                                      & "and security settings.", "", .DB.LastException, False, "WRDB Warning")
+                                Return False
                             End Try
 
                         Case clsDB.enumDBType.Firebird
@@ -1687,7 +1693,7 @@ Public Class frmPrefs
                                 If .DB.OpenConnection = False Then
                                     If WarningMsg("Unable to connect to PostgreSQL. Please check all connection and " _
                                                   & "security settings. Do you want to attempt to create the " _
-                                                  & "specified database?", "", .DB.LastException, False, "WRDB Warning") = DialogResult.No Then Return False
+                                                  & "specified database?", "", .DB.LastException, False, "WRDB Warning") = DialogResult.Cancel Then Return False
                                     If .DB.CreateDatabase(.DB.DatabaseName) = False Then
                                         WarningMsg("Unable to create database on PostgreSQL server; this probably" _
                                                    & " means that you cannot connect to the server or your security" _
@@ -1704,6 +1710,7 @@ Public Class frmPrefs
                                 WarningMsg("Unable to connect to specified data " _
                                      & "provider database. Please check all connection " _
                                      & "and security settings.", "", .DB.LastException, False, "WRDB Warning")
+                                Return False
                             End Try
 
                     End Select

@@ -1239,4 +1239,33 @@ Public Class WRDBLibTests
         Assert.Equal(c.LatLontoUTM(-84.5, 0.5), CType(c.LatLontoUTM(-84, 30, 0, 0, 30, 0), PointF))
     End Sub
 
+    ''' <summary>File | Preferences of a PostgreSQL project: Test Connection reports no success when the user declines to create a missing database or the server refuses its creation (a user name it does not know).</summary>
+    <Fact>
+    Public Sub PreferencesReportFailedConnections()
+        OnUIThread(Sub()
+            OpenProject()
+            Dim Server As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "postgres", "postgres", "postgres")
+            Server.ExecuteNonQuery("DROP DATABASE IF EXISTS wrdb035none WITH (FORCE)")
+            Dim Cancel As Func(Of Form, Boolean) = Function(d)
+                                                       d.BeginInvoke(Sub() d.DialogResult = DialogResult.Cancel)
+                                                       Return True
+                                                   End Function
+            modWRDB.Project.IsLoggedIn = True
+            Dim Prefs As New frmPrefs
+            Try
+                AnswerDialogs(Sub() Prefs.Show(), Function(d) False)
+                Prefs.txtDatabaseName.Text = "wrdb035none"
+                AnswerDialogs(Sub() Prefs.btnTest.PerformClick(), Cancel)
+                Assert.Equal(0L, CLng(Server.ExecuteScalar("SELECT COUNT(*) FROM pg_database WHERE datname='wrdb035none'")))
+                Prefs.txtDatabaseName.Text = "wrdb035"
+                Prefs.txtUserName.Text = "nobody035"
+                Assert.DoesNotContain(AnswerDialogs(Sub() Prefs.btnTest.PerformClick(), Function(d) False), Function(m) m.StartsWith("Successfully connected"))
+            Finally
+                modWRDB.Project.IsLoggedIn = False
+                Prefs.Dispose()
+                CloseWindows()
+            End Try
+        End Sub)
+    End Sub
+
 End Class
