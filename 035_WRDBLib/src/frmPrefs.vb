@@ -157,8 +157,8 @@ Public Class frmPrefs
             If fdb.ShowDialog = Windows.Forms.DialogResult.OK Then
                 res = fdb.SelectedPath
             Else
-                ' Cancel returns the current Project.SQLDir rather than an empty string.
-                res = Project.SQLDir
+                ' Cancel returns the value being edited, leaving the property unchanged.
+                res = value
             End If
             Return res
         End Function

@@ -1239,9 +1239,9 @@ Public Class WRDBLibTests
         Assert.Equal(c.LatLontoUTM(-84.5, 0.5), CType(c.LatLontoUTM(-84, 30, 0, 0, 30, 0), PointF))
     End Sub
 
-    ''' <summary>File | Preferences of a PostgreSQL project: Test Connection reports no success when the user declines to create a missing database or the server refuses its creation (a user name it does not know).</summary>
+    ''' <summary>File | Preferences of a PostgreSQL project: Test Connection reports no success when the user declines to create a missing database or the server refuses its creation (a user name it does not know), and a cancelled browse for the R binaries folder keeps that folder.</summary>
     <Fact>
-    Public Sub PreferencesReportFailedConnections()
+    Public Sub PreferencesReportFailedConnectionsAndKeepCancelledFolder()
         OnUIThread(Sub()
             OpenProject()
             Dim Server As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1"), "postgres", "postgres", "postgres")
@@ -1260,6 +1260,12 @@ Public Class WRDBLibTests
                 Prefs.txtDatabaseName.Text = "wrdb035"
                 Prefs.txtUserName.Text = "nobody035"
                 Assert.DoesNotContain(AnswerDialogs(Sub() Prefs.btnTest.PerformClick(), Function(d) False), Function(m) m.StartsWith("Successfully connected"))
+                MainWRDB.RBinaryDir = "C:\R\bin"
+                Dim Options As Object = Prefs.pgAppOptions.SelectedObject
+                Dim RBinaryDir As ComponentModel.PropertyDescriptor = ComponentModel.TypeDescriptor.GetProperties(Options)("RBinaryDir")
+                Dim Editor As Drawing.Design.UITypeEditor = CType(RBinaryDir.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
+                AnswerDialogs(Sub() RBinaryDir.SetValue(Options, Editor.EditValue(Nothing, Nothing, RBinaryDir.GetValue(Options))), Cancel)
+                Assert.Equal("C:\R\bin", MainWRDB.RBinaryDir)
             Finally
                 modWRDB.Project.IsLoggedIn = False
                 Prefs.Dispose()
