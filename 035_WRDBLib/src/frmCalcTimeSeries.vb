@@ -57,7 +57,8 @@ Public Class frmCalcTimeSeries
             sPCode = Project.GetPickList(cboPCodeOut)
             sCCode = Project.GetPickList(cboCCodeOut)
 
-            If Not (IsNumeric(txtMean.Text) And IsNumeric(txtStdDev.Text) And IsNumeric(txtLagOne.Text) And IsNumeric(txtTimeStep.Text)) Then
+            ' A negative time step would move the dates backwards, away from the end date.
+            If Not (IsNumeric(txtMean.Text) And IsNumeric(txtStdDev.Text) And IsNumeric(txtLagOne.Text) And IsNumeric(txtTimeStep.Text)) Or fStep < 0 Then
                 WarningMsg("You must enter valid numbers for Mean, Standard Deviation, Lag One Coefficient, and Time Step before continuing.", "", Nothing, False, "WRDB Warning")
                 Exit Sub
             End If

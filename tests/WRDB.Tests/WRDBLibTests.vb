@@ -995,7 +995,7 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>Calculate | Synthetic Time Series cancelled from the progress bar after its first record: nothing is added to the table.</summary>
+    ''' <summary>Calculate | Synthetic Time Series cancelled from the progress bar after its first record, or given a negative time step (refused with a warning): nothing is added to the table.</summary>
     <Fact>
     Public Sub CancelledSyntheticSeriesAddsNothing()
         OnUIThread(Sub()
@@ -1013,6 +1013,9 @@ Public Class WRDBLibTests
                     Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
                     modWRDB.ProgressCancel = True
                     Calc.btnCalc.PerformClick()
+                    modWRDB.ProgressCancel = False
+                    Calc.txtTimeStep.Text = "-24"
+                    Assert.Single(AnswerDialogs(AddressOf Calc.btnCalc.PerformClick, Function(d) False))
                 End Using
                 Assert.Equal(0, modWRDB.Project.GetRecordCount("Calc035", "", ""))
             Finally
