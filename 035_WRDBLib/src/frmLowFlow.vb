@@ -6,7 +6,8 @@ Partial Public Class frmLowFlow
     ''' <summary>
     ''' Builds the annual series and inserts it into the output table inside an open transaction. It
     ''' returns True only when every annual value was inserted. Nothing is committed here:
-    ''' btnCalc_Click commits on Finish, and either catch below rolls back.
+    ''' btnCalc_Click commits on Finish and rolls back a run that returns False, as either catch
+    ''' below does; closing the form without Finish rolls back too.
     ''' </summary>
     Friend Function CalcLowFlow() As Boolean
         Try
@@ -353,6 +354,8 @@ Partial Public Class frmLowFlow
 
     Private Sub frmLowFlow_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         SaveControlValues("WRDB6", Me)
+        ' Rows calculated but not confirmed with Finish are rolled back; after Finish nothing is left open.
+        If Not DataTable Is Nothing Then DataTable.Close(clsDataTable.enumEndTransaction.Rollback, True)
     End Sub
 
     Private Sub frmLowFlow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -467,6 +470,7 @@ Partial Public Class frmLowFlow
         btnCalc.Text = CStr(Choose(TabMain.SelectedIndex + 1, "&Next", "&Finish"))
         If TabMain.SelectedIndex = 1 Then
             If Not CalcLowFlow() Then
+                DataTable.Close(clsDataTable.enumEndTransaction.Rollback, True)
                 TabMain.SelectedIndex = 0
                 TabMainIndexChanged()
             End If
@@ -484,6 +488,7 @@ Partial Public Class frmLowFlow
                 btnCalc.Text = "&Finish"
                 TabMain.SelectedIndex = 1
                 If Not CalcLowFlow() Then
+                    DataTable.Close(clsDataTable.enumEndTransaction.Rollback, True)
                     TabMain.SelectedIndex = 0
                     btnCalc.Text = "&Next"
                 End If

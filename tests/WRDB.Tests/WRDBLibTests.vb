@@ -549,6 +549,14 @@ Public Class WRDBLibTests
                         Pick(Calc.cboPCodeIn, "FLOW") : Pick(Calc.cboCCodeIn, "1") : Pick(Calc.cboPCodeOut, "LOWFLOW") : Pick(Calc.cboCCodeOut, "1")
                         Calc.cboTableName.SelectedItem = Calc.cboTableName.Items.Cast(Of String).First(Function(t) t.ToLower = "calc035")
                         Calc.cboNumDays.SelectedItem = "7" : Calc.cboExtractType.SelectedIndex = 0 : Calc.cboExtractFor.SelectedIndex = 0 : Calc.cboMissingValues.SelectedIndex = 0
+                        If Series Is Flow Then
+                            ' Next on less than a year of data stops with a warning and leaves no transaction open on the connection.
+                            Dim MaxDate As String = Calc.txtMaxDate.Text
+                            Calc.txtMaxDate.Text = #3/31/2020#.ToString(WRDB.Lib.modCommon.MyDateFormat)
+                            Assert.Single(AnswerDialogs(AddressOf Calc.btnCalc.PerformClick, Function(d) False))
+                            Assert.Equal(ConnectionState.Closed, modWRDB.Project.DB.Connection.State)
+                            Calc.txtMaxDate.Text = MaxDate
+                        End If
                         Dim Warnings As List(Of String) = AnswerDialogs(Sub() Assert.True(Calc.CalcLowFlow()), Function(d) False)
                         Dim Annual As List(Of DataGridViewRow) = Calc.dgAnnual.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
                         If Series Is ZeroFlow Then
@@ -561,6 +569,9 @@ Public Class WRDBLibTests
                         Assert.Equal({2.0, 5.0}, Annual.Select(Function(r) CDbl(r.Cells(1).Value)))
                         Dim Plotting As List(Of DataGridViewRow) = Calc.dgPlotting.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
                         Assert.Equal({1 / 3, 2 / 3}, Plotting.Select(Function(r) CDbl(r.Cells(0).Value)))
+                        ' Closed without Finish, the window adds nothing to the table.
+                        Calc.Close()
+                        Assert.Equal(0, New clsDataTable(modWRDB.Project, "Calc035").GetCount("PCode='LOWFLOW'"))
                     End Using
                 Finally
                     ' The series waits in an open transaction for Finish's confirmation: closing the connection rolls it back.
