@@ -183,12 +183,13 @@ Module modCompareStats
                 ' applies to every cell.
                 app.ActiveWindow.RangeSelection.Range(.Cells(3, 2), .Cells(5, 3)).NumberFormat = "General"
                 ' Sums of logs (LHold) and squared logs (RHold) over values not flagged as
-                ' outliers, the same values counted in Stats1.Num.
+                ' outliers, the same values counted in Stats1.Num, each value floored at 0.00001
+                ' before the log.
                 For iRow As Integer = 1 To UBound(DataType1)
                     With DataType1(iRow)
                         If Not (.Outlier) Then
-                            LHold += Math.Log(.Value)
-                            RHold += (Math.Log(.Value)) ^ 2
+                            LHold += Math.Log(Max(.Value, 0.00001))
+                            RHold += (Math.Log(Max(.Value, 0.00001))) ^ 2
                         End If
                     End With
                 Next
@@ -1016,17 +1017,18 @@ Module modCompareStats
                     While Not OK And iCount < 5
                         iCount += 1
                         ' The arrays are rebuilt on every pass because the ranks of the
-                        ' non-detects can change after re-sorting.
-                        ReDim NonBDL_Values(iOutlier - NumBDL), NonBDL_NormalProb(iOutlier - NumBDL), BDL_NormalProb(NumBDL)
+                        ' non-detects can change after re-sorting. Unlike DataType arrays they are
+                        ' 0-based and hold exactly the values, since Growth fits every slot.
+                        ReDim NonBDL_Values(iOutlier - NumBDL - 1), NonBDL_NormalProb(iOutlier - NumBDL - 1), BDL_NormalProb(NumBDL - 1)
                         Num_BDL = 0 : NumNonBDL = 0
                         For i = 1 To iOutlier
                             With ExcludeData(i)
                                 If .IsNonDetect Then
                                     Num_BDL += 1
-                                    BDL_NormalProb(Num_BDL) = .NormalProb
+                                    BDL_NormalProb(Num_BDL - 1) = .NormalProb
                                 Else
                                     NumNonBDL += 1
-                                    NonBDL_NormalProb(NumNonBDL) = .NormalProb : NonBDL_Values(NumNonBDL) = .Value
+                                    NonBDL_NormalProb(NumNonBDL - 1) = .NormalProb : NonBDL_Values(NumNonBDL - 1) = .Value
                                 End If
                             End With
                         Next
@@ -1050,7 +1052,7 @@ Module modCompareStats
                                 With ExcludeData(i)
                                     If .IsNonDetect Then
                                         Num_BDL += 1
-                                        .Value = Regress(Num_BDL)
+                                        .Value = Regress(Num_BDL - 1)
                                     End If
                                 End With
                             Next
@@ -1098,11 +1100,11 @@ Module modCompareStats
                     If iOutlier Mod 2 = 0 Then
                         'If even sample number then take avg. of 2 middle values
                         Stats.Median = (ExcludeData(iOutlier / 2).Value + ExcludeData(iOutlier / 2 + 1).Value) / 2
-                        LogStats.Median = (Math.Log(ExcludeData(iOutlier / 2).Value) + Math.Log(ExcludeData(iOutlier / 2 + 1).Value)) / 2
+                        LogStats.Median = (Math.Log(Max(ExcludeData(iOutlier / 2).Value, 0.00001)) + Math.Log(Max(ExcludeData(iOutlier / 2 + 1).Value, 0.00001))) / 2
                     Else
                         'If odd sample number takde middle value
                         Stats.Median = ExcludeData(Int(iOutlier / 2) + 1).Value
-                        LogStats.Median = Math.Log(ExcludeData(Int(iOutlier / 2) + 1).Value)
+                        LogStats.Median = Math.Log(Max(ExcludeData(Int(iOutlier / 2) + 1).Value, 0.00001))
                     End If
                 End If
 

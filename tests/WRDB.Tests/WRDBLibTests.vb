@@ -216,7 +216,8 @@ Public Class WRDBLibTests
     ''' <summary>
     ''' Reports | Comparative Statistics: the statistics of two stations' DO records and the analysis of variance between them,
     ''' written to the workbook's cells (records without an RCode, as the RCodes table is empty); consolidated by Branch ID
-    ''' and by 8-digit HUC, a branch's or a HUC's data are the records of all its stations.
+    ''' and by 8-digit HUC, a branch's or a HUC's data are the records of all its stations; a non-detect's robust value, and
+    ''' datasets holding zeros.
     ''' </summary>
     <Fact>
     Public Sub WritesComparativeStatistics()
@@ -244,7 +245,24 @@ Public Class WRDBLibTests
                     Assert.Equal(0.0017546, CDbl(Cell(19, 7)), 6)
                     Assert.Equal("PASS: MEANS ARE DIFFERENT", Cell(18, 8))
                 Next
+                ' A non-detect (RCode "<", half its value) among three detected values takes the value of the line through the
+                ' detected values' logs against their normal scores, at its own score (sheet Dataset 1, sorted data from A29).
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM RCodes WHERE RCode='<'")
+                modWRDB.Project.DB.ExecuteNonQuery("INSERT INTO RCodes (RCode, NonDetect_Result) VALUES ('<', TRUE)")
+                Dim Zeros = {0.0, 0.0, 0.0, 0.001, 1.0, 10.0}
+                NewWorkingTable("ND035", {New clsDataRecord("ND1", #6/1/2020#, "DO", 1.0, , "<"), New clsDataRecord("ND1", #6/2/2020#, "DO", 2.0), New clsDataRecord("ND1", #6/3/2020#, "DO", 4.0), New clsDataRecord("ND1", #6/4/2020#, "DO", 8.0)}.Concat(
+                                         Enumerable.Range(0, 6).SelectMany(Function(i) {New clsDataRecord("Z1", #6/1/2020#.AddDays(i), "DO", Zeros(i)), New clsDataRecord("Z2", #6/1/2020#.AddDays(i), "DO", Zeros(i))})))
+                Dim Sheet1 = Function(r As Integer, c As Integer) modCompareStats.wkb.Worksheets("Dataset 1").Cells(r, c).Value
+                Assert.True(modCompareStats.PerformAnalysis("", True, modCompareStats.enumConsolidate.StationID, "ND035", "ND1", "DO", "(All)", #6/1/2020#, #7/31/2020#, "CS035", "S2", "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                Assert.Equal({"Yes", "No"}, {Sheet1(31, 5), Sheet1(32, 5)})
+                Assert.Equal(0.9687, CDbl(Sheet1(31, 6)), 4)
+                ' Zeros in either dataset are logged as 0.00001: the same values at two stations have the same log mean, and the
+                ' log median of the zeros and 0.001 is that of 0.00001 and 0.001.
+                Assert.True(modCompareStats.PerformAnalysis("", True, modCompareStats.enumConsolidate.StationID, "ND035", "Z1", "DO", "(All)", #6/1/2020#, #7/31/2020#, "ND035", "Z2", "DO", "(All)", #6/1/2020#, #7/31/2020#))
+                Assert.Equal("FAILS: NO DIFFERENCE IN MEANS", Cell(18, 8))
+                Assert.Equal((Math.Log(0.00001) + Math.Log(0.001)) / 2, CDbl(Sheet1(14, 3)), 10)
             Finally
+                modWRDB.Project.DB.ExecuteNonQuery("DELETE FROM RCodes WHERE RCode='<'")
                 CloseWindows()
             End Try
         End Sub)
