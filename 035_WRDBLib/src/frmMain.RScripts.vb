@@ -234,9 +234,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Function RPathsExist() As Boolean
-        If Not My.Computer.FileSystem.DirectoryExists(MainWRDB.ScriptDir) Then
-            If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", MainWRDB.ScriptDir), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
-                My.Computer.FileSystem.CreateDirectory(MainWRDB.ScriptDir)
+        ' A relative ScriptDir lies under MyDataPath, as in the Scripts menu.
+        Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+        If Not My.Computer.FileSystem.DirectoryExists(ScriptDirStr) Then
+            If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", ScriptDirStr), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
+                My.Computer.FileSystem.CreateDirectory(ScriptDirStr)
             Else
                 Return False
             End If
@@ -250,9 +252,11 @@ Partial Public Class frmMain
     End Function
 
     Private Function PyPathsExist() As Boolean
-        If Not My.Computer.FileSystem.DirectoryExists(MainWRDB.ScriptDir) Then
-            If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", MainWRDB.ScriptDir), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
-                My.Computer.FileSystem.CreateDirectory(MainWRDB.ScriptDir)
+        ' A relative ScriptDir lies under MyDataPath, as in the Scripts menu.
+        Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+        If Not My.Computer.FileSystem.DirectoryExists(ScriptDirStr) Then
+            If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", ScriptDirStr), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
+                My.Computer.FileSystem.CreateDirectory(ScriptDirStr)
             Else
                 Return False
             End If
@@ -293,15 +297,17 @@ Partial Public Class frmMain
             Environment.SetEnvironmentVariable("Path", Environment.GetEnvironmentVariable("Path") + ";" + Path.Combine(MainWRDB.RStudioDir, "pandoc"))
 
             ' The watcher opens output files that the script creates or changes. lstFiles is reset
-            ' per run so each output opens at most once per run.
-            ScriptDirWatcher = New FileSystemWatcher(MainWRDB.ScriptDir)
+            ' per run so each output opens at most once per run. A relative ScriptDir lies under
+            ' MyDataPath, as in the Scripts menu.
+            Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+            ScriptDirWatcher = New FileSystemWatcher(ScriptDirStr)
             AddHandler ScriptDirWatcher.Changed, AddressOf OnScriptDirectoryChanged
             AddHandler ScriptDirWatcher.Created, AddressOf OnScriptDirectoryChanged
             ScriptDirWatcher.EnableRaisingEvents = True
             lstFiles = New List(Of String)
 
             ' The script path is quoted because script names may contain spaces.
-            RunProgram("WRDB6", execName, exePth, """" & Path.Combine(MainWRDB.ScriptDir, ScriptName) & """", warning, MainWRDB.ScriptDir, Path.ChangeExtension(ScriptName, ".txt"))
+            RunProgram("WRDB6", execName, exePth, """" & Path.Combine(ScriptDirStr, ScriptName) & """", warning, ScriptDirStr, Path.ChangeExtension(ScriptName, ".txt"))
         Catch ex As Exception
             ErrorMsg("", ex)
         End Try
@@ -311,7 +317,7 @@ Partial Public Class frmMain
         ' If no refresh time is stored, the default of 1900 makes any existing file count as
         ' current.
         Dim LastRefresh As Date = MyCDate(clsApplicationSettings.GetKey(enumKey.DateSelectedRefreshed, "1/1/1900"))
-        Dim PathName As String = Path.Combine(MainWRDB.ScriptDir, "Selected Data.txt")
+        Dim PathName As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")), "Selected Data.txt")
         If (Not My.Computer.FileSystem.FileExists(PathName)) OrElse (File.GetLastWriteTime(PathName) < LastRefresh) Then
             If MainWRDB.DataFrameFormat = clsWRDB.enumRDataFrameFormat.WRDB_Records Then
                 ' Long layout with one line per record. Quotes in the user name are doubled for

@@ -1233,8 +1233,14 @@ Public Class WRDBLibTests
                 Assert.Equal(2, Lines.Length)
                 Assert.Contains(vbTab & "1234.500", Lines(1))
                 Assert.Equal(2, modWRDB.Project.GetRecordCount(clsProject.TempData, "", clsApplicationSettings.UserName))
+                ' A relative scripts folder is the one of that name under the data path, as the Scripts menu lists it.
+                MainWRDB.ScriptDir = Path.GetFileName(Dir)
+                Directory.CreateDirectory(Path.Combine(WRDB.Lib.modCommon.MyDataPath, MainWRDB.ScriptDir))
+                GetType(frmMain).GetMethod("RefreshSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                Assert.True(File.Exists(Path.Combine(WRDB.Lib.modCommon.MyDataPath, MainWRDB.ScriptDir, "Selected Data.txt")))
             Finally
                 Directory.Delete(Dir, True)
+                If Directory.Exists(Path.Combine(WRDB.Lib.modCommon.MyDataPath, Path.GetFileName(Dir))) Then Directory.Delete(Path.Combine(WRDB.Lib.modCommon.MyDataPath, Path.GetFileName(Dir)), True)
                 CloseWindows()
             End Try
         End Sub)
