@@ -97,6 +97,22 @@ Public Class DBProvidersTests
             File.WriteAllLines(fn, {"Station_ID" & vbTab & "Date_Time" & vbTab & "Result", "ST8" & vbTab & "2020-01-08" & vbTab & "8", "ST9" & vbTab & "" & vbTab & "9"})
             Try : db.ImportTable(tnCopy, fn, Template, True) : Catch ex As ComponentModel.Win32Exception : End Try
             Assert.Equal(1L, CLng(db.ExecuteScalar("SELECT COUNT(*) FROM {0} WHERE Station_ID = {1}", db.FullTableName(tnCopy), db.SQLTextString("ST8"))))
+            ' An append that updates a record with an object stores the object file's contents, not
+            ' its name (PostgreSQL's parameters here take no bytes).
+            If DBType = clsDB.enumDBType.SQLite Then
+                Dim tnObj As String = "Test036_Object", dtObj As DataTable = Template()
+                dtObj.Columns.Add("Object_Type", GetType(String)).MaxLength = 10
+                dtObj.Columns.Add("Object_Value", GetType(Byte()))
+                Dim fnObj As String = Guid.NewGuid.ToString & ".txt"
+                File.WriteAllLines(fn, {"Station_ID" & vbTab & "Date_Time" & vbTab & "Object_Type" & vbTab & "Object_Value", "ST1" & vbTab & "2020-01-02" & vbTab & "txt" & vbTab & fnObj})
+                db.DropTable(tnObj)
+                File.WriteAllText(Path.Combine(Path.GetTempPath, fnObj), "old")
+                Assert.True(db.ImportTable(tnObj, fn, dtObj, True))
+                File.WriteAllText(Path.Combine(Path.GetTempPath, fnObj), "new")
+                Assert.True(db.ImportTable(tnObj, fn, dtObj, True))
+                Assert.Equal(Text.Encoding.ASCII.GetBytes("new"), CType(db.ExecuteScalar("SELECT Object_Value FROM {0}", db.FullTableName(tnObj)), Byte()))
+                db.DropTable(tnObj)
+            End If
             ' An export whose query fails says so.
             Assert.False(db.ExportTable(tn, fn, "SELECT Nope FROM " & db.FullTableName(tn)))
 
