@@ -286,7 +286,7 @@ Public Class frmD4EM
                     WarningMsg("Unable to find the required reference shape file: {0}.", l_shp.Replace("\", "\\"))
                     Return Nothing
                 End If
-                Dim AddedLayer As FeatureLayer = GroupIndex.Layers.Add(String.Format("data\National\{0}.shp", ShapeFileName))
+                Dim AddedLayer As FeatureLayer = GroupIndex.Layers.Add(l_shp)
                 AddedLayer.LegendText = LayerName
                 ' Reprojected to the project projection so it lines up with the other layers on
                 ' the map.
@@ -327,11 +327,11 @@ Public Class frmD4EM
             If TypeOf .Layers.SelectedLayer Is MapPolygonLayer Then
                 Dim hSelectedLayer As MapPolygonLayer = .Layers.SelectedLayer
                 If hSelectedLayer.DataSet.DataTable.Columns.Contains("CU") Then
-                    'CATNAME is only for HUC15
+                    'CATNAME is only for HUC15; the HUC12 layer names its units in HU_12_Name
                     If hSelectedLayer.DataSet.DataTable.Columns.Contains("CATNAME") OrElse hSelectedLayer.DataSet.DataTable.Columns.Contains("HU_12_Name") Then
                         If hSelectedLayer.Selection.Count = 1 Then
                             txtHUC.Text = hSelectedLayer.Selection.ToFeatureList(0).DataRow("CU")
-                            lblHUCName.Text = hSelectedLayer.Selection.ToFeatureList(0).DataRow("CATNAME")
+                            lblHUCName.Text = hSelectedLayer.Selection.ToFeatureList(0).DataRow(If(hSelectedLayer.DataSet.DataTable.Columns.Contains("CATNAME"), "CATNAME", "HU_12_Name"))
                         End If
                     End If
                 End If
@@ -626,7 +626,7 @@ Public Class frmD4EM
             With HucMap
 
                 If sender Is tbSelect Or sender Is mnuSelect2 Then
-                    .FunctionMode = FunctionMode.Pan
+                    .FunctionMode = FunctionMode.Select
                     mnuSelect2.Checked = True
                     tbSelect.Checked = True
                 ElseIf sender Is tbZoomWindow Or sender Is mnuZoomWindow2 Then
@@ -652,7 +652,7 @@ Public Class frmD4EM
                     mnuPan2.Checked = True
                     tbPan.Checked = True
                 ElseIf sender Is tbPan Or sender Is mnuPan2 Then
-                    .FunctionMode = FunctionMode.Select
+                    .FunctionMode = FunctionMode.Pan
                     mnuPan2.Checked = True
                     tbPan.Checked = True
                 End If

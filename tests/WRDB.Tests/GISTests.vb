@@ -317,4 +317,64 @@ Public Class GISTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Download Layers' map (frmD4EM): the HUC12 layer comes from data\National beside the program
+    ''' whatever the current folder, a watershed picked on it gives its code and name, and Select,
+    ''' Pan and a double-click between them set the modes their check marks show.
+    ''' </summary>
+    <Fact>
+    Public Sub D4EMMapLoadsTheHUC12LayerAndPicksAWatershed()
+        OnUIThread(AddressOf PickWatershed)
+    End Sub
+
+    Private Sub PickWatershed()
+        ' The program's folder is that of the tests (under the test host it is the runtime's).
+        Dim MyApp As Object = GetType(frmD4EM).Assembly.GetType("WRDB.GIS.My.MyProject").GetProperty("Application", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim AppInfo As FieldInfo = GetType(ApplicationServices.ApplicationBase).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).First(Function(x) x.FieldType Is GetType(ApplicationServices.AssemblyInfo))
+        Dim OldInfo As Object = AppInfo.GetValue(MyApp)
+        AppInfo.SetValue(MyApp, New ApplicationServices.AssemblyInfo(GetType(GISTests).Assembly))
+        Dim Name As String = "huc12_" & Guid.NewGuid.ToString("N").Substring(0, 4)
+        Dim National As String = Directory.CreateDirectory(Path.Combine(MyApp.Info.DirectoryPath, "data", "National")).FullName
+        Dim fs As New FeatureSet(DotSpatial.Topology.FeatureType.Polygon)
+        fs.DataTable.Columns.Add("CU", GetType(String))
+        fs.DataTable.Columns.Add("HU_12_Name", GetType(String))
+        Dim f As IFeature = fs.AddFeature(New DotSpatial.Topology.Polygon({New DotSpatial.Topology.Coordinate(0, 0), New DotSpatial.Topology.Coordinate(0, 1),
+                                                                         New DotSpatial.Topology.Coordinate(1, 1), New DotSpatial.Topology.Coordinate(0, 0)}))
+        f.DataRow("CU") = "031300010101"
+        f.DataRow("HU_12_Name") = "Upper Creek"
+        fs.SaveAs(Path.Combine(National, Name & ".shp"), True)
+        Dim Cwd As String = Environment.CurrentDirectory
+        Using frm As New frmD4EM(), tmr As New System.Windows.Forms.Timer With {.Interval = 200}
+            ' Messages and error windows are closed, so a failure ends the case.
+            AddHandler tmr.Tick, Sub()
+                                     For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList
+                                         d.BeginInvoke(Sub() d.DialogResult = DialogResult.OK)
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Try
+                Dim HucMap As Map = Get_(frm, "HucMap")
+                ' A file dialog has left the current folder elsewhere.
+                Environment.CurrentDirectory = Dir
+                Dim lyr As FeatureLayer = Call_(frm, "LoadIfNotFound", Name, "Hydrology", "HUC Basins", Color.Blue, 2, True, True, True, True, 10.0)
+                Assert.NotNull(lyr)
+                HucMap.Layers.SelectedLayer = lyr
+                lyr.Selection.Add(0)
+                Call_(frm, "MapSelectionChanged", HucMap, EventArgs.Empty)
+                Assert.Equal("031300010101", CType(Get_(frm, "txtHUC"), TextBox).Text)
+                Assert.Equal("Upper Creek", CType(Get_(frm, "lblHUCName"), Label).Text)
+
+                Call_(frm, "mnuView_Click", Get_(frm, "tbSelect"), EventArgs.Empty)
+                Assert.Equal(FunctionMode.Select, HucMap.FunctionMode)
+                Call_(frm, "HucMap_MouseDoubleClick", HucMap, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+                Assert.True(CType(Get_(frm, "tbPan"), ToolStripButton).Checked)
+                Assert.Equal(FunctionMode.Pan, HucMap.FunctionMode)
+            Finally
+                Environment.CurrentDirectory = Cwd
+                AppInfo.SetValue(MyApp, OldInfo)
+                For Each fn In Directory.GetFiles(National, Name & ".*") : File.Delete(fn) : Next
+            End Try
+        End Using
+    End Sub
+
 End Class
