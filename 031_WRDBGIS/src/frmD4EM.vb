@@ -563,7 +563,7 @@ Public Class frmD4EM
             ' and nothing is added to the map.
             While Not HUC.IsCompleted
                 System.Threading.Thread.Sleep(100)
-                If IsCancelled Then Exit Sub
+                If IsCancelled Then GISForm.GISMap.Layers.ResumeEvents() : Exit Sub
                 Application.DoEvents()
             End While
             ' A group that throws ends the task Faulted; its error is shown by the Catch below.
@@ -595,6 +595,7 @@ Public Class frmD4EM
             GISForm.GISLegend.RefreshNodes()
             GISForm.mnuLayerCollapseAll.PerformClick()
         Catch ex As Exception
+            If IsDownloading Then GISForm.GISMap.Layers.ResumeEvents()
             ErrorMsg("", ex)
         Finally
             ' Resetting here lets FormClosing allow the close even after an error or a cancel.
