@@ -320,7 +320,7 @@ Partial Public Class frmGIS
                                     Where_Season = " AND MONTH(Date_Time) * 100 + DAY(Date_Time) >= " & 315 & " AND MONTH(Date_Time) * 100 + DAY(Date_Time) <= " & 1115
                                 Case clsDB.enumDBType.SQLite
                                     Select_DateTimeCommaString = ", STRFTIME('%Y',Date_Time)"
-                                    Where_Season = " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%D',Date_Time) >= " & 315 & " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%D',Date_Time) <= " & 1115
+                                    Where_Season = " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%d',Date_Time) >= " & 315 & " AND STRFTIME('%m',Date_Time) * 100 + STRFTIME('%d',Date_Time) <= " & 1115
                                 Case Else
                                     Select_DateTimeCommaString = ", EXTRACT(YEAR from Date_Time)"
                                     Where_Season = " AND EXTRACT(MONTH FROM Date_Time) * 100 + EXTRACT(DAY FROM Date_Time) >= " & 315 & " AND EXTRACT(MONTH FROM Date_Time) * 100 + EXTRACT(DAY FROM Date_Time) <= " & 1115

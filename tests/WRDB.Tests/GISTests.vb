@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports System.Windows.Forms
 Imports DotSpatial.Controls
@@ -79,27 +80,40 @@ Public Class GISTests
     ''' </summary>
     Private Shared ReadOnly Project As New Lazy(Of clsProject)(
         Function()
-            clsApplicationSettings.SetTempAppDataPath(Path.Combine(Dir, "AppData"))
             Dim Host As String = If(Environment.GetEnvironmentVariable("WRDB_PGHOST"), "127.0.0.1")
             clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, Host, "postgres", "postgres", "postgres").ExecuteNonQuery("DROP DATABASE IF EXISTS wrdb031")
             Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.PostgreSQL, Host, "wrdb031", "postgres", "postgres")
             db.CreateDatabase("wrdb031")
-            Dim p As New clsProject("Test031", True)
-            p.CreateTempProject(db)
-            For Each t In {clsProject.enumTableTypes.Temporary, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes}
-                If p.TableExists(t) Then p.DeleteTable(p.TableName(t))
-                Assert.True(p.CreateTable(t))
-            Next
-            db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Type, Latitude, Longitude) VALUES ('S1','Lake',33,-84), ('S2','River',34,-83)")
-            db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Anal_Name) VALUES ('DO','Dissolved oxygen')")
-            clsApplicationSettings.UserName = "GIS"
-            Dim n As Integer = 0
-            For Each r In {("S1", "2020-06-01", 4.0), ("S1", "2020-07-01", 8.0), ("S1", "2021-06-01", 10.0), ("S2", "2020-06-01", 2.0), ("S2", "2021-06-01", 6.0)}
-                n += 1
-                db.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) VALUES ({1},'{2}','{3}','DO',{4},'GIS')", clsProject.TempData, n, r.Item1, r.Item2, r.Item3))
-            Next
-            Return p
+            Return NewProject(db, "Test031")
         End Function)
+
+    ''' <summary>The same project in a SQLite file.</summary>
+    Private Shared ReadOnly SQLiteProject As New Lazy(Of clsProject)(
+        Function()
+            Dim fn As String = Path.Combine(Dir, "wrdb031.db")
+            Dim db As clsDB = clsDB.GetDataProvider(clsDB.enumDBType.SQLite, fn)
+            db.CreateDatabase(fn)
+            Return NewProject(db, "Test031S")
+        End Function)
+
+    Private Shared Function NewProject(db As clsDB, Name As String) As clsProject
+        clsApplicationSettings.SetTempAppDataPath(Path.Combine(Dir, "AppData"))
+        Dim p As New clsProject(Name, True)
+        p.CreateTempProject(db)
+        For Each t In {clsProject.enumTableTypes.Temporary, clsProject.enumTableTypes.Stations, clsProject.enumTableTypes.PCodes}
+            If p.TableExists(t) Then p.DeleteTable(p.TableName(t))
+            Assert.True(p.CreateTable(t))
+        Next
+        db.ExecuteNonQuery("INSERT INTO Stations (Station_ID, Station_Type, Latitude, Longitude) VALUES ('S1','Lake',33,-84), ('S2','River',34,-83)")
+        db.ExecuteNonQuery("INSERT INTO PCodes (PCode, Anal_Name) VALUES ('DO','Dissolved oxygen')")
+        clsApplicationSettings.UserName = "GIS"
+        Dim n As Integer = 0
+        For Each r In {("S1", "2020-06-01", 4.0), ("S1", "2020-07-01", 8.0), ("S1", "2021-06-01", 10.0), ("S2", "2020-06-01", 2.0), ("S2", "2021-06-01", 6.0)}
+            n += 1
+            db.ExecuteNonQuery(String.Format("INSERT INTO {0} (RecID, Station_ID, Date_Time, PCode, Result, Selected_By) VALUES ({1},'{2}','{3}','DO',{4},'GIS')", clsProject.TempData, n, r.Item1, r.Item2, r.Item3))
+        Next
+        Return p
+    End Function
 
 #End Region
 
@@ -160,6 +174,26 @@ Public Class GISTests
             trk.Value = 1
             Assert.Equal(10.0, CDbl(Value("S1", "MaxResult")))
             Assert.Equal(6.0, CDbl(Value("S2", "MaxResult")))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>On a SQLite project too, the growing season (15 March to 15 November) steps through each year's values.</summary>
+    <Fact>
+    Public Sub GrowingSeasonOnASQLiteProject()
+        If RuntimeInformation.ProcessArchitecture <> Architecture.X64 Then Return
+        OnUIThread(AddressOf GrowingSeason)
+    End Sub
+
+    Private Sub GrowingSeason()
+        Using frm As New frmGIS(SQLiteProject.Value, "", clsProject.TempData, frmGIS.enumMode.ViewData, New List(Of String), "", clsProject.enumGisOutputOption.None)
+            ShowAndWait(frm)
+            Dim Stations As MapPointLayer = Get_(frm, "WRDBStationsLayer")
+            CType(Get_(frm, "cboAggregation"), ComboBox).SelectedIndex = 5
+            Dim trk As TrackBar = Get_(frm, "trkAnim")
+            Assert.Equal(1, trk.Maximum)
+            trk.Value = 0
+            Assert.Equal(6.0, CDbl(Stations.DataSet.DataTable.Select("Station_ID='S1'")(0)("AvgResult")))
             frm.Close()
         End Using
     End Sub
