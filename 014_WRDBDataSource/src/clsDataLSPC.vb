@@ -112,7 +112,7 @@ Public Class clsDataLSPC
 				mActiveStationIDSet = False
 			End If
 
-			' Any parse failure ends reading instead of reporting an error.
+			' A record that cannot be read ends reading, and the error is shown.
 			Try
 				With csv
 					.DefaultParseErrorAction = LumenWorks.Framework.IO.Csv.ParseErrorAction.RaiseEvent
@@ -135,7 +135,7 @@ Public Class clsDataLSPC
 					End If
 				End With
 			Catch ex As Exception
-				'beyond end of file, just return end of file
+				ErrorMsg("", ex)
 				Return False
 			End Try
 		Catch ex As Exception
@@ -175,7 +175,7 @@ Public Class clsDataLSPC
 					End If
 				End With
 			Catch ex As Exception
-				'beyond end of file, just return end of file
+				ErrorMsg("", ex)
 				Return False
 			End Try
 		Catch ex As Exception
@@ -206,7 +206,7 @@ Public Class clsDataLSPC
 	Public Overrides ReadOnly Property MinDate() As Date
 		Get
 			Rewind()
-			If Read() Then Return CDate(Items(1))
+			If Read() Then Return MyCDate(Items(1))
 			Return MyBase.MinDate
 		End Get
 	End Property

@@ -188,6 +188,34 @@ Public Class DataSourceTests
         d.ActiveStationID = "st1"
         Assert.Equal({"FLOW cfs"}, d.PCodes.ToArray)
         d.Close()
+
+        ' Where the day comes before the month the first date stays the 2nd of January. In GetDataTable a row cut short and a
+        ' value that is no number each show an error.
+        Dim Bad As New clsDataLSPC
+        Bad.Initialize(NewFile("st3.out", Header & "st3|2000|1|2|1|0|0|5" & vbCrLf & "st3|2000|1|3|1" & vbCrLf & "st3|2000|1|4|1|0|0|x" & vbCrLf & "st3|2000|1|5|1|0|0|6" & vbCrLf))
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Assert.Equal(#1/2/2000 1:00:00 AM#, Bad.MinDate)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Dim Errors As New List(Of Form), Rows As Integer
+        OnUIThread(Sub()
+                       Using tmr As New System.Windows.Forms.Timer With {.Interval = 200}
+                           AddHandler tmr.Tick, Sub()
+                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal AndAlso Not Errors.Contains(o)).ToList
+                                                        Errors.Add(f)
+                                                        f.BeginInvoke(Sub() f.DialogResult = DialogResult.OK)
+                                                    Next
+                                                End Sub
+                           tmr.Start()
+                           Rows = Bad.GetDataTable("st3", "FLOW cfs").Rows.Count
+                       End Using
+                   End Sub)
+        Assert.Equal(1, Rows)
+        Assert.Equal({"frmError", "frmError"}, Errors.Select(Function(f) f.GetType.Name))
+        Bad.Close()
     End Sub
 
     <Fact>
