@@ -1379,6 +1379,14 @@ Public Class clsBMD
     ''' </summary>
     Public Sub Optimize()
 
+        ' A file opened for reading is reopened for writing too, since the optimized series are written into it.
+        If Not _File.CanWrite Then
+            _File.Close()
+            _File = New FileStream(_FileName, FileMode.Open, FileAccess.ReadWrite, FileShare.Read, BufferSize_Large, FileOptions.RandomAccess)
+            _BR = New BinaryReader(_File, System.Text.ASCIIEncoding.ASCII)
+            _BW = New BinaryWriter(_File, System.Text.ASCIIEncoding.ASCII)
+        End If
+
         With _Header
             Dim time As Long = CLng(.NumTimes) * CLng(.NumSegments) * .NumVars * ConcSize
 

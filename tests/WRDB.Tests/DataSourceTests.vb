@@ -79,6 +79,14 @@ Public Class DataSourceTests
         bmd.Conc("DO", "S2", 1) = 4.5
         bmd.Conc("DO", "S1", 0) = 1.5
         bmd.Close()
+        ' Optimized once opened for reading, as BMDUtil offers on opening an unoptimized file: the file holds each series from then on.
+        Dim o As New clsBMD(fn, False)
+        o.Optimize()
+        o.Close()
+        o = New clsBMD(fn, False)
+        Assert.True(o.IsOptimized)
+        Assert.Equal({0.0F, 4.5F}, o.DataOverTime(1, 0))
+        o.Close()
 
         Dim d As clsData = clsData.Instantiate(fn)
         Assert.Equal({"S1", "S2"}, d.StationIDs.ToArray)
