@@ -572,7 +572,7 @@ Public Class clsExternalData
                                                                 Dim ParamCode As String = Left(wqPCode.ToUpper.Split(Chr(32))(0), 10).Trim.ToUpper
                                                                 Dim wqResult As Object = GetItem(ActiveDataSource, wqPCode)
                                                                 Dim wqLEWPct As Object = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(7)) '"LEW_Pct"
-                                                                Dim wqDepth As Single = CSng(GetItem(ActiveDataSource, dctFieldNames, FieldTypes(8))) '"Depth_M"
+                                                                Dim wqDepth As Object = GetItem(ActiveDataSource, dctFieldNames, FieldTypes(8)) '"Depth_M"
                                                                 If IsDate(wqDate) AndAlso wqDate >= TableMapping.MinDate AndAlso wqDate <= TableMapping.MaxDate Then
                                                                     NewTable.InsertRecordFast(New clsDataRecord(wqStation, wqDate, ParamCode, wqResult, Nothing, Nothing, wqLEWPct, wqDepth, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
                                                                 Else
