@@ -1052,7 +1052,7 @@ Module modCompareStats
                                 With ExcludeData(i)
                                     If .IsNonDetect Then
                                         Num_BDL += 1
-                                        .Value = Regress(Num_BDL - 1)
+                                        .Value = Regress(Num_BDL)
                                     End If
                                 End With
                             Next

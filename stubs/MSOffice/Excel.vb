@@ -593,13 +593,16 @@ Namespace Microsoft.Office.Interop.Excel
             Return 1 - FisherSnedecor.CDF(DegreesFreedom1, DegreesFreedom2, X)
         End Function
         ''' <summary>The exponential curve y = b*m^x fitted to the known values, at each new x; as in Excel, a known y
-        ''' not above zero is an error.</summary>
+        ''' not above zero is an error, and the values come back in an array that starts at 1.</summary>
         Public Function Growth(KnownYs As Object, Optional KnownXs As Object = Nothing, Optional NewXs As Object = Nothing, Optional Constant As Object = Nothing) As Object
             Dim Ys() As Double = CType(KnownYs, IEnumerable).Cast(Of Object).Select(Function(y) CDbl(y)).ToArray
             If Ys.Any(Function(y) y <= 0) Then Throw New ArgumentOutOfRangeException(NameOf(KnownYs), "#NUM!")
             Dim Xs() As Double = If(KnownXs Is Nothing, Enumerable.Range(1, Ys.Length).Select(Function(i) CDbl(i)).ToArray, CType(KnownXs, IEnumerable).Cast(Of Object).Select(Function(x) CDbl(x)).ToArray)
             Dim Fit = MathNet.Numerics.Fit.Line(Xs, Ys.Select(AddressOf Math.Log).ToArray)
-            Return CType(If(NewXs, Xs), IEnumerable).Cast(Of Object).Select(Function(x) Math.Exp(Fit.Item1 + Fit.Item2 * CDbl(x))).ToArray
+            Dim Fitted() As Object = CType(If(NewXs, Xs), IEnumerable).Cast(Of Object).Select(Function(x) CObj(Math.Exp(Fit.Item1 + Fit.Item2 * CDbl(x)))).ToArray
+            Dim Result As Array = Array.CreateInstance(GetType(Object), {Fitted.Length}, {1})
+            Array.Copy(Fitted, 0, Result, 1, Fitted.Length)
+            Return Result
         End Function
     End Class
 
