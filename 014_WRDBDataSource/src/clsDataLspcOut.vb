@@ -216,13 +216,14 @@ Public Class clsDataLspcOut
                         Else
                             DateTime = New Date(.Item(1), .Item(2), .Item(3), lHour, .Item(5), 0)
                         End If
-                        ' Text that cannot convert to Single throws and is returned as False.
+                        ' Text that cannot convert to Single throws, is passed to ErrorMsg and is returned as False.
                         Result = .Item(ItemNum + 7)
                         Return True
                     Else
                         Return False
                     End If
                 Catch e As Exception
+                    ErrorMsg("", e)
                     Return False
                 End Try
             End With

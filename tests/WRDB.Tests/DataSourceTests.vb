@@ -198,7 +198,7 @@ Public Class DataSourceTests
         d.Close()
 
         ' Where the day comes before the month the first date stays the 2nd of January. In GetDataTable a row cut short and a
-        ' value that is no number each show an error.
+        ' value that is no number each show an error, as a value that is no number does in the newer reader's.
         Dim Bad As New clsDataLSPC
         Bad.Initialize(NewFile("st3.out", Header & "st3|2000|1|2|1|0|0|5" & vbCrLf & "st3|2000|1|3|1" & vbCrLf & "st3|2000|1|4|1|0|0|x" & vbCrLf & "st3|2000|1|5|1|0|0|6" & vbCrLf))
         Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
@@ -219,10 +219,13 @@ Public Class DataSourceTests
                                                 End Sub
                            tmr.Start()
                            Rows = Bad.GetDataTable("st3", "FLOW cfs").Rows.Count
+                           Dim Out As clsDataLspcOut = clsData.Instantiate(NewFile("st4.out", Header & "st4|2000|1|2|1|0|0|5" & vbCrLf & "st4|2000|1|4|1|0|0|x" & vbCrLf))
+                           Rows += Out.GetDataTable("st4", "FLOW").Rows.Count
+                           Out.Close()
                        End Using
                    End Sub)
-        Assert.Equal(1, Rows)
-        Assert.Equal({"frmError", "frmError"}, Errors.Select(Function(f) f.GetType.Name))
+        Assert.Equal(2, Rows)
+        Assert.Equal({"frmError", "frmError", "frmError"}, Errors.Select(Function(f) f.GetType.Name))
         Bad.Close()
     End Sub
 
