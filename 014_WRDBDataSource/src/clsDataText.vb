@@ -200,16 +200,16 @@ Public Class clsDataText
                         End If
                     End If
                 Loop
+                Rewind()
             Else
                 ' Without a PCODE column, every non-WRDB column name counts as a parameter, one
-                ' column per parameter.
+                ' column per parameter; no row is read, so a read under way goes on where it is.
                 For Each _fld As String In mFieldNames
                     If Not IsWRDBField(_fld) Then
                         mPCodes.Add(_fld)
                     End If
                 Next
             End If
-            Rewind()
         End If
         Return MyBase.PCodes()
     End Function

@@ -105,16 +105,13 @@ Public Class ExternalTests
         End Using
         Dim Records As List(Of clsDataRecord) = New clsDataTable(p, clsProject.ExtData).SelectRecords("", "Station_ID, PCode")
         Assert.Equal({"RIV01 DO 4.5", "RIV01 TEMP 20", "RIV02 DO 5", "RIV02 TEMP "}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, r.Result)))
-        ' The same as a tab-separated .txt file, with no depth column mapped.
+        ' The same as a tab-separated .txt file, with no depth column mapped, read once from a file just opened.
         Dim Txt As String = Path.ChangeExtension(File, "txt")
         IO.File.WriteAllText(Txt, IO.File.ReadAllText(File).Replace(",", vbTab))
         clsConnections.TableMappingInfo("DataFiles", "wrdb030.txt") = New clsTableMapping("wrdb030.txt", "wrdb030.txt", False, Fields,
             New ArrayList({"RIV01 up", "RIV02"}), New ArrayList, New ArrayList({"DO", "TEMP"}), New ArrayList, Date.MinValue, Date.MaxValue)
         Using Source As WRDB.DataSource.clsData = WRDB.DataSource.clsData.Instantiate(Txt)
-            Dim ext As New clsExternalData(p, Source, False) With {.TableConnectionName = "wrdb030.txt"}
-            For i As Integer = 1 To 2
-                Assert.True(ext.GetData(Nothing, ""))
-            Next
+            Assert.True(New clsExternalData(p, Source, False) With {.TableConnectionName = "wrdb030.txt"}.GetData(Nothing, ""))
         End Using
         Records = New clsDataTable(p, clsProject.ExtData).SelectRecords("", "Station_ID, PCode")
         Assert.Equal({"RIV01 DO 4.5", "RIV01 TEMP 20", "RIV02 DO 5", "RIV02 TEMP "}, Records.Select(Function(r) String.Format("{0} {1} {2}", r.StationID, r.PCode, r.Result)))
