@@ -10,7 +10,7 @@ Partial Public Class frmMain
 
             Dim myForm As frmSelect = New frmSelect(True)
             myForm.Text = "Select Script to Edit"
-            For Each fname As String In My.Computer.FileSystem.GetFiles(Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, ""))), FileIO.SearchOption.SearchTopLevelOnly, "*.r", "*.py")
+            For Each fname As String In My.Computer.FileSystem.GetFiles(ScriptDirPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.r", "*.py")
                 myForm.lstItems.Items.Add(Path.GetFileName(fname))
             Next
             myForm.btnSelectAll.Visible = False
@@ -41,7 +41,7 @@ Partial Public Class frmMain
                     End If
                     ' The script path is quoted so a folder with spaces reaches the IDE as one
                     ' argument.
-                    System.Diagnostics.Process.Start(sPath, """" & Path.Combine(Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, ""))), myForm.lstItems.Text) & """")
+                    System.Diagnostics.Process.Start(sPath, """" & Path.Combine(ScriptDirPath(), myForm.lstItems.Text) & """")
                 Catch ex As System.ComponentModel.Win32Exception
                     ' Process.Start raises Win32Exception when the file cannot be started.
                     ErrorMsg(String.Format("The file extension {0} is not associated with any program. You should create an appropriate file association by using File Explorer to browse to the R Script folder, right-click on one of these file types, select Open With..., and browse to the RStudio executable (recommended). Thereafter RStudio will be automatically used to edit the file.", Path.GetExtension(myForm.lstItems.Text)), ex)
@@ -66,13 +66,13 @@ Partial Public Class frmMain
             If Not RPathsExist() Then Exit Sub
             Dim myForm As frmSelect = New frmSelect(True)
             myForm.Text = "Select R Scripts to Delete"
-            For Each fname As String In My.Computer.FileSystem.GetFiles(Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, ""))), FileIO.SearchOption.SearchTopLevelOnly, "*.r", "*.rmd")
+            For Each fname As String In My.Computer.FileSystem.GetFiles(ScriptDirPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.r", "*.rmd")
                 myForm.lstItems.Items.Add(Path.GetFileName(fname))
             Next
             If myForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 ' Several files may be chosen; with none selected nothing is deleted.
                 For Each fname As String In myForm.lstItems.SelectedItems
-                    My.Computer.FileSystem.DeleteFile(Path.Combine(Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, ""))), fname))
+                    My.Computer.FileSystem.DeleteFile(Path.Combine(ScriptDirPath(), fname))
                 Next
             End If
             myForm.Dispose()

@@ -206,7 +206,7 @@ Partial Public Class frmMain
             Next
             ' A rooted ScriptDir replaces MyDataPath in Path.Combine, while a relative one is
             ' resolved under it. An empty setting gives MyDataPath itself.
-            Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+            Dim ScriptDirStr As String = ScriptDirPath()
             If My.Computer.FileSystem.DirectoryExists(ScriptDirStr) Then
                 For Each pth In My.Computer.FileSystem.GetFiles(ScriptDirStr, FileIO.SearchOption.SearchTopLevelOnly, "*.r", "*.py")
                     ' The full file name with its extension is shown, because ScriptClicked picks
@@ -233,9 +233,13 @@ Partial Public Class frmMain
         MainWRDB.RunWithIDE = mnuScriptIDE.Checked
     End Sub
 
+    ''' <summary>The scripts folder: a relative ScriptDir lies under MyDataPath, and an empty one is MyDataPath itself.</summary>
+    Private Function ScriptDirPath() As String
+        Return Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+    End Function
+
     Private Function RPathsExist() As Boolean
-        ' A relative ScriptDir lies under MyDataPath, as in the Scripts menu.
-        Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+        Dim ScriptDirStr As String = ScriptDirPath()
         If Not My.Computer.FileSystem.DirectoryExists(ScriptDirStr) Then
             If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", ScriptDirStr), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
                 My.Computer.FileSystem.CreateDirectory(ScriptDirStr)
@@ -252,8 +256,7 @@ Partial Public Class frmMain
     End Function
 
     Private Function PyPathsExist() As Boolean
-        ' A relative ScriptDir lies under MyDataPath, as in the Scripts menu.
-        Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+        Dim ScriptDirStr As String = ScriptDirPath()
         If Not My.Computer.FileSystem.DirectoryExists(ScriptDirStr) Then
             If WarningMsg(String.Format("The specified path to Scripts could not be accessed: {0}; do you want to automatically create this empty directory? Alternatively, you can select a different directory using Project Preferences.", ScriptDirStr), "", Nothing, False, "WRDB Warning") = DialogResult.OK Then
                 My.Computer.FileSystem.CreateDirectory(ScriptDirStr)
@@ -297,9 +300,8 @@ Partial Public Class frmMain
             Environment.SetEnvironmentVariable("Path", Environment.GetEnvironmentVariable("Path") + ";" + Path.Combine(MainWRDB.RStudioDir, "pandoc"))
 
             ' The watcher opens output files that the script creates or changes. lstFiles is reset
-            ' per run so each output opens at most once per run. A relative ScriptDir lies under
-            ' MyDataPath, as in the Scripts menu.
-            Dim ScriptDirStr As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")))
+            ' per run so each output opens at most once per run.
+            Dim ScriptDirStr As String = ScriptDirPath()
             ScriptDirWatcher = New FileSystemWatcher(ScriptDirStr)
             AddHandler ScriptDirWatcher.Changed, AddressOf OnScriptDirectoryChanged
             AddHandler ScriptDirWatcher.Created, AddressOf OnScriptDirectoryChanged
@@ -317,7 +319,7 @@ Partial Public Class frmMain
         ' If no refresh time is stored, the default of 1900 makes any existing file count as
         ' current.
         Dim LastRefresh As Date = MyCDate(clsApplicationSettings.GetKey(enumKey.DateSelectedRefreshed, "1/1/1900"))
-        Dim PathName As String = Path.Combine(MyDataPath(), CStr(TestNull(MainWRDB.ScriptDir, "")), "Selected Data.txt")
+        Dim PathName As String = Path.Combine(ScriptDirPath(), "Selected Data.txt")
         If (Not My.Computer.FileSystem.FileExists(PathName)) OrElse (File.GetLastWriteTime(PathName) < LastRefresh) Then
             If MainWRDB.DataFrameFormat = clsWRDB.enumRDataFrameFormat.WRDB_Records Then
                 ' Long layout with one line per record. Quotes in the user name are doubled for
