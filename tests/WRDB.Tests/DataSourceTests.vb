@@ -208,24 +208,18 @@ Public Class DataSourceTests
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = Culture
         End Try
-        Dim Errors As New List(Of Form), Rows As Integer
-        OnUIThread(Sub()
-                       Using tmr As New System.Windows.Forms.Timer With {.Interval = 200}
-                           AddHandler tmr.Tick, Sub()
-                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal AndAlso Not Errors.Contains(o)).ToList
-                                                        Errors.Add(f)
-                                                        f.BeginInvoke(Sub() f.DialogResult = DialogResult.OK)
-                                                    Next
-                                                End Sub
-                           tmr.Start()
-                           Rows = Bad.GetDataTable("st3", "FLOW cfs").Rows.Count
-                           Dim Out As clsDataLspcOut = clsData.Instantiate(NewFile("st4.out", Header & "st4|2000|1|2|1|0|0|5" & vbCrLf & "st4|2000|1|4|1|0|0|x" & vbCrLf))
-                           Rows += Out.GetDataTable("st4", "FLOW").Rows.Count
-                           Out.Close()
-                       End Using
-                   End Sub)
+        Dim Errors As New List(Of String), Rows As Integer
+        OnUIThread(Sub() AnswerDialogs(Sub()
+                                           Rows = Bad.GetDataTable("st3", "FLOW cfs").Rows.Count
+                                           Dim Out As clsDataLspcOut = clsData.Instantiate(NewFile("st4.out", Header & "st4|2000|1|2|1|0|0|5" & vbCrLf & "st4|2000|1|4|1|0|0|x" & vbCrLf))
+                                           Rows += Out.GetDataTable("st4", "FLOW").Rows.Count
+                                           Out.Close()
+                                       End Sub, Function(f)
+                                                    Errors.Add(f.GetType.Name)
+                                                    Return False
+                                                End Function))
         Assert.Equal(2, Rows)
-        Assert.Equal({"frmError", "frmError", "frmError"}, Errors.Select(Function(f) f.GetType.Name))
+        Assert.Equal({"frmError", "frmError", "frmError"}, Errors)
         Bad.Close()
     End Sub
 

@@ -378,31 +378,27 @@ Public Class GISTests
         f.DataRow("HU_12_Name") = "Upper Creek"
         fs.SaveAs(Path.Combine(National, Name & ".shp"), True)
         Dim Cwd As String = Environment.CurrentDirectory
-        Using frm As New frmD4EM(), tmr As New System.Windows.Forms.Timer With {.Interval = 200}
-            ' Messages and error windows are closed, so a failure ends the case.
-            AddHandler tmr.Tick, Sub()
-                                     For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList
-                                         d.BeginInvoke(Sub() d.DialogResult = DialogResult.OK)
-                                     Next
-                                 End Sub
-            tmr.Start()
+        Using frm As New frmD4EM()
             Try
-                Dim HucMap As Map = Get_(frm, "HucMap")
-                ' A file dialog has left the current folder elsewhere.
-                Environment.CurrentDirectory = Dir
-                Dim lyr As FeatureLayer = Call_(frm, "LoadIfNotFound", Name, "Hydrology", "HUC Basins", Color.Blue, 2, True, True, True, True, 10.0)
-                Assert.NotNull(lyr)
-                HucMap.Layers.SelectedLayer = lyr
-                lyr.Selection.Add(0)
-                Call_(frm, "MapSelectionChanged", HucMap, EventArgs.Empty)
-                Assert.Equal("031300010101", CType(Get_(frm, "txtHUC"), TextBox).Text)
-                Assert.Equal("Upper Creek", CType(Get_(frm, "lblHUCName"), Label).Text)
+                ' Messages and error windows are closed, so a failure ends the case.
+                AnswerDialogs(Sub()
+                    Dim HucMap As Map = Get_(frm, "HucMap")
+                    ' A file dialog has left the current folder elsewhere.
+                    Environment.CurrentDirectory = Dir
+                    Dim lyr As FeatureLayer = Call_(frm, "LoadIfNotFound", Name, "Hydrology", "HUC Basins", Color.Blue, 2, True, True, True, True, 10.0)
+                    Assert.NotNull(lyr)
+                    HucMap.Layers.SelectedLayer = lyr
+                    lyr.Selection.Add(0)
+                    Call_(frm, "MapSelectionChanged", HucMap, EventArgs.Empty)
+                    Assert.Equal("031300010101", CType(Get_(frm, "txtHUC"), TextBox).Text)
+                    Assert.Equal("Upper Creek", CType(Get_(frm, "lblHUCName"), Label).Text)
 
-                Call_(frm, "mnuView_Click", Get_(frm, "tbSelect"), EventArgs.Empty)
-                Assert.Equal(FunctionMode.Select, HucMap.FunctionMode)
-                Call_(frm, "HucMap_MouseDoubleClick", HucMap, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-                Assert.True(CType(Get_(frm, "tbPan"), ToolStripButton).Checked)
-                Assert.Equal(FunctionMode.Pan, HucMap.FunctionMode)
+                    Call_(frm, "mnuView_Click", Get_(frm, "tbSelect"), EventArgs.Empty)
+                    Assert.Equal(FunctionMode.Select, HucMap.FunctionMode)
+                    Call_(frm, "HucMap_MouseDoubleClick", HucMap, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+                    Assert.True(CType(Get_(frm, "tbPan"), ToolStripButton).Checked)
+                    Assert.Equal(FunctionMode.Pan, HucMap.FunctionMode)
+                End Sub, Function(d) False)
             Finally
                 Environment.CurrentDirectory = Cwd
                 AppInfo.SetValue(MyApp, OldInfo)

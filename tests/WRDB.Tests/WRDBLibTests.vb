@@ -659,28 +659,6 @@ Public Class WRDBLibTests
         End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Runs Job while a timer answers the dialogs it opens: Answer handles those it knows (True); the others (messages,
-    ''' error windows) are closed with OK, and their texts returned.
-    ''' </summary>
-    Private Shared Function AnswerDialogs(Job As Action, Answer As Func(Of Form, Boolean)) As List(Of String)
-        Dim Seen As New List(Of String), Done As New HashSet(Of Form)
-        Using tmr As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler tmr.Tick, Sub()
-                                     For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal AndAlso Not Done.Contains(o)).ToList
-                                         Done.Add(d)
-                                         If Answer(d) Then Continue For
-                                         Dim Msg As Reflection.FieldInfo = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                         Seen.Add(If(Msg IsNot Nothing, CStr(Msg.GetValue(d)), d.Text & ": " & String.Join(" ", d.Controls.Find("txtErrorMsg", True).Select(Function(c) c.Text))))
-                                         d.BeginInvoke(Sub() d.DialogResult = DialogResult.OK)
-                                     Next
-                                 End Sub
-            tmr.Start()
-            Job()
-        End Using
-        Return Seen
-    End Function
-
     ''' <summary>File | Restore from Archive with "Restore to new table" for all: every archived table comes back whole under its new name, with its own fields.</summary>
     <Fact>
     Public Sub RestoresArchiveToNewTables()
