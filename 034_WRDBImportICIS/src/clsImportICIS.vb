@@ -566,6 +566,7 @@ Public Class clsImportICIS
     Private Function ImportData() As Boolean
         Dim SW As StreamWriter = Nothing
         Dim CsvReader As CsvReader = Nothing
+        Dim Backup As String = clsProject.TempPrefix & "_IcisMaster"
         Try
             Dim OutputFile As String = clsProject.TempPath & "\Data.txt"
             Dim DataFields() As String = {"NPDES ID", "Perm Feature ID", "Version Nmbr", "Monitoring Period End Date", "Parameter Code", "DMR Value", "DMR Value Qualifier Code", "NODI Code", "Limit Value", "Limit Value Type Code", "Limit Sample Type Code", "Statistical Base Code", "Monitoring Location Code", "Limit Value Qualifier Code", "Limit Unit Short Desc", "Std. Concentration Unit Short Desc", "Std. Quantity Unit Short Desc"}
@@ -632,7 +633,10 @@ Public Class clsImportICIS
             ' Runs only after every CSV has been written to the temp file, so a bad header or read
             ' error leaves Master untouched. A rebuild reloads all Data_Limits*.csv files and
             ' empties Master. Otherwise only the one file is reloaded and only rows from the
-            ' cutoff on are removed, so the cutoff and that file's period go together.
+            ' cutoff on are removed, so the cutoff and that file's period go together. Master's
+            ' rows are first copied to a temporary table, so a cancelled reload can put them back.
+            _Project.CreateTable(Backup)
+            _Project.DB.ExecuteNonQuery("INSERT INTO {0} SELECT * FROM Master", Backup)
             If _Rebuild Then
                 _Project.DB.ExecuteNonQuery("DELETE FROM Master")
             Else
@@ -640,8 +644,14 @@ Public Class clsImportICIS
                 _Project.DB.ExecuteNonQuery("DELETE FROM Master WHERE Date_Time>={0}", _Project.DB.SQLDateTime(New DateTime(2008, 1, 1)))
             End If
 
-            ' A failed import is not raised as an error when the operation was cancelled.
-            If Not _Project.ImportTable("Master", OutputFile, Not _Rebuild, True) AndAlso Not _Project.DB.Cancelled Then Throw New IOException(String.Format("Unable to import {0} to {1} table", OutputFile, "Master"))
+            ' A failed import is not raised as an error when the operation was cancelled; Master
+            ' then gets back the rows it had before, and the import returns False.
+            If Not _Project.ImportTable("Master", OutputFile, Not _Rebuild, True) Then
+                If Not _Project.DB.Cancelled Then Throw New IOException(String.Format("Unable to import {0} to {1} table", OutputFile, "Master"))
+                _Project.DB.ExecuteNonQuery("DELETE FROM Master")
+                _Project.DB.ExecuteNonQuery("INSERT INTO Master SELECT * FROM {0}", Backup)
+                Return False
+            End If
 
             Return True
 
@@ -653,6 +663,7 @@ Public Class clsImportICIS
                 SW.Dispose()
             End If
             If CsvReader IsNot Nothing Then CsvReader.Dispose()
+            _Project.DB.DropTable(Backup)
             ' Reported even while an exception is propagating.
             RaiseEvent Progress(_Project.DB, 100, 100, "Import is complete.", False)
         End Try

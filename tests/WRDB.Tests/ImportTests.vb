@@ -112,6 +112,12 @@ Public Class ImportTests
         ' The station's county comes from its FIPS county code (GA121 is 13121).
         Assert.Equal({"Fulton"}, p.DB.GetRecordList("Stations", "County_Name"))
         Assert.Equal(4, p.GetRecordCount("Master"))
+        ' Cancelled while Master is reloaded: the import fails and the rows it had deleted are back.
+        Dim CancelReload As clsImportICIS.ProgressEventHandler = Sub(ByRef DB As clsDB, v As Long, m As Long, Text As String, c As Boolean) If Text.Contains("into Master") Then DB.Cancel()
+        AddHandler icis.Progress, CancelReload
+        Assert.False(icis.ImportICIS())
+        RemoveHandler icis.Progress, CancelReload
+        Assert.Equal(4, p.GetRecordCount("Master"))
 
         ' One row per PCode, with monthly values, limits and violations: V below a minimum, T for
         ' flow at 1.5 times its limit under SNC group 2; a month with no discharge shows its code.
